@@ -1,0 +1,4 @@
+Partial Class FrmAfastamento
+    Inherits System.Windows.Forms.Form
+
+End Class
