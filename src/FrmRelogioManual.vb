@@ -314,7 +314,7 @@ Public Class FrmRelogioManual
             If Len(mes) = 1 Then
                 mes = "0" & mes
             End If
-            dia = Day(CDate(lsTratamento.Items.Item(cont).SubItems(data).Text))
+            dia = DateAndTime.Day(CDate(lsTratamento.Items.Item(cont).SubItems(data).Text))
             If Len(dia) = 1 Then
                 dia = "0" & dia
             End If

@@ -1,3 +1,5 @@
+Imports Modulos
+
 Public Class frmCadastroCBO
     Private Sub btFechar_Click(sender As System.Object, e As System.EventArgs) Handles btFechar.Click
         Me.Close()
