@@ -20,3 +20,34 @@ Public Module Banco
     End Sub
 
 End Module
+
+''' <summary>
+''' Answers the program's message boxes while a test runs: Mono draws them as forms of its own, so a timer
+''' finds each one open, keeps its text and presses the button the test chose (Yes by default).
+''' </summary>
+Public Class Dialogos
+    Implements IDisposable
+
+    Public ReadOnly Mensagens As New List(Of String)
+    Public Resposta As DialogResult = DialogResult.Yes
+    Private WithEvents relogio As New Timer With {.Interval = 50}
+
+    Public Sub New(Optional ByVal resposta As DialogResult = DialogResult.Yes)
+        Me.Resposta = resposta
+        relogio.Start()
+    End Sub
+
+    Private Sub relogio_Tick(sender As Object, e As EventArgs) Handles relogio.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                Mensagens.Add(f.Text & ": " & f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                f.DialogResult = Resposta
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        relogio.Stop()
+    End Sub
+
+End Class
