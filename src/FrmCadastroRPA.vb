@@ -1,6 +1,7 @@
 Imports System.IO
 Imports ADODB
 Imports CrystalDecisions.CrystalReports.Engine
+Imports Modulos
 Imports Modulos.classPrincipal
 Imports Modulos.classMySQL
 Imports Apoio.UI
@@ -870,7 +871,7 @@ Public Class FrmCadastroRPA
                     rpt.SetParameterValue("pPis", pis_pasep)
                     rpt.SetParameterValue("pCpf", cpf)
 
-                    Dim frm As frmRelatorio = New frmRelatorio
+                    Dim frm As Apoio.UI.frmRelatorio = New Apoio.UI.frmRelatorio
                     frm.cryRpt = rpt
                     frm.Show(Me)
                 Else

@@ -1002,7 +1002,7 @@ Partial Public Class FrmCalculoTerceiro
                     If vSE_ListaEventoHorasAbono = 1 Then
                         considerarTempoServicoAbono = True
                         BuscaConfiguracaoAbono(vReferenciaAbono, valorAbono, baseCalculoAbono, tipoContagemAbono)
-                        calcularTempoServico(CInt(vIdColaborador), anosTrabalhoEmpresaPrestador)
+                        calcularTempoServico(CInt(vIdColaborador), anosTrabalhoEmpresaPrestador, txtMesAno.Text)
 
                         ' years * configured value. With counting type "S" and a "P" abono, this
                         ' is a percentage of the base. For example, 4 years * 2 = 8, and 3000.00 *

@@ -252,7 +252,7 @@ Public Class FrmLancamentoAutonomo
 
     End Sub
 
-    Private Sub lvAutonomo_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lvAutonomo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvAutonomo.Click
 
         For Each item As ListViewItem In Me.lvAutonomo.SelectedItems
 
@@ -606,7 +606,7 @@ Public Class FrmLancamentoAutonomo
 
         ' Produces text such as "City, 5 de MARÇO de " followed by the year. The city is blank if
         ' the empresa table has no rows.
-        data_extenso = cidadeEmpresa & ", " & Day(data_hora_final) & " de " & strMes & " de " & Year(data_hora_final)
+        data_extenso = cidadeEmpresa & ", " & DateAndTime.Day(data_hora_final) & " de " & strMes & " de " & Year(data_hora_final)
 
         valor_extenso = NumeroToExtenso(valorPago)
 
@@ -672,7 +672,7 @@ Public Class FrmLancamentoAutonomo
                     cryRpt.SetDataSource(rs)
                     cryRpt.Subreports("relatorioCabecalhoPadrao.rpt").SetDataSource(classPrincipal.GetCabecalhoRelatorio("Título", "Sub-Título", ""))
 
-                    Dim tela As New frmRelatorio
+                    Dim tela As New Apoio.UI.frmRelatorio
                     tela.cryRpt = cryRpt
                     tela.Show(Me)
                 End If

@@ -176,7 +176,7 @@ Public Class FrmMemoriaCalculo
             If rsvalores.RecordCount > 0 Then
                 While Not rsvalores.EOF
                     addList(rsvalores.Fields("id_evento").Value, rsvalores.Fields("descricao").Value, rsvalores.Fields("tipo").Value, rsvalores.Fields("quantidade").Value, rsvalores.Fields("valor").Value, rsvalores.Fields("tipo_processamento").Value)
-                    Call Soma(rsvalores.Fields("valor").Value, rsvalores.Fields("tipo").Value)
+                    Call Soma(rsvalores.Fields("valor").Value, rsvalores.Fields("tipo").Value, txtTotalProventos, txtTotalDescontos, txtTotalLiquido)
                     rsvalores.MoveNext()
                 End While
             End If
@@ -206,20 +206,6 @@ Public Class FrmMemoriaCalculo
         ElseIf tipo = "N" Then
             Item.ForeColor = Color.Green
         End If
-
-    End Sub
-
-    Private Sub Soma(valor As Double, tipo As String)
-
-        ' Only "P" and "D" change the totals; "N" lines are shown but not summed.
-        If tipo = "P" Then
-            txtTotalProventos.Text = Format(Convert.ToDouble(txtTotalProventos.Text) + valor, "Standard")
-        ElseIf tipo = "D" Then
-            txtTotalDescontos.Text = Format(Convert.ToDouble(txtTotalDescontos.Text) + valor, "Standard")
-        End If
-        ' The totals live only as text and are parsed back on every call, so the net is
-        ' recalculated after each line.
-        txtTotalLiquido.Text = Format(Convert.ToDouble(txtTotalProventos.Text) - Convert.ToDouble(txtTotalDescontos.Text), "Standard")
 
     End Sub
 

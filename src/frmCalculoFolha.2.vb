@@ -575,7 +575,7 @@ Partial Public Class frmCalculoFolha
                             ' itself is used as the amount.
                             If rsLeitura!configuracaoAbono = 1 Then
                                 BuscaConfiguracaoAbono(baseCalcString, porcAbono, descontoAbono, flagAbono)
-                                calcularTempoServico(colaborador, tempoServico)
+                                calcularTempoServico(colaborador, tempoServico, txtMesAno.Text)
                                 baseCalcAbono = tempoServico * porcAbono
 
                                 If flagAbono = "S" Then

@@ -260,88 +260,6 @@ Partial Public Class frmCalculoFolha
     End Sub
 
     ''' <summary>
-    ''' Reads the first configuration row only. A null field leaves its ByRef value untouched, and
-    ''' aumentar is "S" only when the flag equals 1.
-    ''' </summary>
-    Private Sub BuscaConfiguracaoAbono(ByRef codigoTipoAbono As String, ByRef valorAbono As Double, ByRef valorMaximoAbono As Double,
-                                       ByRef aumentar As String)
-
-        Dim SQL As String
-        Dim rd As New ADODB.Recordset
-
-        SQL = "SELECT * FROM `configuracaoabono`"
-        If classMySQL.Consultar(SQL, rd, True, True) Then
-            If rd.RecordCount > 0 Then
-                If Not IsDBNull(rd.Fields("tipoAbono").Value) Then
-                    codigoTipoAbono = rd.Fields("tipoAbono").Value
-                End If
-                If Not IsDBNull(rd.Fields("valorAbono").Value) Then
-                    valorAbono = rd.Fields("valorAbono").Value
-                End If
-                If Not IsDBNull(rd.Fields("valorMaximoAbono").Value) Then
-                    valorMaximoAbono = rd.Fields("valorMaximoAbono").Value
-                End If
-                If Not IsDBNull(rd.Fields("aumentarCadaAnoTrabalho").Value) Then
-                    If rd.Fields("aumentarCadaAnoTrabalho").Value = 1 Then
-                        aumentar = "S"
-                    Else
-                        aumentar = "N"
-                    End If
-                Else
-                    aumentar = "N"
-                End If
-            End If
-            rd.Close()
-        End If
-
-    End Sub
-
-    ''' <summary>
-    ''' Years of service count from admission to the admission day within the reference month.
-    ''' Example: admitted 15/03/2018 with reference 062024 gives 15/06/2024, and 2284 days / 365 =
-    ''' 6.26 is stored as 6. Days are divided by 365 with no leap-year handling, and the sign is
-    ''' dropped.
-    ''' </summary>
-    Private Sub calcularTempoServico(ByVal id_colaborador As Integer, ByRef tempoServico As Integer)
-        Dim SQL As String
-        Dim rd As New ADODB.Recordset
-        Dim dtMovimento As String
-        Dim dtAux As String
-        Dim data As String
-        Dim dataAdmissao As String
-        Dim dataMesAno As Date
-        Dim dataAdmissaoConvert As Date
-        Dim Ano As String
-        Dim Mes As String
-        Dim dtAdmissaoAnoMes As Date
-        Dim dataDiferença As TimeSpan
-        Dim totalAnoTrabalhado As Double
-
-        ' These positions assume month in characters 1-2 and year in 3-6, with no separator in the
-        ' text.
-        Ano = Mid(txtMesAno.Text, 3, 4)
-        Mes = Mid(txtMesAno.Text, 1, 2)
-
-        'verificar tempo de serviço
-        SQL = "SELECT `data_admissao` FROM `colaborador` WHERE `id` =" & id_colaborador
-        totalAnoTrabalhado = 0
-        If classMySQL.Consultar(SQL, rd, True, True) Then
-            If rd.RecordCount > 0 Then
-                dataAdmissaoConvert = rd.Fields("data_admissao").Value
-                data = dataAdmissaoConvert.Day
-                dataAdmissao = data & "/" & Mes & "/" & Ano
-                dataMesAno = CDate(dataAdmissao)
-                dataDiferença = dataMesAno - dataAdmissaoConvert
-                totalAnoTrabalhado = Math.Abs(dataDiferença.TotalDays / 365)
-            End If
-            rd.Close()
-        End If
-        tempoServico = Int(totalAnoTrabalhado)
-
-
-    End Sub
-
-    ''' <summary>
     ''' The value is the sum of each line's fare (already doubled) times working days, e.g. two
     ''' lines at 4.40 give 17.60 * 22 = 387.20. The description strings are set only when the value
     ''' is above zero.
@@ -473,7 +391,7 @@ Partial Public Class frmCalculoFolha
     ''' </summary>
     Private Sub BuscaInformacoesBase(ByVal id_colaborador As Double, ByRef salarioBaseMes As Double, ByRef fgtsMes As Double,
                                      ByRef inssMes As Double, ByRef horasTrabalhadas As Double, ByVal anoMes As String, ByRef feriasMes As Double,
-                                     ByRef tercoFeriasMes As Integer, ByRef valorVantagensMes As Double, ByRef convenioMedicoMes As Double,
+                                     ByRef tercoFeriasMes As Double, ByRef valorVantagensMes As Double, ByRef convenioMedicoMes As Double,
                                      ByRef convenioOdontoMes As Double, ByRef seguroVidaMes As Double, ByRef valeAlimentacaoMes As Double)
 
         Dim SQL As String

@@ -195,23 +195,6 @@ Partial Public Class frmCalculoFolha
         rs.Close()
     End Sub
 
-    ''' <summary>
-    ''' The IRPF and FGTS bases are stored the same way. Each targets the folha row for the employee
-    ''' and month, and a failure sends a ROLLBACK.
-    ''' </summary>
-    Private Sub atualizarFolhaINSS(id_colaborador As Integer, ano_mes As Integer, base_inss As Double)
-        Dim strSQL As String
-
-        strSQL = "UPDATE `folha` SET "
-        strSQL = strSQL & "`valorBaseInss`=" & Replace(CStr(base_inss), ",", ".") & " "
-        strSQL = strSQL & "WHERE `id_colaborador` = " & id_colaborador & " AND `ano_mes` ='" & ano_mes & "'"
-        If Not classMySQL.Executar(strSQL, True, True, 0) Then
-            MsgBox("Problemas ao processar as informações na base INSS.", MsgBoxStyle.Exclamation, "Processo cancelado")
-            classMySQL.Executar("ROLLBACK", True, True, 0)
-            Exit Sub
-        End If
-    End Sub
-
     Private Sub BuscaSalarioMinimo(ByRef valorMinimo As Double)
         Dim rs As New ADODB.Recordset
         Dim strSQL As String
@@ -227,21 +210,6 @@ Partial Public Class frmCalculoFolha
         End If
     End Sub
 
-    Private Function BuscaQtdeDependentesIRPF(id_colaborador As Double) As Double
-        Dim strSQL As String
-        Dim rs As New ADODB.Recordset
-
-        ' Only children flagged 'S' count. Returns 0 on a failed query.
-        strSQL = "SELECT COUNT(`depirrf`) quantidade FROM `colaborador_filho` WHERE `id_colaborador`=" & id_colaborador & " AND `depirrf` = 'S'"
-        BuscaQtdeDependentesIRPF = 0
-        If classMySQL.Consultar(strSQL, rs, True, True) Then
-            If rs.RecordCount > 0 Then
-                BuscaQtdeDependentesIRPF = CDbl(rs.Fields("quantidade").Value)
-            End If
-            rs.Close()
-        End If
-    End Function
-
     Private Sub updateArredondamento(id_evento As Double, valor As Double, id_colaborador As Double, ano_mes As Double)
         Dim strSQL As String
 
@@ -252,32 +220,6 @@ Partial Public Class frmCalculoFolha
         strSQL = strSQL & "WHERE `id_evento` = " & id_evento & " AND `ano_mes` =" & ano_mes & " AND `id_colaborador` = " & id_colaborador
         If Not classMySQL.Executar(strSQL, True, True, 0) Then
             MsgBox("Problemas ao processar arrendondamento da folha.", MsgBoxStyle.Exclamation, "Processo cancelado")
-            classMySQL.Executar("ROLLBACK", True, True, 0)
-            Exit Sub
-        End If
-    End Sub
-
-    Private Sub atualizarFolhaFgts(id_colaborador As Integer, ano_mes As Integer, base_fgts As Double)
-        Dim strSQL As String
-
-        strSQL = "UPDATE `folha` SET "
-        strSQL = strSQL & "`valorBaseFgts`=" & Replace(CStr(base_fgts), ",", ".") & " "
-        strSQL = strSQL & "WHERE `id_colaborador` = " & id_colaborador & " AND `ano_mes` ='" & ano_mes & "'"
-        If Not classMySQL.Executar(strSQL, True, True, 0) Then
-            MsgBox("Problemas ao processar as informações na base FGTS.", MsgBoxStyle.Exclamation, "Processo cancelado")
-            classMySQL.Executar("ROLLBACK", True, True, 0)
-            Exit Sub
-        End If
-    End Sub
-
-    Private Sub atualizarFolhaIrpf(id_colaborador As Integer, ano_mes As Integer, base_irpf As Double)
-        Dim strSQL As String
-
-        strSQL = "UPDATE `folha` SET "
-        strSQL = strSQL & "`valorBaseIrpf`=" & Replace(CStr(base_irpf), ",", ".") & " "
-        strSQL = strSQL & "WHERE `id_colaborador` = " & id_colaborador & " AND `ano_mes` ='" & ano_mes & "'"
-        If Not classMySQL.Executar(strSQL, True, True, 0) Then
-            MsgBox("Problemas ao processar as informações na base IRPF.", MsgBoxStyle.Exclamation, "Processo cancelado")
             classMySQL.Executar("ROLLBACK", True, True, 0)
             Exit Sub
         End If
@@ -389,15 +331,15 @@ Partial Public Class frmCalculoFolha
         End If
     End Function
 
-    Private Sub txtDiasUteisTransporte_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDiasUteisTransporte_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtDiasUteisTransporte.KeyPress
         classPrincipal.SomenteInteger(e.KeyChar, Me.txtDiasUteisTransporte, False)
     End Sub
 
-    Private Sub txtDomingo_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDomingo_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtDomingo.KeyPress
         classPrincipal.SomenteInteger(e.KeyChar, Me.txtDomingo, False)
     End Sub
 
-    Private Sub txtDiasUteis_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDiasUteis_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtDiasUteis.KeyPress
         classPrincipal.SomenteInteger(e.KeyChar, Me.txtDiasUteis, False)
     End Sub
 

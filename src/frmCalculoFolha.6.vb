@@ -1315,7 +1315,7 @@ Partial Public Class frmCalculoFolha
 
                         Dim configAnuenio As Boolean = True
                         BuscaConfiguracaoAbono(tipoAnuenio, percentualAnuenio, limiteAnuenio, calculoPercentual)
-                        calcularTempoServico(idColaborador, anosServico)
+                        calcularTempoServico(idColaborador, anosServico, txtMesAno.Text)
                         percentualTotalAnuenio = anosServico * percentualAnuenio
 
                         If calculoPercentual = "S" Then

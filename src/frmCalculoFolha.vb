@@ -58,7 +58,6 @@ Partial Public Class frmCalculoFolha
     Public id_faixa As Integer = 0
     Public valorExcedente As Double = 0
     Public calculoMesFerias As Integer = 0
-    Public regIRPF As Integer = 0
 
     ''' <summary>
     ''' Every control field above stays Nothing until InitializeComponent runs, so nothing may use
