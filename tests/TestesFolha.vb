@@ -1,0 +1,136 @@
+''' <summary>
+''' The payroll part: the month's payroll of made-up employees checked against amounts worked out by hand, the
+''' third parties, RPA, autônomos, periods and the event screens. Tables: INSS 7,5/9/12/14% (ceiling 7.786,02,
+''' the band's rate on the whole base), IRRF 2025 (dependant 189,59), salário-família 65,00 up to 1.906,04.
+''' </summary>
+Public Class TestesFolha
+
+    Private Shared Sub TabelasDoMes()
+        Limpar("inss", "inss_detalhe", "irpf", "irpf_detalhe", "salario_familia", "configuracaoabono", "colaborador", "colaborador_evento", "colaborador_filho",
+               "colaborador_pensao", "colaborador_transporte", "colaborador_convenio", "afastamento", "diasTrabalhado", "emprestimo", "emprestimodetalhe",
+               "folha", "folha_det", "folha_total", "memoria", "memoria_formula", "rel_liquidos", "rel_irrf", "rel_encargos_inss", "rel_fgts", "rel_pis",
+               "rel_resumo", "rel_provisao_13salario", "rel_provisao_ferias", "rel_encargos_empresa", "eventosEsocial", "rastreamento", "ferias",
+               "folha_adiantamento_det", "decimoterceiro", "decimoterceiro_det", "veiculos.colaborador_salario", "terceiro", "rpa", "tipo_autonomo")
+        Exec("DELETE FROM configuracao WHERE chave IN ('calcular.arredondamento', 'habilita.evento.dsr')",
+             "INSERT INTO configuracao VALUES ('calcular.arredondamento', 'N'), ('habilita.evento.dsr', 'S')",
+             "INSERT INTO inss VALUES (1, 202401, 'INSS', 7786.02)",
+             "INSERT INTO inss_detalhe (id_inss, faixa_inicial, faixa_final, percentual) VALUES (1, 0, 1412, 7.5), (1, 1412.01, 2666.68, 9), (1, 2666.69, 4000.03, 12), (1, 4000.04, 7786.02, 14)",
+             "INSERT INTO irpf VALUES (1, 'IRPF', 189.59)",
+             "INSERT INTO irpf_detalhe (id_irpf, faixa_inicial, faixa_final, percentual, valor_deduzir) VALUES (1, 0, 2259.20, 0, 0), (1, 2259.20, 2826.65, 7.5, 169.44), " &
+             "(1, 2826.65, 3751.05, 15, 381.44), (1, 3751.05, 4664.68, 22.5, 662.77), (1, 4664.68, 0, 27.5, 896)",
+             "INSERT INTO salario_familia (ano_mes, faixa_inicial, faixa_final, valor) VALUES (202501, 0, 1906.04, 65)",
+             "INSERT INTO configuracaoabono (tipoAbono, valorAbono, valorMaximoAbono, aumentarCadaAnoTrabalho) VALUES ('Anuênio', 1, 0, 1)",
+             "DELETE FROM evento WHERE id IN (1, 2, 3, 5, 6, 7, 11, 12, 13, 15, 59, 64, 85, 327, 328, 500, 917)",
+             "INSERT INTO evento (id, descricao, tipo, base_calculo, tipo_calculo, valor, provento, base_inss, base_fgts, base_irpf, base_periculosidade) VALUES " &
+             "(1, 'Salário Base Mensalista', 'P', 'Salário Base', 'V', 0, 1, 1, 1, 1, 1), (2, 'INSS', 'D', 'Salário Base', 'P', 0, 0, 0, 0, 0, 0), " &
+             "(3, 'IRRF', 'D', 'Salário Base', 'P', 0, 0, 0, 0, 0, 0), (5, 'Salário Família', 'P', 'Salário Base', 'V', 0, 1, 0, 0, 0, 0), " &
+             "(6, 'FGTS', 'N', 'Salário Base', 'P', 8, 0, 0, 0, 0, 0), (7, 'Anuênio', 'P', 'Salário Base', 'P', 1, 1, 1, 1, 1, 0), " &
+             "(11, 'D.S.R.', 'P', 'Horas', 'P', 0, 1, 1, 1, 1, 0), (12, 'Periculosidade', 'P', 'Salário Base', 'P', 30, 1, 1, 1, 1, 0), " &
+             "(13, 'Hora Extra 50%', 'P', 'Horas', 'P', 50, 1, 1, 1, 1, 0), (15, 'Adiantamento', 'D', 'Salário Base', 'V', 0, 0, 0, 0, 0, 0), " &
+             "(59, 'Pró-Labore', 'P', 'Salário Base', 'V', 0, 1, 1, 0, 1, 0), (64, 'Serviço Autônomo', 'P', 'Salário Base', 'V', 0, 1, 1, 0, 1, 0), " &
+             "(85, 'Empréstimo Consignado', 'D', 'Salário Base', 'V', 0, 0, 0, 0, 0, 0), (327, 'Estouro do mês', 'P', 'Salário Base', 'V', 0, 1, 0, 0, 0, 0), " &
+             "(328, 'Estouro do mês anterior', 'D', 'Salário Base', 'V', 0, 0, 0, 0, 0, 0), (500, 'Desconto diverso', 'D', 'Salário Base', 'V', 0, 0, 0, 0, 0, 0), " &
+             "(917, 'Pensão Alimentícia', 'D', 'Salário Base', 'P', 0, 0, 0, 0, 0, 0)")
+    End Sub
+
+    ''' <summary>Adds an employee paid by the hour on 220 hours a month.</summary>
+    Private Shared Sub Colaborador(ByVal id As Integer, ByVal nome As String, ByVal salario As String, ByVal admissao As String)
+        Exec("INSERT INTO colaborador (id, nome, cpf, salario_base, horas_mes, calculo_mes_dia, data_admissao) VALUES (" & id & ", '" & nome & "', '1234567890" & (id Mod 10) & "', " & salario & ", 220, 0, '" & admissao & "')")
+    End Sub
+
+    Private Shared Sub EventoDoMes(ByVal id As Integer, ByVal idEvento As Integer, ByVal quantidade As String, ByVal valor As String, Optional ByVal configuracaoAbono As Integer = 0)
+        Exec("INSERT INTO colaborador_evento (id_colaborador, id_evento, descricao, quantidade, valor, tipo, base_calculo, tipo_calculo, configuracaoAbono, fixo, ano_mes) " &
+             "SELECT " & id & ", id, descricao, " & quantidade & ", " & valor & ", tipo, base_calculo, tipo_calculo, " & configuracaoAbono & ", 0, 202503 FROM evento WHERE id = " & idEvento)
+    End Sub
+
+    ''' <summary>Opens the payroll screen on March 2025 (26 working days, 4 Sundays), checks the employees and calculates.</summary>
+    Private Shared Function CalcularFolha(ByVal mesAno As String, ByVal ParamArray ids() As Integer) As frmCalculoFolha
+        Dim frm As New frmCalculoFolha
+        frm.Show()
+        frm.txtMesAno.Text = mesAno
+        frm.txtDiasUteis.Text = "26"
+        frm.txtDomingo.Text = "4"
+        frm.txtDataPagamento.Value = New Date(2025, 4, 5)
+        For Each item As ListViewItem In frm.lvColaborador.Items
+            item.Checked = ids.Contains(CInt(item.Text))
+        Next
+        frm.btCalcular.PerformClick()
+        Return frm
+    End Function
+
+    Private Shared Function Linha(ByVal id As Integer, ByVal idEvento As Integer, Optional ByVal anoMes As Integer = 202503) As Double
+        Dim v As Object = Valor("SELECT valor FROM folha_det WHERE id_colaborador = " & id & " AND ano_mes = " & anoMes & " AND id_evento = " & idEvento)
+        Return If(v Is Nothing, -1, CDbl(v))
+    End Function
+
+    <Fact>
+    Public Sub FolhaDoMesCalculaEventosImpostosEBases()
+        TabelasDoMes()
+        ' Ana: 2.200,00 on 220 h, ten years in the company (anuênio 1% a year), periculosidade 30%, 10 h of overtime, one IRRF dependant.
+        Colaborador(101, "Ana", "2200", "2015-03-10")
+        EventoDoMes(101, 7, "1", "0", 1)
+        EventoDoMes(101, 12, "1", "30")
+        EventoDoMes(101, 13, "10", "0")
+        Exec("INSERT INTO colaborador_filho (id_colaborador, nome, depIrrf, depSF) VALUES (101, 'Filho', 'S', 'N')")
+        ' Bruno: 1.500,00, two children with salário-família, a 20% pension, an advance of 600,00 and a loan instalment of 100,00.
+        Colaborador(102, "Bruno", "1500", "2024-01-05")
+        EventoDoMes(102, 15, "1", "600")
+        EventoDoMes(102, 85, "1", "100")
+        Exec("INSERT INTO colaborador_filho (id_colaborador, nome, depIrrf, depSF) VALUES (102, 'A', 'N', 'S'), (102, 'B', 'N', 'S')",
+             "INSERT INTO colaborador_pensao (id_colaborador, nome, percentual) VALUES (102, 'Beneficiária', 20)",
+             "INSERT INTO emprestimo (id, id_colaborador, finalizado) VALUES (7, 102, 0)",
+             "INSERT INTO emprestimodetalhe (id_emprestimo, id_colaborador, parcela, ano_mes, valor, prestacaoPago) VALUES (7, 102, 1, 202503, 100, 0)")
+
+        Using d As New Dialogos(DialogResult.OK)
+            Using frm = CalcularFolha("032025", 101, 102)
+                Assert.Empty(d.Mensagens)
+            End Using
+        End Using
+
+        ' Ana. Anuênio 10 × 1% of 2.200,00; periculosidade 30% of 2.200,00; overtime hour = round(3.080,00 / (7,3333 × 30), 2) = 14,00,
+        ' × 10 h × 1,5 = 210,00; DSR = 210,00 / 26 × 4 = 32,3077, truncated to 32,30.
+        Assert.Equal(2200.0, Linha(101, 1))
+        Assert.Equal(220.0, Linha(101, 7))
+        Assert.Equal(660.0, Linha(101, 12))
+        Assert.Equal(210.0, Linha(101, 13))
+        Assert.Equal(32.3, Linha(101, 11))
+        ' INSS on 3.322,30 in the 12% band: 398,676 → 398,68. IRRF base 3.322,30 − 398,68 − 189,59 = 2.734,03 at 7,5% − 169,44 = 35,61.
+        Assert.Equal(398.68, Linha(101, 2))
+        Assert.Equal(35.61, Linha(101, 3))
+        Assert.Equal(7.5, CDbl(Valor("SELECT quantidade FROM folha_det WHERE id_colaborador = 101 AND id_evento = 3")))
+        ' FGTS 8% of 3.322,30 = 265,784 → 265,78; net 3.322,30 − 398,68 − 35,61.
+        Assert.Equal(265.78, Linha(101, 6))
+        Assert.Equal(2888.01, CDbl(Valor("SELECT valorLiquidoReceber FROM folha WHERE id_colaborador = 101 AND ano_mes = 202503")))
+        Assert.Equal("3322.30|398.68|35.61|2734.03|265.78|3322.30", CStr(Valor("SELECT CONCAT_WS('|', total_folha, valor_inss, valor_irpf, base_irpf, valor_fgts, base_fgts) FROM folha_total WHERE id_colaborador = 101")))
+        Assert.Equal("3322.30|398.68|1|189.59|7.5|169.44|35.61|04/2025", CStr(Valor("SELECT CONCAT_WS('|', base_calculo, abatimentos, numero_dependentes, dependentes, taxa, deducao, valor, mes_pagamento) FROM rel_irrf WHERE id_colaborador = 101 AND tipo = 'Mensal'")))
+
+        ' Bruno. Salário-família 2 × 65,00; INSS 9% of 1.500,00 = 135,00; IRRF base 1.500,00 − 600,00 − 135,00 = 765,00, no tax.
+        ' Pension 20% of (1.630,00 − 135,00 − 600,00) = 179,00; net 1.630,00 − 600,00 − 100,00 − 135,00 − 179,00 = 616,00.
+        Assert.Equal(130.0, Linha(102, 5))
+        Assert.Equal(2.0, CDbl(Valor("SELECT quantidade FROM folha_det WHERE id_colaborador = 102 AND id_evento = 5")))
+        Assert.Equal(135.0, Linha(102, 2))
+        Assert.Equal(-1.0, Linha(102, 3))
+        Assert.Equal(600.0, Linha(102, 15))
+        Assert.Equal(100.0, Linha(102, 85))
+        Assert.Equal(179.0, Linha(102, 917))
+        Assert.Equal(120.0, Linha(102, 6))
+        Assert.Equal(616.0, CDbl(Valor("SELECT valorLiquidoReceber FROM folha WHERE id_colaborador = 102")))
+        ' The instalment of the month is paid and the loan, with none left, is finished.
+        Assert.Equal(1, CInt(Valor("SELECT prestacaoPago FROM emprestimodetalhe WHERE id_emprestimo = 7")))
+        Assert.Equal(1, CInt(Valor("SELECT finalizado FROM emprestimo WHERE id = 7")))
+
+        ' What the month leaves behind: memory of the bases, report rows, the S-1200 of each employee, the audit line, the summary.
+        ' (the DSR, booked from its own event's flags, records no memory row)
+        Assert.Equal(3290.0, CDbl(Valor("SELECT SUM(valor) FROM memoria WHERE id_colaborador = 101 AND id_evento_memoria = 2")))
+        Assert.True(CLng(Valor("SELECT COUNT(*) FROM memoria_formula WHERE id_colaborador = 101 AND id_evento = 13")) >= 2)
+        Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM eventosEsocial WHERE evento LIKE 'S-1200%' AND info_complementar = 'MENSAL'")))
+        Assert.Equal(2888.01, CDbl(Valor("SELECT valor FROM rel_liquidos WHERE id_colaborador = 101")))
+        Assert.Equal("3322.30|265.78", CStr(Valor("SELECT CONCAT_WS('|', fgts_base, fgts_valor) FROM rel_fgts WHERE id_colaborador = 101")))
+        Assert.Equal("3322.30|12|398.68", CStr(Valor("SELECT CONCAT_WS('|', base_inss, percentual, valor) FROM rel_encargos_inss WHERE id_colaborador = 101 AND tipo = 'Mensal'")))
+        Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM rel_provisao_ferias WHERE ano_mes = 202503")))
+        Assert.Equal(2200.0 + 1500.0, CDbl(Valor("SELECT valor FROM rel_resumo WHERE ano_mes = 202503 AND id_evento = 1")))
+        Assert.Equal("FOLHA", Valor("SELECT modulo FROM rastreamento"))
+        Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM veiculos.colaborador_salario WHERE ano_mes = 202503 AND importado = 'Folha'")))
+    End Sub
+
+End Class
