@@ -133,4 +133,121 @@ Public Class TestesFolha
         Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM veiculos.colaborador_salario WHERE ano_mes = 202503 AND importado = 'Folha'")))
     End Sub
 
+    <Fact>
+    Public Sub IrrfAbaixoDeDezNaoEDescontadoEArredondamentoFechaOLiquido()
+        TabelasDoMes()
+        Exec("UPDATE configuracao SET valor = 'S' WHERE chave = 'calcular.arredondamento'")
+        ' Davi: 2.530,00. INSS 9% = 227,70; IRRF base 2.302,30 at 7,5% − 169,44 = 3,23, under 10,00: not withheld.
+        Colaborador(104, "Davi", "2530", "2020-01-02")
+        Using d As New Dialogos(DialogResult.OK)
+            CalcularFolha("032025", 104).Dispose()
+        End Using
+        Assert.Equal(227.7, Linha(104, 2))
+        Assert.Equal(-1.0, Linha(104, 3))
+        Assert.Equal("0.00|2302.30", CStr(Valor("SELECT CONCAT_WS('|', valor_irpf, base_irpf) FROM folha_total WHERE id_colaborador = 104")))
+        ' The net 2.302,30 is made whole with 0,70 (event 55) so that the receipt pays 2.303,00.
+        Assert.Equal(0.7, Linha(104, 55))
+        Assert.Equal(2303.0, CDbl(Valor("SELECT SUM(IF(tipo = 'P', valor, -valor)) FROM folha_det WHERE id_colaborador = 104 AND tipo IN ('P', 'D')")))
+    End Sub
+
+    <Fact>
+    Public Sub EstouroDoMesPassaParaOMesSeguinte()
+        TabelasDoMes()
+        ' Caio: 10.000,00, above the INSS ceiling, with a 12.000,00 discount in March.
+        Colaborador(103, "Caio", "10000", "2020-01-02")
+        EventoDoMes(103, 500, "1", "12000")
+        Using d As New Dialogos(DialogResult.OK)
+            CalcularFolha("032025", 103).Dispose()
+        End Using
+        ' INSS 14% of the ceiling 7.786,02 = 1.090,04; IRRF (10.000,00 − 1.090,04) × 27,5% − 896,00 = 1.554,24.
+        Assert.Equal(1090.04, Linha(103, 2))
+        Assert.Equal(1554.24, Linha(103, 3))
+        Assert.Equal("7786.02|10000.00", CStr(Valor("SELECT CONCAT_WS('|', base_inss, base_total) FROM rel_encargos_inss WHERE id_colaborador = 103")))
+        ' Discounts 14.644,28 against 10.000,00: the 4.644,28 over is paid now (327) and taken in April (328).
+        Assert.Equal(4644.28, Linha(103, 327))
+        Assert.Equal(0.0, CDbl(Valor("SELECT valorLiquidoReceber FROM folha WHERE id_colaborador = 103")))
+        Assert.Equal("4644.28|D|0", CStr(Valor("SELECT CONCAT_WS('|', valor, tipo, fixo) FROM colaborador_evento WHERE id_colaborador = 103 AND id_evento = 328 AND ano_mes = 202504")))
+
+        Using d As New Dialogos(DialogResult.OK)
+            CalcularFolha("042025", 103).Dispose()
+        End Using
+        Assert.Equal(4644.28, Linha(103, 328, 202504))
+        Assert.Equal(-1.0, Linha(103, 500, 202504))
+        Assert.Equal(10000 - 1090.04 - 1554.24 - 4644.28, CDbl(Valor("SELECT valorLiquidoReceber FROM folha WHERE id_colaborador = 103 AND ano_mes = 202504")), 2)
+    End Sub
+
+    <Fact>
+    Public Sub DemonstrativoERecibosDoMes()
+        TabelasDoMes()
+        Colaborador(104, "Davi", "2530", "2020-01-02")
+        Colaborador(105, "Eva", "1000", "2020-01-02")
+        Colaborador(106, "Fábio", "1000", "2020-01-02")
+        Using d As New Dialogos(DialogResult.OK)
+            Using frm = CalcularFolha("032025", 104, 105)
+                ' Clicking the employee lists the month's lines and their totals.
+                frm.lvColaborador.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "104").Selected = True
+                Chamar(frm, "lvColaborador_Click")
+                Assert.Equal({"00001", "00002", "00006"}, frm.lvDemonstrativo.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+                Assert.Equal("2.530,00", frm.txtTotalProventos.Text)
+                Assert.Equal("227,70", frm.txtTotalDescontos.Text)
+                Assert.Equal("2.302,30", frm.txtTotalLiquido.Text)
+                Assert.Empty(d.Mensagens)
+
+                ' The receipts: one page for each checked employee with a payroll in the month (Fábio has none). Mono has
+                ' no printer here, so its own preview only warns; the pages are drawn by FechaPrevia.
+                frm.cbMarcarTodos.Checked = True
+                Assert.True(frm.lvColaborador.Items.Cast(Of ListViewItem).All(Function(i) i.Checked))
+                Using impressao As New FechaPrevia
+                    frm.btImprimir.PerformClick()
+                    Assert.Equal(2, impressao.Paginas)
+                End Using
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>Runs a handler of a form as its event would (the handlers are Private to the form).</summary>
+    Private Shared Sub Chamar(ByVal frm As Object, ByVal handler As String, Optional ByVal e As EventArgs = Nothing)
+        frm.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm, If(e, EventArgs.Empty)})
+    End Sub
+
+End Class
+
+''' <summary>
+''' Prints what the print preview shows once it is on screen (there is no printer here, so it draws the pages
+''' on a bitmap, raising the document's events as a print run does), counts the pages and closes the preview.
+''' </summary>
+Public Class FechaPrevia
+    Implements IDisposable
+
+    Public Paginas As Integer = 0
+    Private WithEvents relogio As New Timer With {.Interval = 200}
+
+    Public Sub New()
+        relogio.Start()
+    End Sub
+
+    Private Sub relogio_Tick(sender As Object, e As EventArgs) Handles relogio.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If TypeOf f Is PrintPreviewDialog AndAlso f.Visible Then
+                relogio.Stop()
+                Dim documento = CType(f, PrintPreviewDialog).Document
+                Dim evento = Function(nome As String) documento.GetType().GetMethod(nome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Using folha As New System.Drawing.Bitmap(850, 1100), g = System.Drawing.Graphics.FromImage(folha)
+                    evento("OnBeginPrint").Invoke(documento, {New System.Drawing.Printing.PrintEventArgs()})
+                    Dim pagina As System.Drawing.Printing.PrintPageEventArgs
+                    Do
+                        pagina = New System.Drawing.Printing.PrintPageEventArgs(g, New System.Drawing.Rectangle(50, 50, 750, 1000), New System.Drawing.Rectangle(0, 0, 850, 1100), Nothing)
+                        evento("OnPrintPage").Invoke(documento, {pagina})
+                        Paginas += 1
+                    Loop While pagina.HasMorePages AndAlso Paginas < 10
+                End Using
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        relogio.Stop()
+    End Sub
+
 End Class
