@@ -104,8 +104,8 @@ Public Class FrmEventosAutonomo
         If classMySQL.Consultar(strSQL, rsLocal, True, True) Then
             ' If no worker is found, the name, code and list stay as they were.
             If rsLocal.RecordCount > 0 Then
-                txtNome.Text = rsLocal("nome").Value.ToString()
-                txtCodigoColaborador.Text = rsLocal("id").Value.ToString()
+                txtNome.Text = rsLocal.Fields("nome").Value.ToString()
+                txtCodigoColaborador.Text = rsLocal.Fields("id").Value.ToString()
                 LocalizarEventosAtuais()
             End If
         End If
@@ -133,12 +133,12 @@ Public Class FrmEventosAutonomo
             Do While Not rsAutonomoEvento.EOF
                 ' Codes are padded to five digits, so 42 shows as "00042". btnRemover passes this
                 ' text back as a number.
-                lvItem = lv.Items.Add(Format(rsAutonomoEvento("id_evento").Value, "00000"))
-                lvItem.SubItems.Add(rsAutonomoEvento("descricao").Value)
-                lvItem.SubItems.Add(Format(rsAutonomoEvento("quantidade").Value, "Standard"))
-                lvItem.SubItems.Add(Format(rsAutonomoEvento("valor").Value, "Standard"))
+                lvItem = lv.Items.Add(Format(rsAutonomoEvento.Fields("id_evento").Value, "00000"))
+                lvItem.SubItems.Add(rsAutonomoEvento.Fields("descricao").Value)
+                lvItem.SubItems.Add(Format(rsAutonomoEvento.Fields("quantidade").Value, "Standard"))
+                lvItem.SubItems.Add(Format(rsAutonomoEvento.Fields("valor").Value, "Standard"))
                 ' Any type other than "D" is shown as Provento.
-                If rsAutonomoEvento("tipo").Value = "D" Then
+                If rsAutonomoEvento.Fields("tipo").Value = "D" Then
                     lvItem.SubItems.Add("Desconto")
                 Else
                     lvItem.SubItems.Add("Provento")
@@ -176,9 +176,9 @@ Public Class FrmEventosAutonomo
         If classMySQL.Consultar(strSQL, rsLocal, True, True) Then
             If rsLocal.RecordCount > 0 Then
                 txtCodigoEvento.Text = Format(id, "00000")
-                txtEvento.Text = rsLocal("descricao").Value & ""
+                txtEvento.Text = rsLocal.Fields("descricao").Value & ""
                 ' Only provento = 1 counts as Provento; any other value shows Desconto.
-                If rsLocal("provento").Value = 1 Then
+                If rsLocal.Fields("provento").Value = 1 Then
                     lblTipoOperacao.Text = "Provento"
                     lblTipoOperacao.ForeColor = Color.Blue
                 Else

@@ -98,8 +98,8 @@ Public Class FrmMemoriaCalculo
 
         If classMySQL.Consultar(sql, rsColaborador, True, True) Then
             If rsColaborador.RecordCount > 0 Then
-                txtNome.Text = rsColaborador("nome").Value.ToString
-                txtCodigoColaborador.Text = rsColaborador("id").Value.ToString
+                txtNome.Text = rsColaborador.Fields("nome").Value.ToString
+                txtCodigoColaborador.Text = rsColaborador.Fields("id").Value.ToString
 
                 buscarDemostrativo()
             End If
@@ -245,22 +245,22 @@ Public Class FrmMemoriaCalculo
                 If rsCalculo.RecordCount > 0 Then
                     ' Hours and the event quantity are read from the first row only, before the
                     ' loop advances.
-                    calc &= "   - Horas Trabalhadas no mês : " & rsCalculo("quantidade").Value & vbNewLine
+                    calc &= "   - Horas Trabalhadas no mês : " & rsCalculo.Fields("quantidade").Value & vbNewLine
                     calc &= "   - Evento Base de Cálculo : " & vbNewLine
-                    horas = rsCalculo("quantidade").Value
-                    horaBase = rsCalculo("qtdadeEvento").Value
+                    horas = rsCalculo.Fields("quantidade").Value
+                    horaBase = rsCalculo.Fields("qtdadeEvento").Value
                     ' Reset for each event, so every event's base total starts at zero.
                     baseTotal = 0
 
                     While Not rsCalculo.EOF
                         ' Lines of type "D" are subtracted from the base and all other types are
                         ' added.
-                        If rsCalculo("tipo").Value = "D" Then
-                            calc &= "       -  " & rsCalculo("descricao").Value & " : " & Format(rsCalculo("valor").Value, "Standard") & " ( Desconto ) " & vbNewLine
-                            baseTotal -= rsCalculo("valor").Value
+                        If rsCalculo.Fields("tipo").Value = "D" Then
+                            calc &= "       -  " & rsCalculo.Fields("descricao").Value & " : " & Format(rsCalculo.Fields("valor").Value, "Standard") & " ( Desconto ) " & vbNewLine
+                            baseTotal -= rsCalculo.Fields("valor").Value
                         Else
-                            calc &= "       -  " & rsCalculo("descricao").Value & " : " & Format(rsCalculo("valor").Value, "Standard") & vbNewLine
-                            baseTotal += rsCalculo("valor").Value
+                            calc &= "       -  " & rsCalculo.Fields("descricao").Value & " : " & Format(rsCalculo.Fields("valor").Value, "Standard") & vbNewLine
+                            baseTotal += rsCalculo.Fields("valor").Value
                         End If
                         rsCalculo.MoveNext()
                     End While
@@ -287,8 +287,8 @@ Public Class FrmMemoriaCalculo
                 If rsCalculo.RecordCount > 0 Then
 
                     While Not rsCalculo.EOF
-                        calc &= "    " & rsCalculo("formula").Value & " " & vbNewLine
-                        calc &= "    " & rsCalculo("formula_resultado").Value & " " & vbNewLine
+                        calc &= "    " & rsCalculo.Fields("formula").Value & " " & vbNewLine
+                        calc &= "    " & rsCalculo.Fields("formula_resultado").Value & " " & vbNewLine
 
                         rsCalculo.MoveNext()
                     End While

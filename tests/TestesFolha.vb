@@ -205,6 +205,53 @@ Public Class TestesFolha
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CalculoDeTerceirosProLaboreERpa()
+        TabelasDoMes()
+        ' Tânia: pró-labore of 5.000,00; Rui: paid by RPA only, 1.000,00 and 500,00 in March; Sara: RPA, none in March.
+        Exec("INSERT INTO tipo_autonomo (id, descricao, nome_rubrica) VALUES (1, 'Diretor', 'Pró-Labore Diretoria')",
+             "INSERT INTO terceiro (id, nome, cpf, salario_base, horas_mes, calculo_mes_dia, data_admissao, tipo_terceiro) VALUES " &
+             "(201, 'Tânia', '111', 5000, 220, 0, '2020-01-02', 1), (202, 'Rui', '222', NULL, NULL, 0, '2020-01-02', NULL), (203, 'Sara', '333', 0, NULL, 0, '2020-01-02', NULL)",
+             "INSERT INTO rpa (id_terceiro, ano_mes, nome, valor_bruto) VALUES (202, 202503, 'Rui', 1000), (202, 202503, 'Rui', 500), (202, 202502, 'Rui', 700)")
+        Using d As New Dialogos(DialogResult.OK), frm As New FrmCalculoTerceiro
+            frm.Show()
+            frm.txtMesAno.Text = "032025"
+            frm.txtDataPagamento.Value = New Date(2025, 4, 5)
+            frm.cbMarcarTodos.Checked = True
+            frm.btCalcular.PerformClick()
+            Assert.Empty(d.Mensagens)
+
+            ' Tânia: INSS 11% of 5.000,00 = 550,00; IRRF (5.000,00 − 550,00) × 22,5% − 662,77 = 338,48; no FGTS.
+            Assert.Equal("Pró-Labore Diretoria|5000.00", CStr(Valor("SELECT CONCAT_WS('|', descricao, valor) FROM folha_det WHERE id_colaborador = 201 AND id_evento = 59")))
+            Assert.Equal(550.0, Linha(201, 2))
+            Assert.Equal(338.48, Linha(201, 3))
+            Assert.Equal(0.0, Linha(201, 6))
+            Assert.Equal(4111.52, CDbl(Valor("SELECT valorLiquidoReceber FROM folha WHERE id_colaborador = 201")))
+            Assert.Equal("Tânia|T|4450.00|338.48|04/2025", CStr(Valor("SELECT CONCAT_WS('|', nome, tipo_funcionario, " &
+                                                                   "(SELECT base_irpf FROM folha_total WHERE id_colaborador = 201), valor, mes_pagamento) FROM rel_irrf WHERE id_colaborador = 201")))
+            Assert.Equal("5000.00|11|550.00|T", CStr(Valor("SELECT CONCAT_WS('|', base_inss, percentual, valor, tipo_funcionario) FROM rel_encargos_inss WHERE id_colaborador = 201")))
+            ' Rui: the month's RPAs, 1.500,00, as one service (64); INSS 165,00; no IRRF.
+            Assert.Equal(1500.0, Linha(202, 64))
+            Assert.Equal(165.0, Linha(202, 2))
+            Assert.Equal(-1.0, Linha(202, 3))
+            Assert.Equal("RPA", Valor("SELECT nome FROM rel_irrf WHERE id_colaborador = 202"))
+            ' Sara has no RPA in March: nothing is calculated for her.
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM folha_det WHERE id_colaborador = 203")))
+            Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM eventosEsocial WHERE evento LIKE 'S-1200%'")))
+            Assert.Equal("Calculo Folha Terceiros - Geração dos Recibos referente ao mês :  03/2025", Valor("SELECT descricao FROM rastreamento"))
+
+            ' Clicking a terceiro shows the month's payslip and calculation memory.
+            frm.lvColaborador.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "201").Selected = True
+            Chamar(frm, "lvColaborador_Click")
+            Dim memoria = Application.OpenForms.OfType(Of FrmMemoriaCalculo).Single()
+            Assert.Equal("Tânia", memoria.txtNome.Text)
+            Assert.Equal(4, memoria.lvDemonstrativo.Items.Count)
+            Assert.Equal("4.111,52", memoria.txtTotalLiquido.Text)
+            Assert.Contains("( Base INSS * 11) / 100", memoria.txtCalculo.Text)
+            memoria.Close()
+        End Using
+    End Sub
+
     ''' <summary>Runs a handler of a form as its event would (the handlers are Private to the form).</summary>
     Private Shared Sub Chamar(ByVal frm As Object, ByVal handler As String, Optional ByVal e As EventArgs = Nothing)
         frm.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm, If(e, EventArgs.Empty)})
