@@ -252,6 +252,232 @@ Public Class TestesFolha
         End Using
     End Sub
 
+    <Fact>
+    Public Sub MemoriaDeCalculoExplicaAsBases()
+        TabelasDoMes()
+        Colaborador(104, "Davi", "2530", "2020-01-02")
+        Using d As New Dialogos(DialogResult.OK)
+            CalcularFolha("032025", 104).Dispose()
+            Using frm As New FrmMemoriaCalculo
+                frm.Show()
+                frm.txtMesAno.Text = "032025"
+                frm.Localizar(104)
+                Assert.Equal("Davi", frm.txtNome.Text)
+                Assert.Equal(3, frm.lvDemonstrativo.Items.Count)
+                Assert.Equal("2.302,30", frm.txtTotalLiquido.Text)
+                ' INSS: the salary is its base, with the ceiling; IRRF: the salary less the INSS.
+                Assert.Contains("Evento ( 2 - INSS ) " & vbNewLine & vbNewLine & "   - Horas Trabalhadas no mês : 220" & vbNewLine &
+                                "   - Evento Base de Cálculo : " & vbNewLine & "       -  Salário Base Mensalista : 2.530,00" & vbNewLine &
+                                "   - Total Base : 2.530,00" & vbNewLine & "   - Valor Teto INSS : 7.786,02", frm.txtCalculo.Text)
+                Assert.Contains("Fórmula Cálculo : 2.530,00 * ( 8,00 / 100)  = 202,40", frm.txtCalculo.Text)
+            End Using
+            Assert.Empty(d.Mensagens)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RpaCalculaInssEIrrfDoMesESalva()
+        TabelasDoMes()
+        Limpar("fechamento_competencia")
+        Exec("INSERT INTO fechamento_competencia (ano, mes, fechado) VALUES (2025, '03', 0)",
+             "INSERT INTO terceiro (id, nome, cpf, rg, orgao, logradouro, numero, bairro, pis_pasep) VALUES (202, 'Rui', '12345678901', '123', 'SSP', 'Rua A', '10', 'Centro', '12345678901')")
+        Using d As New Dialogos(DialogResult.OK), frm As New FrmCadastroRPA
+            frm.Show()
+            Assert.Equal("032025", frm.txtMesAnoReferencia.Text)
+            frm.Localizar(202)
+            ' 3.000,00: INSS 11% = 330,00; IRRF (3.000,00 − 330,00) × 7,5% − 169,44 = 30,81; net 2.639,19.
+            frm.txtValorBruto.Text = "3000"
+            frm.txtServico.Text = "Consultoria"
+            Chamar(frm, "txtValorBruto_KeyDown", New KeyEventArgs(Keys.Enter))
+            Assert.Equal("330,00", frm.txtValorINSS.Text)
+            Assert.Equal("30,81", frm.txtValorIRRF.Text)
+            Assert.Equal("2.639,19", frm.txtValorLiquido.Text)
+            frm.btSalvar.PerformClick()
+            Assert.Equal("3000.00|330.00|2670.00|30.81|2639.19|dois mil, seiscentos e trinta e nove reais e dezenove centavos",
+                         CStr(Valor("SELECT CONCAT_WS('|', valor_bruto, valor_inss, base_irrf, valor_irrf, valor_liquido, valor_extenso) FROM rpa WHERE id_terceiro = 202")))
+            Assert.Equal("Rui|RPA|30.81|3000.00|330.00", CStr(Valor("SELECT CONCAT_WS('|', nome, tipo, valor, base_calculo, abatimentos) FROM rel_irrf WHERE id_colaborador = 202")))
+
+            ' A second RPA in the month is taxed on the month's whole base, less what was already withheld:
+            ' (890,00 + 2.670,00) × 15% − 381,44 − 30,81 = 121,75.
+            frm.Localizar(202)
+            frm.txtValorBruto.Text = "1000"
+            frm.txtServico.Text = "Consultoria"
+            Chamar(frm, "txtValorBruto_KeyDown", New KeyEventArgs(Keys.Enter))
+            Assert.Equal("121,75", frm.txtValorIRRF.Text)
+            frm.btSalvar.PerformClick()
+            Assert.Equal(2, frm.dgvBloco1.Rows.Count)
+            Assert.Empty(d.Mensagens)
+
+            ' The receipt goes to the report viewer with the terceiro's documents as parameters.
+            frm.dgvBloco1.CurrentCell = frm.dgvBloco1.Rows(0).Cells(0)
+            frm.btImprimir.PerformClick()
+            Dim relatorio = Application.OpenForms.OfType(Of Apoio.UI.frmRelatorio).Single()
+            Assert.Equal("123.45678.90-1", relatorio.cryRpt.Parametros("pPis"))
+            Assert.Equal(1, relatorio.Dados().Rows.Count)
+            relatorio.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CompetenciaCriadaAbertaEFechadaEmOrdem()
+        Limpar("fechamento_competencia")
+        Using d As New Dialogos(DialogResult.Yes), frm As New FrmFechamento
+            frm.Show()
+            frm.txtAno.Text = "2024"
+            frm.ToolStripButton1.PerformClick()
+            Assert.Equal(12L, CLng(Valor("SELECT COUNT(*) FROM fechamento_competencia WHERE ano = 2024 AND fechado = 2")))
+            Assert.Equal(12, frm.lvFechamentos.Items.Count)
+            Dim selecionar = Sub(mes As Integer)
+                                 frm.lvFechamentos.SelectedItems.Clear()
+                                 frm.lvFechamentos.Items(mes - 1).Selected = True
+                             End Sub
+
+            ' January opens; February must wait while January is open, and March while February was never opened.
+            selecionar(1)
+            frm.btNovo.PerformClick()
+            Assert.Equal("0|admin", CStr(Valor("SELECT CONCAT_WS('|', fechado, login_usuario_abertura) FROM fechamento_competencia WHERE ano = 2024 AND mes = '01' AND abertura = CURDATE()")))
+            selecionar(2)
+            frm.btNovo.PerformClick()
+            Assert.Equal(2, CInt(Valor("SELECT fechado FROM fechamento_competencia WHERE ano = 2024 AND mes = '02'")))
+            Assert.Contains("aberto", d.Mensagens.Last())
+
+            selecionar(1)
+            frm.btEfetivar.PerformClick()
+            Assert.Equal("1|admin", CStr(Valor("SELECT CONCAT_WS('|', fechado, login_usuario_fechamento) FROM fechamento_competencia WHERE ano = 2024 AND mes = '01' AND fechamento = CURDATE()")))
+            selecionar(3)
+            frm.btNovo.PerformClick()
+            Assert.Contains("FEVEREIRO / 2024 não foi aberta", d.Mensagens.Last())
+            selecionar(2)
+            frm.btNovo.PerformClick()
+            Assert.Equal(0, CInt(Valor("SELECT fechado FROM fechamento_competencia WHERE ano = 2024 AND mes = '02'")))
+            Assert.Equal("Não", frm.lvFechamentos.Items(1).SubItems(2).Text)
+
+            ' A closed period cannot be closed again, and a year is created once.
+            selecionar(1)
+            frm.btEfetivar.PerformClick()
+            Assert.Contains("já está fechada", d.Mensagens.Last())
+            frm.ToolStripButton1.PerformClick()
+            Assert.Contains("Já existe esse ano", d.Mensagens.Last())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EventoVariavelIncluidoERecusadoQuandoOCodigoProibe()
+        TabelasDoMes()
+        Limpar("fechamento_competencia")
+        Exec("INSERT INTO fechamento_competencia (ano, mes, fechado) VALUES (2025, '03', 0)")
+        Colaborador(101, "Ana", "2200", "2015-03-10")
+        Using d As New Dialogos(DialogResult.Yes), frm As New FrmEventoVariavel
+            frm.Show()
+            Assert.Equal("032025", frm.txtMesAnoReferencia.Text)
+            frm.Localizar(101)
+            Assert.Equal("Ana", frm.txtNome.Text)
+            frm.LocalizarEvento(13)
+            frm.txtQuantEvento.Text = "10"
+            frm.btSalvar.PerformClick()
+            Assert.Equal("13|0|202503|10|P|Horas|P", CStr(Valor("SELECT CONCAT_WS('|', id_evento, fixo, ano_mes, quantidade, tipo, base_calculo, tipo_calculo) FROM colaborador_evento WHERE id_colaborador = 101")))
+            Assert.Equal(1, frm.lv.Items.Count)
+
+            ' INSS is the system's own event: refused, and nothing more is saved.
+            frm.LocalizarEvento(2)
+            Assert.Contains("É um evento do sistema, não pode ser configurado", d.Mensagens.Last())
+            Assert.Equal("", frm.txtCodigoEvento.Text)
+            frm.btSalvar.PerformClick()
+            Assert.Contains("Código do evento é obrigatório.", d.Mensagens.Last())
+            Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM colaborador_evento")))
+
+            ' A vacation event of the month is not deleted here; an ordinary one is.
+            Exec("INSERT INTO colaborador_evento (id_colaborador, id_evento, descricao, quantidade, valor, tipo, tipo_calculo, fixo, ano_mes) VALUES (101, 812, 'Férias', 1, 1000, 'P', 'V', 0, 202503)")
+            frm.Localizar(101)
+            For Each evento In {"00812", "00013"}
+                frm.lv.SelectedItems.Clear()
+                frm.lv.Items.Cast(Of ListViewItem).First(Function(i) i.Text = evento).Selected = True
+                frm.btExcluir.PerformClick()
+            Next
+            Assert.Contains(d.Mensagens, Function(m) m.Contains("não pode excluir evento de férias"))
+            Assert.Equal("812", CStr(Valor("SELECT GROUP_CONCAT(id_evento) FROM colaborador_evento WHERE id_colaborador = 101")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EventoFixoValeTodoMesAteSerExcluido()
+        TabelasDoMes()
+        Limpar("fechamento_competencia")
+        Exec("INSERT INTO fechamento_competencia (ano, mes, fechado) VALUES (2025, '03', 0)")
+        Colaborador(104, "Davi", "2530", "2020-01-02")
+        Using d As New Dialogos(DialogResult.Yes)
+            Using frm As New FrmEventosFixo
+                frm.Show()
+                frm.Localizar(104)
+                frm.LocalizarEvento(13)
+                frm.txtQuantEvento.Text = "2"
+                frm.btSalvar.PerformClick()
+            End Using
+            Assert.Equal("1|202503", CStr(Valor("SELECT CONCAT_WS('|', fixo, ano_mes) FROM colaborador_evento WHERE id_colaborador = 104 AND id_evento = 13")))
+            ' A fixed event is paid in later months too: 2 h at 50% on 2.530,00 / (7,3333 × 30) = 11,50 an hour.
+            CalcularFolha("042025", 104).Dispose()
+            Assert.Equal(34.5, Linha(104, 13, 202504))
+            Using frm As New FrmEventosFixo
+                frm.Show()
+                frm.Localizar(104)
+                frm.lv.Items(0).Selected = True
+                frm.btExcluir.PerformClick()
+            End Using
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM colaborador_evento WHERE id_colaborador = 104")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AutonomoComEventoDoMesCalculaReciboELiquido()
+        TabelasDoMes()
+        Limpar("autonomo", "autonomo_evento", "lancamento_Autonomo", "lancamento_Autonomo_det", "empresa")
+        Dim mes As String = Format(Date.Now, "MMyyyy")
+        Dim anoMes As String = Format(Date.Now, "yyyyMM")
+        Exec("INSERT INTO empresa (id, razao_social, descricao_municipio) VALUES (1, 'Empresa', 'Niterói')",
+             "INSERT INTO autonomo (id, nome, cpf, rg, id_cbo, descricao_cbo, pis_pasep) VALUES (301, 'Paulo', '98765432100', '1', '2124', 'Analista', '12345678901')",
+             "DELETE FROM evento WHERE id = 600",
+             "INSERT INTO evento (id, descricao, tipo, base_calculo, tipo_calculo, valor, provento, base_inss, base_irpf) VALUES (600, 'Adicional de serviço', 'P', 'Salário Base', 'V', 0, 1, 1, 1)")
+        Using d As New Dialogos(DialogResult.Yes)
+            ' One event of the month; a second one in the same month is refused.
+            Using frm As New FrmEventosAutonomo
+                frm.Show()
+                For Each quantia In {"500,00", "100,00"}
+                    frm.Localizar(301)
+                    frm.LocalizarEvento(600)
+                    frm.txtValor.Text = quantia
+                    frm.btnAdicionar.PerformClick()
+                Next
+                Assert.Contains("Já existe um evento para esse autônomo", d.Mensagens.Last())
+            End Using
+            Assert.Equal("500.00|P", CStr(Valor("SELECT CONCAT_WS('|', valor, tipo) FROM autonomo_evento WHERE id_autonomo = 301 AND ano_mes = " & anoMes)))
+
+            Using frm As New FrmLancamentoAutonomo
+                frm.Show()
+                frm.Localizar(301)
+                frm.txtValor.Text = "3000,00"
+                frm.btSalvar.PerformClick()
+                Assert.Equal(1, frm.lvAutonomo.CheckedItems.Count)
+                frm.btCalcular.PerformClick()
+                ' INSS 11% of 3.500,00 = 385,00; IRPF (3.500,00 − 385,00) × 15% − 381,44 = 85,81; the net is the payment less the INSS.
+                Assert.Equal("999:3000.00|600:500.00|2:385.00|3:85.81", CStr(Valor("SELECT GROUP_CONCAT(CONCAT(id_evento, ':', valor) ORDER BY id_Lancamento SEPARATOR '|') FROM lancamento_Autonomo_det WHERE id_autonomo = 301")))
+                Assert.Equal("2615.00|dois mil, seiscentos e quinze reais", CStr(Valor("SELECT CONCAT_WS('|', valorReceber, valorExtenso) FROM lancamento_Autonomo WHERE id_autonomo = 301")))
+                Assert.StartsWith("Niterói, " & Date.Now.Day & " de ", CStr(Valor("SELECT dataExtenso FROM lancamento_Autonomo WHERE id_autonomo = 301")))
+                Assert.Equal("AUTONOMO", Valor("SELECT modulo FROM rastreamento"))
+
+                ' Clicking the payment brings it back to the fields; the receipts go to the report viewer.
+                frm.btLimparAutonomo.PerformClick()
+                frm.lvAutonomo.Items(0).Selected = True
+                Chamar(frm, "lvAutonomo_Click")
+                Assert.Equal("Paulo", frm.txtNome.Text)
+                Assert.Equal("3.000,00", frm.txtValor.Text)
+                frm.btImprimir.PerformClick()
+                Dim relatorio = Application.OpenForms.OfType(Of Apoio.UI.frmRelatorio).Single()
+                Assert.Equal(4, relatorio.Dados().Rows.Count)
+                relatorio.Close()
+            End Using
+        End Using
+    End Sub
+
     ''' <summary>Runs a handler of a form as its event would (the handlers are Private to the form).</summary>
     Private Shared Sub Chamar(ByVal frm As Object, ByVal handler As String, Optional ByVal e As EventArgs = Nothing)
         frm.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm, If(e, EventArgs.Empty)})
