@@ -1,11 +1,11 @@
 Imports System
-Imports System.String
 Imports System.Xml.XPath
 Imports ADODB
 
 Imports folha.NET.ModPrincipal
 Imports folha.NET.frmMensagem
 Imports folha.NET.frmGeracaoArquivoESocial
+Imports Modulos
 Imports Modulos.classMySQL
 
 Imports Microsoft.Win32
@@ -143,7 +143,7 @@ Partial Public Class FrmEsocialSimplificado
 
                     If rstEventos_Esocial.RecordCount > 0 Then
                         Try
-                            id = rstEventos_Esocial("id").Value
+                            id = rstEventos_Esocial.Fields("id").Value
                         Catch ex As Exception
                             id = 0
                         End Try

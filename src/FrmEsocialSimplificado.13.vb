@@ -63,6 +63,10 @@ Partial Public Class FrmEsocialSimplificado
                     _Sql += "status = 'EmProcessamento', "
                     _Sql += "data_processamento = '" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "' "
                     _Sql += "Where id = '" & CLng(_Id) & "' "
+                    If Not classMySQL.Executar(_Sql, True, True, 0) Then
+                        MsgBox("Erro na atualização da tabela eventosEsocial.", MsgBoxStyle.Critical, "Folha.Net")
+                        Me.Cursor = Cursors.Default
+                    End If
                 ElseIf Strings.Left(_Retorno, 10) = "AUTORIZADO" Then
                     ' Chr(35) is "#", so "AUTORIZADO#123" gives status "AUTORIZADO" and receipt
                     ' "123".

@@ -111,6 +111,12 @@ Partial Public Class FrmEsocialSimplificado
                     classMySQL.Executar(sqlString, True, True, 0)
                 End If
                 Exit Sub
+            ElseIf evento = "1030" Then
+                If frmGeracao.GerarS1030(1, CInt(identificador), pkey) = True Then
+                    sqlString = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & TextoSqlSeguro(pkey) & "' "
+                    classMySQL.Executar(sqlString, True, True, 0)
+                End If
+                Exit Sub
             ElseIf evento = "1200" Then
                 ' For 1200, only an empty value or "MENSAL" gives tipo_evento 0; any other text,
                 ' including digits, gives 1.

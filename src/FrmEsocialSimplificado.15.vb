@@ -145,9 +145,7 @@ Partial Public Class FrmEsocialSimplificado
                     classMySQL.Executar(Ssql, True, True, 0)
                 End If
             ElseIf (evento = "1030") Then
-                ' For 1030 and 1050, the detail row is looked up by the column-8 value, not by
-                ' idDetalhe.
-                Ssql = "Select * From arquivo_esocial_s_1030 Where id = '" & Replace(Replace(idEmpresa, "\", "\\"), "'", "''") & "' "
+                Ssql = "Select * From arquivo_esocial_s_1030 Where id = '" & idDetalhe & "' "
                 classMySQL.Consultar(Ssql, Rst, True, True)
                 ' With no matching row, descResultado2 stays empty and the check after Close
                 ' reports the error. A NULL field instead fails the CType and is reported inside
@@ -175,7 +173,7 @@ Partial Public Class FrmEsocialSimplificado
                 End If
 
             ElseIf (evento = "1050") Then
-                Ssql = "Select * From arquivo_esocial_s_1050 Where id = '" & Replace(Replace(idEmpresa, "\", "\\"), "'", "''") & "' "
+                Ssql = "Select * From arquivo_esocial_s_1050 Where id = '" & idDetalhe & "' "
                 classMySQL.Consultar(Ssql, Rst, True, True)
                 If (Rst.RecordCount > 0) Then
                     Try

@@ -6,7 +6,7 @@ Partial Public Class FrmEsocialSimplificado
     Private Sub btnEnviar_Click(sender As Object, e As EventArgs) Handles btnEnviar.Click
         Dim oConexao As New FrmArquivoEsocial
         ' This call is modal, so this form waits until the sending window closes.
-        oConexao.ShowDialog()
+        oConexao.ShowDialog(Me)
     End Sub
 
 

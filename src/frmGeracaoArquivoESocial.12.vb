@@ -279,6 +279,7 @@ Partial Public Class frmGeracaoArquivoESocial
             End If
 
             'grava lote/evento gerado
+            strDiretorioGeracao = Diretorio & "\S1280\" & Format(dtGeracao, "ddMMyyyy") & "\" & vIdEventosEsocial & "\Envio\" & Replace(NomeArquivo, ".TX2", "_as.XML")
             SQL = "Insert Into arquivo_esocial_s_1280 ("
             SQL += "retificacao, "
             SQL += "apuracao, "

@@ -138,7 +138,7 @@ Partial Public Class frmGeracaoArquivoESocial
             '____________________________________________________________________________________________
             '                        Incluindo movimento na ID
             '____________________________________________________________________________________________
-            ID = ID & Year(Today) & Month(Today).ToString().PadLeft(2, "0") & Day(Today).ToString().PadLeft(2, "0")
+            ID = ID & Year(Today) & Month(Today).ToString().PadLeft(2, "0") & DateAndTime.Day(Today).ToString().PadLeft(2, "0")
             ' The clock is read again here, so the ID timestamp can differ by a second from the
             ' one in NomeArquivo.
             ID = ID & TimeOfDay.Hour.ToString().PadLeft(2, "0") & TimeOfDay.Minute.ToString().PadLeft(2, "0") & Second(TimeOfDay).ToString().PadLeft(2, "0")

@@ -352,6 +352,7 @@ Partial Public Class frmGeracaoArquivoESocial
             End If
             ' The log row is inserted before the result is checked, so failed attempts with code
             ' 500 are recorded too.
+            diretorioGeracao = Me.Diretorio & "\S2230\" & Format(dataAtual, "ddMMyyyy") & "\" & CodSerie & "\Envio\" & Replace(Me.NomeArquivo, ".TX2", "_as.XML")
             Complemento = "Insert Into arquivo_esocial_s_2230 ("
             Complemento = Complemento & "matricula, "
             Complemento = Complemento & "tipo_arquivo, "

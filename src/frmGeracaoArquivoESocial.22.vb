@@ -780,6 +780,7 @@ Partial Public Class frmGeracaoArquivoESocial
 
                     ' The row is inserted for failed sends too, with code 500 and an empty
                     ' id_lote. Every attempt therefore leaves a record in arquivo_esocial_s_2240.
+                    vDiretorio = Diretorio & "\S2240\" & Format(vDate, "ddMMyyyy") & "\" & vIdArquivoEsocial & "\Envio\" & Replace(NomeArquivo, ".TX2", "_as.XML")
                     vSQL = "Insert Into arquivo_esocial_s_2240 ("
                     vSQL = vSQL & "matricula, "
                     vSQL = vSQL & "data_inicio_condicao, "

@@ -40,38 +40,38 @@ Partial Public Class frmGeracaoArquivoESocial
 
             NomeArquivo = NomeArquivo & ".TX2"
 
-            Dim vCNPJ As String = Empty
+            Dim vCNPJ As String = String.Empty
             Dim vTpInsc As String = "1"
-            Dim vNrInsc As String = Empty
-            Dim vBase As String = Empty
+            Dim vNrInsc As String = String.Empty
+            Dim vBase As String = String.Empty
             Dim vIdePerTipoArq As String = "1"
             Dim vIdePerTpProc As String = "1"
             Dim vIdePerVerProc As String = Application.ProductVersion
-            Dim vSql As String = Empty
+            Dim vSql As String = String.Empty
             Dim rs As New ADODB.Recordset
 
             Dim naturezaJuridica As String = "1015, 1040, 1074, 1104, 1139, 1163, 1198, 1252, 1287, 1317, 1341"
-            Dim vNaturezaJuridica As String = Empty
+            Dim vNaturezaJuridica As String = String.Empty
 
             Dim vInfoDeslig_tpAmb As String = "1"
-            Dim vInfoDeslig_cpfTrab As String = Empty
-            Dim vInfoDeslig_dtAvPrv As String = Empty
-            Dim vInfoDeslig_dtPrevDeslig As String = Empty
-            Dim vInfoDeslig_tpAvPrevio As String = Empty
-            Dim vInfoDeslig_nisTrab As String = Empty
-            Dim vInfoDeslig_matricula As String = Empty
+            Dim vInfoDeslig_cpfTrab As String = String.Empty
+            Dim vInfoDeslig_dtAvPrv As String = String.Empty
+            Dim vInfoDeslig_dtPrevDeslig As String = String.Empty
+            Dim vInfoDeslig_tpAvPrevio As String = String.Empty
+            Dim vInfoDeslig_nisTrab As String = String.Empty
+            Dim vInfoDeslig_matricula As String = String.Empty
 
             Dim vTotalColaboradores As Long = Nothing
 
-            Dim vRetorno_CodigoStatus As String = Empty
-            Dim vRetorno_DescricaoStatus As String = Empty
-            Dim vRetorno_NumeroLote As String = Empty
-            Dim vRetorno_NumeroProtocoloEnvio As String = Empty
-            Dim vRetorno_DescricaoRetorno As String = Empty
-            Dim vSignupCode As String = Empty
-            Dim vCnpjBase As String = Empty
-            Dim vRet As String = Empty
-            Dim vTipoPerApuracao As String = Empty
+            Dim vRetorno_CodigoStatus As String = String.Empty
+            Dim vRetorno_DescricaoStatus As String = String.Empty
+            Dim vRetorno_NumeroLote As String = String.Empty
+            Dim vRetorno_NumeroProtocoloEnvio As String = String.Empty
+            Dim vRetorno_DescricaoRetorno As String = String.Empty
+            Dim vSignupCode As String = String.Empty
+            Dim vCnpjBase As String = String.Empty
+            Dim vRet As String = String.Empty
+            Dim vTipoPerApuracao As String = String.Empty
 
 
             If vTipoDeEvento = "2" Then
@@ -86,16 +86,16 @@ Partial Public Class frmGeracaoArquivoESocial
 
             If Consultar(vSql, rs) Then
                 If Not rs.EOF Then
-                    vNaturezaJuridica = Replace(rs("nat_juridica").Value, "-", "")
+                    vNaturezaJuridica = Replace(rs.Fields("nat_juridica").Value, "-", "")
                     If (InStr(naturezaJuridica, vNaturezaJuridica) = 1) Then
-                        vCNPJ = Mid(rs("cnpj").Value.ToString.Trim, 1, 8)
+                        vCNPJ = Mid(rs.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
-                        vCNPJ = rs("cnpj").Value.ToString.Trim
+                        vCNPJ = rs.Fields("cnpj").Value.ToString.Trim
                     End If
 
                     ' nrInsc_11 is always written from this 8-character root, whichever form vCNPJ
                     ' took above.
-                    vCnpjBase = Strings.Left(rs("cnpj").Value.ToString.Trim, 8)
+                    vCnpjBase = Strings.Left(rs.Fields("cnpj").Value.ToString.Trim, 8)
 
                 End If
             End If
@@ -118,7 +118,7 @@ Partial Public Class frmGeracaoArquivoESocial
             If Consultar(vSql, rs) Then
                 If Not rs.EOF Then
 
-                    vInfoDeslig_cpfTrab = DesFormatar(rs("cpfTrab").Value.ToString.Trim)
+                    vInfoDeslig_cpfTrab = DesFormatar(rs.Fields("cpfTrab").Value.ToString.Trim)
                     ' After DesFormatar the CPF must be exactly 11 characters.
                     If vInfoDeslig_cpfTrab.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", vbCritical, "Folha.Net")
@@ -127,15 +127,15 @@ Partial Public Class frmGeracaoArquivoESocial
 
                     ' Observacao must start with a dd/MM/yyyy date. Characters 1-2 are the day,
                     ' 4-5 the month and 7-10 the year, reassembled as yyyy-MM-dd.
-                    vInfoDeslig_dtAvPrv = Mid(rs("dtAvPrv").Value.ToString.Trim, 1, 10)
+                    vInfoDeslig_dtAvPrv = Mid(rs.Fields("dtAvPrv").Value.ToString.Trim, 1, 10)
                     vInfoDeslig_dtAvPrv = Mid(vInfoDeslig_dtAvPrv, 7, 4) & "-" & Mid(vInfoDeslig_dtAvPrv, 4, 2) & "-" & Mid(vInfoDeslig_dtAvPrv, 1, 2)
 
-                    vInfoDeslig_dtPrevDeslig = Mid(rs("dtPrevDeslig").Value.ToString.Trim, 1, 10)
+                    vInfoDeslig_dtPrevDeslig = Mid(rs.Fields("dtPrevDeslig").Value.ToString.Trim, 1, 10)
                     vInfoDeslig_dtPrevDeslig = Mid(vInfoDeslig_dtPrevDeslig, 7, 4) & "-" & Mid(vInfoDeslig_dtPrevDeslig, 4, 2) & "-" & Mid(vInfoDeslig_dtPrevDeslig, 1, 2)
 
                     ' The query always yields "1", which maps to 2. Any other non-empty value
                     ' would map to 6, and the numbers are stored back as strings.
-                    vInfoDeslig_tpAvPrevio = rs("tpAvPrevio").Value.ToString.Trim
+                    vInfoDeslig_tpAvPrevio = rs.Fields("tpAvPrevio").Value.ToString.Trim
                     If vInfoDeslig_tpAvPrevio <> String.Empty Then
                         If vInfoDeslig_tpAvPrevio = 1 Then
                             vInfoDeslig_tpAvPrevio = 2
@@ -144,8 +144,8 @@ Partial Public Class frmGeracaoArquivoESocial
                         End If
                     End If
 
-                    vInfoDeslig_nisTrab = rs("nisTrab").Value.ToString.Trim
-                    vInfoDeslig_matricula = rs("matricula").Value.ToString.Trim
+                    vInfoDeslig_nisTrab = rs.Fields("nisTrab").Value.ToString.Trim
+                    vInfoDeslig_matricula = rs.Fields("matricula").Value.ToString.Trim
                 End If
             End If
             If rs IsNot Nothing Then rs.Close()
@@ -223,8 +223,8 @@ Partial Public Class frmGeracaoArquivoESocial
                 If Not rs.EOF Then
                     ' Only the first two characters of ambiente are kept, and CInt at tpAmb_6
                     ' needs them to be numeric.
-                    vRet = Strings.Left(rs("ambiente").Value.ToString.Trim, 2)
-                    vIdePerVerProc = IIf(IsDBNull(rs("prefixo").Value), "", rs("prefixo").Value)
+                    vRet = Strings.Left(rs.Fields("ambiente").Value.ToString.Trim, 2)
+                    vIdePerVerProc = IIf(IsDBNull(rs.Fields("prefixo").Value), "", rs.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", vbCritical, "Folha.Net")
                     Return False
@@ -358,6 +358,7 @@ Partial Public Class frmGeracaoArquivoESocial
             End If
 
             ' inserindo registro na tabela de controle
+            vRetorno_DescricaoRetorno = Diretorio & "\S2250\" & Format(now, "ddMMyyyy") & "\" & vTotalColaboradores & "\Envio\" & Replace(NomeArquivo, ".TX2", "_as.XML")
             vSql = "Insert Into arquivo_esocial_s_2250 ("
 
             vSql = vSql & "matricula, "

@@ -653,6 +653,7 @@ Partial Public Class frmGeracaoArquivoESocial
             '----------------------------------------------------------------------------
             ' Gravar tabela arquivo_esocial_s_2299
             '----------------------------------------------------------------------------
+            vDiretorioGeracao = Diretorio & "\S2299\" & Format(vData, "ddMMyyyy") & "\" & vIdEvento & "\Envio\" & Replace(NomeArquivo, ".TX2", "_as.XML")
             strSql = "Insert Into arquivo_esocial_s_2299 ("
             strSql += "matricula, "
             strSql += "data_desligamento, "

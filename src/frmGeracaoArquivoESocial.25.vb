@@ -614,6 +614,7 @@ Partial Public Class frmGeracaoArquivoESocial
 
             ' The attempt is stored before success is checked, so failed sends (code 500) are also
             ' logged. Backslashes and quotes are doubled for the MySQL string literals.
+            vDiretorio = Diretorio & "\S2300\" & Format(Data, "ddMMyyyy") & "\" & vProximoArquivoId & "\Envio\" & Replace(NomeArquivo, ".TX2", "_as.XML")
             vSQL = "Insert Into arquivo_esocial_s_2300 ("
             vSQL &= "matricula, "
             vSQL &= "data_inicio, "

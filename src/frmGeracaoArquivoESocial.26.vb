@@ -476,6 +476,7 @@ Partial Public Class frmGeracaoArquivoESocial
             End If
 
             ' inserir registro sqlgeral para gravacao do arquivo gerado
+            vDiretorioGeracao = Diretorio & "\S2306\" & Format(vDataGeracao, "ddMMyyyy") & "\" & vIdTabela & "\Envio\" & Replace(NomeArquivo, ".TX2", "_as.XML")
             vSqlEmpregador = "Insert Into arquivo_esocial_s_2306 ("
             vSqlEmpregador &= "matricula, "
             vSqlEmpregador &= "data_alteracao, "

@@ -310,7 +310,7 @@ Partial Public Class frmGeracaoArquivoESocial
 
                     ' Only the first two characters are kept. They must be numeric, because they
                     ' go through CInt when tpAmb is written.
-                    vAmbiente = Left(vRs.Fields("ambiente").Value.ToString.Trim, 2)
+                    vAmbiente = Strings.Left(vRs.Fields("ambiente").Value.ToString.Trim, 2)
                     ' The configured prefix replaces the application version as verProc. An empty
                     ' value falls back to "1".
                     vVersaoDoSoftware = IIf(IsDBNull(vRs.Fields("prefixo").Value), "", vRs.Fields("prefixo").Value)
@@ -493,6 +493,7 @@ Partial Public Class frmGeracaoArquivoESocial
             '############################################################################################################################################
             ' INÍCIO - INSERT TABELA SQL
             '############################################################################################################################################
+            vDiretorioGeracao = Diretorio & "\S2399\" & Format(vData, "ddMMyyyy") & "\" & vSpan & "\Envio\" & Replace(NomeArquivo, ".TX2", "_as.XML")
             vSql = "Insert Into arquivo_esocial_s_2399 ("
             vSql = vSql & "matricula, "
             vSql = vSql & "data_termino, "

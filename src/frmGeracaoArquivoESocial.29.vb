@@ -352,6 +352,7 @@ Partial Public Class frmGeracaoArquivoESocial
 
             ' The row is inserted even when sending failed, so every attempt is logged with its
             ' return code.
+            pDirArquivoEnvio = Diretorio & "\S5002\" & Format(dataAtual, "ddMMyyyy") & "\" & idArquivoESocial & "\Envio\" & Replace(NomeArquivo, ".TX2", "_as.XML")
             Consulta = "Insert Into arquivo_esocial_s_5002 ("
             Consulta = Consulta & "recibo_origem, "
             Consulta = Consulta & "evento_origem, "

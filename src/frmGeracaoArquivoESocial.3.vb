@@ -91,7 +91,7 @@ Partial Public Class frmGeracaoArquivoESocial
     ''' Numbering restarts at 01 in each branch, so these prefixes do not match the codes used by
     ''' cmbTiposArquivos.
     ''' </summary>
-    Private Sub carregarTiposArquivosS3000()
+    Private Sub carregarTiposArquivosS3000() Handles rbPeriodicoS3000.CheckedChanged, rbNaoPeriodicoS3000.CheckedChanged
 
         Try
 
@@ -186,6 +186,21 @@ Partial Public Class frmGeracaoArquivoESocial
 
     End Sub
 
+
+    ''' <summary>
+    ''' Keeps the chosen exclusion target for GeradorArquivo. Mono raises SelectedIndexChanged, not
+    ''' TextChanged, for a drop-down list; the list being cleared keeps the last choice.
+    ''' </summary>
+    Private Sub cmbArquivosS3000_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbArquivosS3000.TextChanged, cmbArquivosS3000.SelectedIndexChanged
+        If cmbArquivosS3000.SelectedIndex >= 0 Then vArquivoS3000 = cmbArquivosS3000.Text
+    End Sub
+
+    ''' <summary>
+    ''' The monthly/annual choice of S-1210 applies to the remuneration only, not to the termination pay.
+    ''' </summary>
+    Private Sub rbRenumeracao1210_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbRenumeracao1210.CheckedChanged, rbVerbasRescisorias1210.CheckedChanged
+        GroupBox12.Enabled = rbRenumeracao1210.Checked
+    End Sub
 
     Private Sub btFechar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btFechar.Click
         Me.Close()

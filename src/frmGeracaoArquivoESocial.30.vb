@@ -250,7 +250,7 @@ Partial Public Class frmGeracaoArquivoESocial
 
                 If (Not campo.EOF) Then
 
-                    ambiente = Left(campo.Fields("ambiente").Value.ToString.Trim, 2)
+                    ambiente = Strings.Left(campo.Fields("ambiente").Value.ToString.Trim, 2)
                     id_sistema = IIf(IsDBNull(campo.Fields("prefixo").Value), "", campo.Fields("prefixo").Value)
 
                 Else
@@ -503,12 +503,13 @@ Partial Public Class frmGeracaoArquivoESocial
 
             If protocolo_envio <> "" Then
 
-                Recibo_envio_TLSV = Me.tecnospeed_consultar_lote_eventos(protocolo_envio, "5002", 0)
+                Recibo_envio_TLSV = Me.tecnospeed_consultar_lote_eventos(protocolo_envio, "5003", 0)
 
             End If
 
             ' Values are matched to this column list by position only. Keep both lists in step
             ' when adding or removing a column.
+            dataFechamento = Diretorio & "\S5003\" & Format(data_aux, "ddMMyyyy") & "\" & id_lote & "\Envio\" & Replace(NomeArquivo, ".TX2", "_as.XML")
             sql = "Insert Into arquivo_esocial_s_5003 ("
 
             sql &= "recibo_origem, "
@@ -567,7 +568,7 @@ Partial Public Class frmGeracaoArquivoESocial
             End If
 
             ' This links the originating event, identified by vPkey, to id_lote.
-            sql = "Update eventosEsocial SET id_arquivo_esocial = '" & id_lote & "', evento_arquivo_esocial = '5002' WHERE pkey = '" & EscaparSql(vPkey) & "' "
+            sql = "Update eventosEsocial SET id_arquivo_esocial = '" & id_lote & "', evento_arquivo_esocial = '5003' WHERE pkey = '" & EscaparSql(vPkey) & "' "
             If Not Modulos.classMySQL.Executar(sql, True, True, 0) Then
                 MsgBox("Erro ao atualizar registro na tabela do eSocial.", MsgBoxStyle.Critical, "Folha.Net")
                 Me.Cursor = Cursors.Default

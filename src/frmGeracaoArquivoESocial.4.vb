@@ -398,6 +398,14 @@ Partial Public Class frmGeracaoArquivoESocial
                     While Not myRS.EOF
                         xId = myRS.Fields!id.Value
 
+                        ' One S-2220 for each of the employee's health records of the month.
+                        Dim rsMonitoramento As New ADODB.Recordset
+                        If classMySQL.ConsultarParametros("Select id From monitoramento_saude Where id_colaborador = @p0 And dtAso Between @p1 And @p2 Order By id", rsMonitoramento, xId, xData, xData2) Then
+                            Do While Not rsMonitoramento.EOF
+                                GerarS2220(xId, rsMonitoramento.Fields("id").Value, "", "", 1)
+                                rsMonitoramento.MoveNext()
+                            Loop
+                        End If
 
                         myRS.MoveNext()
                     End While
@@ -656,6 +664,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     While Not myRS.EOF
                         xId = myRS.Fields!id.Value
 
+                        GerarS3000(xEvento, txtProtocoloS3000.Text, "", xId, xData3)
 
                         myRS.MoveNext()
                     End While
@@ -700,7 +709,9 @@ Partial Public Class frmGeracaoArquivoESocial
                         xId = myRS.Fields!id.Value
 
                         If rbMensal5002.Checked Then
+                            GerarS5002(xId, xAnoMes, 0, 0, 1210)
                         Else
+                            GerarS5002(xId, xAnoMes, 1, 0, 1210)
                         End If
 
                         myRS.MoveNext()
@@ -731,7 +742,9 @@ Partial Public Class frmGeracaoArquivoESocial
                         xId = myRS.Fields!id.Value
 
                         If rbMensal5003.Checked Then
+                            GerarS5003(xId, xAnoMes, 0, 0, 1200)
                         Else
+                            GerarS5003(xId, xAnoMes, 1, 0, 1200)
                         End If
 
                         myRS.MoveNext()

@@ -165,7 +165,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' Only the first two characters are kept. tpAmb_4 converts them with CType, so
                     ' they must be numeric; a non-numeric value raises an exception handled by the
                     ' outer Catch. "02" is written as 2.
-                    vTpAmbiente = Left(vRs.Fields("ambiente").Value.ToString.Trim, 2)
+                    vTpAmbiente = Strings.Left(vRs.Fields("ambiente").Value.ToString.Trim, 2)
                     ' When the configuration row exists, prefixo replaces the application's
                     ' ProductVersion as the verProc value.
                     vVersaoDoAplicativoDeGeracaoDll = IIf(IsDBNull(vRs.Fields("prefixo").Value), "", vRs.Fields("prefixo").Value)

@@ -440,7 +440,7 @@ Partial Public Class frmGeracaoArquivoESocial
                 ' This overwrites the send reply with the lote query result. If the query returns
                 ' an empty string, the error message further down is shown even though the log row
                 ' was already written.
-                vArquivoSalvo = tecnospeed_consultar_lote_eventos(vIdLote, "1000", 0)
+                vArquivoSalvo = tecnospeed_consultar_lote_eventos(vIdLote, "1020", 0)
             End If
 
             vCaminhoArquivoGerado = Diretorio & "\S1020\" & Format(vData, "ddMMyyyy") & "\" & vMaiorValor & "\Envio\" & Replace(NomeArquivo, ".TX2", "_as.XML")

@@ -1,0 +1,146 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports ESocialSClientX
+
+''' <summary>
+''' eSocial: the month's events generated from the generation window (frmGeracaoArquivoESocial) and the event
+''' monitor (FrmEsocialSimplificado). The lots go to the stand-in service (stubs/ESocialSClientX.vb), the
+''' SOAP sender of S-1300 to the same service over HTTP on this machine.
+''' </summary>
+Public Class TestesESocial
+    Implements IDisposable
+
+    Private Shared ReadOnly pasta As String = Path.Combine(Path.GetTempPath(), "folhaNET-esocial")
+    Private Shared endereco As String
+
+    ' A self-signed test certificate (CN=folha.NET teste, password "senha") for the S-1300 signature.
+    Private Const certificadoTeste As String = "MIIJWQIBAzCCCR8GCSqGSIb3DQEHAaCCCRAEggkMMIIJCDCCA78GCSqGSIb3DQEHBqCCA7AwggOsAgEAMIIDpQYJKoZIhvcNAQcBMBwGCiqGSIb3DQEMAQMwDgQItApXuqlJBOcCAggAgIIDeK/Qxw5MCqacUdzYPNVgaWEzDFbZbKiDsD2aUZm6m2aGSjRAa7lWwRTvTXrsXHg/zfv8TNJU/akls669xvoj6F94S3QSesUS0RqXo5wONeSGMzBn3hibXaH16iXKsLUFtAQYhlY3zPzOyHb9rVGYz/bHTAest01gNhzqc+E9oBqRpAVxJ7VPp39FeDhiB+jbTrjx3u3wblcA9MnOx3tsBl5uqW5kvDJBl2jq5jTQvNsJwiHDutRWLntEG7U4TjOS7PyFrCKOIObZcOQsrOwRF7O4IvL3VCGsvxa6TYOg3j9jBJGCLD5T7ttYv/sfi4DMZREJqwsQTY0ZDSCPKDwnUP+80CXwmw0XtTiJz5cineFBRsd6zddVdbDsYD5B4lGNSDBd8Op/0+RgaZ3miXNyZfSSwR+pttqP7rol7L//R0Bs0nZ2DHpNkGcBUBN0bdOfChNDkLvNpazXzrQDGel3V9teK0e6eybly1/q5HkjSmXZjCknhA1X1W25Nx+aKP48O70LBQzrLSopJWiWJnVv7RDGrLRvroCi9vwg7rp6udbEekvqmOKDbOdaaOBzVrqpahXVMMJCTPX4tasvCFHfDs1+ZAl/pEfsTXf48Fiby2xWlFMdOjU5ZKQtymHeOVTR0+rds/Z73ImBKM8J/G6GNnIn528bpqacUwMSIKeksph7UShHNdHda411ZGv1LIXn9tInoMWxYH1IELrsQWJ6fl1chu0kZtRz5lsaKlO4reYWOD0QLA+pVSTWQfTid3OjR/dezkfQEsuoMttspRVsSEkZdcIQqlHvC2CT0cQyo6q5Z8oh/SPdUfox+q9dSVnbi/fJotpaKpm0u4gJHtdiRugpTn+AfEb36b5QgmMLuhfvbCYN/yMdEoCMvikeVoi9cSgPb5mbhg0wI5CnL0QFO+KYxTPKvlBhqUSxdVhweBBbTovW2wTBNGJoYrACa58iXbEb65uE3IzUPGpin+2fwZkSDbQ4AnSqZORdgeGTacNthdPryNaAHasJOM/Dz3/5Dg2q3GxojDLnBf240E7OdgjqIKMuUESl6/SSph7koMZZHwgwoWFlNFgDjqEcdrRCbEE7x0I1Xil/Ax9lCvs/xWPIlVp8FidyViGh7Z5jpMoWSXBf3sUAJZy0WZlueipaxbQUP4IQHLEI6fQkOgJpOitbQesFTgo8uzCCBUEGCSqGSIb3DQEHAaCCBTIEggUuMIIFKjCCBSYGCyqGSIb3DQEMCgECoIIE7jCCBOowHAYKKoZIhvcNAQwBAzAOBAg09uEClPRc4QICCAAEggTIlQRRuE5+4QmrMUeSsx62swAdMEcHbHEOz0NEcN1p7KR3uz7ctSJuJppSQflokkuJt/5BZg99O8k15rPh/ced1gVDZ7cmYUXdvsCZZo9fjWrkjT+/P27RcHfnihAFlnQcb8QyUQyEsz/f/M04v8yIL2cjMPfGDmA4quYz1dOixUpxeLb1L9c+0zUpu5864v7OjjZ5r66aZxmN93dZygwAlRMTdAtWteX9f46M+AbBMuTUh7SVNgCg/vIdkxk2p4qST2grui/5kak6tdtk8SsxWqqfNdISs7xL9bKHKAPdsWW3YPgAXwEC7uePlWs8XeE91MxkhgK4MoGwODPsqVk51K8XrHdKxeYUNgkAdok3rUELUSHX80K9mm4YlqsZ9tGrv/jYRN5hH6aPPZ/HjgL0uM1LJ3P+pVvN1+VEkvpxn9ad5LqXSLFYEVJG9u9BSrTGgNUNBIKUEgVMVpZpt7tCOMmkoFfFYneiKbMKp8kavGPjROuapDrfkFhkkciQybCb+mnHP59gLbs8m10u0at7vUmV0ojTujOhNNsGSnCR/M5VytdV4AouL3pMYOFqXG/8h7jTlCr6ReWUNFWW8uOsyHxfW+5OdgIt3t7hAljyc1wlSOJWs2DVS9+WXwRj004vNtn+2oGsOfviWxVU7mLGmzjk55onp68E7DEKmQmUNa18XoeGZo9N4LYs0kishwYeDgKp/YqcSDWTc73BJsKbsOd1WLlbE6dl3QBCVNLuULvBLGDVwZ/RruD46qtvPAxLZvEOSnIYD9yva1qOr9GFHYlltaylyNDiaKkFowzGjtr6EPonp2fCpJP8E9YBqh4962T6sV2vX5nklRsfgiN0M0SA3h9NpAmcOj4lmZKGqSRDNcDMKQlJmDi0eM+rJ+WDzvuhf1vlVLqaSCPKhtDTO4Zg5vxJk5vqTIEsb5/Sa0XRw7iWBCri8wl7GeVhDWwky0KMURX9b7rrQjluu8xc3GvW2KPhYNigs1EFt5cAb52t9ypMUeQiYs+PHWkPzAaKkbUYrMXYtD8RzCVJGUGnw0l6XGkHmJJFmkDgXNHdaTQIb+FZp0ADRciKBjOI0pokjgaZgheNP7YVXeeC+otmvy3U9+7PQrY22dmuPvtBcErVssrOV3+MlIWaREpfq6pTtNbVK5DZ3X2mBIaFR60nqNB06m6Qp3jW++8fOLqUWJLG1VpD+vB0mvHEbWS6AJfmJAAQASbGYPD4b4R2ORVVhcBYgkMnveO9YKmoCMJ0SZ2NgXgX2hgZwmFer3LgNpbrgYG4CSnp53xn4HnCV0SMsJTsrWryv7r6OLzsy3MmXfDWZqdCnMoelT8KkbPHybxNB37/eIIQIheOM5ndniu+PLa0xoQtZ2Jievu07MOBCrrIoVXCFPMsDVzJkyKuMQ8L8zclMHx50ffUBO7h+qh4mwDzxBQex40GS76b1EFRd/AVZ0aC6570QXPUTmPGgEbvk46zwSLf8B+AzG2liYYWZPxcOUkseeT8yfhV2q0UI07F6l6Dh6ny694pEkcgbW7CgT98N9ngO58EAh7uwtvjd2FSAMQSeTdhlHAa0zx0v6ghOLi7SCFPxXWt9bTY+cidKpyZIhdYIKf9eRqHJcSoBGbgnYaScJukMSUwIwYJKoZIhvcNAQkVMRYEFB8LNo6Ua322XU2j6cYMLkXiqBr2MDEwITAJBgUrDgMCGgUABBS1/8/I6qlQM8LqyMczX2whF6G5mwQIfOXt8fuO68sCAggA"
+
+    Private ReadOnly mes As String = Format(Today, "yyyyMM")
+    Private ReadOnly diaDoMes As String = Format(Today, "yyyy-MM-") & "05"
+
+    Public Sub New()
+        If endereco Is Nothing Then
+            Dim livre As New TcpListener(IPAddress.Loopback, 0)
+            livre.Start()
+            endereco = "http://127.0.0.1:" & CType(livre.LocalEndpoint, IPEndPoint).Port & "/"
+            livre.Stop()
+            ServicoESocial.Pasta = Path.Combine(pasta, "servico")
+            ServicoESocial.Iniciar(endereco)
+            Directory.CreateDirectory(pasta)
+            File.WriteAllBytes(Path.Combine(pasta, "certificado.pfx"), Convert.FromBase64String(certificadoTeste))
+        End If
+        Limpar("empresa", "configuracoes_esocial", "eventosEsocial", "colaborador", "colaborador_filho", "cbo", "horario", "grupo", "sindicato",
+               "estado", "tipoLogradouro", "deficiencia", "evento", "folha", "folha_det", "decimoterceiro", "decimoterceiro_det", "afastamento",
+               "monitoramento_saude", "colaborador_agente_nocivo", "rescisao", "rescisao_det", "ferias")
+        Exec("INSERT INTO empresa (id, razao_social, cnpj, cnpj_formatado, nat_juridica, class_tributaria, ind_construtora, pequeno_porte, data_inclusao, " &
+             "cnae, rat, fap, fpas, descricao_logradouro, numero, cep, id_municipio, descricao_estado) VALUES (1, 'Empresa Teste Ltda', '12345678000195', " &
+             "'12.345.678/0001-95', '2062', '99', '0', '0', '2020-01-15', '6201501', '1', '1', '515', 'Rua A', '100', '01001000', '3550308', 'SP')",
+             "INSERT INTO configuracoes_esocial (ambiente, prefixo, certificado, senha_certificado, endereco_envio) VALUES ('2 - Produção restrita', '1', '" &
+             Path.Combine(pasta, "certificado.pfx") & "', 'senha', '" & endereco & "')",
+             "INSERT INTO estado VALUES (35, 'SP', 'São Paulo')", "INSERT INTO tipoLogradouro VALUES (1, 'R', 'Rua')", "INSERT INTO deficiencia VALUES (1, 'Nenhuma')",
+             "INSERT INTO cbo VALUES (10, '212405', 'Analista de sistemas', '2020-01')", "INSERT INTO horario VALUES (3, 'Comercial', '08:00', '12:00', '13:00', '17:00')",
+             "INSERT INTO grupo VALUES (2, 'Administrativo', 3)", "INSERT INTO sindicato VALUES (5, '11222333000181', 150)",
+             "INSERT INTO evento VALUES (1, 'SALARIO', 'P', '1000', '2020-01-01')")
+        For Each c In {7, 8}
+            Exec("INSERT INTO colaborador (id, nome, cpf, pis_pasep, sexo, id_raca, estado_civil, id_grau_instrucao, data_nascimento, id_nacionalidade, " &
+                 "codTipoLogradouro, logradouro, numero, complemento, bairro, cep, id_municipio, id_estado, data_admissao, data_demissao, dtAlteracao, " &
+                 "CodTipoAdmissao, salario_base, horas_mes, CodRegimeJornada, CodTempoParcial, CodTipoJornada, id_sindicato, id_cbo, descricao_cbo, id_grupo, " &
+                 "nome_mae, nome_pai, id_deficiencia, descricao_departamento, ColaboradorSemVinculo, id_categoria, id_contrato) VALUES (" & c & ", " &
+                 "'Maria " & c & "', '123.456.789-0" & c & "', '1234567890" & c & "', 'F', 1, 1, 9, '1990-05-20', 105, 1, 'Rua das Flores', '10', 'Ap 1', " &
+                 "'Centro', '01001-000', '3550308', 35, '" & diaDoMes & "', '" & diaDoMes & "', '" & diaDoMes & "', 1, 3000, 220, 1, 0, 2, 5, 10, " &
+                 "'Analista de sistemas', 2, 'Ana', 'José', 1, 'TI', " & IIf(c = 8, 1, 0) & ", " & IIf(c = 8, 701, 101) & ", 7)")
+        Next
+        Exec("INSERT INTO colaborador_filho (id_colaborador, tpDep, nome, data_nascimento, cpf, depIRRF, depSF, deficiente) VALUES (7, '1', 'João', '2015-03-03', '98765432100', 'S', 'S', 0)",
+             "INSERT INTO folha (id_colaborador, ano_mes, cpf, dtPagto) VALUES (7, '" & mes & "', '12345678907', '" & diaDoMes & "')",
+             "INSERT INTO folha_det (id_colaborador, ano_mes, id_evento, descricao, quantidade, valor, tipo, dtPagto, base_inss) VALUES " &
+             "(7, '" & mes & "', 1, 'SALARIO', 30, 3000, 'P', '" & diaDoMes & "', 1), (7, '" & mes & "', 50, 'IRPF', 7.5, 100, 'D', '" & diaDoMes & "', 0), " &
+             "(7, '" & mes & "', 60, 'FGTS', 8, 240, 'D', '" & diaDoMes & "', 0)",
+             "INSERT INTO decimoterceiro (id_colaborador, ano, parcela, cpf, dtPagto) VALUES (7, '" & Year(Today) & "', 1, '12345678907', '" & diaDoMes & "')",
+             "INSERT INTO decimoterceiro_det (id_colaborador, ano, ano_mes, parcela, id_evento, descricao, quantidade, valor, tipo, dtPagto) VALUES " &
+             "(7, '" & Year(Today) & "', '" & mes & "', 1, 1, 'SALARIO', 30, 1500, 'P', '" & diaDoMes & "'), (7, '" & Year(Today) & "', '" & mes & "', 1, 50, 'IRPF', 7.5, 50, 'D', '" & diaDoMes & "')",
+             "INSERT INTO afastamento (id, id_colaborador, dataAfastamento, dataRetorno, id_motivo, observacao, data_acidente, codigo_tipoAcidente, hora_acidente, " &
+             "hora_trabalhadas, codigo_tipoCat, houve_obito, comunicado_policial, codigo_geradoraAcidente, codigo_iniciativaCat, codigo_localAcidente, codigo_parteAtingida, " &
+             "codigo_lateralidadeAtingida, codigo_agenteCausadoro, medico, crm, descricao_uf_crm, data_atendimento, horario_atendimento, indicador_internacao, " &
+             "duracao_tratamento, indicador_afastamento, id_cid) VALUES (4, 7, '" & diaDoMes & "', '" & diaDoMes & "', 1, 'Queda', '" & diaDoMes & "', '1', '1030', " &
+             "'0200', '1', 0, 0, '12345678000195', '1', '1', '753030000', '1', '302010300', 'Dr. House', '12345', 'SP', '" & diaDoMes & "', '1100', 'N', '5', 'S', 'S62')",
+             "INSERT INTO monitoramento_saude (id, id_colaborador, tpExameOcup, dtAso, resAso, dtExame, procRealizado, obsProc, ordExame, indResult, nmMed, nrCRM, ufCRM) " &
+             "VALUES (6, 7, '0', '" & diaDoMes & "', '1', '" & diaDoMes & "', '295', '', '1', '1', 'Dr. House', '12345', 'SP')",
+             "INSERT INTO colaborador_agente_nocivo (id_colaborador, dtIniCondicao, dscAtivDes, codAgNoc, dscAgNoc, utilizEPC, eficEpc, utilizEPI, doc_aval_epi, " &
+             "cpfRespFormatado, ideOC, nrOC, ufoc) VALUES (7, '" & diaDoMes & "', 'Digitação', '09.01.001', 'Ausência de agente', '0', 'N', '0', 'CA 123', '98765432100', '1', '12345', 35)",
+             "INSERT INTO rescisao (id_colaborador, data_admissao, data_demissao, mtvDeslig, id_aviso) VALUES (7, '2020-02-01', '" & diaDoMes & "', '02', 1), (8, '2020-02-01', '" & diaDoMes & "', '02', 1)",
+             "INSERT INTO rescisao_det (id_colaborador, ano_mes, id_evento, descricao, quantidade, valor, tipo, dtPagto) VALUES " &
+             "(7, '" & mes & "', 1, 'SALDO SALARIO', 5, 500, 'P', '" & diaDoMes & "'), (8, '" & mes & "', 1, 'SALDO SALARIO', 5, 500, 'P', '" & diaDoMes & "')")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Close()
+        Next
+        If Directory.Exists(Path.Combine(Application.StartupPath, "ArquivosGerados")) Then Directory.Delete(Path.Combine(Application.StartupPath, "ArquivosGerados"), True)
+    End Sub
+
+    ''' <summary>Chooses the item of the generation window and presses Gerar; answers its messages.</summary>
+    Private Function Gerar(ByVal item As Integer, Optional ByVal preparar As Action(Of frmGeracaoArquivoESocial) = Nothing) As List(Of String)
+        Using d As New Dialogos(DialogResult.OK), frm As New frmGeracaoArquivoESocial
+            frm.Diretorio = Path.Combine(pasta, "ArquivosGerados")
+            frm.Show()
+            frm.cmbTiposArquivos.SelectedIndex = item - 1
+            If preparar IsNot Nothing Then preparar(frm)
+            frm.btGerar.PerformClick()
+            Return d.Mensagens
+        End Using
+    End Function
+
+    <Theory>
+    <InlineData(1, "1000", "nrInsc_9=12345678000195")>
+    <InlineData(2, "1005", "cnaePrep_18=6201501")>
+    <InlineData(3, "1010", "dscRubr_18=SALARIO")>
+    <InlineData(4, "1020", "fpas_21=515")>
+    <InlineData(5, "1030", "nmCargo_16=Analista de sistemas")>
+    <InlineData(6, "1050", "hrEntr_16=0800")>
+    <InlineData(7, "1200", "vrRubr_51=3000.00")>
+    <InlineData(8, "1210", "cpfBenef_15=12345678907")>
+    <InlineData(9, "1270", "vrBcCp00_18=3000.00")>
+    <InlineData(10, "1280", "nrInsc_13=12345678000195")>
+    <InlineData(11, "1298", "nrInsc_11=12345678000195")>
+    <InlineData(12, "1299", "evtRemun_18=N")>
+    <InlineData(13, "1300", "<cnpjSindic>11222333000181</cnpjSindic>")>
+    <InlineData(14, "2190", "cpfTrab_11=12345678907")>
+    <InlineData(15, "2200", "nmDep_93=João")>
+    <InlineData(16, "2205", "dscLograd_31=Rua das Flores")>
+    <InlineData(17, "2206", "cnpjSindCategProf_26=11222333000181")>
+    <InlineData(18, "2210", "<hrAcid>1030</hrAcid>")>
+    <InlineData(19, "2220", "<nmMed>Dr. House</nmMed>")>
+    <InlineData(20, "2230", "codMotAfast_19=01")>
+    <InlineData(21, "2240", "docAval_110=CA 123")>
+    <InlineData(22, "2250", "cpfTrab_13=12345678907")>
+    <InlineData(23, "2299", "vrRubr_128=500.00")>
+    <InlineData(24, "2300", "nmTrab_15=Maria 7")>
+    <InlineData(25, "2306", "cpfTrab_13=12345678908")>
+    <InlineData(26, "2399", "cpfTrab_13=12345678908")>
+    <InlineData(27, "3000", "nrRecEvt_12=1.2.0000000000000000001")>
+    <InlineData(28, "5002", "valor=100,00")>
+    <InlineData(29, "5003", "remFGTS=3000,00")>
+    Public Sub GeraOsEventosDoMesDoTipoEscolhido(ByVal item As Integer, ByVal codigo As String, ByVal campo As String)
+        If codigo = "2250" Then
+            Exec("INSERT INTO eventosEsocial (id, evento, status, identificador, evento_arquivo_esocial, Observacao) VALUES (90, 'S-2250 - Aviso Prévio', 'Enviado', '7', '2250', '" & Format(CDate(diaDoMes), "dd/MM/yyyy") & "')")
+        End If
+        Dim mensagens = Gerar(item, Sub(frm)
+                                        If codigo = "3000" Then
+                                            frm.rbNaoPeriodicoS3000.Checked = True
+                                            frm.cmbArquivosS3000.SelectedIndex = 3
+                                            frm.txtProtocoloS3000.Text = "1.2.0000000000000000001"
+                                        End If
+                                    End Sub)
+        Dim rs As ADODB.Recordset = Nothing
+        Assert.True(classMySQL.Consultar("SELECT * FROM arquivo_esocial_s_" & codigo, rs))
+        Assert.True(rs.RecordCount > 0, String.Join(" | ", mensagens))
+        Assert.Equal("201", rs!codigo_geracao)
+        Assert.True(File.Exists(rs!diretorio_geracao))
+        Dim tx2 As String = File.ReadAllText(Replace(rs!diretorio_geracao, "_as.XML", ".TX2"))
+        Assert.Contains(campo, tx2)
+    End Sub
+
+End Class
