@@ -17,6 +17,9 @@ Public Class TestesESocial
     ' A self-signed test certificate (CN=folha.NET teste, password "senha") for the S-1300 signature.
     Private Const certificadoTeste As String = "MIIJWQIBAzCCCR8GCSqGSIb3DQEHAaCCCRAEggkMMIIJCDCCA78GCSqGSIb3DQEHBqCCA7AwggOsAgEAMIIDpQYJKoZIhvcNAQcBMBwGCiqGSIb3DQEMAQMwDgQItApXuqlJBOcCAggAgIIDeK/Qxw5MCqacUdzYPNVgaWEzDFbZbKiDsD2aUZm6m2aGSjRAa7lWwRTvTXrsXHg/zfv8TNJU/akls669xvoj6F94S3QSesUS0RqXo5wONeSGMzBn3hibXaH16iXKsLUFtAQYhlY3zPzOyHb9rVGYz/bHTAest01gNhzqc+E9oBqRpAVxJ7VPp39FeDhiB+jbTrjx3u3wblcA9MnOx3tsBl5uqW5kvDJBl2jq5jTQvNsJwiHDutRWLntEG7U4TjOS7PyFrCKOIObZcOQsrOwRF7O4IvL3VCGsvxa6TYOg3j9jBJGCLD5T7ttYv/sfi4DMZREJqwsQTY0ZDSCPKDwnUP+80CXwmw0XtTiJz5cineFBRsd6zddVdbDsYD5B4lGNSDBd8Op/0+RgaZ3miXNyZfSSwR+pttqP7rol7L//R0Bs0nZ2DHpNkGcBUBN0bdOfChNDkLvNpazXzrQDGel3V9teK0e6eybly1/q5HkjSmXZjCknhA1X1W25Nx+aKP48O70LBQzrLSopJWiWJnVv7RDGrLRvroCi9vwg7rp6udbEekvqmOKDbOdaaOBzVrqpahXVMMJCTPX4tasvCFHfDs1+ZAl/pEfsTXf48Fiby2xWlFMdOjU5ZKQtymHeOVTR0+rds/Z73ImBKM8J/G6GNnIn528bpqacUwMSIKeksph7UShHNdHda411ZGv1LIXn9tInoMWxYH1IELrsQWJ6fl1chu0kZtRz5lsaKlO4reYWOD0QLA+pVSTWQfTid3OjR/dezkfQEsuoMttspRVsSEkZdcIQqlHvC2CT0cQyo6q5Z8oh/SPdUfox+q9dSVnbi/fJotpaKpm0u4gJHtdiRugpTn+AfEb36b5QgmMLuhfvbCYN/yMdEoCMvikeVoi9cSgPb5mbhg0wI5CnL0QFO+KYxTPKvlBhqUSxdVhweBBbTovW2wTBNGJoYrACa58iXbEb65uE3IzUPGpin+2fwZkSDbQ4AnSqZORdgeGTacNthdPryNaAHasJOM/Dz3/5Dg2q3GxojDLnBf240E7OdgjqIKMuUESl6/SSph7koMZZHwgwoWFlNFgDjqEcdrRCbEE7x0I1Xil/Ax9lCvs/xWPIlVp8FidyViGh7Z5jpMoWSXBf3sUAJZy0WZlueipaxbQUP4IQHLEI6fQkOgJpOitbQesFTgo8uzCCBUEGCSqGSIb3DQEHAaCCBTIEggUuMIIFKjCCBSYGCyqGSIb3DQEMCgECoIIE7jCCBOowHAYKKoZIhvcNAQwBAzAOBAg09uEClPRc4QICCAAEggTIlQRRuE5+4QmrMUeSsx62swAdMEcHbHEOz0NEcN1p7KR3uz7ctSJuJppSQflokkuJt/5BZg99O8k15rPh/ced1gVDZ7cmYUXdvsCZZo9fjWrkjT+/P27RcHfnihAFlnQcb8QyUQyEsz/f/M04v8yIL2cjMPfGDmA4quYz1dOixUpxeLb1L9c+0zUpu5864v7OjjZ5r66aZxmN93dZygwAlRMTdAtWteX9f46M+AbBMuTUh7SVNgCg/vIdkxk2p4qST2grui/5kak6tdtk8SsxWqqfNdISs7xL9bKHKAPdsWW3YPgAXwEC7uePlWs8XeE91MxkhgK4MoGwODPsqVk51K8XrHdKxeYUNgkAdok3rUELUSHX80K9mm4YlqsZ9tGrv/jYRN5hH6aPPZ/HjgL0uM1LJ3P+pVvN1+VEkvpxn9ad5LqXSLFYEVJG9u9BSrTGgNUNBIKUEgVMVpZpt7tCOMmkoFfFYneiKbMKp8kavGPjROuapDrfkFhkkciQybCb+mnHP59gLbs8m10u0at7vUmV0ojTujOhNNsGSnCR/M5VytdV4AouL3pMYOFqXG/8h7jTlCr6ReWUNFWW8uOsyHxfW+5OdgIt3t7hAljyc1wlSOJWs2DVS9+WXwRj004vNtn+2oGsOfviWxVU7mLGmzjk55onp68E7DEKmQmUNa18XoeGZo9N4LYs0kishwYeDgKp/YqcSDWTc73BJsKbsOd1WLlbE6dl3QBCVNLuULvBLGDVwZ/RruD46qtvPAxLZvEOSnIYD9yva1qOr9GFHYlltaylyNDiaKkFowzGjtr6EPonp2fCpJP8E9YBqh4962T6sV2vX5nklRsfgiN0M0SA3h9NpAmcOj4lmZKGqSRDNcDMKQlJmDi0eM+rJ+WDzvuhf1vlVLqaSCPKhtDTO4Zg5vxJk5vqTIEsb5/Sa0XRw7iWBCri8wl7GeVhDWwky0KMURX9b7rrQjluu8xc3GvW2KPhYNigs1EFt5cAb52t9ypMUeQiYs+PHWkPzAaKkbUYrMXYtD8RzCVJGUGnw0l6XGkHmJJFmkDgXNHdaTQIb+FZp0ADRciKBjOI0pokjgaZgheNP7YVXeeC+otmvy3U9+7PQrY22dmuPvtBcErVssrOV3+MlIWaREpfq6pTtNbVK5DZ3X2mBIaFR60nqNB06m6Qp3jW++8fOLqUWJLG1VpD+vB0mvHEbWS6AJfmJAAQASbGYPD4b4R2ORVVhcBYgkMnveO9YKmoCMJ0SZ2NgXgX2hgZwmFer3LgNpbrgYG4CSnp53xn4HnCV0SMsJTsrWryv7r6OLzsy3MmXfDWZqdCnMoelT8KkbPHybxNB37/eIIQIheOM5ndniu+PLa0xoQtZ2Jievu07MOBCrrIoVXCFPMsDVzJkyKuMQ8L8zclMHx50ffUBO7h+qh4mwDzxBQex40GS76b1EFRd/AVZ0aC6570QXPUTmPGgEbvk46zwSLf8B+AzG2liYYWZPxcOUkseeT8yfhV2q0UI07F6l6Dh6ny694pEkcgbW7CgT98N9ngO58EAh7uwtvjd2FSAMQSeTdhlHAa0zx0v6ghOLi7SCFPxXWt9bTY+cidKpyZIhdYIKf9eRqHJcSoBGbgnYaScJukMSUwIwYJKoZIhvcNAQkVMRYEFB8LNo6Ua322XU2j6cYMLkXiqBr2MDEwITAJBgUrDgMCGgUABBS1/8/I6qlQM8LqyMczX2whF6G5mwQIfOXt8fuO68sCAggA"
 
+    Private Shared ReadOnly codigos() As String = {"1000", "1005", "1010", "1020", "1030", "1050", "1200", "1210", "1270", "1280", "1298", "1299", "1300",
+        "2190", "2200", "2205", "2206", "2210", "2220", "2230", "2240", "2250", "2299", "2300", "2306", "2399", "3000", "5002", "5003"}
+
     Private ReadOnly mes As String = Format(Today, "yyyyMM")
     Private ReadOnly diaDoMes As String = Format(Today, "yyyy-MM-") & "05"
 
@@ -34,6 +37,9 @@ Public Class TestesESocial
         Limpar("empresa", "configuracoes_esocial", "eventosEsocial", "colaborador", "colaborador_filho", "cbo", "horario", "grupo", "sindicato",
                "estado", "tipoLogradouro", "deficiencia", "evento", "folha", "folha_det", "decimoterceiro", "decimoterceiro_det", "afastamento",
                "monitoramento_saude", "colaborador_agente_nocivo", "rescisao", "rescisao_det", "ferias")
+        For Each codigo In codigos
+            Limpar("arquivo_esocial_s_" & codigo, "arquivo_esocial_s_" & codigo & "_inconsistencias")
+        Next
         Exec("INSERT INTO empresa (id, razao_social, cnpj, cnpj_formatado, nat_juridica, class_tributaria, ind_construtora, pequeno_porte, data_inclusao, " &
              "cnae, rat, fap, fpas, descricao_logradouro, numero, cep, id_municipio, descricao_estado) VALUES (1, 'Empresa Teste Ltda', '12345678000195', " &
              "'12.345.678/0001-95', '2062', '99', '0', '0', '2020-01-15', '6201501', '1', '1', '515', 'Rua A', '100', '01001000', '3550308', 'SP')",
@@ -120,7 +126,7 @@ Public Class TestesESocial
     <InlineData(24, "2300", "nmTrab_15=Maria 7")>
     <InlineData(25, "2306", "cpfTrab_13=12345678908")>
     <InlineData(26, "2399", "cpfTrab_13=12345678908")>
-    <InlineData(27, "3000", "nrRecEvt_12=1.2.0000000000000000001")>
+    <InlineData(27, "3000", "tpEvento_11=S-2206")>
     <InlineData(28, "5002", "valor=100,00")>
     <InlineData(29, "5003", "remFGTS=3000,00")>
     Public Sub GeraOsEventosDoMesDoTipoEscolhido(ByVal item As Integer, ByVal codigo As String, ByVal campo As String)
@@ -141,6 +147,211 @@ Public Class TestesESocial
         Assert.True(File.Exists(rs!diretorio_geracao))
         Dim tx2 As String = File.ReadAllText(Replace(rs!diretorio_geracao, "_as.XML", ".TX2"))
         Assert.Contains(campo, tx2)
+    End Sub
+
+    ''' <summary>Queues an event as the other parts do: PendenteEnvio, the record's id as identificador.</summary>
+    Private Sub Enfileirar(ByVal id As Integer, ByVal evento As String, ByVal identificador As String)
+        Exec("INSERT INTO eventosEsocial (id, evento, status, data, id_empresa, pkey, identificador) VALUES (" & id & ", '" & evento & "', '" &
+             ModPrincipal.eSocialPendenteEnvio & "', NOW(), 1, 'P" & id & "', '" & identificador & "')")
+    End Sub
+
+    Private Function Monitor() As FrmEsocialSimplificado
+        Dim frm As New FrmEsocialSimplificado
+        frm.Show()
+        Return frm
+    End Function
+
+    Private Function Linha(ByVal monitor As FrmEsocialSimplificado, ByVal id As Integer) As ListViewItem
+        Return monitor.lvEventos.Items.Cast(Of ListViewItem).FirstOrDefault(Function(i) i.Text = Format(id, "00000"))
+    End Function
+
+    ''' <summary>Selects the monitor's row of the event and chooses the menu item, answering its questions.</summary>
+    Private Function Escolher(ByVal monitor As FrmEsocialSimplificado, ByVal id As Integer, ByVal menu As MenuItem) As List(Of String)
+        Linha(monitor, id).Selected = True
+        Using d As New Dialogos(DialogResult.Yes)
+            menu.PerformClick()
+            Return d.Mensagens
+        End Using
+    End Function
+
+    ''' <summary>Sends the queued event and fetches its lot's result; gives the receipt number.</summary>
+    Private Function Autorizar(ByVal monitor As FrmEsocialSimplificado, ByVal id As Integer) As String
+        Escolher(monitor, id, monitor.mnEnviar)
+        monitor.btAtualizar.PerformClick()
+        Escolher(monitor, id, monitor.mnRetorno)
+        Return Linha(monitor, id).SubItems(16).Text
+    End Function
+
+    Private Function ArquivoGerado(ByVal codigo As String) As String
+        Return File.ReadAllText(Replace(Valor("SELECT diretorio_geracao FROM arquivo_esocial_s_" & codigo & " ORDER BY id DESC LIMIT 1"), "_as.XML", ".TX2"))
+    End Function
+
+    <Fact>
+    Public Sub MonitorMostraAPendenciaEnviaEConsultaOLote()
+        Enfileirar(1, "S-2206 - Alteração de Contrato de Trabalho", "7")
+        Dim frm = Monitor()
+        Assert.Equal("Aguardando envio", Linha(frm, 1).SubItems(3).Text)
+
+        Escolher(frm, 1, frm.mnEnviar)
+        Assert.Equal("Enviado", Valor("SELECT status FROM eventosEsocial WHERE id = 1"))
+        frm.btAtualizar.PerformClick()
+        Assert.Equal("Enviado - Aguardando processamento", Linha(frm, 1).SubItems(3).Text)
+        Assert.Equal(Valor("SELECT id_lote FROM arquivo_esocial_s_2206 ORDER BY id DESC LIMIT 1"), Linha(frm, 1).SubItems(12).Text)
+
+        Escolher(frm, 1, frm.mnRetorno)
+        Assert.Equal("Autorizado", Linha(frm, 1).SubItems(3).Text)
+        Assert.Equal("AUTORIZADO", Valor("SELECT status FROM eventosEsocial WHERE id = 1"))
+        Dim recibo As String = Linha(frm, 1).SubItems(16).Text
+        Assert.StartsWith("1.2.", recibo)
+        Assert.Equal(recibo, Valor("SELECT recibo FROM eventosEsocial WHERE id = 1"))
+        Assert.Contains("Registro já processado.", Escolher(frm, 1, frm.mnRetorno).Single())
+    End Sub
+
+    <Fact>
+    Public Sub RetificaUmEventoAutorizado()
+        Enfileirar(1, "S-2206 - Alteração de Contrato de Trabalho", "7")
+        Dim frm = Monitor()
+        Dim recibo = Autorizar(frm, 1)
+
+        Escolher(frm, 1, frm.mnRetificacao)
+        Assert.Equal("Enviado", Valor("SELECT status FROM eventosEsocial WHERE evento = 'S-2206 - Retificação de Eventos - " & recibo & ".'"))
+        Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM arquivo_esocial_s_2206")))
+        Dim tx2 = ArquivoGerado("2206")
+        Assert.Contains("indRetif_4=2", tx2)
+        Assert.Contains("nrRecibo_5=" & recibo, tx2)
+    End Sub
+
+    <Fact>
+    Public Sub ExcluiUmEventoAutorizadoPeloS3000()
+        Enfileirar(1, "S-2206 - Alteração de Contrato de Trabalho", "7")
+        Dim frm = Monitor()
+        Dim recibo = Autorizar(frm, 1)
+
+        Escolher(frm, 1, frm.mnEnviarExclusao)
+        Assert.Equal("Enviado", Valor("SELECT status FROM eventosEsocial WHERE evento_exclusao = '2206'"))
+        Assert.Equal(recibo, Valor("SELECT id_lote_exclusao FROM arquivo_esocial_s_3000"))
+        Dim tx2 = ArquivoGerado("3000")
+        Assert.Contains("tpEvento_11=S-2206", tx2)
+        Assert.Contains("nrRecEvt_12=" & recibo, tx2)
+        Assert.Contains("cpfTrab_14=12345678907", tx2)
+    End Sub
+
+    <Fact>
+    Public Sub ExcluiUmEventoDeTabelaPeloSeuLayout()
+        Enfileirar(1, "S-1000 - Informações do Empregador", "1")
+        Dim frm = Monitor()
+        Dim recibo = Autorizar(frm, 1)
+
+        Escolher(frm, 1, frm.mnEnviarExclusaoEvento)
+        Assert.Equal("Enviado", Valor("SELECT status FROM eventosEsocial WHERE evento = 'S-1000 - Exclusão de Eventos - " & recibo & ".'"))
+        Assert.StartsWith("EXCLUIRS1000", ArquivoGerado("1000"))
+    End Sub
+
+    <Fact>
+    Public Sub MonitorFiltraPorTipoOrdenaEMostraOsMotivosDaRejeicao()
+        Enfileirar(1, "S-1000 - Informações do Empregador", "1")
+        Enfileirar(2, "S-2206 - Alteração de Contrato de Trabalho", "7")
+        Exec("INSERT INTO arquivo_esocial_s_2206 (id, matricula, codigo_geracao, codigo_retorno, descricao_retorno, id_lote) VALUES (40, '7', '201', '407', 'Rejeitado no processamento', 'L40')",
+             "INSERT INTO arquivo_esocial_s_2206_inconsistencias (ocorrencia_codigo, ocorrencia_descricao, id_lote) VALUES ('1234', 'CPF inválido.', 'L40')",
+             "UPDATE eventosEsocial SET id_arquivo_esocial = 40, evento_arquivo_esocial = '2206' WHERE id = 2")
+        Dim frm = Monitor()
+        Assert.Equal({"00002", "00001"}, frm.lvEventos.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        Assert.Equal("Rejeitado no processamento", Linha(frm, 2).SubItems(3).Text)
+
+        Linha(frm, 2).Selected = True
+        Assert.Equal("CPF inválido.", frm.lvInconsistencias.Items.Cast(Of ListViewItem).Single().SubItems(2).Text)
+
+        frm.mnInverterMarcacao.PerformClick()
+        Assert.Equal({"00001", "00002"}, frm.lvEventos.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+
+        frm.lvTipo.Items.Cast(Of ListViewItem).First(Function(i) i.Text.StartsWith("S-1000")).Checked = False
+        frm.btAtualizar.PerformClick()
+        Assert.Equal({"00002"}, frm.lvEventos.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+    End Sub
+
+    <Fact>
+    Public Sub FiltroDoMonitorPorPeriodoETexto()
+        Enfileirar(1, "S-1000 - Informações do Empregador", "1")
+        Enfileirar(2, "S-2206 - Alteração de Contrato de Trabalho", "7")
+        Dim frm = Monitor()
+        frm.mnMaisOpcoes.PerformClick()
+        Dim filtro = frm.OwnedForms.OfType(Of FrmFiltroeSocial).Single()
+
+        filtro.txtTexto.Text = "s-2206"
+        filtro.btFiltrar.PerformClick()
+        Assert.Equal({"00002"}, frm.lvEventos.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+
+        filtro.txtTexto.Text = ""
+        filtro.dtInicial.Value = Today.AddDays(1)
+        filtro.dtFinal.Value = Today.AddDays(2)
+        filtro.btFiltrar.PerformClick()
+        Assert.Empty(frm.lvEventos.Items)
+    End Sub
+
+    <Fact>
+    Public Sub EnviaTodasAsPendencias()
+        Enfileirar(1, "S-1000 - Informações do Empregador", "1")
+        Enfileirar(2, "S-2206 - Alteração de Contrato de Trabalho", "7")
+        Dim frm = Monitor()
+        Using envio As New FrmArquivoEsocial, d As New Dialogos(DialogResult.OK)
+            envio.Show(frm)
+            Assert.Equal(2, envio.lvPendencias.Items.Count)
+            envio.btEnviar.PerformClick()
+            Assert.Empty(envio.lvPendencias.Items)
+        End Using
+        Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM eventosEsocial WHERE status = 'Enviado'")))
+        Assert.Equal("Enviado - Aguardando processamento", Linha(frm, 1).SubItems(3).Text)
+        Assert.Equal("Enviado - Aguardando processamento", Linha(frm, 2).SubItems(3).Text)
+    End Sub
+
+    <Fact>
+    Public Sub ConfiguracoesSalvasSaoAsQueOsGeradoresUsam()
+        Limpar("configuracoes_esocial")
+        Dim frm = Monitor()
+        frm.btConfiguracoes.PerformClick()
+        Dim config = frm.OwnedForms.OfType(Of FrmConfiguracoeseSocial).Single()
+        config.cmbAmbiente.SelectedIndex = 0
+        config.txtPrefixo.Text = "7"
+        Using New Dialogos(DialogResult.OK)
+            config.btSalvar.PerformClick()
+            config.txtPrefixo.Text = "8"
+            config.btSalvar.PerformClick()
+        End Using
+        Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM configuracoes_esocial")))
+        Using outra As New FrmConfiguracoeseSocial
+            outra.Show()
+            Assert.Equal("1 - Produção", outra.cmbAmbiente.Text)
+            Assert.Equal("8", outra.txtPrefixo.Text)
+        End Using
+
+        Gerar(1)
+        Dim tx2 = File.ReadAllText(Replace(Valor("SELECT diretorio_geracao FROM arquivo_esocial_s_1000"), "_as.XML", ".TX2"))
+        Assert.Contains("tpAmb_4=1", tx2)
+        Assert.Contains("verProc_6=8", tx2)
+    End Sub
+
+    ''' <summary>
+    ''' The lot query of S-1020, S-2210 and S-5003 must look at the event's own table (the server's query log
+    ''' shows which), and S-5003 links the queued row to its own table.
+    ''' </summary>
+    <Theory>
+    <InlineData(4, "1020")>
+    <InlineData(18, "2210")>
+    <InlineData(29, "5003")>
+    Public Sub ConsultaDoLoteELigacaoUsamOCodigoDoEvento(ByVal item As Integer, ByVal codigo As String)
+        Exec("INSERT INTO eventosEsocial (id, evento, status, pkey) VALUES (3, 'S-" & codigo & "', 'PendenteEnvio', '')")
+        Dim inicio = Valor("SELECT NOW(6)")
+        Exec("SET GLOBAL log_output = 'TABLE'", "SET GLOBAL general_log = 'ON'")
+        Try
+            Gerar(item)
+        Finally
+            Exec("SET GLOBAL general_log = 'OFF'")
+        End Try
+        Dim consultas = Function(tabela As String) CLng(Valor("SELECT COUNT(*) FROM mysql.general_log WHERE event_time >= '" & Format(inicio, "yyyy-MM-dd HH:mm:ss.ffffff") &
+                                                              "' AND argument LIKE 'Update arquivo_esocial_s_" & tabela & " SET protocolo_retorno%'"))
+        Assert.Equal(1L, consultas(codigo))
+        Assert.Equal(0L, consultas("1000") + consultas("2190") + consultas("5002"))
+        Assert.Equal(codigo, Valor("SELECT evento_arquivo_esocial FROM eventosEsocial WHERE id = 3"))
     End Sub
 
 End Class
