@@ -433,7 +433,7 @@ Partial Public Class frmCalculo13Salario
 
                 End If
 
-            ElseIf rbParcela2.Checked Then
+            ElseIf rbParcela2.Checked Or rbParcelaUnica.Checked Then
 
                 ''********************************************************************************
                 ' SEGUNDA PARCELA DÉCIMO TERCEIRO
@@ -638,7 +638,7 @@ Partial Public Class frmCalculo13Salario
                 If pensionista = False Then
 
                     baseIR = Math.Round(baseFGTS, 2)
-                    percIRPF = BuscaIRPF(baseIR, CInt(idColaborador), pensionista, anoMes, qtdDependentes, ValorDesconPensao)
+                    percIRPF = BuscaIRPF(baseFGTS, CInt(idColaborador), pensionista, anoMes, qtdDependentes, ValorDesconPensao)
 
                 Else
                     baseIR = Math.Round(baseFGTS, 2)
@@ -836,7 +836,7 @@ Partial Public Class frmCalculo13Salario
                 sSQL = "Select * from colaborador where id = '" & idColaborador & "' "
                 If Consultar(sSQL, rs) Then
                     If rs.RecordCount > 0 Then
-                        nomeColaborador = IIf(IsDBNull(rs("nome").Value), "", rs("nome").Value)
+                        nomeColaborador = IIf(IsDBNull(rs.Fields("nome").Value), "", rs.Fields("nome").Value)
                     End If
                 End If
                 If Not rs Is Nothing Then rs.Close()

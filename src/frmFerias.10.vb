@@ -55,7 +55,7 @@ Partial Public Class frmFerias
         Dim processoCalculo As String = classPrincipal.GetConfig("processo.calculo.folha", Nothing, "", "")
 
         If processoCalculo = "CERES" Then
-            ProcessarCeres()
+            ProcessarAlneto()
         Else
             Processar()
         End If

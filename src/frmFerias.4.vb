@@ -92,7 +92,7 @@ Partial Public Class frmFerias
         Me.tem_ferias_para_efetivar = True
 
         'verificando campos
-        If Me.VerificarCampos(mens) = False Then
+        If Me.VerificarCamposFaltas(mens) = False Then
             MsgBox(mens, vbExclamation, "Informação requerida")
             frmWait.Close()
             Me.Enabled = True
@@ -227,7 +227,7 @@ Partial Public Class frmFerias
         'adicionais de férias mês atual
         Dim adicional_ferias As Double
         adicional_ferias = 0
-        BuscarAdicionalFerias(Me.txtCodigoColaborador.Text, adicional_ferias)
+        BuscarOutrosAdicional(Me.txtCodigoColaborador.Text, adicional_ferias)
 
         'valor férias
         If Me.valor_dias_ferias = 30 Then
@@ -601,19 +601,19 @@ Partial Public Class frmFerias
                     valor_provento_desconto = CDbl(Me.lv.Items(x).SubItems(coluna_valor).Text)
                 End If
                 'salvando o evento
-                AddEvento(id_ferias, CDbl(Me.lv.Items(x).SubItems(coluna_codigo).Text), Me.lv.Items(x).SubItems(coluna_evento).Text, 1, CDbl(Me.lv.Items(x).SubItems(coluna_valor).Text), 0, 0, "P", Me.txtCodigoColaborador.Text, mes_ano_periodo_ferias)
+                AddEvento(id_ferias, CDbl(Me.lv.Items(x).SubItems(coluna_codigo).Text), Me.lv.Items(x).SubItems(coluna_evento).Text, 1, valor_provento_desconto, 0, 0, If(Me.lv.Items(x).SubItems(coluna_provento_desconto).Text = "Provento", "P", "D"), Me.txtCodigoColaborador.Text, mes_ano_periodo_ferias)
 
                 If Me.lv.Items(x).SubItems(coluna_provento_desconto).Text = "Provento" Then
-                    total_proventos += CDbl(Me.lv.Items(x).SubItems(coluna_valor).Text)
+                    total_proventos += valor_provento_desconto
                 Else
-                    total_descontos -= CDbl(Me.lv.Items(x).SubItems(coluna_valor).Text)
+                    total_descontos += valor_provento_desconto
                 End If
 
             End If
             ' This check runs for every row with this code, whatever its variable column. The loan
             ' detail is updated with the old and new method column values, then the loan is
             ' checked for completion.
-            If CDbl(Me.lv.Items(x).SubItems(coluna_codigo).Text) = modEventos.EMPRESTIMO_CONSIGNADO_FERIAS Then
+            If CDbl(Me.lv.Items(x).SubItems(coluna_codigo).Text) = modEventos.EMPRESTIMO_CONSIGNADO Then
                 atualizarEmprestimoDetalhe(Me.txtCodigoColaborador.Text, CInt(Me.lv.Items(x).SubItems(coluna_metodo_antigo).Text), CInt(Me.lv.Items(x).SubItems(coluna_metodo_novo).Text))
                 verificaAcabouEmprestimo(Me.txtCodigoColaborador.Text)
             End If

@@ -69,7 +69,7 @@ Partial Public Class frmFerias
         ' totals.
         txtTotalLiquido.Text = Format(Convert.ToDouble(txtTotalProventos.Text) - Convert.ToDouble(txtTotalDescontos.Text), "Standard")
     End Sub
-    Private Sub btNovo_Click(sender As Object, e As EventArgs) Handles btNovo.Click
+    Private Sub btNovo_Click(sender As Object, e As EventArgs) Handles btNovo.Click, btLimparEvento.Click
         classPrincipal.LimparForm(Me)
         ' LimparForm empties the absences box, so it is set back to 0.
         txtFalta.Text = 0
@@ -117,7 +117,7 @@ Partial Public Class frmFerias
                         ' file.
                         cryRpt.Subreports.Item("relatorioCabecalhoPadrao.rpt").SetDataSource(classPrincipal.GetCabecalhoRelatorio("Título", "Sub-Título", ""))
 
-                        Dim tela = New frmRelatorio
+                        Dim tela = New Apoio.UI.frmRelatorio
 
                         tela.cryRpt = cryRpt
                         tela.Show(Me)
@@ -178,7 +178,7 @@ Partial Public Class frmFerias
 
                 ' The written date reads as city, day "de" month name "de" year. The month name
                 ' comes from the Portuguese names above.
-                dataExtenso = cidadeEmpresa & ", " & Day(dataPagamento.Value) & " de " & extensoMes & " de " & Year(dataPagamento.Value)
+                dataExtenso = cidadeEmpresa & ", " & Microsoft.VisualBasic.DateAndTime.Day(dataPagamento.Value) & " de " & extensoMes & " de " & Year(dataPagamento.Value)
 
                 ' The value is converted to Decimal for the written-out amount. The numeric value
                 ' is stored separately.

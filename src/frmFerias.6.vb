@@ -94,7 +94,7 @@ Partial Public Class frmFerias
         Dim tipo_processo As String = classPrincipal.GetConfig("processo.calculo.folha", Nothing, "", "")
 
         If tipo_processo = "CERES" Then
-            ProcessarCeres()
+            ProcessarAlneto()
         Else
             Processar()
         End If

@@ -101,7 +101,7 @@ Partial Public Class frmFerias
     ''' COUNT always returns one row, so the result is 0 when the employee has no children flagged
     ''' depirrf = 'S'. It also stays 0 if the query fails.
     ''' </summary>
-    Private Function BuscaQtdeDependentes(ByVal id_colaborador As Double) As Double
+    Friend Shared Function BuscaQtdeDependentes(ByVal id_colaborador As Double) As Double
         Dim vsql As String
         Dim vrec As New Recordset
         Dim qtdeDependentes As Double
@@ -190,7 +190,7 @@ Partial Public Class frmFerias
 
         sqlEmprestimo = "update emprestimo set "
         sqlEmprestimo = sqlEmprestimo & "finalizado=1"
-        sqlEmprestimo = sqlEmprestimo & " where id_emprestimo= " & id_emprestimo
+        sqlEmprestimo = sqlEmprestimo & " where id= " & id_emprestimo
 
         If Not classMySQL.Executar(sqlEmprestimo, True, True, 0) Then
             MsgBox("Problemas ao processar a finalização do emprestimo.", vbExclamation + vbOKOnly, "Processo cancelado")
@@ -366,7 +366,7 @@ Partial Public Class frmFerias
             vrec.Close()
         End If
 
-        vsql = "SELECT * FROM `emprestimoDetalhe` WHERE `id_emprestimo` = " & codigoEmprestimo
+        vsql = "SELECT * FROM `emprestimodetalhe` WHERE `id_emprestimo` = " & codigoEmprestimo
         vsql = vsql & " AND `prestacaoPago` = 0 ORDER BY `parcela` "
 
         If classMySQL.Consultar(vsql, vrec, True, True) Then
@@ -517,7 +517,7 @@ Partial Public Class frmFerias
         If vMes.Length = 1 Then
             vMes = "0" & vMes
         End If
-        Dim vDia As String = Day(CDate(dataSaida))
+        Dim vDia As String = Microsoft.VisualBasic.DateAndTime.Day(CDate(dataSaida))
         If vDia.Length = 1 Then
             vDia = "0" & vDia
         End If
@@ -543,7 +543,7 @@ Partial Public Class frmFerias
         If vMes.Length = 1 Then
             vMes = "0" & vMes
         End If
-        vDia = Day(CDate(dataRetorno))
+        vDia = Microsoft.VisualBasic.DateAndTime.Day(CDate(dataRetorno))
         If vDia.Length = 1 Then
             vDia = "0" & vDia
         End If

@@ -1,3 +1,4 @@
+Imports Modulos
 Imports Modulos.classMySQL
 Imports folha.NET.classFuncoes
 Imports folha.NET.classTrabalhador

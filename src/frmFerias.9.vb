@@ -1,3 +1,5 @@
+Imports Modulos
+
 Partial Public Class frmFerias
     Inherits System.Windows.Forms.Form
 
@@ -20,7 +22,7 @@ Partial Public Class frmFerias
         Dim str_msg As String = ""
 
         ' verifica se existe campos obrigatórios vazios
-        If Not VerificarCampos(str_msg) Then
+        If Not VerificarCamposFaltas(str_msg) Then
             MsgBox(str_msg, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Informação requerida")
             frm.Close()
             Me.Enabled = True
@@ -500,7 +502,7 @@ Partial Public Class frmFerias
 
                 ' Loan installments are updated inside the open transaction, so a later ROLLBACK
                 ' undoes them together with the draft.
-                If CDbl(lv.Items(i).SubItems(cTitulo).Text) = EMPRESTIMO_CONSIGNADO_FERIAS Then
+                If CDbl(lv.Items(i).SubItems(cTitulo).Text) = EMPRESTIMO_CONSIGNADO Then
                     atualizarEmprestimoDetalhe(CInt(Me.txtCodigoColaborador.Text), CInt(lv.Items(i).SubItems(cEmprestimoCodigo).Text), CInt(lv.Items(i).SubItems(cEmprestimoDetalheCodigo).Text))
 
                     verificaAcabouEmprestimo(CInt(Me.txtCodigoColaborador.Text))

@@ -77,47 +77,11 @@ Partial Public Class frmFerias
     ''' </summary>
     Dim ano_mes_inicial_medias%
     Dim ano_mes_final_medias%
-    Dim valorDeducao#
-    Dim valorTetoINSS#
     Dim ano_mes_inicial%
     Dim ano_mes_final%
     ''' <summary>
     ''' Starts as False, the Boolean default, until some code sets it.
     ''' </summary>
     Dim tem_ferias_para_efetivar As Boolean
-    Dim id_faixa%
-    Dim valorBaseTeto#
-    ''' <summary>
-    ''' Declared with #, so this is a Double, not an Integer like id_faixa%.
-    ''' </summary>
-    Dim id_controleFerias#
-    ''' <summary>
-    ''' Integer, so it holds whole numbers only, and any Double assigned to it is rounded.
-    ''' </summary>
-    Dim total_Abono%
-
-    ''' <summary>
-    ''' Integer, so it holds whole days only, and any Double assigned to it is rounded.
-    ''' </summary>
-    Dim total_dias_ferias%
-    Dim valor_dias_ferias#
-    ''' <summary>
-    ''' Each novoValor field starts at 0, so a total built from them before they are assigned counts
-    ''' them as zero.
-    ''' </summary>
-    Dim novoValorProvisao#
-    Dim novoValorINSS#
-    Dim novoValorFGTS#
-    Dim novoValorPIS#
-
-    Dim novoValorFerias#
-    ''' <summary>
-    ''' A String field starts as Nothing, not as a zero-length string, until it is assigned.
-    ''' </summary>
-    Dim dadosParcelas$
-    ''' <summary>
-    ''' Starts at 0 like the other Double fields until a value is assigned.
-    ''' </summary>
-    Dim valorParcela#
 
 End Class
