@@ -223,6 +223,7 @@ Partial Public Class frmFerias
         id_ferias = getLastInsertID("ferias")
         ' The new id is shown on the form so the draft can be identified.
         Me.txtIdFerias.Text = id_ferias
+        AddAviso()
 
         'adicionais de férias mês atual
         Dim adicional_ferias As Double

@@ -497,9 +497,9 @@ Partial Public Class frmFerias
 
             Dim dias_mes_saidaF As Integer
             dias_mes_saidaF = DateTime.DaysInMonth(CInt(anoSaidaF), CInt(mesSaidaF))
-            ' A departure on day 20 of a 31-day month gives 31 - 20 = 11. A final date on day 9 of
-            ' a 30-day month gives 30 - 9 = 21 for the return month.
-            valorDiasTrabalhadoSaida = dias_mes_saidaF - diaSaidaF
+            ' A departure on day 20 gives the 19 days worked before it. A final date on day 9 of a
+            ' 30-day month gives 30 - 9 = 21 for the return month.
+            valorDiasTrabalhadoSaida = diaSaidaF - 1
             valorDiasTrabalhadoRetorno = dias_mes - diaRetornoF
 
             Return False
