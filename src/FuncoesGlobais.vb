@@ -21,6 +21,21 @@ Namespace Global.Modulos
             End If
         End Sub
 
+        ''' <summary>
+        ''' Shows a report of the program's rel folder in the viewer, with the rows given and the standard
+        ''' header; nothing when the report file is missing.
+        ''' </summary>
+        Public Sub MostrarRelatorio(ByVal dono As Form, ByVal arquivo As String, ByVal dados As Object, ByVal titulo As String, ByVal subtitulo As String)
+            If Not IO.File.Exists(Global.folha.NET.My.Application.Info.DirectoryPath & arquivo) Then Exit Sub
+            Dim cryRpt As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+            cryRpt.Load(Global.folha.NET.My.Application.Info.DirectoryPath & arquivo)
+            cryRpt.SetDataSource(dados)
+            cryRpt.Subreports.Item("relatorioCabecalhoPadrao.rpt").SetDataSource(classPrincipal.GetCabecalhoRelatorio(titulo, subtitulo, ""))
+            Dim tela As New Apoio.UI.frmRelatorio
+            tela.cryRpt = cryRpt
+            tela.Show(dono)
+        End Sub
+
     End Module
 
 End Namespace

@@ -106,7 +106,6 @@ Partial Public Class frmCalculo13Salario
     ''' <summary>The receipts of the checked employees for the chosen year and instalment.</summary>
     Private Sub btImprimir_Click(sender As Object, e As EventArgs) Handles btImprimir.Click
         Dim rs As ADODB.Recordset = Nothing
-        Const arquivo As String = "\rel\recibo13Salario.rpt"
         Dim valores As New List(Of Object) From {Val(txtCompetencia.Text), ParcelaEscolhida()}
         Dim ids As New List(Of String)
 
@@ -124,15 +123,7 @@ Partial Public Class frmCalculo13Salario
                             "FROM `decimoTerceiro` d INNER JOIN `decimoTerceiro_det` t ON t.`id_colaborador` = d.`id_colaborador` AND t.`ano` = d.`ano` AND t.`parcela` = d.`parcela` " &
                             "WHERE d.`ano` = @p0 AND d.`parcela` = @p1 AND d.`id_colaborador` IN (" & String.Join(", ", ids) & ") ORDER BY d.`nome`, t.`tipo` DESC, t.`id_evento`"
         If ConsultarParametros(sql, rs, valores.ToArray()) AndAlso rs.RecordCount > 0 Then
-            If IO.File.Exists(My.Application.Info.DirectoryPath & arquivo) Then
-                Dim cryRpt As New CrystalDecisions.CrystalReports.Engine.ReportDocument
-                cryRpt.Load(My.Application.Info.DirectoryPath & arquivo)
-                cryRpt.SetDataSource(rs)
-                cryRpt.Subreports.Item("relatorioCabecalhoPadrao.rpt").SetDataSource(classPrincipal.GetCabecalhoRelatorio("Recibo de 13º Salário", txtCompetencia.Text, ""))
-                Dim tela As New Apoio.UI.frmRelatorio
-                tela.cryRpt = cryRpt
-                tela.Show(Me)
-            End If
+            FuncoesGlobais.MostrarRelatorio(Me, "\rel\recibo13Salario.rpt", rs, "Recibo de 13º Salário", txtCompetencia.Text)
         Else
             MsgBox("Não existe 13º salário calculado para impressão.", MsgBoxStyle.Exclamation, "Processo cancelado")
         End If

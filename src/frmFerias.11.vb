@@ -189,22 +189,13 @@ Partial Public Class frmFerias
 
     Private Sub bt_imprimirMedia_Click(sender As Object, e As EventArgs) Handles bt_imprimirMedia.Click
         Dim rs As ADODB.Recordset = Nothing
-        Const arquivo As String = "\rel\feriasMedia.rpt"
 
         If lvMedia.SelectedItems.Count = 0 Then
             MsgBox("Selecione as férias para imprimir as médias.", MsgBoxStyle.Exclamation, "Processo cancelado")
             Exit Sub
         End If
         If ConsultarMediasFerias(Val(lvMedia.SelectedItems(0).Text), rs) AndAlso rs.RecordCount > 0 Then
-            If IO.File.Exists(My.Application.Info.DirectoryPath & arquivo) Then
-                Dim cryRpt As New CrystalDecisions.CrystalReports.Engine.ReportDocument
-                cryRpt.Load(My.Application.Info.DirectoryPath & arquivo)
-                cryRpt.SetDataSource(rs)
-                cryRpt.Subreports.Item("relatorioCabecalhoPadrao.rpt").SetDataSource(classPrincipal.GetCabecalhoRelatorio("Médias de Férias", txtNome.Text, ""))
-                Dim tela As New Apoio.UI.frmRelatorio
-                tela.cryRpt = cryRpt
-                tela.Show(Me)
-            End If
+            FuncoesGlobais.MostrarRelatorio(Me, "\rel\feriasMedia.rpt", rs, "Médias de Férias", txtNome.Text)
         End If
     End Sub
 

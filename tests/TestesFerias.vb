@@ -35,6 +35,14 @@ Public Class TestesFerias
         GetType(Control).GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controle, {args})
     End Sub
 
+    ''' <summary>The report viewer the job opened: its template and its rows; then closes it.</summary>
+    Private Shared Sub ConferirRelatorio(ByVal arquivo As String, ByVal linhas As Integer)
+        Dim tela = Application.OpenForms.OfType(Of Apoio.UI.frmRelatorio).Single()
+        Assert.EndsWith(arquivo, tela.cryRpt.FileName)
+        Assert.Equal(linhas, tela.dgvDados.Rows.Count)
+        tela.Close()
+    End Sub
+
     Private Shared Function Dec(ByVal sql As String) As Decimal
         Return CDec(Valor(sql))
     End Function
@@ -246,6 +254,8 @@ Public Class TestesFerias
             Disparar(f.lvMedia, "OnClick", EventArgs.Empty)
             Assert.Equal(2, f.lvDetalheMedia.Items.Count)
             Assert.Equal("05/2022", f.lvDetalheMedia.Items(0).SubItems(4).Text)
+            f.bt_imprimirMedia.PerformClick()
+            ConferirRelatorio("feriasMedia.rpt", 2)
         Finally
             f.Close()
         End Try
@@ -261,10 +271,7 @@ Public Class TestesFerias
                 f.btnCalcular.PerformClick()
             End Using
             f.btImprimir.PerformClick()
-            Dim tela = Application.OpenForms.OfType(Of Apoio.UI.frmRelatorio).Single()
-            Assert.EndsWith("feriasProvisoria.rpt", tela.cryRpt.FileName)
-            Assert.Equal(CInt(Valor("SELECT COUNT(*) FROM ferias_det WHERE id_colaborador = 7003")), tela.dgvDados.Rows.Count)
-            tela.Close()
+            ConferirRelatorio("feriasProvisoria.rpt", CInt(Valor("SELECT COUNT(*) FROM ferias_det WHERE id_colaborador = 7003")))
         Finally
             f.btFechar.PerformClick()
         End Try
@@ -353,6 +360,9 @@ Public Class TestesFerias
             Assert.Equal("2.002,00", f.txtTotalLiquido.Text)
             Assert.Contains("Evento ( 709 - FGTS - 13º )", f.txtCalculo.Text)
             Assert.Contains("2.200,00 * 8,00", f.txtCalculo.Text)
+
+            f.btImprimir.PerformClick()
+            ConferirRelatorio("recibo13Salario.rpt", 3)
         Finally
             f.btFechar.PerformClick()
         End Try
