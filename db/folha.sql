@@ -43,7 +43,7 @@ INSERT INTO configuracao (chave, valor) VALUES
   ('habilita.evento.dsr', 'N'),
   ('processo.calculo.folha', '');
 
-CREATE TABLE decimoTerceiro (
+CREATE TABLE decimoterceiro (
   id INT AUTO_INCREMENT PRIMARY KEY,
   ano INT,
   ano_mes INT,
@@ -68,7 +68,7 @@ CREATE TABLE decimoTerceiro (
   data_hora_usuario DATETIME
 );
 
-CREATE TABLE decimoTerceiro_det (
+CREATE TABLE decimoterceiro_det (
   id INT AUTO_INCREMENT PRIMARY KEY,
   ano INT,
   ano_mes INT,
@@ -89,7 +89,7 @@ CREATE TABLE decimoTerceiro_det (
   salarioBase DECIMAL(15,2)
 );
 
-CREATE TABLE diasTrabalhado (
+CREATE TABLE diastrabalhado (
   id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
   ano_mes INT,
