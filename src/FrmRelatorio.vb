@@ -623,4 +623,154 @@ Partial Public Class FrmRelatorio
     End Sub
 
 
+    Private Sub FrmRelatorio_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        ' The designer left the same placeholder items in every combo; the report list and the
+        ' filters are filled here. The two combos that no report reads stay hidden.
+        For Each cbo As ComboBox In New ComboBox() {CboRelatorio, cboTipoINSS, cboTipoExtrato, cboTipoContabil, cboTipoRecebimento, cboImpostoEmpresa}
+            cbo.Items.Clear()
+        Next
+        cboTipoRecebimento.Visible = False
+        cboImpostoEmpresa.Visible = False
+
+        ' The order of the reports is the order btImprimir_Click reads SelectedIndex in.
+        CboRelatorio.Items.AddRange(New Object() {"Resumo RPA", "Eventos da Folha", "Resumo Líquidos", "Resumo IRRF", "Encargos INSS", _
+                                                  "FGTS 13º Salário", "Resumo da Folha", "Líquido 13º Salário", "Extrato", "PIS"})
+        ' The reports test the first two characters of the filters.
+        cboTipoINSS.Items.AddRange(New Object() {"01 - Mensal/Férias", "02 - 13º 1ª Parcela", "03 - 13º 2ª Parcela"})
+        cboTipoExtrato.Items.AddRange(New Object() {"01 - Mensal", "02 - 13º Salário"})
+        cboTipoINSS.SelectedIndex = 0
+        cboTipoExtrato.SelectedIndex = 0
+
+        txtMesAnoInicial.Text = Format(Today, "MMyyyy")
+
+    End Sub
+
+    Private Sub CboRelatorio_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CboRelatorio.SelectedIndexChanged
+
+        ' Only the INSS charges and the statement have a filter of their own.
+        cboTipoINSS.Visible = (CboRelatorio.SelectedIndex = 4)
+        cboTipoExtrato.Visible = (CboRelatorio.SelectedIndex = 8)
+        lblFiltro.Visible = cboTipoINSS.Visible Or cboTipoExtrato.Visible
+
+    End Sub
+
+    Private Sub btImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btImprimir.Click
+
+        Dim ano_mes As Integer
+
+        If CboRelatorio.SelectedIndex < 0 Then
+            MsgBox("Selecione o relatório.", MsgBoxStyle.Exclamation, "Folha.Net")
+            Exit Sub
+        End If
+
+        ' The mask text reads back as MMYYYY, for example "032024" gives ano_mes 202403.
+        If Len(txtMesAnoInicial.Text) <> 6 Then
+            MsgBox("Informe o período (mês/ano).", MsgBoxStyle.Exclamation, "Folha.Net")
+            txtMesAnoInicial.Focus()
+            Exit Sub
+        End If
+
+        ano_mes = CInt(Mid(txtMesAnoInicial.Text, 3, 4) & Mid(txtMesAnoInicial.Text, 1, 2))
+
+        Select Case CboRelatorio.SelectedIndex
+            Case 0
+                imprimirRelatorioResumoRPA(ano_mes)
+            Case 1
+                imprimirRelatorioEventosFolha(ano_mes)
+            Case 2
+                imprimirRelatorioResumoSalario(ano_mes)
+            Case 3
+                imprimirRelatorioResumoIRRF()
+            Case 4
+                imprimirRelatorioEncargoINSS(ano_mes)
+            Case 5
+                imprimirRelatorioFGTS_13(ano_mes)
+            Case 6
+                imprimirRelatorioFolhaEventos(ano_mes)
+            Case 7
+                imprimirRelatorioLiquido13(ano_mes)
+            Case 8
+                imprimirRelatorioExtrato(ano_mes)
+            Case 9
+                imprimirRelatorioPis(ano_mes)
+        End Select
+
+    End Sub
+
+    Private Sub btFechar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btFechar.Click
+        Me.Close()
+    End Sub
+
+    Private Sub btPesquisaColaborador_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPesquisaColaborador.Click
+
+        Dim f As New Apoio.UI.frmPesquisaSimples
+
+        ' p2MetodoOrigem names the public LocalizarColaborador below.
+        f.p1FormOrigem = Me
+        f.p2MetodoOrigem = "LocalizarColaborador"
+        f.p3Tabela = "colaborador"
+        f.p5OrdemListagem = "`id`,`nome`"
+        f.p6Colunas = colaboradorPesqP6
+        f.p7ColunasLista = colaboradorPesqP7
+        f.p8ColunasFiltro = colaboradorPesqP8
+
+        f.Show(Me)
+
+    End Sub
+
+    Public Sub LocalizarColaborador(ByVal id As Double)
+
+        Dim rs As New ADODB.Recordset
+
+        If classMySQL.ConsultarParametros("SELECT `id`, `nome` FROM `colaborador` WHERE `id` = @p0", rs, id) Then
+            If rs.RecordCount > 0 Then
+                txtCodColaborador.Text = Format(id, "00000")
+                txtColaborador.Text = rs.Fields("nome").Value & ""
+            End If
+            rs.Close()
+        End If
+
+    End Sub
+
+    Private Sub btLimparColaborador_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btLimparColaborador.Click
+        txtCodColaborador.Text = ""
+        txtColaborador.Text = ""
+    End Sub
+
+    Private Sub btPesquisaEvento_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPesquisaEvento.Click
+
+        Dim f As New Apoio.UI.frmPesquisaSimples
+
+        f.p1FormOrigem = Me
+        f.p2MetodoOrigem = "LocalizarEvento"
+        f.p3Tabela = "evento"
+        f.p5OrdemListagem = "`id`,`descricao`"
+        f.p6Colunas = eventoPesqP6
+        f.p7ColunasLista = eventoPesqP7
+        f.p8ColunasFiltro = eventoPesqP8
+
+        f.Show(Me)
+
+    End Sub
+
+    Public Sub LocalizarEvento(ByVal id As Double)
+
+        Dim rs As New ADODB.Recordset
+
+        If classMySQL.ConsultarParametros("SELECT `id`, `descricao` FROM `evento` WHERE `id` = @p0", rs, id) Then
+            If rs.RecordCount > 0 Then
+                txtCodigoEvento.Text = Format(id, "00000")
+                txtEvento.Text = rs.Fields("descricao").Value & ""
+            End If
+            rs.Close()
+        End If
+
+    End Sub
+
+    Private Sub btLimparEvento_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btLimparEvento.Click
+        txtCodigoEvento.Text = ""
+        txtEvento.Text = ""
+    End Sub
+
 End Class
