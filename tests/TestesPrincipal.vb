@@ -107,4 +107,46 @@ Public Class TestesPrincipal
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CadastroEmpresaSalvaCarregaAlteraEExclui()
+        Limpar("empresa")
+        Using d As New Dialogos, frm As New FrmCadastroEmpresa
+            frm.Show()
+            frm.btSalvar.PerformClick()
+            Assert.Contains("Razão Social obrigatório", d.Mensagens.Last())
+            frm.txtRazaoSocial.Text = "COOPERATIVA TESTE"
+            frm.txtCNPJ.Text = "12345678000195"
+            frm.txtNatJuridica.Text = "214-3"
+            frm.txtFAP.Text = "0,5"
+            frm.txtDataInclusao.Text = "01032024"
+            frm.chkPequenoPorte.Checked = True
+            frm.txtCEP.Text = "01001000"
+            frm.btSalvar.PerformClick()
+            Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM empresa")))
+            Assert.Equal("12.345.678/0001-95", Valor("SELECT cnpj_formatado FROM empresa WHERE cnpj = '12345678000195'"))
+            Assert.Equal(0.5D, CDec(Valor("SELECT fap FROM empresa")))
+            Assert.Equal(#3/1/2024#, CDate(Valor("SELECT data_inclusao FROM empresa")))
+            Dim id As Integer = CInt(Valor("SELECT id FROM empresa"))
+
+            frm.btNovo.PerformClick()
+            Assert.Equal("", frm.txtRazaoSocial.Text)
+            frm.Localizar(id)
+            Assert.Equal("COOPERATIVA TESTE", frm.txtRazaoSocial.Text)
+            Assert.Equal("12345678000195", frm.txtCNPJ.Text)
+            Assert.True(frm.chkPequenoPorte.Checked)
+            Assert.False(frm.chkConstrutora.Checked)
+            Assert.Equal("01/03/2024", frm.txtDataInclusao.Text)
+
+            frm.txtMunicipio.Text = "SAO PAULO"
+            frm.btSalvar.PerformClick()
+            Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM empresa")))
+            Assert.Equal("SAO PAULO", Valor("SELECT descricao_municipio FROM empresa"))
+            Assert.Equal("01001000", Valor("SELECT cep FROM empresa"))
+
+            frm.btExcluir.PerformClick()
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM empresa")))
+            Assert.Equal("", frm.txtCodigoPrincipal.Text)
+        End Using
+    End Sub
+
 End Class

@@ -1,0 +1,9 @@
+''' <summary>The window of Movimentação > Férias > Abono: the first commit has no screen for it, so it opens empty.</summary>
+Public Class FrmAbonoFerias
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Me.Text = "Abono de Férias"
+    End Sub
+
+End Class

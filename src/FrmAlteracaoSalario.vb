@@ -1,0 +1,9 @@
+''' <summary>The window of Movimentação > Reajustes > Reajuste Salário: the first commit has no screen for it, so it opens empty.</summary>
+Public Class FrmAlteracaoSalario
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Me.Text = "Reajuste Salário"
+    End Sub
+
+End Class

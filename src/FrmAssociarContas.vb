@@ -1,0 +1,9 @@
+''' <summary>The window of Conta Contábil > Associação Conta Contábil x Histórico: the first commit has no screen for it, so it opens empty.</summary>
+Public Class FrmAssociarContas
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Me.Text = "Associação Conta Contábil x Histórico"
+    End Sub
+
+End Class

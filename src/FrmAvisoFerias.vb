@@ -1,0 +1,9 @@
+''' <summary>The window of Movimentação > Férias > Aviso: the first commit has no screen for it, so it opens empty.</summary>
+Public Class FrmAvisoFerias
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Me.Text = "Aviso de Férias"
+    End Sub
+
+End Class

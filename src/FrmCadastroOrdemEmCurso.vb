@@ -1,0 +1,9 @@
+''' <summary>The window of Eventos > Eventos (ordem em Curso): the first commit has no screen for it, so it opens empty.</summary>
+Public Class FrmCadastroOrdemEmCurso
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Me.Text = "Eventos (ordem em Curso)"
+    End Sub
+
+End Class

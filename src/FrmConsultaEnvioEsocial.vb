@@ -1,0 +1,9 @@
+''' <summary>The window of Arquivos > Consulta: the first commit has no screen for it, so it opens empty.</summary>
+Public Class FrmConsultaEnvioEsocial
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Me.Text = "Consulta Envio eSocial"
+    End Sub
+
+End Class

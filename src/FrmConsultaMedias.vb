@@ -1,0 +1,9 @@
+''' <summary>The window of Movimentação > Férias > Médias: the first commit has no screen for it, so it opens empty.</summary>
+Public Class FrmConsultaMedias
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Me.Text = "Médias"
+    End Sub
+
+End Class

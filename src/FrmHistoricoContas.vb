@@ -1,0 +1,9 @@
+''' <summary>The window of Conta Contábil > Histórico Conta: the first commit has no screen for it, so it opens empty.</summary>
+Public Class FrmHistoricoContas
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Me.Text = "Histórico Conta"
+    End Sub
+
+End Class

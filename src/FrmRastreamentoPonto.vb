@@ -1,0 +1,9 @@
+''' <summary>The window of Relógio > Rastreamento das Operações: the first commit has no screen for it, so it opens empty.</summary>
+Public Class FrmRastreamentoPonto
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Me.Text = "Rastreamento das Operações"
+    End Sub
+
+End Class

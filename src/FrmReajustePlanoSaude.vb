@@ -1,0 +1,9 @@
+''' <summary>The window of Movimentação > Reajustes > Reajuste Assistência Médica: the first commit has no screen for it, so it opens empty.</summary>
+Public Class FrmReajustePlanoSaude
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Me.Text = "Reajuste Assistência Médica"
+    End Sub
+
+End Class

@@ -1,0 +1,9 @@
+''' <summary>The window of Relógio > Importação: the first commit has no screen for it, so it opens empty.</summary>
+Public Class FrmRelogio
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Me.Text = "Importação Relógio"
+    End Sub
+
+End Class

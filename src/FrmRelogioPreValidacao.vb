@@ -1,0 +1,9 @@
+''' <summary>The window of Relógio > Conferência de Horários: the first commit has no screen for it, so it opens empty.</summary>
+Public Class FrmRelogioPreValidacao
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Me.Text = "Conferência de Horários"
+    End Sub
+
+End Class

@@ -1,0 +1,9 @@
+''' <summary>The window of Relógio > Validação Horas: the first commit has no screen for it, so it opens empty.</summary>
+Public Class FrmRelogioValidacao
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Me.Text = "Validação Horas"
+    End Sub
+
+End Class

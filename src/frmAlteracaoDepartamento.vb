@@ -1,0 +1,9 @@
+''' <summary>The window of Cadastro > Auxiliares > Departamentos > Alteração Colaborador/Departamento: the first commit has no screen for it, so it opens empty.</summary>
+Public Class frmAlteracaoDepartamento
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        Me.Text = "Alteração Colaborador/Departamento"
+    End Sub
+
+End Class
