@@ -23,7 +23,7 @@ Public Class FrmVerificacaoCNH
                 lvi.SubItems.Add(rs.Fields("nome").Value & "")
                 lvi.SubItems.Add(rs.Fields("cnh").Value & "")
                 lvi.SubItems.Add(rs.Fields("categoria").Value & "")
-                lvi.SubItems.Add(IIf(IsDBNull(rs.Fields("dataEmissao").Value), "", Format(rs.Fields("dataEmissao").Value, "dd/MM/yyyy")))
+                lvi.SubItems.Add(If(IsDBNull(rs.Fields("dataEmissao").Value), "", Format(rs.Fields("dataEmissao").Value, "dd/MM/yyyy")))
                 lvi.SubItems.Add(Format(rs.Fields("dataVencimento").Value, "dd/MM/yyyy"))
                 rs.MoveNext()
             End While

@@ -297,7 +297,7 @@ Partial Public Class frmPrincipal
         frm.Show(Me)
     End Sub
 
-    Private Sub MenuFeriasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFeriasToolStripMenuItem.Click
+    Private Sub MenuFeriasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFeriasToolStripMenuItem.Click, ToolStripButton3.Click
         Dim frm As New frmFerias
 
         frm.Show(Me)
@@ -316,7 +316,7 @@ Partial Public Class frmPrincipal
     ''' End stops the process at once. FormClosing and FormClosed handlers of this and the child
     ''' forms do not run, so anything they would save or release is skipped.
     ''' </summary>
-    Private Sub SairToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SairToolStripMenuItem1.Click
+    Private Sub SairToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SairToolStripMenuItem1.Click, SairToolStripMenuItem.Click
         End
     End Sub
 
@@ -362,7 +362,7 @@ Partial Public Class frmPrincipal
 
     End Sub
 
-    Private Sub menuRescisaoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuRescisaoToolStripMenuItem.Click
+    Private Sub menuRescisaoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuRescisaoToolStripMenuItem.Click, ToolStripButton4.Click
 
         Dim frm As New FrmCadastroRescisao
 
@@ -511,7 +511,7 @@ Partial Public Class frmPrincipal
         frm.Show(Me)
     End Sub
 
-    Private Sub menuColaboradoresToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuColaboradoresToolStripMenuItem1.Click
+    Private Sub menuColaboradoresToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuColaboradoresToolStripMenuItem1.Click, btColaborador.Click
         Dim frm As New frmCadastroColaborador
 
         frm.Show(Me)
@@ -547,18 +547,13 @@ Partial Public Class frmPrincipal
         frm.Show(Me)
     End Sub
 
-    ''' <summary>
-    ''' This handler has no Handles clause, unlike the wired handlers above. It runs only when
-    ''' attached to an event in some other way. The same holds for the handlers that follow without
-    ''' Handles.
-    ''' </summary>
-    Private Sub CálculoAutônomoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub CálculoAutônomoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles CálculoAutônomoToolStripMenuItem.Click
         Dim frm As New FrmLancamentoAutonomo
 
         frm.Show(Me)
     End Sub
 
-    Private Sub CálculoDaFolhaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CálculoDaFolhaToolStripMenuItem.Click
+    Private Sub CálculoDaFolhaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CálculoDaFolhaToolStripMenuItem.Click, ToolStripButton1.Click
         Dim frm As New frmCalculoFolha
 
         frm.Show(Me)
@@ -572,50 +567,50 @@ Partial Public Class frmPrincipal
 
     End Sub
 
-    Private Sub ImportaçãoEventosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub ImportaçãoEventosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles ImportaçãoEventosToolStripMenuItem.Click
 
         Dim frm As New FrmImportacaoEventos
 
         frm.Show(Me)
     End Sub
 
-    Private Sub CadastroEventosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub CadastroEventosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles CadastroEventosToolStripMenuItem.Click
         Dim frm As New frmCadastroEvento
 
         frm.Show(Me)
     End Sub
 
-    Private Sub CadastrroEventosordemEmCursoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CadastrroEventosordemEmCursoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CadastrroEventosordemEmCursoToolStripMenuItem.Click
         Dim frm As New FrmCadastroOrdemEmCurso
 
         frm.Show(Me)
     End Sub
 
-    Private Sub CálculoTerceirosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CálculoTerceirosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CálculoTerceirosToolStripMenuItem.Click
         Dim frm As New FrmCalculoTerceiro
 
         frm.Show(Me)
     End Sub
 
-    Private Sub MémoriaPagamentosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MémoriaPagamentosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MémoriaPagamentosToolStripMenuItem.Click
         Dim frm As New FrmMemoriaCalculo
 
         frm.Show(Me)
     End Sub
 
-    Private Sub ReajusteSalárioToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReajusteSalárioToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReajusteSalárioToolStripMenuItem.Click
         Dim frm As New FrmAlteracaoSalario
 
         frm.Show(Me)
     End Sub
 
-    Private Sub MotivoReajusteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MotivoReajusteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MotivoReajusteToolStripMenuItem.Click
         Dim frm As New FrmCadastroMotivoReajuste
 
         frm.Show(Me)
     End Sub
 
-    Private Sub menuReajusteAssistenciaMedicaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menuReajusteAssistenciaMedicaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuReajusteAssistenciaMedicaToolStripMenuItem.Click
 
         Dim frm As New FrmReajustePlanoSaude
 
@@ -663,52 +658,128 @@ Partial Public Class frmPrincipal
 
     End Sub
 
-    Private Sub TiposDeTerceirosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TiposDeTerceirosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TiposDeTerceirosToolStripMenuItem.Click
         Dim frm As New FrmCadastroTipoTerceiro
 
         frm.Show(Me)
     End Sub
 
-    Private Sub GerarRPAToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GerarRPAToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GerarRPAToolStripMenuItem.Click
         Dim frm As New FrmCadastroRPA
 
         frm.Show(Me)
     End Sub
 
-    Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click, CadastroToolStripMenuItem1.Click
         Dim frm As New FrmAfastamento
 
         frm.Show(Me)
     End Sub
 
-    Private Sub ConsultaPagamentosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ConsultaPagamentosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConsultaPagamentosToolStripMenuItem.Click, ReciboToolStripMenuItem.Click
         Dim frm As New FrmConsultaRecibos
 
         frm.Show(Me)
     End Sub
 
-    Private Sub MédiasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MédiasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MédiasToolStripMenuItem.Click
         Dim frm As New FrmConsultaMedias
 
         frm.Show(Me)
     End Sub
 
-    Private Sub AbonoToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AbonoToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbonoToolStripMenuItem1.Click
         Dim frm As New FrmAbonoFerias
 
         frm.Show(Me)
     End Sub
 
-    Private Sub btFechamentoCompetenciaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btFechamentoCompetenciaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btFechamentoCompetenciaToolStripMenuItem.Click
         Dim frm As New FrmFechamento
 
         frm.Show(Me)
     End Sub
 
-    Private Sub CIDToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CIDToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CIDToolStripMenuItem.Click
         Dim frm As New FrmCadastroCid
 
         frm.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Fills the status bar (server, database, user, company and version), starts the eSocial pending check
+    ''' and warns of driving licences about to expire.
+    ''' </summary>
+    Private Sub frmPrincipal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        Dim _Recordset As New ADODB.Recordset
+
+        labelHostname.Text = My.Settings.Servidor
+        labelNomeDatabase.Text = Modulos.classPrincipal.mySqlDataBase
+        labelUsername.Text = Modulos.classPrincipal.usuario.login
+        labelVersaoSistema.Text = My.Application.Info.Version.ToString
+
+        If Modulos.classMySQL.ConsultarParametros("SELECT `razao_social` FROM `empresa` WHERE `id` = @p0", _Recordset, getEmpresa()) Then
+            If _Recordset.EOF = False Then labelNomeEmpresa.Text = _Recordset.Fields("razao_social").Value & ""
+            _Recordset.Close()
+        End If
+
+        Timer1.Start()
+
+        VerificarValidadeCNH()
+
+    End Sub
+
+    Private Sub CBOToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBOToolStripMenuItem.Click
+        Dim frm As New frmCadastroCBO
+
+        frm.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Afastamento > Motivo opens FrmCadastroMotivo, the register of motivo_afastamento with the SEFIP link.
+    ''' </summary>
+    Private Sub MotivoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MotivoToolStripMenuItem.Click
+        Dim frm As New FrmCadastroMotivo
+
+        frm.Show(Me)
+    End Sub
+
+    Private Sub SEFIPToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SEFIPToolStripMenuItem.Click
+        Dim frm As New frmSefip
+
+        frm.Show(Me)
+    End Sub
+
+    Private Sub ESocialToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ESocialToolStripMenuItem.Click
+        Dim frm As New FrmConfiguracoeseSocial
+
+        frm.Show(Me)
+    End Sub
+
+    Private Sub EmpresaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmpresaToolStripMenuItem.Click
+        Dim frm As New FrmCadastroEmpresa
+
+        frm.Show(Me)
+    End Sub
+
+    Private Sub CentralRelatóriosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CentralRelatóriosToolStripMenuItem.Click
+        Dim frm As New FrmRelatorio
+
+        frm.Show(Me)
+    End Sub
+
+    Private Sub ºSalárioToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ºSalárioToolStripMenuItem.Click, ToolStripButton2.Click
+        Dim frm As New frmCalculo13Salario
+
+        frm.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Items whose work has no screen, code or table in the program: each says so.
+    ''' </summary>
+    Private Sub FuncaoNaoDisponivel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportarContabilidadeToolStripMenuItem.Click, AtualizarEstruturaPadrãoDosMenusToolStripMenuItem.Click, GerarUpdatedatToolStripMenuItem.Click, VerificarAtualizaçõesToolStripMenuItem.Click
+        MsgBox(Replace(Replace(CType(sender, ToolStripMenuItem).Text, "&", ""), "...", "") & ": função não disponível nesta versão.", MsgBoxStyle.Information, "Folha.Net")
     End Sub
 
 End Class
