@@ -36,6 +36,14 @@ Public Class TestesPrincipal
         Return viewer.cryRpt
     End Function
 
+    ''' <summary>Presses a search button and picks the row whose code is given in the search window.</summary>
+    Private Sub Escolher(ByVal frm As FrmRelatorio, ByVal botao As Button, ByVal codigo As String)
+        botao.PerformClick()
+        Dim pesquisa = frm.OwnedForms.OfType(Of Apoio.UI.frmPesquisaSimples).Last()
+        pesquisa.lvResultado.Items.Cast(Of ListViewItem).First(Function(i) Val(i.Text) = Val(codigo)).Selected = True
+        pesquisa.btSelecionar.PerformClick()
+    End Sub
+
     <Theory>
     <InlineData(0, "relatorioResumoRPA.rpt", 2)>
     <InlineData(1, "RelatorioEventosFolha.rpt", 4)>
@@ -83,8 +91,8 @@ Public Class TestesPrincipal
             Assert.Equal(700L, CLng(CType(rpt.DataSource, ADODB.Recordset).Table.Rows.Cast(Of DataRow).Single()("id_evento")))
             Assert.Equal("13º Salário", rpt.Parametros("pTipo"))
             ' The employee and event picked in the searches narrow the payroll events.
-            frm.LocalizarColaborador(1)
-            frm.LocalizarEvento(9)
+            Escolher(frm, frm.btPesquisaColaborador, "00001")
+            Escolher(frm, frm.btPesquisaEvento, "9")
             Assert.Equal("ANA", frm.txtColaborador.Text)
             Assert.Equal("INSS", frm.txtEvento.Text)
             rpt = Imprimir(frm, 1, "032024")
