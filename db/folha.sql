@@ -1,6 +1,84 @@
 -- folha.NET: the schema of the tables the program reads and writes, in its plainest form, one table a block
 -- in alphabetical order, and the rows a job needs that no screen enters.
 
+CREATE TABLE afastamento (
+  id INT NOT NULL PRIMARY KEY,
+  id_colaborador INT,
+  id_autonomo INT,
+  dataAfastamento DATE,
+  dataRetorno DATE,
+  data_fim_afastamento DATE,
+  encerrar INT,
+  id_motivo INT,
+  descricao_motivo VARCHAR(150),
+  id_sefip INT,
+  observacao TEXT,
+  mesmo_motivo VARCHAR(1),
+  data_acidente DATE,
+  codigo_tipoAcidente INT,
+  hora_acidente VARCHAR(5),
+  hora_trabalhadas VARCHAR(5),
+  codigo_tipoCat INT,
+  houve_obito VARCHAR(1),
+  data_obito DATE,
+  comunicado_policial VARCHAR(1),
+  codigo_iniciativaCat INT,
+  codigo_localAcidente INT,
+  codigo_lateralidadeAtingida INT,
+  codigo_parteAtingida INT,
+  codigo_agenteCausadoro INT,
+  codigo_geradoraAcidente INT,
+  acidente_transito INT,
+  medico VARCHAR(100),
+  crm VARCHAR(20),
+  descricao_uf_crm VARCHAR(2),
+  data_atendimento DATE,
+  horario_atendimento VARCHAR(5),
+  indicador_internacao VARCHAR(1),
+  duracao_tratamento INT,
+  indicador_afastamento VARCHAR(1),
+  id_cid INT,
+  tipo_estabilidade INT,
+  data_inicial DATE,
+  data_fim DATE
+);
+
+CREATE TABLE agente_causador (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(255)
+);
+
+CREATE TABLE autonomo (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nome VARCHAR(150),
+  cpf VARCHAR(14),
+  rg VARCHAR(20)
+);
+
+CREATE TABLE cid (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  codigo_cid VARCHAR(10),
+  descricao VARCHAR(255)
+);
+
+CREATE TABLE cipa (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  dataEstabilidade DATE
+);
+
+CREATE TABLE colaborador (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nome VARCHAR(150),
+  cpf VARCHAR(14),
+  rg VARCHAR(20),
+  data_admissao DATE,
+  salario_base DECIMAL(15,2),
+  horas_mes DOUBLE,
+  calculo_mes_dia INT,
+  id_categoria INT
+);
+
 CREATE TABLE configuracao (
   chave VARCHAR(100) NOT NULL PRIMARY KEY,
   valor VARCHAR(255)
@@ -13,6 +91,26 @@ INSERT INTO configuracao (chave, valor) VALUES
 CREATE TABLE empresa (
   id INT AUTO_INCREMENT PRIMARY KEY,
   razao_social VARCHAR(150)
+);
+
+CREATE TABLE estado (
+  id INT NOT NULL PRIMARY KEY,
+  codigo_estado INT,
+  sigla VARCHAR(2)
+);
+INSERT INTO estado (id, codigo_estado, sigla) VALUES
+  (11, 11, 'RO'), (12, 12, 'AC'), (13, 13, 'AM'), (14, 14, 'RR'), (15, 15, 'PA'), (16, 16, 'AP'), (17, 17, 'TO'), (21, 21, 'MA'), (22, 22, 'PI'),
+  (23, 23, 'CE'), (24, 24, 'RN'), (25, 25, 'PB'), (26, 26, 'PE'), (27, 27, 'AL'), (28, 28, 'SE'), (29, 29, 'BA'), (31, 31, 'MG'), (32, 32, 'ES'),
+  (33, 33, 'RJ'), (35, 35, 'SP'), (41, 41, 'PR'), (42, 42, 'SC'), (43, 43, 'RS'), (50, 50, 'MS'), (51, 51, 'MT'), (52, 52, 'GO'), (53, 53, 'DF');
+
+CREATE TABLE evento (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(150),
+  tipo VARCHAR(1),
+  tipo_calculo VARCHAR(1),
+  provento INT,
+  valor DECIMAL(15,2),
+  base_calculo VARCHAR(50)
 );
 
 CREATE TABLE eventosEsocial (
@@ -32,6 +130,57 @@ CREATE TABLE eventosEsocial (
   recibo VARCHAR(100)
 );
 
+CREATE TABLE ferias_controle (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ferias_finalizada VARCHAR(1),
+  total_dias_ferias INT,
+  periodo_aquisitivo_inicial DATE,
+  periodo_aquisitivo_final DATE
+);
+
+CREATE TABLE folha_det (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ano_mes INT,
+  id_evento INT,
+  quantidade DECIMAL(15,2),
+  valor DECIMAL(15,2),
+  base_adicional_ferias INT
+);
+
+CREATE TABLE geradora_acidente (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(255)
+);
+
+CREATE TABLE motivo_afastamento (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(150),
+  codigo_sefip INT
+);
+
+CREATE TABLE motivo_desligamento (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(255)
+);
+INSERT INTO motivo_desligamento (id, descricao) VALUES
+  (1, 'Rescisão com justa causa, por iniciativa do empregador'),
+  (2, 'Rescisão sem justa causa, por iniciativa do empregador'),
+  (3, 'Rescisão antecipada do contrato a termo por iniciativa do empregador'),
+  (4, 'Rescisão antecipada do contrato a termo por iniciativa do empregado'),
+  (5, 'Rescisão por culpa recíproca'),
+  (6, 'Rescisão por término do contrato a termo'),
+  (7, 'Rescisão do contrato de trabalho por iniciativa do empregado'),
+  (10, 'Rescisão por falecimento do empregado'),
+  (17, 'Rescisão indireta do contrato de trabalho'),
+  (33, 'Rescisão por acordo entre as partes (art. 484-A da CLT)');
+
+CREATE TABLE parte_atingida (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(255)
+);
+
 CREATE TABLE rastreamento (
   id INT AUTO_INCREMENT PRIMARY KEY,
   modulo VARCHAR(20),
@@ -41,3 +190,89 @@ CREATE TABLE rastreamento (
   usuario VARCHAR(50),
   data DATETIME
 );
+
+CREATE TABLE rescisao (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nome VARCHAR(150),
+  salario DECIMAL(15,2),
+  data_admissao DATE,
+  data_demissao DATE,
+  data_pagamento DATE,
+  data_exame DATE,
+  crm_medico BIGINT,
+  estado_crm INT,
+  id_aviso INT,
+  data_aviso DATE,
+  dias_aviso INT,
+  aviso_pago INT,
+  total_aviso INT,
+  id_fgts INT,
+  mtvDeslig INT,
+  saldoFGTS DECIMAL(15,2),
+  depositarFGTS DECIMAL(15,2),
+  descricao_simplificada VARCHAR(150),
+  aviso_previo_empregador INT,
+  sem_aviso_previo INT,
+  ferias_vencidas INT,
+  ferias_proporcionais INT,
+  dispensaSemJustaCausa INT,
+  dispensaComJustaCausa INT,
+  multaFGTS DECIMAL(15,2)
+);
+
+CREATE TABLE rescisao_det (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_rescisao INT,
+  id_colaborador INT,
+  id_evento INT,
+  descricao VARCHAR(150),
+  quantidade DECIMAL(15,2),
+  valor DECIMAL(15,2),
+  tipo VARCHAR(1),
+  data_pagamento DATE
+);
+
+CREATE TABLE rescisao_evento (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ano_mes VARCHAR(6),
+  id_evento INT,
+  descricao VARCHAR(150),
+  quantidade DECIMAL(15,2),
+  valor DECIMAL(15,2),
+  tipo VARCHAR(1),
+  base_calculo VARCHAR(50),
+  tipo_calculo VARCHAR(1)
+);
+
+CREATE TABLE sefip (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  codigo VARCHAR(5),
+  descricao VARCHAR(255)
+);
+
+CREATE TABLE tabela_fgts (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(150),
+  codigo_fgts VARCHAR(5),
+  codigo_trct VARCHAR(5),
+  codigo_saque_fgts VARCHAR(5),
+  multa INT
+);
+INSERT INTO tabela_fgts (id, descricao, codigo_fgts, codigo_trct, codigo_saque_fgts, multa) VALUES
+  (1, 'Dispensa sem justa causa, por iniciativa do empregador', 'I1', 'SJ2', '01', 40),
+  (2, 'Dispensa por justa causa, por iniciativa do empregador', 'H', 'JC2', '', 0),
+  (3, 'Pedido de demissão', 'J', 'SJ1', '', 0),
+  (4, 'Término do contrato por prazo determinado', 'I3', 'FT1', '04', 0);
+
+CREATE TABLE tipo_aviso (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(150)
+);
+INSERT INTO tipo_aviso (id, descricao) VALUES
+  (1, 'Aviso prévio trabalhado'),
+  (2, 'Aviso prévio trabalhado com redução de 2 horas diárias'),
+  (3, 'Aviso prévio trabalhado com redução de 7 dias corridos'),
+  (4, 'Sem aviso prévio'),
+  (5, 'Aviso prévio indenizado');

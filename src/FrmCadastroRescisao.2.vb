@@ -181,7 +181,7 @@ Partial Public Class FrmCadastroRescisao
 
     End Sub
 
-    Private Sub FrmCadastroRescisao_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FrmCadastroRescisao_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim data As Date = Date.Now
         txtDataPagamento.Text = Format(data, "dd/MM/yyyy")
         CarregarEstado()

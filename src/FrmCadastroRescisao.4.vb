@@ -7,7 +7,7 @@ Imports folha.NET.modEventos
 Partial Public Class FrmCadastroRescisao
     Inherits System.Windows.Forms.Form
 
-    Private Sub txtValorDepositarFGTS_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtValorDepositarFGTS_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtValorDepositarFGTS.KeyPress
         classPrincipal.SomenteDouble(e.KeyChar, txtValorDepositarFGTS, False)
     End Sub
 
@@ -134,7 +134,7 @@ Partial Public Class FrmCadastroRescisao
                 If rsFerias.RecordCount > 0 Then
                     dataInicialFerias = rsFerias.Fields("periodo_aquisitivo_final").Value
                     dataFinalFerias = dataDemissao
-                    diaDemissao = Day(dataFinalFerias)
+                    diaDemissao = dataFinalFerias.Day
                     ' A dismissal after day 15 pushes the end date one month ahead, so DateDiff
                     ' counts that month. Day 20 adds a month; day 15 does not.
                     If diaDemissao > 15 Then
@@ -153,7 +153,7 @@ Partial Public Class FrmCadastroRescisao
             dataInicialFerias = dataInicioProporcional
 
             dataFinalFerias = dataDemissao
-            diaDemissao = Day(dataFinalFerias)
+            diaDemissao = dataFinalFerias.Day
             If diaDemissao > 15 Then
                 dataFinalFerias = dataFinalFerias.AddMonths(1)
             End If
@@ -412,7 +412,7 @@ Partial Public Class FrmCadastroRescisao
             End If
         Else
 
-            auxiliar = "Não existe férias para ser efetivado."
+            auxiliar = "Não existe rescisão para ser efetivada."
             MsgBox(auxiliar, vbExclamation, "Processo cancelado")
 
         End If

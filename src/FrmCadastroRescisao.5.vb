@@ -195,7 +195,7 @@ Partial Public Class FrmCadastroRescisao
     End Sub
 
     ''' <summary>
-    ''' Loads the stored extra items from rescisao_evento, matched on `id`, in id_evento order.
+    ''' Loads the employee's extra items from rescisao_evento, in id_evento order.
     ''' </summary>
     Private Sub AdicionarEventosAdicionais(ByVal id_colaborador As Integer)
         Dim rs As New Recordset
@@ -203,7 +203,7 @@ Partial Public Class FrmCadastroRescisao
         Dim sql As String
         Dim Sucesso As Boolean
 
-        sql = "SELECT * FROM `rescisao_evento` WHERE `id` =" & id_colaborador & " ORDER BY `id_evento`"
+        sql = "SELECT * FROM `rescisao_evento` WHERE `id_colaborador` =" & id_colaborador & " ORDER BY `id_evento`"
         If classMySQL.Consultar(sql, rs, True, True) Then
             Do While Not rs.EOF
                 AddEvento(rs.Fields("id_evento").Value, rs.Fields("descricao").Value, rs.Fields("quantidade").Value, rs.Fields("valor").Value, rs.Fields("tipo").Value, id_colaborador, Sucesso)

@@ -13,7 +13,7 @@ Partial Public Class FrmCadastroRescisao
         consultaSql = "SELECT `c`.`id`, `c`.`id_colaborador`, `c`.`salario`, `c`.`data_demissao`, "
         consultaSql &= " `c`.`data_admissao`, `c`.`descricao_simplificada`, `c`.`nome`, `c`.`aviso_previo_empregador`, `c`.`sem_aviso_previo`, "
         consultaSql &= " `c`.`ferias_vencidas`, `c`.`ferias_proporcionais`, `c`.`dispensaSemJustaCausa`, `c`.`dispensaComJustaCausa`, `c`.`saldoFGTS`, "
-        consultaSql &= " `c`.multaFGTS`, `d`.`valor`, `d`.`tipo`, `d`.`id_evento`, `d`.id_rescisao`,`d`.`descricao` "
+        consultaSql &= " `c`.`multaFGTS`, `d`.`valor`, `d`.`tipo`, `d`.`id_evento`, `d`.`id_rescisao`,`d`.`descricao` "
         consultaSql &= " FROM `rescisao` `c` "
         consultaSql &= " LEFT JOIN `rescisao_det` `d` ON (`c`.`id` = `d`.`id_rescisao`) "
         ' A non-numeric code becomes NULL, and "= NULL" matches no row, so no report opens.
@@ -182,6 +182,8 @@ Partial Public Class FrmCadastroRescisao
 
         Me.Enabled = False
         frm.Show(Me)
+        ' The form comes back and the wait window closes however the run ends.
+        Try
 
         Dim cmd As Integer = 0
         ' Every delete and insert below runs inside this transaction. When salvarRescisao or
@@ -199,8 +201,8 @@ Partial Public Class FrmCadastroRescisao
 
         dt = txtDataDemissao.Value
         dia = dt.Day.ToString
-        mesCalculo = dt.Month.ToString
-        mesAno = dt.Month.ToString
+        mesCalculo = Format(dt.Month, "00")
+        mesAno = Format(dt.Month, "00")
         ano = dt.Year.ToString
 
         ' Calcular o dias trabalhados no mês
@@ -223,7 +225,7 @@ Partial Public Class FrmCadastroRescisao
         ' March gives mesCalculo 4, while 10 March stays 3. mesAno keeps the real month for the
         ' overtime lookup.
         If CDbl(dia) > 15 Then
-            mesCalculo = CDbl(mesCalculo) + 1
+            mesCalculo = Format(Math.Min(CDbl(mesCalculo) + 1, 12), "00")
         End If
 
         AddEvento(SALDO_SALARIO_RESCISAO, "Saldo do Salário", CDbl(dia), valorExata, "P", CDbl(txtCodigoColaborador.Text), registroSalvo)
@@ -357,7 +359,48 @@ Partial Public Class FrmCadastroRescisao
         ' Adicionando Eventos Adicionais
         AdicionarEventosAdicionais(txtCodigoColaborador.Text)
 
-        frm.Close()
+        abreDemonstrativo(CDbl(txtCodigoColaborador.Text))
+        Finally
+            frm.Close()
+            Me.Enabled = True
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Shows the calculated lines in the Demonstrativo tab, with the totals of earnings (P), discounts
+    ''' (D) and the net.
+    ''' </summary>
+    Private Sub abreDemonstrativo(ByVal id_colaborador As Double)
+        Dim rs As New ADODB.Recordset
+        Dim proventos As Double = 0
+        Dim descontos As Double = 0
+        lvDemonstrativo.Items.Clear()
+        If classMySQL.ConsultarParametros("SELECT * FROM `rescisao_det` WHERE `id_colaborador` = @p0 ORDER BY `id_evento`", rs, id_colaborador) Then
+            Do While Not rs.EOF
+                Dim item As ListViewItem = lvDemonstrativo.Items.Add(Format(rs.Fields("id_evento").Value, "00000"))
+                item.SubItems.Add(rs.Fields("descricao").Value & "")
+                item.SubItems.Add(rs.Fields("tipo").Value & "")
+                item.SubItems.Add(Format(rs.Fields("quantidade").Value, "Standard"))
+                item.SubItems.Add(Format(rs.Fields("valor").Value, "Standard"))
+                If rs.Fields("tipo").Value & "" = "D" Then
+                    item.ForeColor = Color.Red
+                    descontos += rs.Fields("valor").Value
+                Else
+                    proventos += rs.Fields("valor").Value
+                End If
+                rs.MoveNext()
+            Loop
+            rs.Close()
+        End If
+        txtTotalProventos.Text = Format(proventos, "Standard")
+        txtTotalDescontos.Text = Format(descontos, "Standard")
+        txtTotalLiquido.Text = Format(proventos - descontos, "Standard")
+    End Sub
+
+    ''' <summary>Closing before Efetivar undoes the calculation, so no transaction stays open on the shared connection.</summary>
+    Private Sub FrmCadastroRescisao_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If tem_rescisao_para_efetivar Then classMySQL.Executar("ROLLBACK;", True, True, 0)
+        tem_rescisao_para_efetivar = False
     End Sub
 
     Private Function VerificarCampos(ByRef mensagem As String) As Boolean
@@ -536,6 +579,7 @@ Partial Public Class FrmCadastroRescisao
 
         comando = "INSERT INTO `rescisao_det` SET "
         comando &= "id_colaborador=" & id_colaborador & ","
+        comando &= "id_rescisao=(SELECT MAX(`id`) FROM `rescisao` WHERE `id_colaborador`=" & id_colaborador & "),"
         comando &= "id_evento=" & id_evento & ","
         comando &= "descricao='" & descricao & "',"
         ' The Double is converted to text in the current culture; removing dots and turning the
@@ -547,7 +591,7 @@ Partial Public Class FrmCadastroRescisao
         comando &= "data_pagamento='" & Format(txtDataAviso.Value, "yyyy-MM-dd") & "' "
 
         If classMySQL.Executar(comando, True, True, cmd) = False Then
-            MsgBox("Problemas ao processar os Eventos Internos das férias.", MsgBoxStyle.Exclamation, "Processo cancelado")
+            MsgBox("Problemas ao processar os Eventos da rescisão.", MsgBoxStyle.Exclamation, "Processo cancelado")
             cmd = 0
             classMySQL.Executar("ROLLBACK", True, True, cmd)
             registroSalvo = False
@@ -741,7 +785,7 @@ Partial Public Class FrmCadastroRescisao
         End If
     End Sub
 
-    Private Sub txtSaldoFGTS_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtSaldoFGTS_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtSaldoFGTS.KeyPress
         classPrincipal.SomenteDouble(e.KeyChar, txtSaldoFGTS, False)
     End Sub
 End Class
