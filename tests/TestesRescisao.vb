@@ -220,23 +220,25 @@ Public Class TestesRescisao
     End Sub
 
     ''' <summary>
-    ''' By hand, for 3.000,00 a month (220 h) from 10/03/2020 to 20/06/2025, with the 2024/2025 vacation
-    ''' period overdue and indemnified notice: saldo 3000/220 × 7,3333 × 20 days = 1.999,99; 5 full years give
-    ''' anuidade 5% = 150,00; 13º 7/12 (June, dismissal after the 15th) = 1.750,00 + 150,00; férias vencidas
-    ''' 3.000,00 + 1/3 1.000,00; férias proporcionais 3.000,00 + 1/3 1.000,00 over 4 months; aviso 15 + 30 = 45 days
-    ''' of 3000/30 = 4.500,00.
+    ''' By hand, for 3.000,00 a month (220 h) from 10/03/2020 to 20/06/2025, the 2024/2025 vacation period
+    ''' overdue, indemnified notice and 12 h of 50% overtime (245,45) in June: saldo 3000/220 × 7,3333 × 20 days =
+    ''' 1.999,99; 5 full years give anuidade 5% = 150,00; 13º 7/12 (dismissal after the 15th) = 1.750,00 + 150,00
+    ''' + the overtime average 12/12 h × (3150/219,999 = 14,32) × 1,5 = 21,48; férias vencidas 3.000,00 + 1/3
+    ''' 1.000,00; férias proporcionais (4 months) 3.000,00, its overtime average 1 h × (3000/219,999 = 13,64) × 1,5
+    ''' = 20,46 and 1/3 of 3.020,46 = 1.006,82; aviso 15 + 30 = 45 days of 3000/30 = 4.500,00.
     ''' </summary>
     <Fact>
     Public Sub ValoresDaRescisaoConferidosAMao()
         Colaborador(9601, "Fabio Conta", "2020-03-10", "3000")
-        Exec("INSERT INTO ferias_controle (id_colaborador, ferias_finalizada, total_dias_ferias, periodo_aquisitivo_inicial, periodo_aquisitivo_final) VALUES (9601, 'N', 0, '2024-03-10', '2025-03-09')")
+        Exec("INSERT INTO ferias_controle (id_colaborador, ferias_finalizada, total_dias_ferias, periodo_aquisitivo_inicial, periodo_aquisitivo_final) VALUES (9601, 'N', 0, '2024-03-10', '2025-03-09')",
+             "INSERT INTO folha_det (id_colaborador, ano_mes, id_evento, quantidade, valor) VALUES (9601, 202506, 13, 12, 245.45)")
         Using d As New Dialogos(DialogResult.No), f = Rescisao(9601, New Date(2025, 6, 20))
             f.btCalcular.PerformClick()
             Dim rs As ADODB.Recordset = Nothing
             classMySQL.Consultar("SELECT GROUP_CONCAT(CONCAT(id_evento, '=', quantidade, 'x', valor) ORDER BY id_evento SEPARATOR ' ') AS linhas FROM rescisao_det WHERE id_colaborador = 9601", rs)
-            Assert.Equal("600=20.00x1999.99 601=7.00x1900.00 603=5.00x150.00 606=1.00x3000.00 607=1.00x1000.00 614=4.00x3000.00 615=1.00x1000.00 622=45.00x4500.00", rs!linhas)
-            Assert.Equal("16.549,99", f.txtTotalProventos.Text)
-            Assert.Equal("16.549,99", f.txtTotalLiquido.Text)
+            Assert.Equal("600=20.00x1999.99 601=7.00x1921.48 603=5.00x150.00 604=12.00x245.45 606=1.00x3000.00 607=1.00x1000.00 614=4.00x3000.00 615=1.00x1006.82 616=1.00x20.46 622=45.00x4500.00", rs!linhas)
+            Assert.Equal("16.844,20", f.txtTotalProventos.Text)
+            Assert.Equal("16.844,20", f.txtTotalLiquido.Text)
             Assert.Equal("3000.00|45|2|1|35", Valor("SELECT CONCAT_WS('|', salario, total_aviso, mtvDeslig, id_fgts, estado_crm) FROM rescisao WHERE id_colaborador = 9601"))
             f.Close()
         End Using
