@@ -1,22 +1,92 @@
 -- folha.NET: the schema of the tables the program reads and writes, in its plainest form, one table a block
 -- in alphabetical order, and the rows a job needs that no screen enters.
 
-CREATE TABLE colaborador (
+CREATE TABLE afastamento (
+  id INT NOT NULL PRIMARY KEY,
+  id_colaborador INT,
+  id_autonomo INT,
+  dataAfastamento DATE,
+  dataRetorno DATE,
+  data_fim_afastamento DATE,
+  encerrar INT,
+  id_motivo INT,
+  descricao_motivo VARCHAR(150),
+  id_sefip INT,
+  observacao TEXT,
+  mesmo_motivo VARCHAR(1),
+  data_acidente DATE,
+  codigo_tipoAcidente INT,
+  hora_acidente VARCHAR(5),
+  hora_trabalhadas VARCHAR(5),
+  codigo_tipoCat INT,
+  houve_obito VARCHAR(1),
+  data_obito DATE,
+  comunicado_policial VARCHAR(1),
+  codigo_iniciativaCat INT,
+  codigo_localAcidente INT,
+  codigo_lateralidadeAtingida INT,
+  codigo_parteAtingida INT,
+  codigo_agenteCausadoro INT,
+  codigo_geradoraAcidente INT,
+  acidente_transito INT,
+  medico VARCHAR(100),
+  crm VARCHAR(20),
+  descricao_uf_crm VARCHAR(2),
+  data_atendimento DATE,
+  horario_atendimento VARCHAR(5),
+  indicador_internacao VARCHAR(1),
+  duracao_tratamento INT,
+  indicador_afastamento VARCHAR(1),
+  id_cid INT,
+  tipo_estabilidade INT,
+  data_inicial DATE,
+  data_fim DATE
+);
+
+CREATE TABLE agente_causador (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(255)
+);
+
+CREATE TABLE autonomo (
   id INT AUTO_INCREMENT PRIMARY KEY,
   nome VARCHAR(150),
   cpf VARCHAR(14),
+  rg VARCHAR(20)
+);
+
+CREATE TABLE cid (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  codigo_cid VARCHAR(10),
+  descricao VARCHAR(255)
+);
+
+CREATE TABLE cipa (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  dataEstabilidade DATE
+);
+
+CREATE TABLE colaborador (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nome VARCHAR(100),
+  cpf VARCHAR(14),
   rg VARCHAR(20),
-  data_nascimento DATE,
+  cnh VARCHAR(20),
+  categoria VARCHAR(5),
+  dataEmissao DATE,
+  dataVencimento DATE,
   data_admissao DATE,
+  salario_base DECIMAL(15,2),
+  horas_mes DOUBLE,
+  calculo_mes_dia INT,
+  id_categoria INT,
+  data_nascimento DATE,
   data_demissao DATE,
-  salario_base DECIMAL(15,2) NOT NULL DEFAULT 0,
-  horas_mes DOUBLE NOT NULL DEFAULT 220,
-  calculo_mes_dia INT NOT NULL DEFAULT 0,
   carteira_trabalho VARCHAR(20),
   serie VARCHAR(10),
   id_cbo INT,
   descricao_cbo VARCHAR(150),
-  id_categoria INT,
   id_centroCusto INT
 );
 
@@ -44,41 +114,41 @@ INSERT INTO configuracao (chave, valor) VALUES
   ('processo.calculo.folha', '');
 
 CREATE TABLE decimoterceiro (
-  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nome VARCHAR(100),
   ano INT,
   ano_mes INT,
-  id_colaborador INT,
-  nome VARCHAR(150),
+  parcela INT,
+  dtPagto DATE,
+  valorSalarioReceber DECIMAL(15,2),
+  base_fgts DECIMAL(15,2),
+  valor_fgts DECIMAL(15,2),
+  id INT AUTO_INCREMENT PRIMARY KEY,
   cpf VARCHAR(14),
   rg VARCHAR(20),
   id_cbo INT,
   descricao_cbo VARCHAR(150),
-  parcela INT,
-  dtPagto DATE,
   valor_salario_base DECIMAL(15,2),
   porcentagem DOUBLE,
   base_inss DECIMAL(15,2) NOT NULL DEFAULT 0,
   valor_inss DECIMAL(15,2) NOT NULL DEFAULT 0,
-  base_fgts DECIMAL(15,2) NOT NULL DEFAULT 0,
-  valor_fgts DECIMAL(15,2) NOT NULL DEFAULT 0,
   base_irpf DECIMAL(15,2) NOT NULL DEFAULT 0,
   valor_irpf DECIMAL(15,2) NOT NULL DEFAULT 0,
-  valorSalarioReceber DECIMAL(15,2) NOT NULL DEFAULT 0,
   id_usuario INT,
   data_hora_usuario DATETIME
 );
 
 CREATE TABLE decimoterceiro_det (
-  id INT AUTO_INCREMENT PRIMARY KEY,
-  ano INT,
-  ano_mes INT,
   id_colaborador INT,
+  ano INT,
   parcela INT,
+  ano_mes INT,
   id_evento INT,
-  descricao VARCHAR(150),
-  tipo VARCHAR(1),
-  quantidade DOUBLE,
+  descricao VARCHAR(100),
+  quantidade DECIMAL(15,2),
   valor DECIMAL(15,2),
+  tipo VARCHAR(1),
+  id INT AUTO_INCREMENT PRIMARY KEY,
   base_inss INT,
   base_fgts INT,
   base_irpf INT,
@@ -101,9 +171,37 @@ CREATE TABLE diastrabalhado (
 CREATE TABLE empresa (
   id INT AUTO_INCREMENT PRIMARY KEY,
   razao_social VARCHAR(150),
-  descricao_logradouro VARCHAR(150),
-  numero VARCHAR(20),
-  descricao_municipio VARCHAR(100)
+  sigla VARCHAR(20),
+  cnpj VARCHAR(14),
+  cnpj_formatado VARCHAR(18),
+  nat_juridica VARCHAR(10),
+  class_tributaria VARCHAR(2),
+  cnae VARCHAR(10),
+  fpas VARCHAR(3),
+  rat VARCHAR(1),
+  fap DECIMAL(15,4),
+  data_inclusao DATE,
+  ind_construtora INT,
+  pequeno_porte INT,
+  rat_dif_cnae VARCHAR(1),
+  fap_dif_cnae DECIMAL(15,4),
+  proc_rat_dif_cnae VARCHAR(1),
+  proc_fap_dif_cnae VARCHAR(1),
+  susp_rat_dif_cnae VARCHAR(21),
+  susp_fap_dif_cnae VARCHAR(21),
+  proc_dispensa_contr_apr VARCHAR(21),
+  proc_dispensa_contr_pcd VARCHAR(21),
+  descricao_logradouro VARCHAR(100),
+  numero VARCHAR(10),
+  descricao_bairro VARCHAR(60),
+  cep VARCHAR(8),
+  id_municipio VARCHAR(7),
+  descricao_municipio VARCHAR(60),
+  descricao_estado VARCHAR(2),
+  nomePessoaContato VARCHAR(70),
+  cpfPessoaContato VARCHAR(11),
+  dddFoneContato VARCHAR(2),
+  foneContato VARCHAR(10)
 );
 
 CREATE TABLE emprestimo (
@@ -124,12 +222,24 @@ CREATE TABLE emprestimodetalhe (
   prestacaoPago INT NOT NULL DEFAULT 0
 );
 
+CREATE TABLE estado (
+  id INT NOT NULL PRIMARY KEY,
+  codigo_estado INT,
+  sigla VARCHAR(2)
+);
+INSERT INTO estado (id, codigo_estado, sigla) VALUES
+  (11, 11, 'RO'), (12, 12, 'AC'), (13, 13, 'AM'), (14, 14, 'RR'), (15, 15, 'PA'), (16, 16, 'AP'), (17, 17, 'TO'), (21, 21, 'MA'), (22, 22, 'PI'),
+  (23, 23, 'CE'), (24, 24, 'RN'), (25, 25, 'PB'), (26, 26, 'PE'), (27, 27, 'AL'), (28, 28, 'SE'), (29, 29, 'BA'), (31, 31, 'MG'), (32, 32, 'ES'),
+  (33, 33, 'RJ'), (35, 35, 'SP'), (41, 41, 'PR'), (42, 42, 'SC'), (43, 43, 'RS'), (50, 50, 'MS'), (51, 51, 'MT'), (52, 52, 'GO'), (53, 53, 'DF');
+
 CREATE TABLE evento (
   id INT NOT NULL PRIMARY KEY,
-  descricao VARCHAR(150),
+  descricao VARCHAR(100),
+  tipo VARCHAR(1),
   tipo_calculo VARCHAR(1),
   provento INT,
-  valor DECIMAL(15,2)
+  valor DECIMAL(15,2),
+  base_calculo VARCHAR(50)
 );
 
 CREATE TABLE eventosEsocial (
@@ -189,11 +299,11 @@ CREATE TABLE ferias_aviso (
 CREATE TABLE ferias_controle (
   id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
+  ferias_finalizada VARCHAR(1),
+  total_dias_ferias INT,
   periodo_aquisitivo_inicial DATE,
   periodo_aquisitivo_final DATE,
-  abono INT NOT NULL DEFAULT 0,
-  total_dias_ferias INT NOT NULL DEFAULT 0,
-  ferias_finalizada VARCHAR(1) NOT NULL DEFAULT 'N'
+  abono INT NOT NULL DEFAULT 0
 );
 
 CREATE TABLE ferias_det (
@@ -223,6 +333,13 @@ CREATE TABLE ferias_empresa (
   valorExtenso VARCHAR(500)
 );
 
+CREATE TABLE folha (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  id_colaborador INT,
+  nome VARCHAR(100)
+);
+
 CREATE TABLE folha_adiantamento_det (
   id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
@@ -232,19 +349,24 @@ CREATE TABLE folha_adiantamento_det (
 );
 
 CREATE TABLE folha_det (
-  id INT AUTO_INCREMENT PRIMARY KEY,
   ano_mes INT,
+  mes_ano_formatado VARCHAR(7),
   id_colaborador INT,
   id_evento INT,
-  descricao VARCHAR(150),
-  quantidade DOUBLE,
+  descricao VARCHAR(100),
+  quantidade DECIMAL(15,2),
   valor DECIMAL(15,2),
   tipo VARCHAR(1),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  base_adicional_ferias INT,
   base_calculo VARCHAR(100),
   tipo_calculo VARCHAR(10),
-  tipo_processamento VARCHAR(20),
-  mes_ano_formatado VARCHAR(7),
-  base_adicional_ferias INT NOT NULL DEFAULT 0
+  tipo_processamento VARCHAR(20)
+);
+
+CREATE TABLE geradora_acidente (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(255)
 );
 
 CREATE TABLE inss (
@@ -308,6 +430,33 @@ CREATE TABLE memoria_formula_13_salario (
   formula_resultado TEXT
 );
 
+CREATE TABLE motivo_afastamento (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(150),
+  codigo_sefip INT
+);
+
+CREATE TABLE motivo_desligamento (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(255)
+);
+INSERT INTO motivo_desligamento (id, descricao) VALUES
+  (1, 'Rescisão com justa causa, por iniciativa do empregador'),
+  (2, 'Rescisão sem justa causa, por iniciativa do empregador'),
+  (3, 'Rescisão antecipada do contrato a termo por iniciativa do empregador'),
+  (4, 'Rescisão antecipada do contrato a termo por iniciativa do empregado'),
+  (5, 'Rescisão por culpa recíproca'),
+  (6, 'Rescisão por término do contrato a termo'),
+  (7, 'Rescisão do contrato de trabalho por iniciativa do empregado'),
+  (10, 'Rescisão por falecimento do empregado'),
+  (17, 'Rescisão indireta do contrato de trabalho'),
+  (33, 'Rescisão por acordo entre as partes (art. 484-A da CLT)');
+
+CREATE TABLE parte_atingida (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(255)
+);
+
 CREATE TABLE provisao_13_salario (
   id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
@@ -336,13 +485,12 @@ CREATE TABLE rastreamento (
 );
 
 CREATE TABLE rel_encargos_inss (
-  id INT AUTO_INCREMENT PRIMARY KEY,
-  id_colaborador INT,
-  nome VARCHAR(150),
-  tipo VARCHAR(30),
-  tipo_funcionario VARCHAR(10),
   ano_mes INT,
-  mes_ano_formatado VARCHAR(7),
+  id_colaborador INT,
+  nome VARCHAR(100),
+  tipo VARCHAR(20),
+  tipo_funcionario VARCHAR(1),
+  id INT AUTO_INCREMENT PRIMARY KEY,
   base_calculo DECIMAL(15,2),
   teto DECIMAL(15,2),
   taxa DOUBLE,
@@ -363,12 +511,15 @@ CREATE TABLE rel_fgts (
 );
 
 CREATE TABLE rel_irrf (
-  id INT AUTO_INCREMENT PRIMARY KEY,
-  id_colaborador INT,
-  id_registro INT,
-  nome VARCHAR(150),
-  mes_referencia VARCHAR(7),
+  ano_mes INT,
   mes_pagamento VARCHAR(7),
+  id_colaborador INT,
+  nome VARCHAR(100),
+  tipo VARCHAR(20),
+  tipo_funcionario VARCHAR(1),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_registro INT,
+  mes_referencia VARCHAR(7),
   data_pagamento DATE,
   base_calculo DECIMAL(15,2),
   abatimentos DECIMAL(15,2),
@@ -378,23 +529,26 @@ CREATE TABLE rel_irrf (
   deducao DECIMAL(15,2),
   valor DECIMAL(15,2),
   pensao DECIMAL(15,2),
-  tipo VARCHAR(30),
-  tipo_funcionario VARCHAR(10),
-  tipo_funcionario_descricao VARCHAR(50),
-  ano_mes INT
+  tipo_funcionario_descricao VARCHAR(50)
+);
+
+CREATE TABLE rel_liquidos (
+  ano_mes INT,
+  id_colaborador INT,
+  nome VARCHAR(100)
 );
 
 CREATE TABLE rel_pis (
-  id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
   ano_mes INT,
-  tipo INT,
-  nome VARCHAR(150),
+  tipo VARCHAR(20),
+  nome VARCHAR(100),
   mes_ano_formatado VARCHAR(7),
   base DECIMAL(15,2),
   pis DECIMAL(15,2),
-  tipo_funcionario VARCHAR(10),
-  tipo_descricao VARCHAR(50)
+  tipo_funcionario VARCHAR(1),
+  tipo_descricao VARCHAR(50),
+  id INT AUTO_INCREMENT PRIMARY KEY
 );
 
 CREATE TABLE rel_provisao_ferias (
@@ -424,3 +578,105 @@ CREATE TABLE rel_provisao_ferias (
   provisionar_pis DECIMAL(15,2) NOT NULL DEFAULT 0,
   provisionar_13 DECIMAL(15,2) NOT NULL DEFAULT 0
 );
+
+CREATE TABLE rel_resumo (
+  ano_mes INT,
+  mes_ano_formatado VARCHAR(7),
+  id_evento INT,
+  descricao VARCHAR(100),
+  quantidade DECIMAL(15,2),
+  valor DECIMAL(15,2)
+);
+
+CREATE TABLE rescisao (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nome VARCHAR(150),
+  salario DECIMAL(15,2),
+  data_admissao DATE,
+  data_demissao DATE,
+  data_pagamento DATE,
+  data_exame DATE,
+  crm_medico BIGINT,
+  estado_crm INT,
+  id_aviso INT,
+  data_aviso DATE,
+  dias_aviso INT,
+  aviso_pago INT,
+  total_aviso INT,
+  id_fgts INT,
+  mtvDeslig INT,
+  saldoFGTS DECIMAL(15,2),
+  depositarFGTS DECIMAL(15,2),
+  descricao_simplificada VARCHAR(150),
+  aviso_previo_empregador INT,
+  sem_aviso_previo INT,
+  ferias_vencidas INT,
+  ferias_proporcionais INT,
+  dispensaSemJustaCausa INT,
+  dispensaComJustaCausa INT,
+  multaFGTS DECIMAL(15,2)
+);
+
+CREATE TABLE rescisao_det (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_rescisao INT,
+  id_colaborador INT,
+  id_evento INT,
+  descricao VARCHAR(150),
+  quantidade DECIMAL(15,2),
+  valor DECIMAL(15,2),
+  tipo VARCHAR(1),
+  data_pagamento DATE
+);
+
+CREATE TABLE rescisao_evento (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ano_mes VARCHAR(6),
+  id_evento INT,
+  descricao VARCHAR(150),
+  quantidade DECIMAL(15,2),
+  valor DECIMAL(15,2),
+  tipo VARCHAR(1),
+  base_calculo VARCHAR(50),
+  tipo_calculo VARCHAR(1)
+);
+
+CREATE TABLE rpa (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  nome VARCHAR(100),
+  data_pagamento DATE
+);
+
+CREATE TABLE sefip (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  codigo VARCHAR(5),
+  descricao VARCHAR(255)
+);
+
+CREATE TABLE tabela_fgts (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(150),
+  codigo_fgts VARCHAR(5),
+  codigo_trct VARCHAR(5),
+  codigo_saque_fgts VARCHAR(5),
+  multa INT
+);
+INSERT INTO tabela_fgts (id, descricao, codigo_fgts, codigo_trct, codigo_saque_fgts, multa) VALUES
+  (1, 'Dispensa sem justa causa, por iniciativa do empregador', 'I1', 'SJ2', '01', 40),
+  (2, 'Dispensa por justa causa, por iniciativa do empregador', 'H', 'JC2', '', 0),
+  (3, 'Pedido de demissão', 'J', 'SJ1', '', 0),
+  (4, 'Término do contrato por prazo determinado', 'I3', 'FT1', '04', 0);
+
+CREATE TABLE tipo_aviso (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(150)
+);
+INSERT INTO tipo_aviso (id, descricao) VALUES
+  (1, 'Aviso prévio trabalhado'),
+  (2, 'Aviso prévio trabalhado com redução de 2 horas diárias'),
+  (3, 'Aviso prévio trabalhado com redução de 7 dias corridos'),
+  (4, 'Sem aviso prévio'),
+  (5, 'Aviso prévio indenizado');

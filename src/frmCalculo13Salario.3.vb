@@ -15,15 +15,16 @@ Partial Public Class frmCalculo13Salario
         cboPorcentagem.SelectedIndex = 0
 
         lvColaborador.Items.Clear()
-        If Consultar("SELECT `id`, `nome`, `cpf`, `data_nascimento`, `horas_mes`, `data_admissao`, IFNULL(`id_categoria`, 1) AS `categoria`, IFNULL(`id_centroCusto`, 0) AS `centro_custo` " &
+        If Consultar("SELECT `id`, `nome`, `cpf`, DATE_FORMAT(`data_nascimento`, '%d/%m/%Y') AS `nascimento`, `horas_mes`, DATE_FORMAT(`data_admissao`, '%d/%m/%Y') AS `admissao`, " &
+                     "IFNULL(`id_categoria`, 1) AS `categoria`, IFNULL(`id_centroCusto`, 0) AS `centro_custo` " &
                      "FROM `colaborador` WHERE `data_demissao` IS NULL ORDER BY `nome`", rs) Then
             Do Until rs.EOF
                 Dim item As ListViewItem = lvColaborador.Items.Add(Format(rs.Fields("id").Value, "00000"))
                 item.SubItems.Add(rs.Fields("nome").Value & "")
                 item.SubItems.Add(rs.Fields("cpf").Value & "")
-                item.SubItems.Add(Format(rs.Fields("data_nascimento").Value, "dd/MM/yyyy"))
+                item.SubItems.Add(rs.Fields("nascimento").Value & "")
                 item.SubItems.Add(rs.Fields("horas_mes").Value & "")
-                item.SubItems.Add(Format(rs.Fields("data_admissao").Value, "dd/MM/yyyy"))
+                item.SubItems.Add(rs.Fields("admissao").Value & "")
                 item.SubItems.Add(rs.Fields("categoria").Value & "")
                 item.SubItems.Add(rs.Fields("centro_custo").Value & "")
                 rs.MoveNext()
@@ -369,9 +370,9 @@ Partial Public Class frmCalculo13Salario
     ''' <summary>The instalment's INSS for the charges report; the other amounts the 13th salary passes are 0.</summary>
     Private Sub AddRelEncargosINSS(ByVal id_colaborador As Double, ByVal base As Double, ByVal teto As Double, ByVal salarioFamilia As Double, ByVal salarioMaternidade As Double,
                                    ByVal percentual As Double, ByVal valorInss As Double, ByVal idFaixa As Integer, ByVal anoMes As Integer, ByVal deducao As Double, ByVal tipo As String)
-        ExecutarParametros("INSERT INTO `rel_encargos_inss` (`id_colaborador`, `nome`, `tipo`, `tipo_funcionario`, `ano_mes`, `mes_ano_formatado`, `base_calculo`, `teto`, `taxa`, `valor`) " &
-                           "VALUES (@p0, (SELECT `nome` FROM `colaborador` WHERE `id` = @p0), @p1, 'C', @p2, @p3, @p4, @p5, @p6, @p7)",
-                           id_colaborador, tipo, anoMes, Mid(CStr(anoMes), 5, 2) & "/" & Mid(CStr(anoMes), 1, 4), base, teto, percentual, valorInss)
+        ExecutarParametros("INSERT INTO `rel_encargos_inss` (`id_colaborador`, `nome`, `tipo`, `tipo_funcionario`, `ano_mes`, `base_calculo`, `teto`, `taxa`, `valor`) " &
+                           "VALUES (@p0, (SELECT `nome` FROM `colaborador` WHERE `id` = @p0), @p1, 'C', @p2, @p3, @p4, @p5, @p6)",
+                           id_colaborador, tipo, anoMes, base, teto, percentual, valorInss)
     End Sub
 
     ''' <summary>PIS (1%) on what the instalment pays beyond the first one.</summary>

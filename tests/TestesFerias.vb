@@ -14,12 +14,12 @@ Public Class TestesFerias
                "folha_adiantamento_det", "diasTrabalhado", "emprestimo", "emprestimodetalhe", "eventosEsocial", "rel_irrf", "rel_fgts", "rel_pis",
                "rel_encargos_inss", "rel_provisao_ferias", "decimoTerceiro", "decimoTerceiro_det", "memoria_formula", "memoria_formula_13_salario",
                "provisao_13_salario", "rastreamento", "inss", "inss_detalhe", "irpf", "irpf_detalhe", "empresa")
-        Exec("INSERT INTO inss VALUES (1, 202301, 5000, '012023')",
+        Exec("INSERT INTO inss (id, ano_mes, Valor_Teto, descricao) VALUES (1, 202301, 5000, '012023')",
              "INSERT INTO inss_detalhe (id, id_inss, faixa_inicial, faixa_final, percentual) VALUES (1, 1, 0, 1000, 7.5), (2, 1, 1000.01, 3000, 9), (3, 1, 3000.01, 5000, 12)",
-             "INSERT INTO irpf VALUES (1, '2023', 100)",
+             "INSERT INTO irpf (id, descricao, deducao_dep) VALUES (1, '2023', 100)",
              "INSERT INTO irpf_detalhe (id, id_irpf, faixa_inicial, faixa_final, percentual, valor_deduzir) VALUES (1, 1, 0, 2000, 0, 0), (2, 1, 2000, 3000, 10, 200), (3, 1, 3000, 0, 20, 500)",
-             "INSERT INTO empresa VALUES (1, 'Empresa Teste', 'Rua das Flores', '100', 'Curitiba')",
-             "INSERT INTO evento VALUES (99, 'Desconto Diverso', 'V', 0, 50), (85, 'Empréstimo Consignado', 'V', 0, 0)",
+             "INSERT INTO empresa (id, razao_social, descricao_logradouro, numero, descricao_municipio) VALUES (1, 'Empresa Teste', 'Rua das Flores', '100', 'Curitiba')",
+             "INSERT INTO evento (id, descricao, tipo_calculo, provento, valor) VALUES (99, 'Desconto Diverso', 'V', 0, 50), (85, 'Empréstimo Consignado', 'V', 0, 0)",
              "UPDATE configuracao SET valor = '" & processo & "' WHERE chave = 'processo.calculo.folha'")
     End Sub
 
@@ -179,7 +179,7 @@ Public Class TestesFerias
     Public Sub FeriasCeresComTetoFgtsAdiantamento13EEmprestimo()
         Preparar("CERES")
         Colaborador(7004, "Carla Ceres", "6000", "2023-02-01", 0)
-        Exec("INSERT INTO emprestimo VALUES (1, 7004, 'Banco Teste', 2, 0)",
+        Exec("INSERT INTO emprestimo (id, id_colaborador, nomeBanco, parcelas, finalizado) VALUES (1, 7004, 'Banco Teste', 2, 0)",
              "INSERT INTO emprestimodetalhe (id_emprestimo, id_colaborador, parcela, ano_mes, prestacao, prestacaoPago) VALUES (1, 7004, 1, 202405, 300, 1), (1, 7004, 2, 202406, 300, 0)")
         Dim f = AbrirFerias(7004, #7/1/2024#, 30)
         Try
