@@ -131,7 +131,7 @@ Public Class FrmImportcaoMELVODEX
             mes = "0" & mes
         End If
 
-        Dim dia As String = Day(CDate(dataNascimento))
+        Dim dia As String = DateAndTime.Day(CDate(dataNascimento))
         If dia.Length = 1 Then
             dia = "0" & dia
         End If
@@ -142,7 +142,7 @@ Public Class FrmImportcaoMELVODEX
         If mes.Length = 1 Then
             mes = "0" & mes
         End If
-        dia = Day(CDate(dataAdmissao))
+        dia = DateAndTime.Day(CDate(dataAdmissao))
         If dia.Length = 1 Then
             dia = "0" & dia
         End If
@@ -454,7 +454,7 @@ Public Class FrmImportcaoMELVODEX
             mes = "0" & mes
         End If
 
-        Dim dia As String = Day(CDate(dataNascimento))
+        Dim dia As String = DateAndTime.Day(CDate(dataNascimento))
         If dia.Length = 1 Then
             dia = "0" & dia
         End If
@@ -597,7 +597,7 @@ Public Class FrmImportcaoMELVODEX
             mes = "0" & mes
         End If
 
-        Dim dia As String = Day(CDate(dataVencimento))
+        Dim dia As String = DateAndTime.Day(CDate(dataVencimento))
         If dia.Length = 1 Then
             dia = "0" & dia
         End If
@@ -733,7 +733,7 @@ Public Class FrmImportcaoMELVODEX
             mes = "0" & mes
         End If
 
-        Dim dia As String = Day(CDate(dataNascimento))
+        Dim dia As String = DateAndTime.Day(CDate(dataNascimento))
         If dia.Length = 1 Then
             dia = "0" & dia
         End If
@@ -814,7 +814,7 @@ Public Class FrmImportcaoMELVODEX
                         Exit Sub
                     End If
 
-                    salvarEventos(chave, codFuncionario, evento, qtd, qtdFixa, mes_ano, valor, tpCalc, tipo, descricao, baseCalculo, usamAdianta)
+                    salvarEventos(codFuncionario, evento, qtd, qtdFixa, mes_ano, valor, tpCalc, tipo, descricao, baseCalculo, "", "")
 
                 Next
             End If
@@ -1055,7 +1055,7 @@ Public Class FrmImportcaoMELVODEX
                         Exit Sub
                     End If
 
-                    salvarAdiantamentoDet(idReceita, ano_mes, idAdiantamento, evento, descricao.Trim, quantidade.Replace(".", "").Replace(",", "."), valor.Replace(",", "."), tipo, mesRef, baseIRPF.Replace(".", "").Replace(",", "."), ordem.Replace(".", "").Replace(",", "."))
+                    salvarAdiantamentoDet(idReceita, ano_mes, idAdiantamento, evento, descricao.Trim, valor.Replace(",", "."), quantidade.Replace(".", "").Replace(",", "."), tipo, mesRef, baseIRPF.Replace(".", "").Replace(",", "."), ordem.Replace(".", "").Replace(",", "."))
 
                 Next
             End If

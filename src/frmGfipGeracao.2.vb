@@ -245,4 +245,83 @@ Partial Public Class frmGfipGeracao
         Limpar()
     End Sub
 
+    Private Sub btGerar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btGerar.Click
+        If txtMesAno.Text.Length < 6 Then
+            MsgBox("Competência é obrigatória.", MsgBoxStyle.Critical, "Folha.Net")
+            Exit Sub
+        End If
+        If txtDiretorio.Text.Trim = String.Empty Then
+            MsgBox("Informe o arquivo a ser gerado.", MsgBoxStyle.Critical, "Folha.Net")
+            Exit Sub
+        End If
+
+        ParametrosParaArquivo()
+    End Sub
+
+    ''' <summary>
+    ''' The additional data form writes its values into this instance, its owner.
+    ''' </summary>
+    Private Sub btOutrosDados_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btOutrosDados.Click
+        Dim frm As New frmGfipOutrosDados
+
+        frm.vCompetencia = txtMesAno.Text
+        frm.ShowDialog(Me)
+    End Sub
+
+    ''' <summary>
+    ''' The late-payment date only applies to the late collection types (02 and 03).
+    ''' </summary>
+    Private Sub cboTipoRecolhimento_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboTipoRecolhimento.SelectedIndexChanged
+        Dim atraso As Boolean = Strings.Left(cboTipoRecolhimento.Text, 2) = "02" Or Strings.Left(cboTipoRecolhimento.Text, 2) = "03"
+
+        lblDataRecolhe.Enabled = atraso
+        txtDataRecolhe.Enabled = atraso
+        If Not atraso Then txtDataRecolhe.Text = String.Empty
+    End Sub
+
+    ''' <summary>
+    ''' Writes a new geracao_sefip row (its id goes into varID, which the final update uses) and the
+    ''' parameters chosen on this form and on the additional data form. With emission control on, a
+    ''' month that already has a file issued and not cancelled is refused.
+    ''' </summary>
+    Private Function GravarParametrosGeracao() As Boolean
+        Dim rs As New ADODB.Recordset
+        Dim competencia As String = Mid(txtMesAno.Text, 3, 4) & Mid(txtMesAno.Text, 1, 2)
+        Dim dataRecolheAtraso As Object = Nothing
+
+        If txtDataRecolhe.Enabled And txtDataRecolhe.MaskCompleted Then
+            dataRecolheAtraso = Mid(txtDataRecolhe.Text, 5, 4) & "-" & Mid(txtDataRecolhe.Text, 3, 2) & "-" & Mid(txtDataRecolhe.Text, 1, 2)
+        End If
+
+        If Not cbNaoControlarEmissao.Checked Then
+            If classMySQL.ConsultarParametros("SELECT id FROM geracao_sefip WHERE competencia = @p0 AND cancelada = 0 AND data_emissao IS NOT NULL", rs, competencia) Then
+                If rs.RecordCount > 0 Then
+                    MsgBox("Já existe Sefip emitida para a competência " & txtMesAno.Text.Insert(2, "/") & ".", MsgBoxStyle.Exclamation, "Processo cancelado")
+                    Return False
+                End If
+            End If
+        End If
+
+        If Not classMySQL.ExecutarParametros("INSERT INTO geracao_sefip (competencia, tipo_folha, cancelada, DataRecolheAtraso) VALUES (@p0, @p1, 0, @p2)",
+                                             competencia, Mid(cboTipoFolha.Text, 6, 50).Trim, dataRecolheAtraso) Then
+            MsgBox("Problemas ao gravar o registro na tabela geracao_sefip.", vbExclamation, "Processo cancelado")
+            Return False
+        End If
+        varID = ModPrincipal.getLastInsertID("geracao_sefip")
+
+        If Not classMySQL.ExecutarParametros("INSERT INTO geracao_sefip_parametros (id_geracao_sefip, CodigoRazao, ValorReceita, Origem, ValorCompensacao, PeriodoDe, PeriodoAte, " &
+                                             "CentralizaFGTS, ValorProdRuralFisica, ValorProdRuralJuridica, ValorCooperativaTotalPago, ValorCooperativaPercentualRec, ValorCooperativaValorRec, " &
+                                             "ValorCooperativaAposent15, ValorCooperativaAposent20, ValorCooperativaAposent25, ControlaEmissao, TipoFolha, TipoRecolhimento, CodigoRecolhimento, TipoModalidade) " &
+                                             "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11, @p12, @p13, @p14, @p15, @p16, @p17, @p18, @p19, @p20)",
+                                             varID, varCodigoRazao, varReceita, varOrigem, varValorCompensacao, varPeriodoDe, varPeriodoAte,
+                                             varCentralizaFGTS, varProdRuralFisica, varProdRuralJuridica, varCooperativaTotalPago, varCooperativaPercentualRec, varCooperativaValorRec,
+                                             varCooperativaAposent15, varCooperativaAposent20, varCooperativaAposent25, IIf(cbNaoControlarEmissao.Checked, 0, 1),
+                                             Val(Strings.Left(cboTipoFolha.Text, 2)), Val(Strings.Left(cboTipoRecolhimento.Text, 2)), Strings.Left(cboRecolhimento.Text, 3), Val(Strings.Left(cboModalidade.Text, 2))) Then
+            MsgBox("Problemas ao gravar os parâmetros da geração do Sefip.", vbExclamation, "Processo cancelado")
+            Return False
+        End If
+
+        Return True
+    End Function
+
 End Class

@@ -441,55 +441,55 @@ Partial Public Class frmGfipGeracao
             valorLinha = String.Empty
 
             'Codigo Identificação FGTS
-            valorLinha = valorLinha & Left(varTipoRegistro_00, 2).PadLeft(2, "0")
+            valorLinha = valorLinha & Strings.Left(varTipoRegistro_00, 2).PadLeft(2, "0")
             'espacos em branco
             valorLinha = valorLinha & Space(51)
             'codigo tipo de remessa
-            valorLinha = valorLinha & Left(varTipoRemessa_00, 1).PadLeft(1, "0")
+            valorLinha = valorLinha & Strings.Left(varTipoRemessa_00, 1).PadLeft(1, "0")
             'tipo de inscricao da razao social
-            valorLinha = valorLinha & Left(varTipoInscricao_00, 1).PadLeft(1, "0")
+            valorLinha = valorLinha & Strings.Left(varTipoInscricao_00, 1).PadLeft(1, "0")
             'CNPJ
-            valorLinha = valorLinha & Left(varInscricaoResponsavel_00, 14).PadLeft(14, "0")
+            valorLinha = valorLinha & Strings.Left(varInscricaoResponsavel_00, 14).PadLeft(14, "0")
             'Nome razão social
-            valorLinha = valorLinha & Left(varNomeResponsavel_00, 30).PadRight(30, " ")
+            valorLinha = valorLinha & Strings.Left(varNomeResponsavel_00, 30).PadRight(30, " ")
             'Nome pessoa contato 
-            valorLinha = valorLinha & Left(varNomePessoaContato_00, 20).PadRight(20, " ")
+            valorLinha = valorLinha & Strings.Left(varNomePessoaContato_00, 20).PadRight(20, " ")
             'endereço
-            valorLinha = valorLinha & Left(varEndereco_00, 50).PadRight(50, " ")
+            valorLinha = valorLinha & Strings.Left(varEndereco_00, 50).PadRight(50, " ")
             'Bairro
-            valorLinha = valorLinha & Left(varBairro_00, 20).PadRight(20, " ")
+            valorLinha = valorLinha & Strings.Left(varBairro_00, 20).PadRight(20, " ")
             'CEP
-            valorLinha = valorLinha & Left(varCEP_00, 8).PadLeft(8, "0")
+            valorLinha = valorLinha & Strings.Left(varCEP_00, 8).PadLeft(8, "0")
             'Municipio
-            valorLinha = valorLinha & Left(varCidade_00, 20).PadRight(20, " ")
+            valorLinha = valorLinha & Strings.Left(varCidade_00, 20).PadRight(20, " ")
             'Estado
-            valorLinha = valorLinha & Left(varUnidadeFederacao_00, 2).PadRight(2, " ")
+            valorLinha = valorLinha & Strings.Left(varUnidadeFederacao_00, 2).PadRight(2, " ")
             'telefone
-            valorLinha = valorLinha & Left(varTelefoneContato_00, 12).PadLeft(12, "0")
+            valorLinha = valorLinha & Strings.Left(varTelefoneContato_00, 12).PadLeft(12, "0")
             'email para contato
-            valorLinha = valorLinha & Left(varEnderecoInternetContato_00, 60).PadRight(60, " ")
+            valorLinha = valorLinha & Strings.Left(varEnderecoInternetContato_00, 60).PadRight(60, " ")
             'competencia
-            valorLinha = valorLinha & Left(varCompetencia_00, 6).PadRight(6, " ")
+            valorLinha = valorLinha & Strings.Left(varCompetencia_00, 6).PadRight(6, " ")
             'codigo de recolhimento
-            valorLinha = valorLinha & Left(varCodigoRecolhimento_00, 3).PadLeft(3, "0")
+            valorLinha = valorLinha & Strings.Left(varCodigoRecolhimento_00, 3).PadLeft(3, "0")
             'indicador de recolhimento FGTS
-            valorLinha = valorLinha & Left(varIndicativoRecolhimento_00, 1).PadLeft(1, " ")
+            valorLinha = valorLinha & Strings.Left(varIndicativoRecolhimento_00, 1).PadLeft(1, " ")
             'modalidade do arquivo
-            valorLinha = valorLinha & Left(varModalidadeArquivo_00, 1).PadLeft(1, " ")
+            valorLinha = valorLinha & Strings.Left(varModalidadeArquivo_00, 1).PadLeft(1, " ")
             'data do recolhimento
-            valorLinha = valorLinha & Left(DesFormatar(varDataRecolhimento_00), 8).PadLeft(8, " ")
+            valorLinha = valorLinha & Strings.Left(DesFormatar(varDataRecolhimento_00), 8).PadLeft(8, " ")
             'indicador de recolhimento prev social
-            valorLinha = valorLinha & Left(varIndicativoRecolhimentoGPS_00, 1).PadLeft(1, "0")
+            valorLinha = valorLinha & Strings.Left(varIndicativoRecolhimentoGPS_00, 1).PadLeft(1, "0")
             'data recolhimento do prev social
-            valorLinha = valorLinha & Left(varDataRecolhimentoGPS_00, 8).PadLeft(8, " ")
+            valorLinha = valorLinha & Strings.Left(varDataRecolhimentoGPS_00, 8).PadLeft(8, " ")
             'indice de recolhimento
-            valorLinha = valorLinha & Left(varIndiceRecolhimentoAtrasoGPS_00, 7).PadLeft(7, " ")
+            valorLinha = valorLinha & Strings.Left(varIndiceRecolhimentoAtrasoGPS_00, 7).PadLeft(7, " ")
             ' A fixed 1 and the company CNPJ from the query. The responsible party and the payroll
             ' supplier are the same company here.
-            valorLinha = valorLinha & Left(varTipoInscricaoFornecedorFolha_00, 1).PadLeft(1, "0")
-            valorLinha = valorLinha & Left(varInscricaoFornecedorFolha_00, 14).PadLeft(14, "0")
+            valorLinha = valorLinha & Strings.Left(varTipoInscricaoFornecedorFolha_00, 1).PadLeft(1, "0")
+            valorLinha = valorLinha & Strings.Left(varInscricaoFornecedorFolha_00, 14).PadLeft(14, "0")
             'brancos
-            valorLinha = valorLinha & Left(varBranco_32, 18).PadRight(18, " ")
+            valorLinha = valorLinha & Strings.Left(varBranco_32, 18).PadRight(18, " ")
             valorLinha = valorLinha & indicativoBranco
             ' The header is 360 characters long. Each field is cut to its width by Left and padded
             ' to that width, and the widths plus the trailing marker add up to 360. Every record
@@ -497,7 +497,7 @@ Partial Public Class frmGfipGeracao
             ' that record's filler.
             PrintLine(1, TAB(0), valorLinha)
 
-            valorLinha = valorLinha & Left(DesFormatar(varSalFamilia_10), 15).PadLeft(15, "0")
+            valorLinha = valorLinha & Strings.Left(DesFormatar(varSalFamilia_10), 15).PadLeft(15, "0")
             'Detalhe de registro do integrantes da empresa
             '*************************************************************
             vSql = "Select "
@@ -619,45 +619,45 @@ Partial Public Class frmGfipGeracao
 
             End Try
             valorLinha = String.Empty
-            valorLinha = valorLinha & Left(varTipoRegistro_10, 2).PadLeft(2, "0")
-            valorLinha = valorLinha & Left(varTipoInscricaoEmpresa_10, 1).PadLeft(1, "0")
-            valorLinha = valorLinha & Left(varInscricaoEmpresa_10, 14).PadLeft(14, "0")
+            valorLinha = valorLinha & Strings.Left(varTipoRegistro_10, 2).PadLeft(2, "0")
+            valorLinha = valorLinha & Strings.Left(varTipoInscricaoEmpresa_10, 1).PadLeft(1, "0")
+            valorLinha = valorLinha & Strings.Left(varInscricaoEmpresa_10, 14).PadLeft(14, "0")
             ' 36 zeros between the company CNPJ and the company name.
-            valorLinha = valorLinha & Left(indicativoZero, 36).PadLeft(36, "0")
-            valorLinha = valorLinha & Left(varNomeEmpresa_10, 40).PadRight(40, " ")
-            valorLinha = valorLinha & Left(varEndereco_10, 50).PadRight(50, " ")
-            valorLinha = valorLinha & Left(varBairro_10, 20).PadRight(20, " ")
-            valorLinha = valorLinha & Left(varCEPl_10, 8).PadLeft(8, "0")
-            valorLinha = valorLinha & Left(varCidade_10, 20).PadRight(20, " ")
-            valorLinha = valorLinha & Left(varUnidadeFederação_10, 2).PadRight(2, " ")
-            valorLinha = valorLinha & Left(varTelefoneContato_10, 12).PadLeft(12, "0")
-            valorLinha = valorLinha & Left(varIndicadorAlteracaoEndereco_10, 1).PadRight(1, " ")
-            valorLinha = valorLinha & Left(varCNAE_10, 7).PadLeft(7, "0")
-            valorLinha = valorLinha & Left(varIndicadorAlteracaoCNAE_10, 1).PadRight(1, " ")
+            valorLinha = valorLinha & Strings.Left(indicativoZero, 36).PadLeft(36, "0")
+            valorLinha = valorLinha & Strings.Left(varNomeEmpresa_10, 40).PadRight(40, " ")
+            valorLinha = valorLinha & Strings.Left(varEndereco_10, 50).PadRight(50, " ")
+            valorLinha = valorLinha & Strings.Left(varBairro_10, 20).PadRight(20, " ")
+            valorLinha = valorLinha & Strings.Left(varCEPl_10, 8).PadLeft(8, "0")
+            valorLinha = valorLinha & Strings.Left(varCidade_10, 20).PadRight(20, " ")
+            valorLinha = valorLinha & Strings.Left(varUnidadeFederação_10, 2).PadRight(2, " ")
+            valorLinha = valorLinha & Strings.Left(varTelefoneContato_10, 12).PadLeft(12, "0")
+            valorLinha = valorLinha & Strings.Left(varIndicadorAlteracaoEndereco_10, 1).PadRight(1, " ")
+            valorLinha = valorLinha & Strings.Left(varCNAE_10, 7).PadLeft(7, "0")
+            valorLinha = valorLinha & Strings.Left(varIndicadorAlteracaoCNAE_10, 1).PadRight(1, " ")
             ' This field is padded on the right, so a single digit gets a trailing zero, e.g. 3 is
             ' written as 30.
-            valorLinha = valorLinha & Left(varAliquotaRAT_10, 2).PadRight(2, "0")
-            valorLinha = valorLinha & Left(varCodigoCentralizacao_10, 1).PadLeft(1, "0")
-            valorLinha = valorLinha & Left(varSimples_10, 1).PadLeft(1, "0")
-            valorLinha = valorLinha & Left(varFPAS_10, 3).PadLeft(3, "0")
-            valorLinha = valorLinha & Left(varOutrasEntidades_10, 4).PadLeft(4, "0")
-            valorLinha = valorLinha & Left(varCodigoPagamento_10, 4).PadLeft(4, "0")
-            valorLinha = valorLinha & Left(varISencaoFilantropia_10, 5).PadLeft(5, " ")
+            valorLinha = valorLinha & Strings.Left(varAliquotaRAT_10, 2).PadRight(2, "0")
+            valorLinha = valorLinha & Strings.Left(varCodigoCentralizacao_10, 1).PadLeft(1, "0")
+            valorLinha = valorLinha & Strings.Left(varSimples_10, 1).PadLeft(1, "0")
+            valorLinha = valorLinha & Strings.Left(varFPAS_10, 3).PadLeft(3, "0")
+            valorLinha = valorLinha & Strings.Left(varOutrasEntidades_10, 4).PadLeft(4, "0")
+            valorLinha = valorLinha & Strings.Left(varCodigoPagamento_10, 4).PadLeft(4, "0")
+            valorLinha = valorLinha & Strings.Left(varISencaoFilantropia_10, 5).PadLeft(5, " ")
             ' The amounts go through DesFormatar and are zero-filled to 15 characters. The query
             ' fixes maternity, contribution and the 13th-salary amount to 0, so only salário
             ' família varies.
-            valorLinha = valorLinha & Left(DesFormatar(varSalFamilia_10), 15).PadLeft(15, "0")
-            valorLinha = valorLinha & Left(DesFormatar(varSalMaternidade_10), 15).PadLeft(15, "0")
-            valorLinha = valorLinha & Left(DesFormatar(varContribSindical_10), 15).PadLeft(15, "0")
-            valorLinha = valorLinha & Left(varNegativoPositivo_10, 1).PadLeft(1, "0")
-            valorLinha = valorLinha & Left(DesFormatar(varDevidaPrev_10), 14).PadLeft(14, "0")
-            valorLinha = valorLinha & Left(varBanco_10, 3).PadLeft(3, " ")
-            valorLinha = valorLinha & Left(varAgencia_10, 4).PadLeft(4, " ")
-            valorLinha = valorLinha & Left(varConta_10, 9).PadRight(9, " ")
-            valorLinha = valorLinha & Left(indicativoZero, 45).PadLeft(45, "0")
+            valorLinha = valorLinha & Strings.Left(DesFormatar(varSalFamilia_10), 15).PadLeft(15, "0")
+            valorLinha = valorLinha & Strings.Left(DesFormatar(varSalMaternidade_10), 15).PadLeft(15, "0")
+            valorLinha = valorLinha & Strings.Left(DesFormatar(varContribSindical_10), 15).PadLeft(15, "0")
+            valorLinha = valorLinha & Strings.Left(varNegativoPositivo_10, 1).PadLeft(1, "0")
+            valorLinha = valorLinha & Strings.Left(DesFormatar(varDevidaPrev_10), 14).PadLeft(14, "0")
+            valorLinha = valorLinha & Strings.Left(varBanco_10, 3).PadLeft(3, " ")
+            valorLinha = valorLinha & Strings.Left(varAgencia_10, 4).PadLeft(4, " ")
+            valorLinha = valorLinha & Strings.Left(varConta_10, 9).PadRight(9, " ")
+            valorLinha = valorLinha & Strings.Left(indicativoZero, 45).PadLeft(45, "0")
             ' varBranco_32 is never assigned, so every filler built from it, here and in the other
             ' records, is made only of spaces.
-            valorLinha = valorLinha & Left(varBranco_32, 4).PadRight(4, " ")
+            valorLinha = valorLinha & Strings.Left(varBranco_32, 4).PadRight(4, " ")
             valorLinha = valorLinha & indicativoBranco
             ' Record 10 adds up to 360 characters, including 45 zeros and 4 spaces of filler
             ' before the marker.
@@ -786,36 +786,36 @@ Partial Public Class frmGfipGeracao
             ' covering the whole month, the record is left out of the file.
             If Not varDeducSalMaternidade_12 = String.Empty Or Not varReceitaEventoDesportivo_12 = String.Empty Or Not varIndicativoOrigemReceita_12 = String.Empty Or Not varComecializacaoPecaFisica_12 = String.Empty Or Not varComecializacaoPecaJuridica_12 = String.Empty Or Not varOutraInfoProcesso_12 = String.Empty Or Not varOutraInfoAnoJuiso_12 = String.Empty Or Not varOutraInfoParaJcj_12 = String.Empty Or Not varOutraInfoPeriodoInicio_12 = String.Empty Or Not varOutraInfoPeriodoFim_12 = String.Empty Or Not varCompensacaoValorAtualizado_12 = String.Empty Or Not varCompensacaoPeriodoInicio_12 = String.Empty Or Not varCompensacaoPeriodoFim_12 = String.Empty Or Not varRecompensacaoFolhaPagamentoFolha_12 = String.Empty Or Not varRecompensacaoFolhaPagamentoOutrasEntidades_12 = String.Empty Or Not varRecompensacaoComercializacaoFolhaPagamentoINSSFolha_12 = String.Empty Or Not varRecompensacaoComercializacaoFolhaINSSOutras_12 = String.Empty Or Not varRecompensacaoEventoDesportivoFolhaINSS_12 = String.Empty Or Not varRecolhimentoRealizadoSomatorio_12 = String.Empty Or Not varRecolhimentoRealizado_12 = String.Empty Or Not varParcelaFGTSValorRecolhido_12 = String.Empty Or Not varValoresPagosCooperativas_12 = String.Empty Then
                 valorLinha = String.Empty
-                valorLinha = valorLinha & Left(varTipoRegistro_12, 2).PadLeft(2, "0")
-                valorLinha = valorLinha & Left(varTipoInscricaoEmpresa_12, 1).PadLeft(1, "0")
-                valorLinha = valorLinha & Left(varInscricaoEmpresa_12, 14).PadLeft(14, "0")
-                valorLinha = valorLinha & Left(indicativoZero, 36).PadLeft(36, "0")
-                valorLinha = valorLinha & Left(DesFormatar(varDeducSalMaternidade_12), 15).PadLeft(15, "0")
-                valorLinha = valorLinha & Left(DesFormatar(varReceitaEventoDesportivo_12), 15).PadLeft(15, "0")
-                valorLinha = valorLinha & Left(varIndicativoOrigemReceita_12, 1).PadRight(1, " ")
+                valorLinha = valorLinha & Strings.Left(varTipoRegistro_12, 2).PadLeft(2, "0")
+                valorLinha = valorLinha & Strings.Left(varTipoInscricaoEmpresa_12, 1).PadLeft(1, "0")
+                valorLinha = valorLinha & Strings.Left(varInscricaoEmpresa_12, 14).PadLeft(14, "0")
+                valorLinha = valorLinha & Strings.Left(indicativoZero, 36).PadLeft(36, "0")
+                valorLinha = valorLinha & Strings.Left(DesFormatar(varDeducSalMaternidade_12), 15).PadLeft(15, "0")
+                valorLinha = valorLinha & Strings.Left(DesFormatar(varReceitaEventoDesportivo_12), 15).PadLeft(15, "0")
+                valorLinha = valorLinha & Strings.Left(varIndicativoOrigemReceita_12, 1).PadRight(1, " ")
                 ' These two are written as passed, without DesFormatar, so the caller must give
                 ' them as plain digits.
-                valorLinha = valorLinha & Left(varComecializacaoPecaFisica_12, 15).PadLeft(15, "0")
-                valorLinha = valorLinha & Left(varComecializacaoPecaJuridica_12, 15).PadLeft(15, "0")
-                valorLinha = valorLinha & Left(varOutraInfoProcesso_12, 11).PadLeft(11, "0")
-                valorLinha = valorLinha & Left(varOutraInfoAnoJuiso_12, 4).PadLeft(4, "0")
-                valorLinha = valorLinha & Left(varOutraInfoParaJcj_12, 5).PadLeft(5, "0")
-                valorLinha = valorLinha & Left(varOutraInfoPeriodoInicio_12, 6).PadRight(6, " ")
-                valorLinha = valorLinha & Left(varOutraInfoPeriodoFim_12, 6).PadRight(6, " ")
-                valorLinha = valorLinha & Left(DesFormatar(varCompensacaoValorAtualizado_12), 15).PadLeft(15, "0")
-                valorLinha = valorLinha & Left(DesFormatar(varCompensacaoPeriodoInicio_12), 6).PadRight(6, " ")
-                valorLinha = valorLinha & Left(varCompensacaoPeriodoFim_12, 6).PadRight(6, " ")
-                valorLinha = valorLinha & Left(DesFormatar(varRecompensacaoFolhaPagamentoFolha_12), 15).PadLeft(15, "0")
-                valorLinha = valorLinha & Left(DesFormatar(varRecompensacaoFolhaPagamentoOutrasEntidades_12), 15).PadLeft(15, "0")
-                valorLinha = valorLinha & Left(DesFormatar(varRecompensacaoComercializacaoFolhaPagamentoINSSFolha_12), 15).PadLeft(15, "0")
-                valorLinha = valorLinha & Left(DesFormatar(varRecompensacaoComercializacaoFolhaINSSOutras_12), 15).PadLeft(15, "0")
-                valorLinha = valorLinha & Left(DesFormatar(varRecompensacaoEventoDesportivoFolhaINSS_12), 15).PadLeft(15, "0")
-                valorLinha = valorLinha & Left(DesFormatar(varRecolhimentoRealizadoSomatorio_12), 15).PadLeft(15, "0")
-                valorLinha = valorLinha & Left(DesFormatar(varRecolhimentoRealizado_12), 15).PadLeft(15, "0")
-                valorLinha = valorLinha & Left(DesFormatar(varParcelaFGTSValorRecolhido_12), 15).PadLeft(15, "0")
-                valorLinha = valorLinha & Left(DesFormatar(varValoresPagosCooperativas_12), 15).PadLeft(15, "0")
-                valorLinha = valorLinha & Left(indicativoZero, 45).PadLeft(45, "0")
-                valorLinha = valorLinha & Left(varBranco_32, 6).PadRight(6, " ")
+                valorLinha = valorLinha & Strings.Left(varComecializacaoPecaFisica_12, 15).PadLeft(15, "0")
+                valorLinha = valorLinha & Strings.Left(varComecializacaoPecaJuridica_12, 15).PadLeft(15, "0")
+                valorLinha = valorLinha & Strings.Left(varOutraInfoProcesso_12, 11).PadLeft(11, "0")
+                valorLinha = valorLinha & Strings.Left(varOutraInfoAnoJuiso_12, 4).PadLeft(4, "0")
+                valorLinha = valorLinha & Strings.Left(varOutraInfoParaJcj_12, 5).PadLeft(5, "0")
+                valorLinha = valorLinha & Strings.Left(varOutraInfoPeriodoInicio_12, 6).PadRight(6, " ")
+                valorLinha = valorLinha & Strings.Left(varOutraInfoPeriodoFim_12, 6).PadRight(6, " ")
+                valorLinha = valorLinha & Strings.Left(DesFormatar(varCompensacaoValorAtualizado_12), 15).PadLeft(15, "0")
+                valorLinha = valorLinha & Strings.Left(DesFormatar(varCompensacaoPeriodoInicio_12), 6).PadRight(6, " ")
+                valorLinha = valorLinha & Strings.Left(varCompensacaoPeriodoFim_12, 6).PadRight(6, " ")
+                valorLinha = valorLinha & Strings.Left(DesFormatar(varRecompensacaoFolhaPagamentoFolha_12), 15).PadLeft(15, "0")
+                valorLinha = valorLinha & Strings.Left(DesFormatar(varRecompensacaoFolhaPagamentoOutrasEntidades_12), 15).PadLeft(15, "0")
+                valorLinha = valorLinha & Strings.Left(DesFormatar(varRecompensacaoComercializacaoFolhaPagamentoINSSFolha_12), 15).PadLeft(15, "0")
+                valorLinha = valorLinha & Strings.Left(DesFormatar(varRecompensacaoComercializacaoFolhaINSSOutras_12), 15).PadLeft(15, "0")
+                valorLinha = valorLinha & Strings.Left(DesFormatar(varRecompensacaoEventoDesportivoFolhaINSS_12), 15).PadLeft(15, "0")
+                valorLinha = valorLinha & Strings.Left(DesFormatar(varRecolhimentoRealizadoSomatorio_12), 15).PadLeft(15, "0")
+                valorLinha = valorLinha & Strings.Left(DesFormatar(varRecolhimentoRealizado_12), 15).PadLeft(15, "0")
+                valorLinha = valorLinha & Strings.Left(DesFormatar(varParcelaFGTSValorRecolhido_12), 15).PadLeft(15, "0")
+                valorLinha = valorLinha & Strings.Left(DesFormatar(varValoresPagosCooperativas_12), 15).PadLeft(15, "0")
+                valorLinha = valorLinha & Strings.Left(indicativoZero, 45).PadLeft(45, "0")
+                valorLinha = valorLinha & Strings.Left(varBranco_32, 6).PadRight(6, " ")
                 valorLinha = valorLinha & indicativoBranco
                 ' Record 12 adds up to 360 characters, including 45 zeros and 6 spaces of filler
                 ' before the marker.
@@ -1164,46 +1164,46 @@ Partial Public Class frmGfipGeracao
                         End If
 
                         valorLinha = String.Empty
-                        valorLinha = valorLinha & Left(varTipoRegistro_30, 2).PadLeft(2, "0")
-                        valorLinha = valorLinha & Left(varTipoInscricaoEmpresa_30, 1).PadLeft(1, "0")
-                        valorLinha = valorLinha & Left(varInscricaoEmpresa_30, 14).PadLeft(14, "0")
-                        valorLinha = valorLinha & Left(varInscricaoFornecedorMaoObra_30, 1).PadLeft(1, " ")
-                        valorLinha = valorLinha & Left(varTomadorFornecedor_30, 14).PadLeft(14, " ")
-                        valorLinha = valorLinha & Left(varPISPASECI_30, 11).PadLeft(11, "0")
-                        valorLinha = valorLinha & Left(DesFormatar(varDataAdmissao_30), 8).PadLeft(8, " ")
-                        valorLinha = valorLinha & Left(varCategoriaTrabalhador_30, 2).PadLeft(2, "0")
-                        valorLinha = valorLinha & Left(varTrabalhadorNome_30, 70).PadRight(70, " ")
+                        valorLinha = valorLinha & Strings.Left(varTipoRegistro_30, 2).PadLeft(2, "0")
+                        valorLinha = valorLinha & Strings.Left(varTipoInscricaoEmpresa_30, 1).PadLeft(1, "0")
+                        valorLinha = valorLinha & Strings.Left(varInscricaoEmpresa_30, 14).PadLeft(14, "0")
+                        valorLinha = valorLinha & Strings.Left(varInscricaoFornecedorMaoObra_30, 1).PadLeft(1, " ")
+                        valorLinha = valorLinha & Strings.Left(varTomadorFornecedor_30, 14).PadLeft(14, " ")
+                        valorLinha = valorLinha & Strings.Left(varPISPASECI_30, 11).PadLeft(11, "0")
+                        valorLinha = valorLinha & Strings.Left(DesFormatar(varDataAdmissao_30), 8).PadLeft(8, " ")
+                        valorLinha = valorLinha & Strings.Left(varCategoriaTrabalhador_30, 2).PadLeft(2, "0")
+                        valorLinha = valorLinha & Strings.Left(varTrabalhadorNome_30, 70).PadRight(70, " ")
                         ' An empty matrícula is padded with spaces, so the field stays blank
                         ' instead of turning into zeros. The CTPS number and series below follow
                         ' the same rule.
                         If Not varMatriculaEmpregado_30 = "" Then
-                            valorLinha = valorLinha & Left(varMatriculaEmpregado_30, 11).PadLeft(11, "0")
+                            valorLinha = valorLinha & Strings.Left(varMatriculaEmpregado_30, 11).PadLeft(11, "0")
                         Else
-                            valorLinha = valorLinha & Left(varMatriculaEmpregado_30, 11).PadLeft(11, " ")
+                            valorLinha = valorLinha & Strings.Left(varMatriculaEmpregado_30, 11).PadLeft(11, " ")
                         End If
                         If varNumeroCTPS_30 = "" Then
-                            valorLinha = valorLinha & Left(DesFormatar(varNumeroCTPS_30), 7).PadLeft(7, " ")
+                            valorLinha = valorLinha & Strings.Left(DesFormatar(varNumeroCTPS_30), 7).PadLeft(7, " ")
                         Else
-                            valorLinha = valorLinha & Left(DesFormatar(varNumeroCTPS_30), 7).PadLeft(7, "0")
+                            valorLinha = valorLinha & Strings.Left(DesFormatar(varNumeroCTPS_30), 7).PadLeft(7, "0")
                         End If
                         If varSerieCTPS_30 = "" Then
-                            valorLinha = valorLinha & Left(DesFormatar(varSerieCTPS_30), 5).PadLeft(5, " ")
+                            valorLinha = valorLinha & Strings.Left(DesFormatar(varSerieCTPS_30), 5).PadLeft(5, " ")
                         Else
-                            valorLinha = valorLinha & Left(DesFormatar(varSerieCTPS_30), 5).PadLeft(5, "0")
+                            valorLinha = valorLinha & Strings.Left(DesFormatar(varSerieCTPS_30), 5).PadLeft(5, "0")
                         End If
-                        valorLinha = valorLinha & Left(DesFormatar(varDataOpcao_30), 8).PadLeft(8, " ")
-                        valorLinha = valorLinha & Left(DesFormatar(varDataNascimento_30), 8).PadLeft(8, " ")
-                        valorLinha = valorLinha & Left(varCBO_30, 5).PadRight(5, " ")
-                        valorLinha = valorLinha & Left(DesFormatar(varValorBase_30), 15).PadLeft(15, "0")
-                        valorLinha = valorLinha & Left(DesFormatar(varBasePrevSocialCompentencia_30), 15).PadLeft(15, "0")
-                        valorLinha = valorLinha & Left(varClasseContribuicao_30, 2).PadLeft(2, " ")
-                        valorLinha = valorLinha & Left(varOcorrencia_30, 2).PadLeft(2, "0")
-                        valorLinha = valorLinha & Left(DesFormatar(varParcelaFGTSSomatorio_30), 15).PadLeft(15, "0")
-                        valorLinha = valorLinha & Left(DesFormatar(varComcursoTotal_30), 15).PadLeft(15, "0")
-                        valorLinha = valorLinha & Left(DesFormatar(varVlFGTSDepositos_30), 15).PadLeft(15, "0")
-                        valorLinha = valorLinha & Left(DesFormatar(varIDVincEfetivo_30), 15).PadLeft(15, "0")
-                        valorLinha = valorLinha & Left(varBranco_32, 98).PadRight(98, " ")
-                        valorLinha = valorLinha & Left(indicativoBranco, 1).PadRight(1, " ")
+                        valorLinha = valorLinha & Strings.Left(DesFormatar(varDataOpcao_30), 8).PadLeft(8, " ")
+                        valorLinha = valorLinha & Strings.Left(DesFormatar(varDataNascimento_30), 8).PadLeft(8, " ")
+                        valorLinha = valorLinha & Strings.Left(varCBO_30, 5).PadRight(5, " ")
+                        valorLinha = valorLinha & Strings.Left(DesFormatar(varValorBase_30), 15).PadLeft(15, "0")
+                        valorLinha = valorLinha & Strings.Left(DesFormatar(varBasePrevSocialCompentencia_30), 15).PadLeft(15, "0")
+                        valorLinha = valorLinha & Strings.Left(varClasseContribuicao_30, 2).PadLeft(2, " ")
+                        valorLinha = valorLinha & Strings.Left(varOcorrencia_30, 2).PadLeft(2, "0")
+                        valorLinha = valorLinha & Strings.Left(DesFormatar(varParcelaFGTSSomatorio_30), 15).PadLeft(15, "0")
+                        valorLinha = valorLinha & Strings.Left(DesFormatar(varComcursoTotal_30), 15).PadLeft(15, "0")
+                        valorLinha = valorLinha & Strings.Left(DesFormatar(varVlFGTSDepositos_30), 15).PadLeft(15, "0")
+                        valorLinha = valorLinha & Strings.Left(DesFormatar(varIDVincEfetivo_30), 15).PadLeft(15, "0")
+                        valorLinha = valorLinha & Strings.Left(varBranco_32, 98).PadRight(98, " ")
+                        valorLinha = valorLinha & Strings.Left(indicativoBranco, 1).PadRight(1, " ")
                         ' Record 30 adds up to 360 characters, like the header.
                         PrintLine(1, TAB(0), valorLinha)
 
@@ -1288,20 +1288,20 @@ Partial Public Class frmGfipGeracao
                         End If
 
                         valorLinha = String.Empty
-                        valorLinha = valorLinha & Left(varTipoRegistro_32, 2).PadLeft(2, "0")
-                        valorLinha = valorLinha & Left(varTipoInscricaoEmpresa_32, 1).PadLeft(1, "0")
-                        valorLinha = valorLinha & Left(varInscricaoEmpresa_32, 14).PadLeft(14, "0")
-                        valorLinha = valorLinha & Left(varTipoTomador_32, 1).PadLeft(1, "0")
-                        valorLinha = valorLinha & Left(varTomadorFornecedor_32, 14).PadLeft(14, "0")
-                        valorLinha = valorLinha & Left(varPISPASECI_32, 11).PadLeft(11, "0")
-                        valorLinha = valorLinha & Left(DesFormatar(varDataAdmissao_32), 8).PadLeft(8, "0")
-                        valorLinha = valorLinha & Left(varCategoriaTrabalhador_32, 2).PadLeft(2, "0")
-                        valorLinha = valorLinha & Left(varTrabalhadorNome_32, 70).PadRight(70, " ")
-                        valorLinha = valorLinha & Left(varCodigoMovimento_32, 2).PadRight(2, " ")
-                        valorLinha = valorLinha & Left(DesFormatar(varMovimentacaoData_32), 8).PadLeft(8, "0")
-                        valorLinha = valorLinha & Left(varIndenizacaoFGTS_32, 1).PadRight(1, " ")
-                        valorLinha = valorLinha & Left(varBranco_32, 225).PadRight(225, " ")
-                        valorLinha = valorLinha & Left(indicativoBranco, 1).PadRight(1, " ")
+                        valorLinha = valorLinha & Strings.Left(varTipoRegistro_32, 2).PadLeft(2, "0")
+                        valorLinha = valorLinha & Strings.Left(varTipoInscricaoEmpresa_32, 1).PadLeft(1, "0")
+                        valorLinha = valorLinha & Strings.Left(varInscricaoEmpresa_32, 14).PadLeft(14, "0")
+                        valorLinha = valorLinha & Strings.Left(varTipoTomador_32, 1).PadLeft(1, "0")
+                        valorLinha = valorLinha & Strings.Left(varTomadorFornecedor_32, 14).PadLeft(14, "0")
+                        valorLinha = valorLinha & Strings.Left(varPISPASECI_32, 11).PadLeft(11, "0")
+                        valorLinha = valorLinha & Strings.Left(DesFormatar(varDataAdmissao_32), 8).PadLeft(8, "0")
+                        valorLinha = valorLinha & Strings.Left(varCategoriaTrabalhador_32, 2).PadLeft(2, "0")
+                        valorLinha = valorLinha & Strings.Left(varTrabalhadorNome_32, 70).PadRight(70, " ")
+                        valorLinha = valorLinha & Strings.Left(varCodigoMovimento_32, 2).PadRight(2, " ")
+                        valorLinha = valorLinha & Strings.Left(DesFormatar(varMovimentacaoData_32), 8).PadLeft(8, "0")
+                        valorLinha = valorLinha & Strings.Left(varIndenizacaoFGTS_32, 1).PadRight(1, " ")
+                        valorLinha = valorLinha & Strings.Left(varBranco_32, 225).PadRight(225, " ")
+                        valorLinha = valorLinha & Strings.Left(indicativoBranco, 1).PadRight(1, " ")
                         ' Record 32 adds up to 360 characters, 225 of them spaces of filler.
                         PrintLine(1, TAB(0), valorLinha)
 

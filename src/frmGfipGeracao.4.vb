@@ -342,6 +342,56 @@ Partial Public Class frmGfipGeracao
     End Sub
 
     ''' <summary>
+    ''' Refills temp_sefip with one row per employee on the month's payroll (folha): the company's
+    ''' CNPJ, the employee's registration data, the FGTS base as remuneration, the 13th-salary INSS
+    ''' base of the month, the INSS withheld, the FGTS at 8% and 2%, and the special-retirement
+    ''' flag of the month's payroll lines as the occurrence text.
+    ''' </summary>
+    Private Sub salvarInfomacoesColaboradorTemporario(ap15 As String, ap20 As String, ap25 As String, anoMes As String, dataIni As String, dataFim As String)
+        Dim mSQL As String
+
+        classMySQL.Executar("DELETE FROM temp_sefip", True, True, 0)
+
+        mSQL = "INSERT INTO temp_sefip (vInscricaoEmpresa_30, vPISPASEPCI_30, vDataAdmissao_30, vCategoriaTrabalhador_30, vNomeTrabalhador_30, vMatriculaEmpregado_30, "
+        mSQL = mSQL & "vNumeroCTPS_30, vSerieCTPS_30, vDataOpcao_30, vDataNascimento_30, vCBO_30, vBaseCalculo13SalarioPrevSocialCompetencia_30, vValorTotal_30, "
+        mSQL = mSQL & "vValorDesconto_30, vValorFGTS08_30, vValorFGTS02_30, vOcorrencia_30) "
+        mSQL = mSQL & "SELECT (SELECT cnpj FROM empresa WHERE id = @p0 LIMIT 1), c.pis_pasep, c.data_admissao, c.id_categoria, c.nome, c.id, "
+        mSQL = mSQL & "c.carteira_trabalho, c.serie, c.data_admissao, c.data_nascimento, cb.cbo, "
+        mSQL = mSQL & "(SELECT SUM(t.base_inss) FROM decimoterceiro t WHERE t.id_colaborador = c.id AND t.ano_mes = @p1), "
+        mSQL = mSQL & "f.valorBaseFgts, "
+        mSQL = mSQL & "(SELECT SUM(d.valor) FROM folha_det d WHERE d.id_colaborador = c.id AND d.ano_mes = @p1 AND d.id_evento = @p2), "
+        mSQL = mSQL & "(SELECT SUM(d.valor) FROM folha_det d WHERE d.id_colaborador = c.id AND d.ano_mes = @p1 AND d.id_evento = @p3 AND d.quantidade = 8), "
+        mSQL = mSQL & "(SELECT SUM(d.valor) FROM folha_det d WHERE d.id_colaborador = c.id AND d.ano_mes = @p1 AND d.id_evento = @p3 AND d.quantidade = 2), "
+        mSQL = mSQL & "(SELECT CASE WHEN MAX(d.vrBcCp15) = 1 THEN 'Aposentadoria15' WHEN MAX(d.vrBcCp20) = 1 THEN 'Aposentadoria20' "
+        mSQL = mSQL & "WHEN MAX(d.vrBcCp25) = 1 THEN 'Aposentadoria25' ELSE '' END FROM folha_det d WHERE d.id_colaborador = c.id AND d.ano_mes = @p1) "
+        mSQL = mSQL & "FROM folha f "
+        mSQL = mSQL & "INNER JOIN colaborador c ON f.id_colaborador = c.id "
+        mSQL = mSQL & "LEFT JOIN cbo cb ON c.id_cbo = cb.id "
+        mSQL = mSQL & "WHERE f.ano_mes = @p1 "
+
+        classMySQL.ExecutarParametros(mSQL, varCodigoRazao, anoMes, modEventos.INSS, modEventos.FGTS)
+    End Sub
+
+    ''' <summary>
+    ''' Adds to temp_sefip one row per terceiro paid by RPA in the month, as category 13
+    ''' (contribuinte individual): the month's INSS base as remuneration and the INSS withheld.
+    ''' </summary>
+    Private Sub salvarInfomacoesTerceiroTemporario(ap15 As String, ap20 As String, ap25 As String, anoMes As String, dataIni As String, dataFim As String)
+        Dim mSQL As String
+
+        mSQL = "INSERT INTO temp_sefip (vInscricaoEmpresa_30, vPISPASEPCI_30, vCategoriaTrabalhador_30, vNomeTrabalhador_30, vMatriculaEmpregado_30, "
+        mSQL = mSQL & "vDataNascimento_30, vCBO_30, vValorTotal_30, vValorDesconto_30, vOcorrencia_30) "
+        mSQL = mSQL & "SELECT (SELECT cnpj FROM empresa WHERE id = @p0 LIMIT 1), t.pis_pasep, '13', t.nome, t.id, t.data_nascimento, cb.cbo, "
+        mSQL = mSQL & "(SELECT SUM(r.base_inss) FROM rpa r WHERE r.id_terceiro = t.id AND r.ano_mes = @p1), "
+        mSQL = mSQL & "(SELECT SUM(r.valor_inss) FROM rpa r WHERE r.id_terceiro = t.id AND r.ano_mes = @p1), '' "
+        mSQL = mSQL & "FROM terceiro t "
+        mSQL = mSQL & "LEFT JOIN cbo cb ON t.id_cbo = cb.id "
+        mSQL = mSQL & "WHERE t.id IN (SELECT r.id_terceiro FROM rpa r WHERE r.ano_mes = @p1) "
+
+        classMySQL.ExecutarParametros(mSQL, varCodigoRazao, anoMes)
+    End Sub
+
+    ''' <summary>
     ''' Escapes text for a single-quoted MySQL literal by doubling backslashes and quotes, e.g.
     ''' O'B\x becomes O''B\\x. It is used only on the date strings; the numeric values are
     ''' concatenated after Val or as an Integer.

@@ -313,7 +313,7 @@ Public Class frmGfipOutrosDados
         Try
             If ValidarCampos() = False Then Exit Sub
 
-            Dim vOutros As New frmGfipGeracao
+            Dim vOutros As frmGfipGeracao = CType(Me.Owner, frmGfipGeracao)
 
             With vOutros
 

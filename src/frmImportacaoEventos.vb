@@ -294,7 +294,7 @@ Public Class FrmImportacaoEventos
         If adicionalNoturno <> Nothing Then
             lvEventos.Items.Add(codigoFuncionario)
             lvEventos.Items(lvEventos.Items.Count - 1).SubItems.Add(nome)
-            lvEventos.Items(lvEventos.Items.Count - 1).SubItems.Add(HORA_EXTRA_100)
+            lvEventos.Items(lvEventos.Items.Count - 1).SubItems.Add(ADICIONAL_NOTURNO_20)
             lvEventos.Items(lvEventos.Items.Count - 1).SubItems.Add("Adicional Noturno 20%")
             lvEventos.Items(lvEventos.Items.Count - 1).SubItems.Add(adicionalNoturno)
             lvEventos.Items(lvEventos.Items.Count - 1).SubItems.Add("20")

@@ -91,7 +91,7 @@ Public Class frmSefip
 
             Dim StrReader As StreamReader = New StreamReader(arquivoNome, Encoding.UTF8)
             Dim id As Double = 0
-            Dim codigo As Integer = 0
+            Dim codigo As String = ""
             Dim descricao As String = ""
             Dim strSql2 As String = ""
             Dim linha As String = ""
@@ -100,14 +100,15 @@ Public Class frmSefip
                 linha = StrReader.ReadLine
 
                 If linha <> "" Then
-                    ' Mid is 1-based, and its text is converted implicitly. For example, "0012"
-                    ' becomes 12, and non-numeric text throws InvalidCastException.
+                    ' Mid is 1-based. The id text is converted implicitly, so "0012" becomes 12;
+                    ' the code is text, such as "I1" or "Z5".
                     id = Mid(linha, 1, 4)
-                    codigo = Mid(linha, 5, 6)
+                    codigo = Trim(Mid(linha, 5, 6))
                     descricao = Mid(linha, 11)
 
                     strSql2 = "insert into sefip set "
                     strSql2 = strSql2 & "id=" & id & ","
+                    strSql2 = strSql2 & "codigo='" & codigo.Replace("'", "''") & "',"
                     strSql2 = strSql2 & "descricao='" & descricao.Replace("'", "''") & "'"
 
                     Executar(strSql2, True, True, 0)
