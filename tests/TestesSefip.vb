@@ -118,6 +118,263 @@ Public Class TestesSefip
         End Using
     End Sub
 
+    <Fact>
+    Public Sub GeraArquivoDirfDoAno()
+        EmpresaExemplo()
+        Limpar("colaborador", "terceiro", "rel_irrf")
+        Exec("INSERT INTO colaborador (id, nome, cpf) VALUES (1, 'José da Conceição', '123.456.789-09'), (2, 'Sem Imposto', '98765432100')",
+             "INSERT INTO terceiro (id, nome, cpf) VALUES (7, 'Carlos Autonomo', '11144477735')",
+             "INSERT INTO rel_irrf (id_colaborador, nome, tipo, tipo_funcionario, data_pagamento, base_calculo, abatimentos, dependentes, valor) VALUES " &
+             "(1, 'José da Conceição', 'Folha', 'C', '2023-01-05', 5000, 550, 189.59, 450.10), " &
+             "(1, 'José da Conceição', 'Folha', 'C', '2023-02-06', 5000, 550, 189.59, 450.10), " &
+             "(1, 'José da Conceição', 'Férias', 'C', '2023-02-20', 1000, 110, 0, 200), " &
+             "(1, 'José da Conceição', '13º Salário', 'C', '2023-12-20', 5000, 550, 189.59, 400), " &
+             "(1, 'José da Conceição', 'Folha', 'C', '2024-01-05', 5000, 550, 189.59, 450.10), " &
+             "(2, 'Sem Imposto', 'Folha', 'C', '2023-01-05', 2000, 150, 0, 0), " &
+             "(7, 'Carlos Autonomo', 'RPA', 'RPA', '2023-03-10', 3000, 330, 0, 100)")
+        Dim pasta As String = PastaTemporaria() & "/"
+
+        Using d As New Dialogos(DialogResult.OK)
+            Dim frm As New FrmGeracaoArquivoDirf
+            frm.Show()
+            Assert.Equal(CStr(Year(Today) - 1), frm.txtMesAno.Text)
+            frm.Diretorio = pasta
+            frm.txtMesAno.Text = "2023"
+            frm.txtIdentificadorLayout.Text = "ab12cd3"
+            frm.btGerar.PerformClick()
+            frm.Close()
+        End Using
+
+        Assert.Equal({"Dirf|2024|2023|N||AB12CD3|",
+                      "RESPO|11122233344|Maria Contato|11|33334444||||",
+                      "DECPJ|12345678000190|Empresa Exemplo Ltda|0|11122233344|N|N|N|N|N|N|N|N||",
+                      "IDREC|0561|",
+                      "BPFDEC|12345678909|Jose da Conceicao||N|N|",
+                      "RTRT|" & meses("500000", "600000", "", "", "", "", "", "", "", "", "", "", "500000"),
+                      "RTPO|" & meses("55000", "66000", "", "", "", "", "", "", "", "", "", "", "55000"),
+                      "RTDP|" & meses("18959", "18959", "", "", "", "", "", "", "", "", "", "", "18959"),
+                      "RTIRF|" & meses("45010", "65010", "", "", "", "", "", "", "", "", "", "", "40000"),
+                      "IDREC|0588|",
+                      "BPFDEC|11144477735|Carlos Autonomo||N|N|",
+                      "RTRT|" & meses("", "", "300000", "", "", "", "", "", "", "", "", "", ""),
+                      "RTPO|" & meses("", "", "33000", "", "", "", "", "", "", "", "", "", ""),
+                      "RTIRF|" & meses("", "", "10000", "", "", "", "", "", "", "", "", "", ""),
+                      "FIMDirf|"}, File.ReadAllLines(pasta & "DIRF2023.txt"))
+    End Sub
+
+    ''' <summary>Thirteen DIRF values (January to December, then the 13th salary), each followed by "|".</summary>
+    Private Shared Function Meses(ByVal ParamArray v() As String) As String
+        Return String.Join("|", v) & "|"
+    End Function
+
+    <Fact>
+    Public Sub DirfRecusaRetificadoraSemRecibo()
+        Dim pasta As String = PastaTemporaria() & "/"
+        Using d As New Dialogos(DialogResult.OK)
+            Dim frm As New FrmGeracaoArquivoDirf
+            frm.Show()
+            frm.Diretorio = pasta
+            frm.txtIdentificadorLayout.Text = "AB12CD3"
+            frm.rbRetificadoraSim.Checked = True
+            frm.btGerar.PerformClick()
+            frm.Close()
+            Assert.Contains(d.Mensagens, Function(m) m.Contains("Número do recibo é obrigatório"))
+        End Using
+        Assert.False(File.Exists(pasta & "DIRF" & (Year(Today) - 1) & ".txt"))
+    End Sub
+
+    <Fact>
+    Public Sub DirfMostraTabelaDoImpostoDoAno()
+        Limpar("irpf", "irpf_detalhe", "salario_minimo")
+        Exec("INSERT INTO irpf (id, descricao, deducao_dep) VALUES (1, '012022', 180), (2, '012023', 189.59), (3, '052023', 189.59)",
+             "INSERT INTO irpf_detalhe (id, id_irpf, descricao, faixa_inicial, faixa_final, percentual, valor_deduzir) VALUES " &
+             "(1, 3, 'Isento', 0, 2112, 0, 0), (3, 3, 'Faixa 3', 2826.66, 3751.05, 15, 370.40), (2, 3, 'Faixa 2', 2112.01, 2826.65, 7.5, 158.40), " &
+             "(1, 2, 'Isento', 0, 1903.98, 0, 0)",
+             "INSERT INTO salario_minimo (ano_mes, valor) VALUES (202301, 1302), (202305, 1320), (202401, 1412)")
+        Dim frm As New FrmGeracaoArquivoDirf
+        frm.Show()
+        frm.txtMesAno.Text = "2023"
+        frm.btPesquisar.PerformClick()
+        Assert.True(frm.tcPrincipal.Visible)
+        Assert.Equal("189,59", frm.txtDeducaoDependente.Text)
+        Assert.Equal("2.112,00", frm.txtLimiteIsencao.Text)
+        Assert.Equal("1.320,00", frm.txtSalarioMinimo.Text)
+        Assert.Equal({"2.112,01", "2.826,65", "7,50", "158,40"}, {frm.txtInicio2.Text, frm.txtFim2.Text, frm.txtPercentual2.Text, frm.txtDeducao2.Text})
+        Assert.Equal("15,00", frm.txtPercentual3.Text)
+        Assert.Equal("", frm.txtInicio4.Text)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ImportaCodigosSefipComCodigosEmTexto()
+        Limpar("sefip")
+        Exec("INSERT INTO sefip (id, codigo, descricao) VALUES (99, 'XX', 'Antigo')")
+        Dim arquivo As String = Path.Combine(PastaTemporaria(), "sefip.txt")
+        File.WriteAllText(arquivo, "0001I1    Dispensa com justa causa" & vbCrLf & "0002Z5    Retorno de afastamento" & vbCrLf & vbCrLf & "0003H     Depois da linha em branco" & vbCrLf)
+
+        Using d As New Dialogos(DialogResult.OK), a As New ArquivoDialogo(arquivo)
+            Dim frm As New frmSefip
+            frm.Show()
+            frm.btImportar.PerformClick()
+            frm.Close()
+        End Using
+
+        Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM sefip")))
+        Assert.Equal("I1", Valor("SELECT codigo FROM sefip WHERE id = 1"))
+        Assert.Equal("Z5", Valor("SELECT codigo FROM sefip WHERE id = 2"))
+        Assert.Equal("Retorno de afastamento", Valor("SELECT descricao FROM sefip WHERE id = 2"))
+    End Sub
+
+    <Fact>
+    Public Sub CadastroSefipSalvaLocalizaEExclui()
+        Limpar("sefip")
+        Exec("INSERT INTO sefip (id, codigo, descricao) VALUES (1, 'I1', 'Dispensa')")
+        Using d As New Dialogos(DialogResult.Yes)
+            Dim frm As New frmSefip
+            frm.Show()
+            frm.txtCodigo.Text = "2"
+            frm.txtCodigoSefip.Text = "I1"
+            frm.txtDescricao.Text = "Repetido"
+            frm.btSalvar.PerformClick()
+            Assert.Contains(d.Mensagens, Function(m) m.Contains("Código SEFIP já existe"))
+            frm.txtCodigoSefip.Text = "Z5 "
+            frm.txtDescricao.Text = "Retorno"
+            frm.btSalvar.PerformClick()
+            Assert.Equal("Z5", Valor("SELECT codigo FROM sefip WHERE id = 2"))
+            Assert.Equal("00002", frm.txtCodigoPrincipal.Text)
+
+            frm.btNovo.PerformClick()
+            frm.Localizar(1)
+            Assert.Equal("I1", frm.txtCodigoSefip.Text)
+            frm.txtDescricao.Text = "Dispensa sem justa causa"
+            frm.btSalvar.PerformClick()
+            Assert.Equal("Dispensa sem justa causa", Valor("SELECT descricao FROM sefip WHERE id = 1"))
+            frm.btExcluir.PerformClick()
+            frm.Close()
+        End Using
+        Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM sefip WHERE id = 1")))
+    End Sub
+
+    <Fact>
+    Public Sub PribeniaImportaColaboradoresAteALinhaSemCodigo()
+        Limpar("colaborador")
+        Dim arquivo As String = Planilha("FUNCIONARIO",
+                                         {501, " Maria Teste ", New Date(2019, 2, 1), "Casado(a) ", "123.456.789-09", "MG-12.345", New Date(1985, 11, 30)},
+                                         {Nothing, "Sem código"},
+                                         {503, "Depois da linha vazia", New Date(2020, 1, 1), "Solteiro(a)", "1", "2", New Date(1990, 1, 1)})
+        Using d As New Dialogos(DialogResult.OK), a As New ArquivoDialogo(arquivo)
+            Dim frm As New FrmImportacaoPribenia
+            frm.Show()
+            frm.MenuColaborador.PerformClick()
+            frm.Close()
+        End Using
+
+        Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM colaborador")))
+        Assert.Equal("Maria Teste|2019-02-01|2019|1985-11-30|Casado(a)|123.456.789-09|MG-12.345",
+                     Valor("SELECT CONCAT_WS('|', nome, data_admissao, ano_chegada, data_nascimento, estado_civil, cpf, rg) FROM colaborador WHERE id = 501"))
+    End Sub
+
+    <Fact>
+    Public Sub MelvodexImportaColaborador()
+        Limpar("colaborador", "tipologradouro", "bsmunicipio", "estado", "cbo")
+        Exec("INSERT INTO tipologradouro (id, sigla) VALUES (4, 'R')",
+             "INSERT INTO bsmunicipio (codIBGE, nome, codIBGE_Estado) VALUES (3550308, 'São Paulo', 35)",
+             "INSERT INTO estado (codigo_estado, descricao, sigla) VALUES (35, 'São Paulo', 'SP')",
+             "INSERT INTO cbo (id, cbo, descricao) VALUES (9, '411005', 'Auxiliar de escritorio')")
+        Dim arquivo As String = Planilha("FUNCIONARIO",
+                                         {601, "Pedro Alves ", New Date(1992, 4, 7), "RG1", "123.456.789-09", "120.12345.67-8", "R", "Rua Um", "10", "Centro",
+                                          3550308, "01001000", Nothing, Nothing, "pedro@exemplo.com", New Date(2021, 8, 3), "765", "001", "Auxiliar de escritorio"})
+        Using d As New Dialogos(DialogResult.OK), a As New ArquivoDialogo(arquivo)
+            Dim frm As New FrmImportcaoMELVODEX
+            frm.Show()
+            frm.ToolStripButton2.PerformClick()
+            frm.Close()
+        End Using
+
+        Assert.Equal("Pedro Alves|1992-04-07|2021-08-03|2021|12345678909|1201234567-8|4|SP|São Paulo|9",
+                     Valor("SELECT CONCAT_WS('|', nome, data_nascimento, data_admissao, ano_chegada, cpf, pis_pasep, codTipoLogradouro, descricao_estado, " &
+                           "descricao_municipio, id_cbo) FROM colaborador WHERE id = 601"))
+    End Sub
+
+    <Fact>
+    Public Sub MelvodexImportaEventosPorColaborador()
+        Limpar("colaborador_evento")
+        Dim arquivo As String = Planilha("EVENTO", {1, 601, 40, 10, 0, "202403", 70, "P", "P", "Hora extra 70%", "Horas", "N"})
+        Using d As New Dialogos(DialogResult.OK), a As New ArquivoDialogo(arquivo)
+            Dim frm As New FrmImportcaoMELVODEX
+            frm.Show()
+            frm.ToolStripButton6.PerformClick()
+            frm.Close()
+        End Using
+
+        Assert.Equal("601|40|10|0|202403|70|P|P|Hora extra 70%|Horas",
+                     Valor("SELECT CONCAT_WS('|', id_colaborador, id_evento, quantidade, fixo, ano_mes, valor, tipo_calculo, tipo, descricao, base_calculo) FROM colaborador_evento"))
+    End Sub
+
+    <Fact>
+    Public Sub MelvodexImportaAdiantamentoComQuantidadeEValor()
+        Limpar("folha_adiantamento_det")
+        Dim arquivo As String = Planilha("ADIANTAMENTO_DET", {601, 202403, 9, 1, "Adiantamento", 15, 1200.5, "P", "03/2024", 1200.5, 1})
+        Using d As New Dialogos(DialogResult.OK), a As New ArquivoDialogo(arquivo)
+            Dim frm As New FrmImportcaoMELVODEX
+            frm.Show()
+            frm.ToolStripButton8.PerformClick()
+            frm.Close()
+        End Using
+
+        Assert.Equal("601|202403|9|1|15|1200.50|03/2024",
+                     Valor("SELECT CONCAT_WS('|', id_colaborador, ano_mes, id_adiantamento, id_evento, quantidade, valor, mes_ano_formatado) FROM folha_adiantamento_det"))
+    End Sub
+
+    Private Shared Function ImportarEventos(ByVal arquivo As String, ByVal d As Dialogos) As FrmImportacaoEventos
+        Dim frm As New FrmImportacaoEventos
+        frm.Show()
+        Using a As New ArquivoDialogo(arquivo)
+            frm.btEventos.PerformClick()
+        End Using
+        frm.btEfetivar.PerformClick()
+        frm.Close()
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub ImportaEventosDaFolhaNaCompetenciaAberta()
+        Limpar("fechamento_competencia", "colaborador_evento")
+        Exec("INSERT INTO fechamento_competencia (mes, ano, fechado) VALUES ('02', '2024', 1), ('03', '2024', 0)",
+             "INSERT INTO colaborador_evento (id_colaborador, id_evento, quantidade, valor, ano_mes) VALUES (601, 40, 99, 99, '202403'), (601, 40, 7, 70, '202402')")
+        Dim arquivo As String = Planilha("EVENTOS", {601, "Fulano", 5, Nothing, 3.5, 250.75})
+        Using d As New Dialogos(DialogResult.OK)
+            Dim frm = ImportarEventos(arquivo, d)
+            Assert.Equal("032024", frm.txtMesAno.Text)
+            Assert.Equal(3, frm.lvEventos.Items.Count)
+        End Using
+
+        Assert.Equal({"40|Hora Extra 70%|5|70|P|0|P|Horas", "8|Adicional Noturno 20%|3.5|20|P|0|P|Horas", "80|Convênio Médico|1|250.75|V|0|D|Salário Base"},
+                     LinhasEventos("SELECT CONCAT_WS('|', id_evento, descricao, quantidade, valor, tipo_calculo, fixo, tipo, base_calculo) FROM colaborador_evento " &
+                                   "WHERE ano_mes = '202403' ORDER BY id"))
+        Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM colaborador_evento WHERE ano_mes = '202402'")))
+    End Sub
+
+    <Fact>
+    Public Sub ImportacaoDeEventosComCodigoInvalidoNaoGravaNada()
+        Limpar("fechamento_competencia", "colaborador_evento")
+        Exec("INSERT INTO fechamento_competencia (mes, ano, fechado) VALUES ('03', '2024', 0)",
+             "INSERT INTO colaborador_evento (id_colaborador, id_evento, quantidade, valor, ano_mes) VALUES (601, 40, 99, 99, '202403')")
+        Dim arquivo As String = Planilha("EVENTOS", {601, "Fulano", 5}, {"X12", "Código errado", 2})
+        Using d As New Dialogos(DialogResult.OK)
+            ImportarEventos(arquivo, d)
+            Assert.Contains(d.Mensagens, Function(m) m.Contains("Problemas ao processar os eventos."))
+        End Using
+
+        Assert.Equal({"601|40|99"}, LinhasEventos("SELECT CONCAT_WS('|', id_colaborador, id_evento, quantidade) FROM colaborador_evento"))
+    End Sub
+
+    Private Shared Function LinhasEventos(ByVal sql As String) As String()
+        Dim rs As ADODB.Recordset = Nothing
+        Assert.True(classMySQL.Consultar(sql, rs))
+        Return rs.Table.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+    End Function
+
 End Class
 
 ''' <summary>
