@@ -262,10 +262,10 @@ Partial Public Class frmGfipGeracao
     ''' The additional data form writes its values into this instance, its owner.
     ''' </summary>
     Private Sub btOutrosDados_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btOutrosDados.Click
-        Dim frm As New frmGfipOutrosDados
-
-        frm.vCompetencia = txtMesAno.Text
-        frm.ShowDialog(Me)
+        Using frm As New frmGfipOutrosDados
+            frm.vCompetencia = txtMesAno.Text
+            frm.ShowDialog(Me)
+        End Using
     End Sub
 
     ''' <summary>

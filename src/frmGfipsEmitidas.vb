@@ -53,9 +53,9 @@ Public Class frmGfipsEmitidas
     End Sub
 
     Private Sub btNovo_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btNovo.Click
-        Dim frm As New frmGfipGeracao
-
-        frm.ShowDialog(Me)
+        Using frm As New frmGfipGeracao
+            frm.ShowDialog(Me)
+        End Using
         CarregarLista()
     End Sub
 

@@ -26,6 +26,20 @@ Public Class TestesSefip
         Return arquivo
     End Function
 
+    ''' <summary>
+    ''' Answers the program's file dialog while a test runs: Mono draws it as a form of its own, so the
+    ''' path is typed into its file name box and its Open/Save button pressed.
+    ''' </summary>
+    Private Shared Function ArquivoDialogo(ByVal caminho As String) As AoAbrir(Of Form)
+        Const campos As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Return New AoAbrir(Of Form)(Sub(f)
+                                        If f.GetType().Name <> "DialogForm" Then Exit Sub
+                                        Dim dialogo = CType(f.GetType().GetField("owner", campos).GetValue(f), FileDialog)
+                                        CType(GetType(FileDialog).GetField("fileNameComboBox", campos).GetValue(dialogo), ComboBox).Text = caminho
+                                        CType(GetType(FileDialog).GetField("openSaveButton", campos).GetValue(dialogo), Button).PerformClick()
+                                    End Sub)
+    End Function
+
     Private Shared Sub EmpresaExemplo()
         Limpar("empresa")
         Exec("INSERT INTO empresa (id, razao_social, cnpj, cnpj_formatado, nomePessoaContato, cpfPessoaContato, dddFoneContato, foneContato, descricao_logradouro, numero, " &
@@ -212,12 +226,12 @@ Public Class TestesSefip
         Dim arquivo As String = Path.Combine(PastaTemporaria(), "sefip.txt")
         File.WriteAllText(arquivo, "0001I1    Dispensa com justa causa" & vbCrLf & "0002Z5    Retorno de afastamento" & vbCrLf & vbCrLf & "0003H     Depois da linha em branco" & vbCrLf)
 
-        Using d As New Dialogos(DialogResult.OK), a As New ArquivoDialogo(arquivo)
-            Dim frm As New frmSefip
+        Dim frm As New frmSefip
+        Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
             frm.Show()
             frm.btImportar.PerformClick()
-            frm.Close()
         End Using
+        frm.Close()
 
         Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM sefip")))
         Assert.Equal("I1", Valor("SELECT codigo FROM sefip WHERE id = 1"))
@@ -262,12 +276,12 @@ Public Class TestesSefip
                                          {501, " Maria Teste ", New Date(2019, 2, 1), "Casado(a) ", "123.456.789-09", "MG-12.345", New Date(1985, 11, 30)},
                                          {Nothing, "Sem código"},
                                          {503, "Depois da linha vazia", New Date(2020, 1, 1), "Solteiro(a)", "1", "2", New Date(1990, 1, 1)})
-        Using d As New Dialogos(DialogResult.OK), a As New ArquivoDialogo(arquivo)
-            Dim frm As New FrmImportacaoPribenia
+        Dim frm As New FrmImportacaoPribenia
+        Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
             frm.Show()
             frm.MenuColaborador.PerformClick()
-            frm.Close()
         End Using
+        frm.Close()
 
         Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM colaborador")))
         Assert.Equal("Maria Teste|2019-02-01|2019|1985-11-30|Casado(a)|123.456.789-09|MG-12.345",
@@ -284,12 +298,12 @@ Public Class TestesSefip
         Dim arquivo As String = Planilha("FUNCIONARIO",
                                          {601, "Pedro Alves ", New Date(1992, 4, 7), "RG1", "123.456.789-09", "120.12345.67-8", "R", "Rua Um", "10", "Centro",
                                           3550308, "01001000", Nothing, Nothing, "pedro@exemplo.com", New Date(2021, 8, 3), "765", "001", "Auxiliar de escritorio"})
-        Using d As New Dialogos(DialogResult.OK), a As New ArquivoDialogo(arquivo)
-            Dim frm As New FrmImportcaoMELVODEX
+        Dim frm As New FrmImportcaoMELVODEX
+        Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
             frm.Show()
             frm.ToolStripButton2.PerformClick()
-            frm.Close()
         End Using
+        frm.Close()
 
         Assert.Equal("Pedro Alves|1992-04-07|2021-08-03|2021|12345678909|1201234567-8|4|SP|São Paulo|9",
                      Valor("SELECT CONCAT_WS('|', nome, data_nascimento, data_admissao, ano_chegada, cpf, pis_pasep, codTipoLogradouro, descricao_estado, " &
@@ -300,12 +314,12 @@ Public Class TestesSefip
     Public Sub MelvodexImportaEventosPorColaborador()
         Limpar("colaborador_evento")
         Dim arquivo As String = Planilha("EVENTO", {1, 601, 40, 10, 0, "202403", 70, "P", "P", "Hora extra 70%", "Horas", "N"})
-        Using d As New Dialogos(DialogResult.OK), a As New ArquivoDialogo(arquivo)
-            Dim frm As New FrmImportcaoMELVODEX
+        Dim frm As New FrmImportcaoMELVODEX
+        Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
             frm.Show()
             frm.ToolStripButton6.PerformClick()
-            frm.Close()
         End Using
+        frm.Close()
 
         Assert.Equal("601|40|10|0|202403|70|P|P|Hora extra 70%|Horas",
                      Valor("SELECT CONCAT_WS('|', id_colaborador, id_evento, quantidade, fixo, ano_mes, valor, tipo_calculo, tipo, descricao, base_calculo) FROM colaborador_evento"))
@@ -315,12 +329,12 @@ Public Class TestesSefip
     Public Sub MelvodexImportaAdiantamentoComQuantidadeEValor()
         Limpar("folha_adiantamento_det")
         Dim arquivo As String = Planilha("ADIANTAMENTO_DET", {601, 202403, 9, 1, "Adiantamento", 15, 1200.5, "P", "03/2024", 1200.5, 1})
-        Using d As New Dialogos(DialogResult.OK), a As New ArquivoDialogo(arquivo)
-            Dim frm As New FrmImportcaoMELVODEX
+        Dim frm As New FrmImportcaoMELVODEX
+        Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
             frm.Show()
             frm.ToolStripButton8.PerformClick()
-            frm.Close()
         End Using
+        frm.Close()
 
         Assert.Equal("601|202403|9|1|15|1200.50|03/2024",
                      Valor("SELECT CONCAT_WS('|', id_colaborador, ano_mes, id_adiantamento, id_evento, quantidade, valor, mes_ano_formatado) FROM folha_adiantamento_det"))
@@ -329,7 +343,7 @@ Public Class TestesSefip
     Private Shared Function ImportarEventos(ByVal arquivo As String, ByVal d As Dialogos) As FrmImportacaoEventos
         Dim frm As New FrmImportacaoEventos
         frm.Show()
-        Using a As New ArquivoDialogo(arquivo)
+        Using a = ArquivoDialogo(arquivo)
             frm.btEventos.PerformClick()
         End Using
         frm.btEfetivar.PerformClick()
@@ -404,42 +418,12 @@ Public Class AoAbrir(Of T As Form)
         Next
     End Sub
 
+    ''' <summary>Also disposes the handled forms left hidden (such as a file dialog), while their owner is alive.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         relogio.Stop()
-    End Sub
-
-End Class
-
-''' <summary>
-''' Answers the program's file dialogs while a test runs: Mono draws them as forms of its own, so a
-''' timer finds the dialog open, types the path into its file name box and presses Open/Save.
-''' </summary>
-Public Class ArquivoDialogo
-    Implements IDisposable
-
-    Private ReadOnly caminho As String
-    Private WithEvents relogio As New Timer With {.Interval = 50}
-
-    Public Sub New(ByVal caminho As String)
-        Me.caminho = caminho
-        relogio.Start()
-    End Sub
-
-    Private Sub relogio_Tick(sender As Object, e As EventArgs) Handles relogio.Tick
-        Const campos As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.GetType().Name = "DialogForm" Then
-                Dim dialogo = TryCast(f.GetType().GetField("owner", campos).GetValue(f), FileDialog)
-                If dialogo IsNot Nothing Then
-                    CType(GetType(FileDialog).GetField("fileNameComboBox", campos).GetValue(dialogo), ComboBox).Text = caminho
-                    CType(GetType(FileDialog).GetField("openSaveButton", campos).GetValue(dialogo), Button).PerformClick()
-                End If
-            End If
+        For Each f As Form In vistos
+            If Not f.IsDisposed AndAlso Not f.Visible Then f.Dispose()
         Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        relogio.Stop()
     End Sub
 
 End Class
