@@ -61,7 +61,9 @@ Public Class TestesSefip
              "(202403, 2, 5, 'Salário Família', 1, 59.82, 'P')",
              "INSERT INTO sefip (id, codigo, descricao) VALUES (5, 'P1', 'Doença')",
              "INSERT INTO afastamento (id_colaborador, dataAfastamento, data_fim_afastamento, encerrar, id_sefip) VALUES (1, '2024-03-10', '2024-04-10', 0, 5)",
-             "INSERT INTO rescisao (id_colaborador, data_demissao, mtvDeslig) VALUES (2, '2024-03-20', '1')")
+             "INSERT INTO rescisao (id_colaborador, data_demissao, mtvDeslig) VALUES (2, '2024-03-20', '1')",
+             "INSERT INTO terceiro (id, nome, pis_pasep, data_nascimento, id_cbo) VALUES (7, 'Carlos Autônomo', '10000000001', '1970-01-01', 1)",
+             "INSERT INTO rpa (id_terceiro, ano_mes, base_inss, valor_inss) VALUES (7, 202403, 3000, 330), (7, 202402, 500, 55)")
         Dim arquivo As String = Path.Combine(PastaTemporaria(), "sefip.re")
 
         Using d As New Dialogos(DialogResult.OK)
@@ -80,7 +82,7 @@ Public Class TestesSefip
                 Dim linhas() As String = File.ReadAllLines(arquivo)
                 Assert.All(linhas, Sub(l) Assert.Equal(360, l.Length))
                 Assert.All(linhas, Sub(l) Assert.EndsWith("*", l))
-                Assert.Equal({"00", "10", "30", "30", "32", "32", "90"}, linhas.Select(Function(l) l.Substring(0, 2)).ToArray())
+                Assert.Equal({"00", "10", "30", "30", "30", "32", "32", "90"}, linhas.Select(Function(l) l.Substring(0, 2)).ToArray())
 
                 Assert.Equal("00" & Space(51) & "11" & "12345678000190" & "Empresa Exemplo Ltda".PadRight(30) & "Maria Contato".PadRight(20) &
                              "Rua das Flores 100".PadRight(50) & "Centro".PadRight(20) & "01001000" & "Sao Paulo".PadRight(20) & "SP" & "001133334444" &
@@ -89,25 +91,28 @@ Public Class TestesSefip
                 ' Record 10: company, salário família of the month in cents, RAT padded on the right.
                 Assert.Equal("10" & "1" & "12345678000190" & New String("0"c, 36) & "Empresa Exemplo Ltda".PadRight(40), linhas(1).Substring(0, 93))
                 Assert.Equal("N" & "6201501" & "N" & "20" & "0" & "1" & "515" & "4163" & "2100" & Space(5) & "000000000005982", linhas(1).Substring(205, 44))
-                ' Records 30 come in PIS order: remuneration in cents, CBO as 0 + four digits, accents stripped.
+                ' Records 30 come in PIS order: remuneration in cents, CBO as 0 + four digits, accents stripped;
+                ' the terceiro paid by RPA is category 13, with no matrícula, admission, birth or option date.
+                Assert.Equal("30" & "1" & "12345678000190" & Space(15) & "10000000001" & Space(8) & "13" & "Carlos Autonomo".PadRight(70) & Space(11 + 7 + 5 + 8 + 8) &
+                             "04110" & "000000000300000", linhas(2).Substring(0, 182))
                 Assert.Equal("30" & "1" & "12345678000190" & Space(15) & "10987654321" & "02052018" & "01" & "Ana Souza".PadRight(70) & "00000000002" &
                              "7654321" & "00034" & "02052018" & "20011985" & "04110" & "000000000180000" & New String("0"c, 15) & "  " & "01" &
-                             New String("0"c, 60) & Space(98) & "*", linhas(2))
-                Assert.Equal("12345678901" & "15032020" & "01" & "Jose da Conceicao".PadRight(70), linhas(3).Substring(32, 91))
+                             New String("0"c, 60) & Space(98) & "*", linhas(3))
+                Assert.Equal("12345678901" & "15032020" & "01" & "Jose da Conceicao".PadRight(70), linhas(4).Substring(32, 91))
                 Assert.Equal("04110" & "000000000250050" & New String("0"c, 15) & "  " & "01" & New String("0"c, 15) & "000000000250050",
-                             linhas(3).Substring(162, 69))
+                             linhas(4).Substring(162, 69))
                 ' The employee's open leave, with the code of its sefip row, right after his record 30.
                 Assert.Equal("32" & "1" & "12345678000190" & " " & Space(14) & "12345678901" & "15032020" & "01" & "Jose da Conceicao".PadRight(70) &
-                             "P1" & "10032024" & " " & Space(225) & "*", linhas(4))
+                             "P1" & "10032024" & " " & Space(225) & "*", linhas(5))
                 ' The dismissal: motive 1 is movement H.
                 Assert.Equal("32" & "1" & "12345678000190" & "0" & New String("0"c, 14) & "10987654321" & "02052018" & "01" & "Ana Souza".PadRight(70) &
-                             "H " & "20032024" & " " & Space(225) & "*", linhas(5))
-                Assert.Equal("90" & New String("9"c, 51) & Space(306) & "*", linhas(6))
+                             "H " & "20032024" & " " & Space(225) & "*", linhas(6))
+                Assert.Equal("90" & New String("9"c, 51) & Space(306) & "*", linhas(7))
 
                 Assert.Equal("202403", Valor("SELECT competencia FROM geracao_sefip"))
                 Assert.Equal("Folha Mensal", Valor("SELECT tipo_folha FROM geracao_sefip"))
                 Assert.Equal(Format(Today, "yyyyMMdd"), Valor("SELECT data_emissao FROM geracao_sefip"))
-                Assert.Equal(4300.5D, CDec(Valor("SELECT valor_total FROM geracao_sefip")))
+                Assert.Equal(7300.5D, CDec(Valor("SELECT valor_total FROM geracao_sefip")))
                 Assert.Equal(344.04D, CDec(Valor("SELECT valor_fgts FROM geracao_sefip")))
                 Assert.Equal(1, CInt(Valor("SELECT CodigoRazao FROM geracao_sefip_parametros")))
 
@@ -124,7 +129,7 @@ Public Class TestesSefip
                 lista.Show()
                 Assert.Equal(1, lista.lvGeracoes.Items.Count)
                 Assert.Equal("03/2024", lista.lvGeracoes.Items(0).SubItems(1).Text)
-                Assert.Equal("4.300,50", lista.lvGeracoes.Items(0).SubItems(4).Text)
+                Assert.Equal("7.300,50", lista.lvGeracoes.Items(0).SubItems(4).Text)
                 lista.btNovo.PerformClick()
                 Assert.Equal(1, gerador.Vezes)
                 lista.Close()
