@@ -161,7 +161,8 @@ Partial Public Class FrmGeracaoArquivoDirf
             linhas.Add("FIMDirf|")
 
             NomeArquivo = "DIRF" & ano & ".txt"
-            System.IO.Directory.CreateDirectory(Diretorio)
+            ' The folder is written with \ as on Windows; here it takes this system's separator.
+            System.IO.Directory.CreateDirectory(Diretorio.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
             FileClose(1)
             FileOpen(1, Diretorio & NomeArquivo, OpenMode.Output)
             For Each linha As String In linhas

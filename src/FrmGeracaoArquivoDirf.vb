@@ -85,7 +85,7 @@ Partial Public Class FrmGeracaoArquivoDirf
     ''' </summary>
     Public Diretorio As String = "C:\Dirf\"
     ''' <summary>
-    ''' This stays empty until a file name is assigned, and nothing in this class assigns one.
+    ''' The name of the last file written by GerarArquivo (DIRF followed by the year, .txt).
     ''' </summary>
     Public NomeArquivo As String = String.Empty
 
