@@ -2,13 +2,13 @@
 -- in alphabetical order, and the rows a job needs that no screen enters.
 
 CREATE TABLE afastamento (
-  id INT NOT NULL PRIMARY KEY,
+  id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
   id_autonomo INT,
   dataAfastamento DATE,
   dataRetorno DATE,
   data_fim_afastamento DATE,
-  encerrar INT,
+  encerrar INT DEFAULT 0,
   id_motivo INT,
   descricao_motivo VARCHAR(150),
   id_sefip INT,
@@ -51,8 +51,51 @@ CREATE TABLE agente_causador (
 CREATE TABLE autonomo (
   id INT AUTO_INCREMENT PRIMARY KEY,
   nome VARCHAR(150),
-  cpf VARCHAR(14),
-  rg VARCHAR(20)
+  cpf VARCHAR(20),
+  rg VARCHAR(20),
+  orgao VARCHAR(20),
+  sexo VARCHAR(20),
+  data_nascimento VARCHAR(20),
+  data_admissao VARCHAR(20),
+  dtAlteracao DATE,
+  id_raca INT,
+  id_deficiencia INT,
+  id_grau_instrucao INT,
+  id_nacionalidade INT,
+  descricao_nacionalidade VARCHAR(50),
+  carteira_trabalho VARCHAR(20),
+  serie VARCHAR(10),
+  pis_pasep VARCHAR(20),
+  id_cbo INT,
+  descricao_cbo VARCHAR(200),
+  salario_base DECIMAL(15,2),
+  horas_mes DOUBLE,
+  dia_mes DOUBLE,
+  ativo INT,
+  logradouro VARCHAR(150),
+  numero VARCHAR(20),
+  bairro VARCHAR(100),
+  complemento VARCHAR(100),
+  cep VARCHAR(10),
+  id_estado INT,
+  descricao_estado VARCHAR(50),
+  id_municipio INT,
+  descricao_municipio VARCHAR(100),
+  codTipoLogradouro INT,
+  id_centroCusto INT,
+  id_categoria INT
+);
+
+CREATE TABLE bsmunicipio (
+  codIBGE INT NOT NULL PRIMARY KEY,
+  nome VARCHAR(100),
+  codIBGE_Estado INT
+);
+
+CREATE TABLE cbo (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  cbo VARCHAR(10),
+  descricao VARCHAR(200)
 );
 
 CREATE TABLE cid (
@@ -69,8 +112,8 @@ CREATE TABLE cipa (
 
 CREATE TABLE colaborador (
   id INT AUTO_INCREMENT PRIMARY KEY,
-  nome VARCHAR(100),
-  cpf VARCHAR(14),
+  nome VARCHAR(150),
+  cpf VARCHAR(20),
   rg VARCHAR(20),
   cnh VARCHAR(20),
   categoria VARCHAR(5),
@@ -80,7 +123,92 @@ CREATE TABLE colaborador (
   salario_base DECIMAL(15,2),
   horas_mes DOUBLE,
   calculo_mes_dia INT,
-  id_categoria INT
+  id_categoria INT,
+  pis_pasep VARCHAR(20),
+  data_nascimento DATE,
+  ano_chegada VARCHAR(4),
+  estado_civil VARCHAR(20),
+  dtAlteracao DATE,
+  dtAlteracaoEndereco DATE,
+  carteira_trabalho VARCHAR(20),
+  serie VARCHAR(10),
+  id_cbo INT,
+  descricao_cbo VARCHAR(200),
+  id_grau_instrucao INT,
+  descricao_grau_instrucao VARCHAR(100),
+  codTipoLogradouro INT,
+  logradouro VARCHAR(150),
+  numero VARCHAR(20),
+  bairro VARCHAR(100),
+  cep VARCHAR(10),
+  id_estado INT,
+  descricao_estado VARCHAR(50),
+  id_municipio INT,
+  descricao_municipio VARCHAR(100),
+  email VARCHAR(100),
+  id_nacionalidade INT,
+  descricao_nacionalidade VARCHAR(50),
+  id_departamento INT,
+  descricao_departamento VARCHAR(100),
+  id_setor INT,
+  descricao_setor VARCHAR(100),
+  id_secao INT,
+  descricao_secao VARCHAR(100),
+  id_centroCusto INT,
+  id_horario INT,
+  horario_entre_dias INT,
+  nome_pai VARCHAR(150),
+  nome_mae VARCHAR(150),
+  sexo VARCHAR(1),
+  id_raca INT,
+  descricao_raca VARCHAR(50),
+  id_deficiencia INT,
+  descricao_deficiencia VARCHAR(50),
+  dia_mes DOUBLE,
+  id_banco INT,
+  agencia VARCHAR(10),
+  conta VARCHAR(20)
+);
+
+CREATE TABLE colaborador_convenio (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nome VARCHAR(150),
+  data_nascimento DATE,
+  tipo INT,
+  parentesco VARCHAR(50)
+);
+
+CREATE TABLE colaborador_evento (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  id_evento INT,
+  descricao VARCHAR(100),
+  quantidade DOUBLE,
+  valor DOUBLE,
+  tipo_calculo VARCHAR(20),
+  fixo INT,
+  ano_mes VARCHAR(6),
+  base_calculo VARCHAR(50),
+  dias_uteis INT,
+  domingos_feriados INT,
+  tipo VARCHAR(20)
+);
+
+CREATE TABLE colaborador_filho (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nome VARCHAR(150),
+  cpf VARCHAR(20),
+  data_nascimento DATE,
+  tpDep VARCHAR(5),
+  tpDep_descricao VARCHAR(100),
+  depIrrf VARCHAR(1),
+  depSf VARCHAR(1),
+  id_sexo INT,
+  descricao_sexo VARCHAR(20),
+  id_nacionalidade INT,
+  descricao_nacionalidade VARCHAR(50)
 );
 
 CREATE TABLE configuracao (
@@ -94,14 +222,24 @@ INSERT INTO configuracao (chave, valor) VALUES
 
 CREATE TABLE decimoterceiro (
   id_colaborador INT,
-  nome VARCHAR(100),
+  nome VARCHAR(150),
   ano INT,
   ano_mes INT,
   parcela INT,
   dtPagto DATE,
   valorSalarioReceber DECIMAL(15,2),
   base_fgts DECIMAL(15,2),
-  valor_fgts DECIMAL(15,2)
+  valor_fgts DECIMAL(15,2),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  cpf VARCHAR(20),
+  rg VARCHAR(20),
+  id_cbo INT,
+  descricao_cbo VARCHAR(200),
+  base_inss DECIMAL(15,2),
+  base_irpf DECIMAL(15,2),
+  valor_inss DECIMAL(15,2),
+  valor_irpf DECIMAL(15,2),
+  valor_salario_base DECIMAL(15,2)
 );
 
 CREATE TABLE decimoterceiro_det (
@@ -113,7 +251,21 @@ CREATE TABLE decimoterceiro_det (
   descricao VARCHAR(100),
   quantidade DECIMAL(15,2),
   valor DECIMAL(15,2),
-  tipo VARCHAR(1)
+  tipo VARCHAR(1),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  base_inss INT,
+  base_fgts INT,
+  base_irpf INT,
+  base_calculo VARCHAR(50),
+  tipo_calculo VARCHAR(10),
+  tipo_processamento VARCHAR(10),
+  base_adicional_noturno INT,
+  salarioBase DECIMAL(15,2)
+);
+
+CREATE TABLE departamento (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descricao VARCHAR(100)
 );
 
 CREATE TABLE empresa (
@@ -121,12 +273,12 @@ CREATE TABLE empresa (
   razao_social VARCHAR(150),
   sigla VARCHAR(20),
   cnpj VARCHAR(14),
-  cnpj_formatado VARCHAR(18),
+  cnpj_formatado VARCHAR(20),
   nat_juridica VARCHAR(10),
   class_tributaria VARCHAR(2),
   cnae VARCHAR(10),
   fpas VARCHAR(3),
-  rat VARCHAR(1),
+  rat VARCHAR(2),
   fap DECIMAL(15,4),
   data_inclusao DATE,
   ind_construtora INT,
@@ -139,23 +291,24 @@ CREATE TABLE empresa (
   susp_fap_dif_cnae VARCHAR(21),
   proc_dispensa_contr_apr VARCHAR(21),
   proc_dispensa_contr_pcd VARCHAR(21),
-  descricao_logradouro VARCHAR(100),
-  numero VARCHAR(10),
-  descricao_bairro VARCHAR(60),
-  cep VARCHAR(8),
+  descricao_logradouro VARCHAR(150),
+  numero VARCHAR(20),
+  descricao_bairro VARCHAR(100),
+  cep VARCHAR(10),
   id_municipio VARCHAR(7),
-  descricao_municipio VARCHAR(60),
+  descricao_municipio VARCHAR(100),
   descricao_estado VARCHAR(2),
-  nomePessoaContato VARCHAR(70),
-  cpfPessoaContato VARCHAR(11),
-  dddFoneContato VARCHAR(2),
+  nomePessoaContato VARCHAR(100),
+  cpfPessoaContato VARCHAR(14),
+  dddFoneContato VARCHAR(3),
   foneContato VARCHAR(10)
 );
 
 CREATE TABLE estado (
   id INT NOT NULL PRIMARY KEY,
-  codigo_estado INT,
-  sigla VARCHAR(2)
+  codigo_estado INT NOT NULL PRIMARY KEY,
+  sigla VARCHAR(2),
+  descricao VARCHAR(50)
 );
 INSERT INTO estado (id, codigo_estado, sigla) VALUES
   (11, 11, 'RO'), (12, 12, 'AC'), (13, 13, 'AM'), (14, 14, 'RR'), (15, 15, 'PA'), (16, 16, 'AP'), (17, 17, 'TO'), (21, 21, 'MA'), (22, 22, 'PI'),
@@ -189,6 +342,13 @@ CREATE TABLE eventosEsocial (
   recibo VARCHAR(100)
 );
 
+CREATE TABLE fechamento_competencia (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  mes VARCHAR(2),
+  ano VARCHAR(4),
+  fechado INT
+);
+
 CREATE TABLE ferias_controle (
   id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
@@ -200,14 +360,45 @@ CREATE TABLE ferias_controle (
 
 CREATE TABLE folha (
   id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes VARCHAR(6),
+  id_colaborador INT,
+  nome VARCHAR(150),
+  cpf VARCHAR(20),
+  rg VARCHAR(20),
+  id_cbo INT,
+  descricao_cbo VARCHAR(200),
+  dtPagto DATE,
+  valorBaseFgts DECIMAL(15,2)
+);
+
+CREATE TABLE folha_adiantamento (
+  id INT AUTO_INCREMENT PRIMARY KEY,
   ano_mes INT,
   id_colaborador INT,
-  nome VARCHAR(100)
+  nome VARCHAR(150),
+  cpf VARCHAR(20),
+  id_cbo INT,
+  descricao_cbo VARCHAR(200)
+);
+
+CREATE TABLE folha_adiantamento_det (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  id_adiantamento INT,
+  id_colaborador INT,
+  id_evento INT,
+  descricao VARCHAR(100),
+  quantidade DOUBLE,
+  valor DECIMAL(15,2),
+  tipo VARCHAR(1),
+  mes_ano_formatado VARCHAR(10),
+  base_irpf DECIMAL(15,2),
+  ordem INT
 );
 
 CREATE TABLE folha_det (
   ano_mes INT,
-  mes_ano_formatado VARCHAR(7),
+  mes_ano_formatado VARCHAR(10),
   id_colaborador INT,
   id_evento INT,
   descricao VARCHAR(100),
@@ -215,12 +406,95 @@ CREATE TABLE folha_det (
   valor DECIMAL(15,2),
   tipo VARCHAR(1),
   id INT AUTO_INCREMENT PRIMARY KEY,
-  base_adicional_ferias INT
+  base_adicional_ferias INT,
+  id_folha INT,
+  base_calculo VARCHAR(50),
+  tipo_calculo VARCHAR(10),
+  tipo_processamento VARCHAR(10),
+  dtPagto DATE,
+  vrBcCp15 INT,
+  vrBcCp20 INT,
+  vrBcCp25 INT
+);
+
+CREATE TABLE folha_total (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ano_mes INT,
+  total_folha DECIMAL(15,2),
+  valor_adiantamento DECIMAL(15,2),
+  valor_inss DECIMAL(15,2),
+  valor_irpf DECIMAL(15,2),
+  base_irpf DECIMAL(15,2),
+  base_inss DECIMAL(15,2),
+  valor_fgts DECIMAL(15,2),
+  base_fgts DECIMAL(15,2),
+  valor_atrasos DECIMAL(15,2),
+  base_irpf_adiantamento DECIMAL(15,2)
+);
+
+CREATE TABLE geracao_sefip (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  competencia VARCHAR(6),
+  tipo_folha VARCHAR(50),
+  data_emissao VARCHAR(8),
+  valor_total DECIMAL(15,2),
+  valor_base08 DECIMAL(15,2),
+  valor_base02 DECIMAL(15,2),
+  valor_fgts DECIMAL(15,2),
+  cancelada INT DEFAULT 0,
+  DataRecolheAtraso DATE
+);
+
+CREATE TABLE geracao_sefip_parametros (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_geracao_sefip INT,
+  CodigoRazao INT,
+  ValorReceita DOUBLE,
+  Origem INT,
+  ValorCompensacao DOUBLE,
+  PeriodoDe VARCHAR(6),
+  PeriodoAte VARCHAR(6),
+  CentralizaFGTS INT,
+  ValorProdRuralFisica DOUBLE,
+  ValorProdRuralJuridica DOUBLE,
+  ValorCooperativaTotalPago DOUBLE,
+  ValorCooperativaPercentualRec DOUBLE,
+  ValorCooperativaValorRec DOUBLE,
+  ValorCooperativaAposent15 DOUBLE,
+  ValorCooperativaAposent20 DOUBLE,
+  ValorCooperativaAposent25 DOUBLE,
+  ControlaEmissao INT,
+  TipoFolha INT,
+  TipoRecolhimento INT,
+  CodigoRecolhimento VARCHAR(3),
+  TipoModalidade INT
 );
 
 CREATE TABLE geradora_acidente (
   id INT NOT NULL PRIMARY KEY,
   descricao VARCHAR(255)
+);
+
+CREATE TABLE grau_instrucao (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descricao VARCHAR(100)
+);
+
+CREATE TABLE irpf (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descricao VARCHAR(6),
+  deducao_dep DOUBLE
+);
+
+CREATE TABLE irpf_detalhe (
+  id INT,
+  id_irpf INT,
+  descricao VARCHAR(100),
+  faixa_inicial DOUBLE,
+  faixa_final DOUBLE,
+  percentual DOUBLE,
+  valor_deduzir DOUBLE
 );
 
 CREATE TABLE motivo_afastamento (
@@ -250,6 +524,11 @@ CREATE TABLE parte_atingida (
   descricao VARCHAR(255)
 );
 
+CREATE TABLE raca (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descricao VARCHAR(50)
+);
+
 CREATE TABLE rastreamento (
   id INT AUTO_INCREMENT PRIMARY KEY,
   modulo VARCHAR(20),
@@ -272,9 +551,21 @@ CREATE TABLE rel_irrf (
   ano_mes INT,
   mes_pagamento VARCHAR(7),
   id_colaborador INT,
-  nome VARCHAR(100),
-  tipo VARCHAR(20),
-  tipo_funcionario VARCHAR(1)
+  nome VARCHAR(150),
+  tipo VARCHAR(30),
+  tipo_funcionario VARCHAR(10),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_registro INT,
+  mes_referencia VARCHAR(7),
+  data_pagamento DATE,
+  base_calculo DECIMAL(15,2),
+  abatimentos DECIMAL(15,2),
+  numero_dependentes INT,
+  dependentes DECIMAL(15,2),
+  taxa DOUBLE,
+  deducao DECIMAL(15,2),
+  valor DECIMAL(15,2),
+  tipo_funcionario_descricao VARCHAR(50)
 );
 
 CREATE TABLE rel_liquidos (
@@ -321,7 +612,7 @@ CREATE TABLE rescisao (
   aviso_pago INT,
   total_aviso INT,
   id_fgts INT,
-  mtvDeslig INT,
+  mtvDeslig VARCHAR(2),
   saldoFGTS DECIMAL(15,2),
   depositarFGTS DECIMAL(15,2),
   descricao_simplificada VARCHAR(150),
@@ -331,7 +622,8 @@ CREATE TABLE rescisao (
   ferias_proporcionais INT,
   dispensaSemJustaCausa INT,
   dispensaComJustaCausa INT,
-  multaFGTS DECIMAL(15,2)
+  multaFGTS DECIMAL(15,2),
+  recolhimentoFgtsRealizado VARCHAR(1)
 );
 
 CREATE TABLE rescisao_det (
@@ -363,13 +655,32 @@ CREATE TABLE rpa (
   id INT AUTO_INCREMENT PRIMARY KEY,
   ano_mes INT,
   nome VARCHAR(100),
-  data_pagamento DATE
+  data_pagamento DATE,
+  id_terceiro INT,
+  base_inss DECIMAL(15,2),
+  valor_inss DECIMAL(15,2)
+);
+
+CREATE TABLE salario_minimo (
+  ano_mes INT NOT NULL PRIMARY KEY,
+  valor DECIMAL(15,2)
+);
+
+CREATE TABLE secao (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descricao VARCHAR(100)
 );
 
 CREATE TABLE sefip (
   id INT AUTO_INCREMENT PRIMARY KEY,
-  codigo VARCHAR(5),
+  codigo VARCHAR(6),
   descricao VARCHAR(255)
+);
+
+CREATE TABLE setor (
+  id_setor INT NOT NULL,
+  id_departamento INT,
+  descricao VARCHAR(100)
 );
 
 CREATE TABLE tabela_fgts (
@@ -386,6 +697,35 @@ INSERT INTO tabela_fgts (id, descricao, codigo_fgts, codigo_trct, codigo_saque_f
   (3, 'Pedido de demissão', 'J', 'SJ1', '', 0),
   (4, 'Término do contrato por prazo determinado', 'I3', 'FT1', '04', 0);
 
+CREATE TABLE temp_sefip (
+  vInscricaoEmpresa_30 VARCHAR(14),
+  vPISPASEPCI_30 VARCHAR(20),
+  vDataAdmissao_30 DATE,
+  vCategoriaTrabalhador_30 VARCHAR(2),
+  vNomeTrabalhador_30 VARCHAR(150),
+  vMatriculaEmpregado_30 VARCHAR(11),
+  vNumeroCTPS_30 VARCHAR(20),
+  vSerieCTPS_30 VARCHAR(10),
+  vDataOpcao_30 DATE,
+  vDataNascimento_30 DATE,
+  vCBO_30 VARCHAR(10),
+  vBaseCalculo13SalarioPrevSocialCompetencia_30 DECIMAL(15,2),
+  vValorTotal_30 DECIMAL(15,2),
+  vValorDesconto_30 DECIMAL(15,2),
+  vValorFGTS08_30 DECIMAL(15,2),
+  vValorFGTS02_30 DECIMAL(15,2),
+  vOcorrencia_30 VARCHAR(20)
+);
+
+CREATE TABLE terceiro (
+  id INT NOT NULL PRIMARY KEY,
+  nome VARCHAR(150),
+  cpf VARCHAR(20),
+  pis_pasep VARCHAR(20),
+  data_nascimento DATE,
+  id_cbo INT
+);
+
 CREATE TABLE tipo_aviso (
   id INT NOT NULL PRIMARY KEY,
   descricao VARCHAR(150)
@@ -396,3 +736,14 @@ INSERT INTO tipo_aviso (id, descricao) VALUES
   (3, 'Aviso prévio trabalhado com redução de 7 dias corridos'),
   (4, 'Sem aviso prévio'),
   (5, 'Aviso prévio indenizado');
+
+CREATE TABLE tipo_dependente (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100)
+);
+
+CREATE TABLE tipologradouro (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  sigla VARCHAR(10),
+  descricao VARCHAR(50)
+);
