@@ -306,7 +306,7 @@ CREATE TABLE empresa (
 
 CREATE TABLE estado (
   id INT NOT NULL PRIMARY KEY,
-  codigo_estado INT NOT NULL PRIMARY KEY,
+  codigo_estado INT,
   sigla VARCHAR(2),
   descricao VARCHAR(50)
 );

@@ -295,10 +295,9 @@ Public Class TestesSefip
 
     <Fact>
     Public Sub MelvodexImportaColaborador()
-        Limpar("colaborador", "tipologradouro", "bsmunicipio", "estado", "cbo")
+        Limpar("colaborador", "tipologradouro", "bsmunicipio", "cbo")
         Exec("INSERT INTO tipologradouro (id, sigla) VALUES (4, 'R')",
              "INSERT INTO bsmunicipio (codIBGE, nome, codIBGE_Estado) VALUES (3550308, 'São Paulo', 35)",
-             "INSERT INTO estado (codigo_estado, descricao, sigla) VALUES (35, 'São Paulo', 'SP')",
              "INSERT INTO cbo (id, cbo, descricao) VALUES (9, '411005', 'Auxiliar de escritorio')")
         Dim arquivo As String = Planilha("FUNCIONARIO",
                                          {601, "Pedro Alves ", New Date(1992, 4, 7), "RG1", "123.456.789-09", "120.12345.67-8", "R", "Rua Um", "10", "Centro",
