@@ -167,7 +167,8 @@ CREATE TABLE colaborador (
   dia_mes DOUBLE,
   id_banco INT,
   agencia VARCHAR(10),
-  conta VARCHAR(20)
+  conta VARCHAR(20),
+  data_demissao DATE
 );
 
 CREATE TABLE colaborador_convenio (
@@ -211,6 +212,13 @@ CREATE TABLE colaborador_filho (
   descricao_nacionalidade VARCHAR(50)
 );
 
+CREATE TABLE colaborador_pensao (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nome VARCHAR(150),
+  percentual DOUBLE NOT NULL DEFAULT 0
+);
+
 CREATE TABLE configuracao (
   chave VARCHAR(100) NOT NULL PRIMARY KEY,
   valor VARCHAR(255)
@@ -239,7 +247,10 @@ CREATE TABLE decimoterceiro (
   base_irpf DECIMAL(15,2),
   valor_inss DECIMAL(15,2),
   valor_irpf DECIMAL(15,2),
-  valor_salario_base DECIMAL(15,2)
+  valor_salario_base DECIMAL(15,2),
+  porcentagem DOUBLE,
+  id_usuario INT,
+  data_hora_usuario DATETIME
 );
 
 CREATE TABLE decimoterceiro_det (
@@ -266,6 +277,15 @@ CREATE TABLE decimoterceiro_det (
 CREATE TABLE departamento (
   id INT AUTO_INCREMENT PRIMARY KEY,
   descricao VARCHAR(100)
+);
+
+CREATE TABLE diastrabalhado (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ano_mes INT,
+  nome VARCHAR(150),
+  adiantamento VARCHAR(1),
+  dias_trabalhados INT
 );
 
 CREATE TABLE empresa (
@@ -302,6 +322,24 @@ CREATE TABLE empresa (
   cpfPessoaContato VARCHAR(14),
   dddFoneContato VARCHAR(3),
   foneContato VARCHAR(10)
+);
+
+CREATE TABLE emprestimo (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nomeBanco VARCHAR(100),
+  parcelas INT,
+  finalizado INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE emprestimodetalhe (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_emprestimo INT,
+  id_colaborador INT,
+  parcela INT,
+  ano_mes INT,
+  prestacao DECIMAL(15,2),
+  prestacaoPago INT NOT NULL DEFAULT 0
 );
 
 CREATE TABLE estado (
@@ -349,13 +387,78 @@ CREATE TABLE fechamento_competencia (
   fechado INT
 );
 
+CREATE TABLE ferias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nome VARCHAR(150),
+  carteira_trabalho VARCHAR(20),
+  serie VARCHAR(10),
+  periodo_aquisitivo_inicial DATE,
+  periodo_aquisitivo_final DATE,
+  periodo_ferias_inicial DATE,
+  periodo_ferias_final DATE,
+  periodo_abono_inicial DATE,
+  periodo_abono_final DATE,
+  base_calculo DECIMAL(15,2),
+  salario_base DECIMAL(15,2),
+  faltas INT,
+  abono INT,
+  adiantar_13 INT,
+  retorno DATE,
+  pagamento DATE,
+  dias INT,
+  valor_media DECIMAL(15,2),
+  base_calculo_inss DECIMAL(15,2),
+  base_calculo_irpf DECIMAL(15,2),
+  base_calculo_fgts DECIMAL(15,2),
+  valorSalarioReceber DECIMAL(15,2)
+);
+
+CREATE TABLE ferias_aviso (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  periodo_aquisitivo_inicial DATE,
+  periodo_aquisitivo_final DATE,
+  periodo_ferias_inicial DATE,
+  periodo_ferias_final DATE,
+  data_aviso DATE
+);
+
 CREATE TABLE ferias_controle (
   id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
   ferias_finalizada VARCHAR(1),
   total_dias_ferias INT,
   periodo_aquisitivo_inicial DATE,
-  periodo_aquisitivo_final DATE
+  periodo_aquisitivo_final DATE,
+  abono INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE ferias_det (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_ferias INT,
+  id_colaborador INT,
+  id_evento INT,
+  descricao VARCHAR(150),
+  tipo VARCHAR(1),
+  quantidade DOUBLE,
+  valor DECIMAL(15,2),
+  base_inss INT,
+  base_irpf INT,
+  periodoTexto VARCHAR(30),
+  ano_mes INT
+);
+
+CREATE TABLE ferias_empresa (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_ferias INT,
+  valorTotal DECIMAL(15,2),
+  empresa VARCHAR(150),
+  endereco VARCHAR(150),
+  numero VARCHAR(20),
+  cidade VARCHAR(100),
+  dataExtenso VARCHAR(150),
+  valorExtenso VARCHAR(500)
 );
 
 CREATE TABLE folha (
@@ -481,6 +584,24 @@ CREATE TABLE grau_instrucao (
   descricao VARCHAR(100)
 );
 
+CREATE TABLE inss (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  Valor_Teto DECIMAL(15,2),
+  descricao VARCHAR(20)
+);
+
+CREATE TABLE inss_detalhe (
+  id INT NOT NULL,
+  id_inss INT NOT NULL,
+  descricao_legislacao VARCHAR(255),
+  data_publicacao DATE,
+  faixa_inicial DECIMAL(15,2),
+  faixa_final DECIMAL(15,2),
+  percentual DOUBLE,
+  PRIMARY KEY (id_inss, id)
+);
+
 CREATE TABLE irpf (
   id INT AUTO_INCREMENT PRIMARY KEY,
   descricao VARCHAR(6),
@@ -495,6 +616,32 @@ CREATE TABLE irpf_detalhe (
   faixa_final DOUBLE,
   percentual DOUBLE,
   valor_deduzir DOUBLE
+);
+
+CREATE TABLE memoria_13_salario (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ano_mes INT,
+  parcela INT
+);
+
+CREATE TABLE memoria_formula (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  id_colaborador INT,
+  id_evento INT,
+  formula TEXT,
+  formula_resultado TEXT
+);
+
+CREATE TABLE memoria_formula_13_salario (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  id_colaborador INT,
+  id_evento INT,
+  parcela INT,
+  formula TEXT,
+  formula_resultado TEXT
 );
 
 CREATE TABLE motivo_afastamento (
@@ -524,6 +671,23 @@ CREATE TABLE parte_atingida (
   descricao VARCHAR(255)
 );
 
+CREATE TABLE provisao_13_salario (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ano INT,
+  base_fgts DECIMAL(15,2) NOT NULL DEFAULT 0,
+  fgts DECIMAL(15,2) NOT NULL DEFAULT 0,
+  inss DECIMAL(15,2) NOT NULL DEFAULT 0,
+  irrf DECIMAL(15,2) NOT NULL DEFAULT 0,
+  pensao DECIMAL(15,2) NOT NULL DEFAULT 0,
+  sn DECIMAL(15,2) NOT NULL DEFAULT 0,
+  fgts_anterior DECIMAL(15,2) NOT NULL DEFAULT 0,
+  inss_anterior DECIMAL(15,2) NOT NULL DEFAULT 0,
+  pensao_anterior DECIMAL(15,2) NOT NULL DEFAULT 0,
+  irrf_anterior DECIMAL(15,2) NOT NULL DEFAULT 0,
+  sn_anterior DECIMAL(15,2) NOT NULL DEFAULT 0
+);
+
 CREATE TABLE raca (
   id INT AUTO_INCREMENT PRIMARY KEY,
   descricao VARCHAR(50)
@@ -544,7 +708,25 @@ CREATE TABLE rel_encargos_inss (
   id_colaborador INT,
   nome VARCHAR(100),
   tipo VARCHAR(20),
-  tipo_funcionario VARCHAR(1)
+  tipo_funcionario VARCHAR(1),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  base_calculo DECIMAL(15,2),
+  teto DECIMAL(15,2),
+  taxa DOUBLE,
+  valor DECIMAL(15,2)
+);
+
+CREATE TABLE rel_fgts (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  id_tipo INT,
+  nome VARCHAR(150),
+  fgts_base DECIMAL(15,2),
+  taxa DOUBLE,
+  ano_mes_formatado VARCHAR(7),
+  fgts_valor DECIMAL(15,2),
+  tipo VARCHAR(30),
+  ano_mes INT
 );
 
 CREATE TABLE rel_irrf (
@@ -565,7 +747,8 @@ CREATE TABLE rel_irrf (
   taxa DOUBLE,
   deducao DECIMAL(15,2),
   valor DECIMAL(15,2),
-  tipo_funcionario_descricao VARCHAR(50)
+  tipo_funcionario_descricao VARCHAR(50),
+  pensao DECIMAL(15,2)
 );
 
 CREATE TABLE rel_liquidos (
@@ -583,7 +766,36 @@ CREATE TABLE rel_pis (
   base DECIMAL(15,2),
   pis DECIMAL(15,2),
   tipo_funcionario VARCHAR(1),
-  tipo_descricao VARCHAR(50)
+  tipo_descricao VARCHAR(50),
+  id INT AUTO_INCREMENT PRIMARY KEY
+);
+
+CREATE TABLE rel_provisao_ferias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nome VARCHAR(150),
+  mes_ano_formatado VARCHAR(7),
+  mes INT,
+  ano INT,
+  ano_mes INT,
+  vc INT NOT NULL DEFAULT 0,
+  contadorAdicional INT NOT NULL DEFAULT 0,
+  somaAdicional DECIMAL(15,2) NOT NULL DEFAULT 0,
+  acumulada_provissao DECIMAL(15,2) NOT NULL DEFAULT 0,
+  acumulada_inss DECIMAL(15,2) NOT NULL DEFAULT 0,
+  acumulada_fgts DECIMAL(15,2) NOT NULL DEFAULT 0,
+  acumulada_pis DECIMAL(15,2) NOT NULL DEFAULT 0,
+  acumulada_13 DECIMAL(15,2) NOT NULL DEFAULT 0,
+  anterior_provissao DECIMAL(15,2) NOT NULL DEFAULT 0,
+  anterior_inss DECIMAL(15,2) NOT NULL DEFAULT 0,
+  anterior_fgts DECIMAL(15,2) NOT NULL DEFAULT 0,
+  anterior_pis DECIMAL(15,2) NOT NULL DEFAULT 0,
+  anterior_13 DECIMAL(15,2) NOT NULL DEFAULT 0,
+  provisionar_provissao DECIMAL(15,2) NOT NULL DEFAULT 0,
+  provisionar_inss DECIMAL(15,2) NOT NULL DEFAULT 0,
+  provisionar_fgts DECIMAL(15,2) NOT NULL DEFAULT 0,
+  provisionar_pis DECIMAL(15,2) NOT NULL DEFAULT 0,
+  provisionar_13 DECIMAL(15,2) NOT NULL DEFAULT 0
 );
 
 CREATE TABLE rel_resumo (
