@@ -284,12 +284,12 @@ Partial Public Class FrmAfastamento
         lv.Items.Clear()
         If Not ConsultarParametros(sql, rs, Val(txtCodigoColaborador.Text)) Then Exit Sub
         Do Until rs.EOF
-            Dim item As ListViewItem = lv.Items.Add(Format(rs!id, "00000"))
-            item.SubItems.Add(Format(rs!dataAfastamento, "dd/MM/yyyy"))
-            item.SubItems.Add(rs!descricao_motivo & "")
-            item.SubItems.Add(rs!codigo & "")
-            item.SubItems.Add(If(IsDBNull(rs!dataRetorno), "", Format(rs!dataRetorno, "dd/MM/yyyy")))
-            item.SubItems.Add(rs!dias & "")
+            Dim item As ListViewItem = lv.Items.Add(Format(rs.Fields("id").Value, "00000"))
+            item.SubItems.Add(Format(rs.Fields("dataAfastamento").Value, "dd/MM/yyyy"))
+            item.SubItems.Add(rs.Fields("descricao_motivo").Value & "")
+            item.SubItems.Add(rs.Fields("codigo").Value & "")
+            item.SubItems.Add(If(IsDBNull(rs.Fields("dataRetorno").Value), "", Format(rs.Fields("dataRetorno").Value, "dd/MM/yyyy")))
+            item.SubItems.Add(rs.Fields("dias").Value & "")
             rs.MoveNext()
         Loop
     End Sub
@@ -304,41 +304,41 @@ Partial Public Class FrmAfastamento
     Public Sub LocalizarAfastamento(ByVal id As Double)
         Dim rs As ADODB.Recordset = Nothing
         If Not ConsultarParametros("SELECT * FROM `afastamento` WHERE `id` = @p0", rs, id) OrElse rs.EOF Then Exit Sub
-        txtCodigoAfastamento.Text = rs!id.ToString
-        txtCodigoPrincipal.Text = rs!id.ToString
-        txtDataAfastamento.Value = rs!dataAfastamento
-        cmbMotivo.SelectedValue = rs!id_motivo
-        chkEncerrar.Checked = (rs!encerrar = 1)
+        txtCodigoAfastamento.Text = rs.Fields("id").Value.ToString
+        txtCodigoPrincipal.Text = rs.Fields("id").Value.ToString
+        txtDataAfastamento.Value = rs.Fields("dataAfastamento").Value
+        cmbMotivo.SelectedValue = rs.Fields("id_motivo").Value
+        chkEncerrar.Checked = (rs.Fields("encerrar").Value = 1)
         txtDias.Text = ""
-        If Not IsDBNull(rs!dataRetorno) Then
-            txtDataRetorno.Value = rs!dataRetorno
-            txtDataUltimoDiaAfastamento.Value = rs!data_fim_afastamento
-            txtDias.Text = DateDiff(DateInterval.Day, rs!dataAfastamento, rs!dataRetorno).ToString
+        If Not IsDBNull(rs.Fields("dataRetorno").Value) Then
+            txtDataRetorno.Value = rs.Fields("dataRetorno").Value
+            txtDataUltimoDiaAfastamento.Value = rs.Fields("data_fim_afastamento").Value
+            txtDias.Text = DateDiff(DateInterval.Day, rs.Fields("dataAfastamento").Value, rs.Fields("dataRetorno").Value).ToString
         End If
-        txtObservacao.Text = rs!observacao & ""
-        chkBaseAdicionalNoturno.Checked = (rs!mesmo_motivo & "" = "S")
-        If Not IsDBNull(rs!data_acidente) Then txtDataAcidente.Value = rs!data_acidente
-        SelecionarCodigo(cmbTipoAcidente, rs!codigo_tipoAcidente)
-        txtHoraAcidente.Text = rs!hora_acidente & ""
-        txtHoraAntesAcidente.Text = rs!hora_trabalhadas & ""
-        SelecionarCodigo(cmbTipoCAT, rs!codigo_tipoCat)
-        txtDataObito.Checked = (rs!houve_obito & "" = "S")
-        If Not IsDBNull(rs!data_obito) Then txtDataObito.Value = rs!data_obito
-        chkComunicadoPolicia.Checked = (rs!comunicado_policial & "" = "S")
-        SelecionarCodigo(cboIniciativaCAT, rs!codigo_iniciativaCat)
-        SelecionarCodigo(cmbTipoLocalAcidente, rs!codigo_localAcidente)
-        SelecionarCodigo(cboParteAtiginda, rs!codigo_lateralidadeAtingida)
-        SelecionarCodigo(cmbAcidente, rs!acidente_transito)
-        LocalizarParteAtingida(Val(rs!codigo_parteAtingida & ""))
-        LocalizarAgente(Val(rs!codigo_agenteCausadoro & ""))
-        LocalizarGeradora(Val(rs!codigo_geradoraAcidente & ""))
-        txtMedico.Text = rs!medico & ""
-        txtCrm.Text = rs!crm & ""
-        cmbEstado.SelectedIndex = cmbEstado.FindStringExact(rs!descricao_uf_crm & "")
-        LocalizarCid(Val(rs!id_cid & ""))
-        SelecionarCodigo(cmbTipo, rs!tipo_estabilidade)
-        If Not IsDBNull(rs!data_inicial) Then txtDataInicio.Value = rs!data_inicial
-        If Not IsDBNull(rs!data_fim) Then txtDataFim.Value = rs!data_fim
+        txtObservacao.Text = rs.Fields("observacao").Value & ""
+        chkBaseAdicionalNoturno.Checked = (rs.Fields("mesmo_motivo").Value & "" = "S")
+        If Not IsDBNull(rs.Fields("data_acidente").Value) Then txtDataAcidente.Value = rs.Fields("data_acidente").Value
+        SelecionarCodigo(cmbTipoAcidente, rs.Fields("codigo_tipoAcidente").Value)
+        txtHoraAcidente.Text = rs.Fields("hora_acidente").Value & ""
+        txtHoraAntesAcidente.Text = rs.Fields("hora_trabalhadas").Value & ""
+        SelecionarCodigo(cmbTipoCAT, rs.Fields("codigo_tipoCat").Value)
+        txtDataObito.Checked = (rs.Fields("houve_obito").Value & "" = "S")
+        If Not IsDBNull(rs.Fields("data_obito").Value) Then txtDataObito.Value = rs.Fields("data_obito").Value
+        chkComunicadoPolicia.Checked = (rs.Fields("comunicado_policial").Value & "" = "S")
+        SelecionarCodigo(cboIniciativaCAT, rs.Fields("codigo_iniciativaCat").Value)
+        SelecionarCodigo(cmbTipoLocalAcidente, rs.Fields("codigo_localAcidente").Value)
+        SelecionarCodigo(cboParteAtiginda, rs.Fields("codigo_lateralidadeAtingida").Value)
+        SelecionarCodigo(cmbAcidente, rs.Fields("acidente_transito").Value)
+        LocalizarParteAtingida(Val(rs.Fields("codigo_parteAtingida").Value & ""))
+        LocalizarAgente(Val(rs.Fields("codigo_agenteCausadoro").Value & ""))
+        LocalizarGeradora(Val(rs.Fields("codigo_geradoraAcidente").Value & ""))
+        txtMedico.Text = rs.Fields("medico").Value & ""
+        txtCrm.Text = rs.Fields("crm").Value & ""
+        cmbEstado.SelectedIndex = cmbEstado.FindStringExact(rs.Fields("descricao_uf_crm").Value & "")
+        LocalizarCid(Val(rs.Fields("id_cid").Value & ""))
+        SelecionarCodigo(cmbTipo, rs.Fields("tipo_estabilidade").Value)
+        If Not IsDBNull(rs.Fields("data_inicial").Value) Then txtDataInicio.Value = rs.Fields("data_inicial").Value
+        If Not IsDBNull(rs.Fields("data_fim").Value) Then txtDataFim.Value = rs.Fields("data_fim").Value
     End Sub
 
     Private Sub lv_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv.Click
@@ -381,9 +381,9 @@ Partial Public Class FrmAfastamento
         txtSefip.Text = ""
         If cmbMotivo.SelectedIndex < 0 OrElse Not IsNumeric(cmbMotivo.SelectedValue) Then Exit Sub
         If ConsultarParametros("SELECT s.id, s.codigo, s.descricao FROM `motivo_afastamento` m INNER JOIN `sefip` s ON s.id = m.codigo_sefip WHERE m.id = @p0", rs, cmbMotivo.SelectedValue) AndAlso Not rs.EOF Then
-            txtIdSefip.Text = Format(rs!id, "00000")
-            txtCodigoSefip.Text = rs!codigo & ""
-            txtSefip.Text = rs!descricao & ""
+            txtIdSefip.Text = Format(rs.Fields("id").Value, "00000")
+            txtCodigoSefip.Text = rs.Fields("codigo").Value & ""
+            txtSefip.Text = rs.Fields("descricao").Value & ""
         End If
     End Sub
 
@@ -426,9 +426,9 @@ Partial Public Class FrmAfastamento
         txtDescricao.Text = ""
         If txtCodigo IsNot Nothing Then txtCodigo.Text = ""
         If id = 0 OrElse Not ConsultarParametros("SELECT * FROM `" & tabela & "` WHERE `id` = @p0", rs, id) OrElse rs.EOF Then Exit Sub
-        txtId.Text = rs!id.ToString
-        txtDescricao.Text = rs!descricao & ""
-        If txtCodigo IsNot Nothing Then txtCodigo.Text = rs!codigo_cid & ""
+        txtId.Text = rs.Fields("id").Value.ToString
+        txtDescricao.Text = rs.Fields("descricao").Value & ""
+        If txtCodigo IsNot Nothing Then txtCodigo.Text = rs.Fields("codigo_cid").Value & ""
     End Sub
 
     Public Sub LocalizarCid(ByVal id As Double)

@@ -106,10 +106,10 @@ Partial Public Class FrmGeracaoArquivoDirf
             End If
 
             linhas.Add("Dirf|" & CStr(CInt(ano) + 1) & "|" & ano & "|" & IIf(rbRetificadoraSim.Checked, "S", "N") & "|" & txtNumeroRecibo.Text.Trim & "|" & txtIdentificadorLayout.Text.Trim.ToUpper & "|")
-            linhas.Add("RESPO|" & Modulos.classPrincipal.DesFormatar(rs("cpfPessoaContato")) & "|" & Modulos.classPrincipal.Retira_Acentuacao(rs("nomePessoaContato") & "").Trim & "|" &
-                       Modulos.classPrincipal.DesFormatar(rs("dddFoneContato")) & "|" & Modulos.classPrincipal.DesFormatar(rs("foneContato")) & "||||")
-            linhas.Add("DECPJ|" & Modulos.classPrincipal.DesFormatar(rs("cnpj")) & "|" & Modulos.classPrincipal.Retira_Acentuacao(rs("razao_social") & "").Trim & "|0|" &
-                       Modulos.classPrincipal.DesFormatar(rs("cpfPessoaContato")) & "|N|N|N|N|N|N|N|N||")
+            linhas.Add("RESPO|" & Modulos.classPrincipal.DesFormatar(rs.Fields("cpfPessoaContato").Value) & "|" & Modulos.classPrincipal.Retira_Acentuacao(rs.Fields("nomePessoaContato").Value & "").Trim & "|" &
+                       Modulos.classPrincipal.DesFormatar(rs.Fields("dddFoneContato").Value) & "|" & Modulos.classPrincipal.DesFormatar(rs.Fields("foneContato").Value) & "||||")
+            linhas.Add("DECPJ|" & Modulos.classPrincipal.DesFormatar(rs.Fields("cnpj").Value) & "|" & Modulos.classPrincipal.Retira_Acentuacao(rs.Fields("razao_social").Value & "").Trim & "|0|" &
+                       Modulos.classPrincipal.DesFormatar(rs.Fields("cpfPessoaContato").Value) & "|N|N|N|N|N|N|N|N||")
 
             strSQL = "SELECT IF(r.tipo_funcionario = 'RPA', '0588', '0561') receita, IFNULL(IF(r.tipo_funcionario = 'RPA', t.cpf, c.cpf), '') cpf_beneficiario, MAX(r.nome) nome, "
             strSQL &= "IF(r.tipo = '13º Salário', 13, MONTH(r.data_pagamento)) mes, SUM(r.base_calculo) rendimento, SUM(r.abatimentos) previdencia, "
@@ -128,7 +128,7 @@ Partial Public Class FrmGeracaoArquivoDirf
             Dim aberto As Boolean = False
             Dim valores(3, 13) As Double
             Do
-                If rs.EOF OrElse rs("receita") <> receita OrElse rs("cpf_beneficiario") <> cpf Then
+                If rs.EOF OrElse rs.Fields("receita").Value <> receita OrElse rs.Fields("cpf_beneficiario").Value <> cpf Then
                     ' The beneficiary read so far is complete: one record per kind of value.
                     If aberto Then
                         Dim registros() As String = {"RTRT", "RTPO", "RTDP", "RTIRF"}
@@ -143,19 +143,19 @@ Partial Public Class FrmGeracaoArquivoDirf
                         Next
                     End If
                     If rs.EOF Then Exit Do
-                    If rs("receita") <> receita Then
-                        receita = rs("receita")
+                    If rs.Fields("receita").Value <> receita Then
+                        receita = rs.Fields("receita").Value
                         linhas.Add("IDREC|" & receita & "|")
                     End If
-                    cpf = rs("cpf_beneficiario")
+                    cpf = rs.Fields("cpf_beneficiario").Value
                     aberto = True
-                    linhas.Add("BPFDEC|" & Modulos.classPrincipal.DesFormatar(cpf) & "|" & Modulos.classPrincipal.Retira_Acentuacao(rs("nome") & "").Trim & "||N|N|")
+                    linhas.Add("BPFDEC|" & Modulos.classPrincipal.DesFormatar(cpf) & "|" & Modulos.classPrincipal.Retira_Acentuacao(rs.Fields("nome").Value & "").Trim & "||N|N|")
                     ReDim valores(3, 13)
                 End If
-                valores(0, rs("mes")) += rs("rendimento")
-                valores(1, rs("mes")) += rs("previdencia")
-                valores(2, rs("mes")) += rs("dependentes")
-                valores(3, rs("mes")) += rs("imposto")
+                valores(0, rs.Fields("mes").Value) += rs.Fields("rendimento").Value
+                valores(1, rs.Fields("mes").Value) += rs.Fields("previdencia").Value
+                valores(2, rs.Fields("mes").Value) += rs.Fields("dependentes").Value
+                valores(3, rs.Fields("mes").Value) += rs.Fields("imposto").Value
                 rs.MoveNext()
             Loop
             linhas.Add("FIMDirf|")

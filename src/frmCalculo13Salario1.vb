@@ -836,7 +836,7 @@ Partial Public Class frmCalculo13Salario
                 sSQL = "Select * from colaborador where id = '" & idColaborador & "' "
                 If Consultar(sSQL, rs) Then
                     If rs.RecordCount > 0 Then
-                        nomeColaborador = IIf(IsDBNull(rs.Fields("nome").Value), "", rs.Fields("nome").Value)
+                        nomeColaborador = IIf(IsDBNull(rs("nome").Value), "", rs("nome").Value)
                     End If
                 End If
                 If Not rs Is Nothing Then rs.Close()

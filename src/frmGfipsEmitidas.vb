@@ -39,15 +39,15 @@ Public Class frmGfipsEmitidas
 
         Do Until rs.EOF
             ' competencia is yyyyMM and data_emissao yyyyMMdd; both are shown day/month first.
-            Dim competencia As String = rs("competencia") & ""
-            Dim emissao As String = rs("data_emissao") & ""
-            Dim item As ListViewItem = lvGeracoes.Items.Add(Format(rs("id"), "00000"))
+            Dim competencia As String = rs.Fields("competencia").Value & ""
+            Dim emissao As String = rs.Fields("data_emissao").Value & ""
+            Dim item As ListViewItem = lvGeracoes.Items.Add(Format(rs.Fields("id").Value, "00000"))
             item.SubItems.Add(Mid(competencia, 5, 2) & "/" & Mid(competencia, 1, 4))
-            item.SubItems.Add(rs("tipo_folha") & "")
+            item.SubItems.Add(rs.Fields("tipo_folha").Value & "")
             item.SubItems.Add(If(emissao = "", "", Mid(emissao, 7, 2) & "/" & Mid(emissao, 5, 2) & "/" & Mid(emissao, 1, 4)))
-            item.SubItems.Add(If(IsDBNull(rs("valor_total")), "", Format(rs("valor_total"), "Standard")))
-            item.SubItems.Add(If(IsDBNull(rs("valor_fgts")), "", Format(rs("valor_fgts"), "Standard")))
-            item.SubItems.Add(If(rs("cancelada") & "" = "1", "Sim", "Não"))
+            item.SubItems.Add(If(IsDBNull(rs.Fields("valor_total").Value), "", Format(rs.Fields("valor_total").Value, "Standard")))
+            item.SubItems.Add(If(IsDBNull(rs.Fields("valor_fgts").Value), "", Format(rs.Fields("valor_fgts").Value, "Standard")))
+            item.SubItems.Add(If(rs.Fields("cancelada").Value & "" = "1", "Sim", "Não"))
             rs.MoveNext()
         Loop
     End Sub

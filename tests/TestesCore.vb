@@ -20,9 +20,15 @@ Public Class TestesCore
     <Fact>
     Public Sub RecordsetLidoSemValueEntraEmContas()
         Dim rs As ADODB.Recordset = Nothing
-        classMySQL.Consultar("SELECT 2.5 AS valor, 'P' AS tipo", rs)
+        classMySQL.Consultar("SELECT 2.5 AS valor, 'P' AS tipo, NULL AS nada, DATE('2025-03-01') AS dia", rs)
         Assert.Equal(5.0, CDbl(rs!valor * 2))
         Assert.True(rs!tipo = "P")
+        Dim quantidade As Double = rs!valor
+        Assert.Equal(2.5, quantidade)
+        Assert.Equal("P", rs("tipo").Value)
+        Assert.Equal("x2,5", "x" & rs!valor)
+        Assert.True(IsDBNull(rs("nada").Value))
+        Assert.Equal("01/03/2025", Format(rs!dia, "dd/MM/yyyy"))
     End Sub
 
     <Fact>
@@ -126,9 +132,9 @@ Public Class TestesCore
         Dim rs As ADODB.Recordset = Nothing
         classMySQL.Consultar("SELECT * FROM rastreamento", rs)
         Assert.Equal(1, rs.RecordCount)
-        Assert.Equal("FOLHA", rs!modulo)
-        Assert.Equal("202503", rs!ano_mes)
-        Assert.Equal("admin", rs!usuario)
+        Assert.Equal("FOLHA", rs.Fields("modulo").Value)
+        Assert.Equal("202503", rs.Fields("ano_mes").Value)
+        Assert.Equal("admin", rs.Fields("usuario").Value)
     End Sub
 
     <Fact>

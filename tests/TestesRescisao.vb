@@ -236,7 +236,7 @@ Public Class TestesRescisao
             f.btCalcular.PerformClick()
             Dim rs As ADODB.Recordset = Nothing
             classMySQL.Consultar("SELECT GROUP_CONCAT(CONCAT(id_evento, '=', quantidade, 'x', valor) ORDER BY id_evento SEPARATOR ' ') AS linhas FROM rescisao_det WHERE id_colaborador = 9601", rs)
-            Assert.Equal("600=20.00x1999.99 601=7.00x1921.48 603=5.00x150.00 604=12.00x245.45 606=1.00x3000.00 607=1.00x1000.00 614=4.00x3000.00 615=1.00x1006.82 616=1.00x20.46 622=45.00x4500.00", rs!linhas)
+            Assert.Equal("600=20.00x1999.99 601=7.00x1921.48 603=5.00x150.00 604=12.00x245.45 606=1.00x3000.00 607=1.00x1000.00 614=4.00x3000.00 615=1.00x1006.82 616=1.00x20.46 622=45.00x4500.00", rs.Fields("linhas").Value)
             Assert.Equal("16.844,20", f.txtTotalProventos.Text)
             Assert.Equal("16.844,20", f.txtTotalLiquido.Text)
             Assert.Equal("3000.00|45|2|1|35", Valor("SELECT CONCAT_WS('|', salario, total_aviso, mtvDeslig, id_fgts, estado_crm) FROM rescisao WHERE id_colaborador = 9601"))
