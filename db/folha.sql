@@ -4,33 +4,48 @@
 CREATE TABLE afastamento (
   id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
+  id_autonomo INT,
   dataAfastamento DATE,
   dataRetorno DATE,
+  data_fim_afastamento DATE,
+  encerrar INT DEFAULT 0,
   id_motivo INT,
-  observacao VARCHAR(500),
+  descricao_motivo VARCHAR(150),
+  id_sefip INT,
+  observacao TEXT,
+  mesmo_motivo VARCHAR(1),
   data_acidente DATE,
-  codigo_tipoAcidente VARCHAR(20),
-  hora_acidente VARCHAR(10),
-  hora_trabalhadas VARCHAR(10),
-  codigo_tipoCat VARCHAR(10),
-  houve_obito INT,
+  codigo_tipoAcidente INT,
+  hora_acidente VARCHAR(5),
+  hora_trabalhadas VARCHAR(5),
+  codigo_tipoCat INT,
+  houve_obito VARCHAR(1),
   data_obito DATE,
-  comunicado_policial INT,
-  codigo_geradoraAcidente VARCHAR(20),
-  codigo_iniciativaCat VARCHAR(10),
-  codigo_localAcidente VARCHAR(10),
-  codigo_parteAtingida VARCHAR(20),
-  codigo_lateralidadeAtingida VARCHAR(10),
-  codigo_agenteCausadoro VARCHAR(20),
+  comunicado_policial VARCHAR(1),
+  codigo_iniciativaCat INT,
+  codigo_localAcidente INT,
+  codigo_lateralidadeAtingida INT,
+  codigo_parteAtingida INT,
+  codigo_agenteCausadoro INT,
+  codigo_geradoraAcidente INT,
+  acidente_transito INT,
   medico VARCHAR(100),
   crm VARCHAR(20),
   descricao_uf_crm VARCHAR(2),
   data_atendimento DATE,
-  horario_atendimento VARCHAR(10),
-  indicador_internacao VARCHAR(5),
-  duracao_tratamento VARCHAR(10),
-  indicador_afastamento VARCHAR(5),
-  id_cid VARCHAR(10)
+  horario_atendimento VARCHAR(5),
+  indicador_internacao VARCHAR(1),
+  duracao_tratamento INT,
+  indicador_afastamento VARCHAR(1),
+  id_cid INT,
+  tipo_estabilidade INT,
+  data_inicial DATE,
+  data_fim DATE
+);
+
+CREATE TABLE agente_causador (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(255)
 );
 
 CREATE TABLE arquivo_esocial_s_1000 (
@@ -980,51 +995,136 @@ CREATE TABLE arquivo_esocial_s_5003_inconsistencias (
   data_evento DATETIME
 );
 
+CREATE TABLE autonomo (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nome VARCHAR(150),
+  cpf VARCHAR(20),
+  rg VARCHAR(20),
+  orgao VARCHAR(20),
+  sexo VARCHAR(20),
+  data_nascimento VARCHAR(20),
+  data_admissao VARCHAR(20),
+  dtAlteracao DATE,
+  id_raca INT,
+  id_deficiencia INT,
+  id_grau_instrucao INT,
+  id_nacionalidade INT,
+  descricao_nacionalidade VARCHAR(50),
+  carteira_trabalho VARCHAR(20),
+  serie VARCHAR(10),
+  pis_pasep VARCHAR(20),
+  id_cbo INT,
+  descricao_cbo VARCHAR(200),
+  salario_base DECIMAL(15,2),
+  horas_mes DOUBLE,
+  dia_mes DOUBLE,
+  ativo INT,
+  logradouro VARCHAR(150),
+  numero VARCHAR(20),
+  bairro VARCHAR(100),
+  complemento VARCHAR(100),
+  cep VARCHAR(10),
+  id_estado INT,
+  descricao_estado VARCHAR(50),
+  id_municipio INT,
+  descricao_municipio VARCHAR(100),
+  codTipoLogradouro INT,
+  id_centroCusto INT,
+  id_categoria INT
+);
+
+CREATE TABLE bsmunicipio (
+  codIBGE INT NOT NULL PRIMARY KEY,
+  nome VARCHAR(100),
+  codIBGE_Estado INT
+);
+
 CREATE TABLE cbo (
-  id INT NOT NULL PRIMARY KEY,
+  id INT AUTO_INCREMENT PRIMARY KEY,
   cbo VARCHAR(10),
   descricao VARCHAR(200),
   iniValid VARCHAR(7)
 );
 
+CREATE TABLE cid (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  codigo_cid VARCHAR(10),
+  descricao VARCHAR(255)
+);
+
+CREATE TABLE cipa (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  dataEstabilidade DATE
+);
+
 CREATE TABLE colaborador (
   id INT AUTO_INCREMENT PRIMARY KEY,
-  nome VARCHAR(100),
-  cpf VARCHAR(14),
-  pis_pasep VARCHAR(14),
-  sexo VARCHAR(1),
-  id_raca INT,
-  estado_civil INT,
-  id_grau_instrucao INT,
-  data_nascimento DATE,
-  id_nacionalidade INT,
-  codTipoLogradouro INT,
-  logradouro VARCHAR(100),
-  numero VARCHAR(10),
-  complemento VARCHAR(50),
-  bairro VARCHAR(60),
-  cep VARCHAR(10),
-  id_municipio VARCHAR(10),
-  id_estado INT,
+  nome VARCHAR(150),
+  cpf VARCHAR(20),
+  rg VARCHAR(20),
+  cnh VARCHAR(20),
+  categoria VARCHAR(5),
+  dataEmissao DATE,
+  dataVencimento DATE,
   data_admissao DATE,
-  data_demissao DATE,
-  dtAlteracao DATE,
-  CodTipoAdmissao INT,
   salario_base DECIMAL(15,2),
   horas_mes DOUBLE,
+  calculo_mes_dia INT,
+  id_categoria INT,
+  pis_pasep VARCHAR(20),
+  data_nascimento DATE,
+  ano_chegada VARCHAR(4),
+  estado_civil VARCHAR(20),
+  dtAlteracao DATE,
+  dtAlteracaoEndereco DATE,
+  carteira_trabalho VARCHAR(20),
+  serie VARCHAR(10),
+  id_cbo INT,
+  descricao_cbo VARCHAR(200),
+  id_grau_instrucao INT,
+  descricao_grau_instrucao VARCHAR(100),
+  codTipoLogradouro INT,
+  logradouro VARCHAR(150),
+  numero VARCHAR(20),
+  bairro VARCHAR(100),
+  cep VARCHAR(10),
+  id_estado INT,
+  descricao_estado VARCHAR(50),
+  id_municipio INT,
+  descricao_municipio VARCHAR(100),
+  email VARCHAR(100),
+  id_nacionalidade INT,
+  descricao_nacionalidade VARCHAR(50),
+  id_departamento INT,
+  descricao_departamento VARCHAR(100),
+  id_setor INT,
+  descricao_setor VARCHAR(100),
+  id_secao INT,
+  descricao_secao VARCHAR(100),
+  id_centroCusto INT,
+  id_horario INT,
+  horario_entre_dias INT,
+  nome_pai VARCHAR(150),
+  nome_mae VARCHAR(150),
+  sexo VARCHAR(1),
+  id_raca INT,
+  descricao_raca VARCHAR(50),
+  id_deficiencia INT,
+  descricao_deficiencia VARCHAR(50),
+  dia_mes DOUBLE,
+  id_banco INT,
+  agencia VARCHAR(10),
+  conta VARCHAR(20),
+  data_demissao DATE,
+  complemento VARCHAR(50),
+  CodTipoAdmissao INT,
   CodRegimeJornada INT,
   CodTempoParcial INT,
   CodTipoJornada INT,
   id_sindicato INT,
-  id_cbo INT,
-  descricao_cbo VARCHAR(200),
   id_grupo INT,
-  nome_mae VARCHAR(100),
-  nome_pai VARCHAR(100),
-  id_deficiencia INT,
-  descricao_departamento VARCHAR(100),
   ColaboradorSemVinculo INT,
-  id_categoria INT,
   id_contrato INT
 );
 
@@ -1045,16 +1145,53 @@ CREATE TABLE colaborador_agente_nocivo (
   ufoc INT
 );
 
+CREATE TABLE colaborador_convenio (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nome VARCHAR(150),
+  data_nascimento DATE,
+  tipo INT,
+  parentesco VARCHAR(50)
+);
+
+CREATE TABLE colaborador_evento (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  id_evento INT,
+  descricao VARCHAR(100),
+  quantidade DOUBLE,
+  valor DOUBLE,
+  tipo_calculo VARCHAR(20),
+  fixo INT,
+  ano_mes VARCHAR(6),
+  base_calculo VARCHAR(50),
+  dias_uteis INT,
+  domingos_feriados INT,
+  tipo VARCHAR(20)
+);
+
 CREATE TABLE colaborador_filho (
   id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
-  tpDep VARCHAR(2),
-  nome VARCHAR(100),
+  nome VARCHAR(150),
+  cpf VARCHAR(20),
   data_nascimento DATE,
-  cpf VARCHAR(14),
-  depIRRF VARCHAR(1),
-  depSF VARCHAR(1),
+  tpDep VARCHAR(5),
+  tpDep_descricao VARCHAR(100),
+  depIrrf VARCHAR(1),
+  depSf VARCHAR(1),
+  id_sexo INT,
+  descricao_sexo VARCHAR(20),
+  id_nacionalidade INT,
+  descricao_nacionalidade VARCHAR(50),
   deficiente INT
+);
+
+CREATE TABLE colaborador_pensao (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nome VARCHAR(150),
+  percentual DOUBLE NOT NULL DEFAULT 0
 );
 
 CREATE TABLE configuracao (
@@ -1076,25 +1213,49 @@ CREATE TABLE configuracoes_esocial (
 );
 
 CREATE TABLE decimoterceiro (
-  id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
-  ano VARCHAR(4),
+  nome VARCHAR(150),
+  ano INT,
+  ano_mes INT,
   parcela INT,
-  cpf VARCHAR(14),
-  dtPagto DATE
+  dtPagto DATE,
+  valorSalarioReceber DECIMAL(15,2),
+  base_fgts DECIMAL(15,2),
+  valor_fgts DECIMAL(15,2),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  cpf VARCHAR(20),
+  rg VARCHAR(20),
+  id_cbo INT,
+  descricao_cbo VARCHAR(200),
+  base_inss DECIMAL(15,2),
+  base_irpf DECIMAL(15,2),
+  valor_inss DECIMAL(15,2),
+  valor_irpf DECIMAL(15,2),
+  valor_salario_base DECIMAL(15,2),
+  porcentagem DOUBLE,
+  id_usuario INT,
+  data_hora_usuario DATETIME
 );
 
 CREATE TABLE decimoterceiro_det (
-  id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
-  ano VARCHAR(4),
-  ano_mes VARCHAR(6),
+  ano INT,
   parcela INT,
+  ano_mes INT,
   id_evento INT,
   descricao VARCHAR(100),
-  quantidade DOUBLE,
+  quantidade DECIMAL(15,2),
   valor DECIMAL(15,2),
   tipo VARCHAR(1),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  base_inss INT,
+  base_fgts INT,
+  base_irpf INT,
+  base_calculo VARCHAR(50),
+  tipo_calculo VARCHAR(10),
+  tipo_processamento VARCHAR(10),
+  base_adicional_noturno INT,
+  salarioBase DECIMAL(15,2),
   dtPagto DATE
 );
 
@@ -1103,45 +1264,93 @@ CREATE TABLE deficiencia (
   descricao VARCHAR(100)
 );
 
+CREATE TABLE departamento (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descricao VARCHAR(100)
+);
+
+CREATE TABLE diastrabalhado (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ano_mes INT,
+  nome VARCHAR(150),
+  adiantamento VARCHAR(1),
+  dias_trabalhados INT
+);
+
 CREATE TABLE empresa (
   id INT AUTO_INCREMENT PRIMARY KEY,
   razao_social VARCHAR(150),
+  sigla VARCHAR(20),
   cnpj VARCHAR(14),
-  cnpj_formatado VARCHAR(18),
+  cnpj_formatado VARCHAR(20),
   nat_juridica VARCHAR(10),
-  class_tributaria VARCHAR(5),
-  ind_construtora VARCHAR(5),
-  pequeno_porte VARCHAR(5),
-  data_inclusao DATE,
+  class_tributaria VARCHAR(2),
   cnae VARCHAR(10),
-  rat VARCHAR(10),
-  fap VARCHAR(10),
-  rat_dif_cnae VARCHAR(10),
-  fap_dif_cnae VARCHAR(10),
-  proc_rat_dif_cnae VARCHAR(20),
-  proc_fap_dif_cnae VARCHAR(20),
-  susp_rat_dif_cnae VARCHAR(20),
-  susp_fap_dif_cnae VARCHAR(20),
-  proc_dispensa_contr_apr VARCHAR(20),
-  proc_dispensa_contr_pcd VARCHAR(20),
-  fpas VARCHAR(10),
-  descricao_logradouro VARCHAR(100),
-  numero VARCHAR(10),
+  fpas VARCHAR(3),
+  rat VARCHAR(2),
+  fap DECIMAL(15,4),
+  data_inclusao DATE,
+  ind_construtora INT,
+  pequeno_porte INT,
+  rat_dif_cnae VARCHAR(1),
+  fap_dif_cnae DECIMAL(15,4),
+  proc_rat_dif_cnae VARCHAR(1),
+  proc_fap_dif_cnae VARCHAR(1),
+  susp_rat_dif_cnae VARCHAR(21),
+  susp_fap_dif_cnae VARCHAR(21),
+  proc_dispensa_contr_apr VARCHAR(21),
+  proc_dispensa_contr_pcd VARCHAR(21),
+  descricao_logradouro VARCHAR(150),
+  numero VARCHAR(20),
+  descricao_bairro VARCHAR(100),
   cep VARCHAR(10),
-  id_municipio VARCHAR(10),
-  descricao_estado VARCHAR(2)
+  id_municipio VARCHAR(7),
+  descricao_municipio VARCHAR(100),
+  descricao_estado VARCHAR(2),
+  nomePessoaContato VARCHAR(100),
+  cpfPessoaContato VARCHAR(14),
+  dddFoneContato VARCHAR(3),
+  foneContato VARCHAR(10)
+);
+
+CREATE TABLE emprestimo (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nomeBanco VARCHAR(100),
+  parcelas INT,
+  finalizado INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE emprestimodetalhe (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_emprestimo INT,
+  id_colaborador INT,
+  parcela INT,
+  ano_mes INT,
+  prestacao DECIMAL(15,2),
+  prestacaoPago INT NOT NULL DEFAULT 0
 );
 
 CREATE TABLE estado (
-  codigo_estado INT NOT NULL PRIMARY KEY,
+  id INT NOT NULL PRIMARY KEY,
+  codigo_estado INT,
   sigla VARCHAR(2),
   descricao VARCHAR(50)
 );
+INSERT INTO estado (id, codigo_estado, sigla) VALUES
+  (11, 11, 'RO'), (12, 12, 'AC'), (13, 13, 'AM'), (14, 14, 'RR'), (15, 15, 'PA'), (16, 16, 'AP'), (17, 17, 'TO'), (21, 21, 'MA'), (22, 22, 'PI'),
+  (23, 23, 'CE'), (24, 24, 'RN'), (25, 25, 'PB'), (26, 26, 'PE'), (27, 27, 'AL'), (28, 28, 'SE'), (29, 29, 'BA'), (31, 31, 'MG'), (32, 32, 'ES'),
+  (33, 33, 'RJ'), (35, 35, 'SP'), (41, 41, 'PR'), (42, 42, 'SC'), (43, 43, 'RS'), (50, 50, 'MS'), (51, 51, 'MT'), (52, 52, 'GO'), (53, 53, 'DF');
 
 CREATE TABLE evento (
   id INT NOT NULL PRIMARY KEY,
   descricao VARCHAR(100),
   tipo VARCHAR(1),
+  tipo_calculo VARCHAR(1),
+  provento INT,
+  valor DECIMAL(15,2),
+  base_calculo VARCHAR(50),
   codigo_tabela03 VARCHAR(10),
   data_inclusao DATE
 );
@@ -1164,40 +1373,210 @@ CREATE TABLE eventosEsocial (
   Observacao VARCHAR(500)
 );
 
+CREATE TABLE fechamento_competencia (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  mes VARCHAR(2),
+  ano VARCHAR(4),
+  fechado INT
+);
+
 CREATE TABLE ferias (
   id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
-  ano_mes VARCHAR(6),
-  periodo_ferias_inicial DATE,
+  nome VARCHAR(150),
+  carteira_trabalho VARCHAR(20),
+  serie VARCHAR(10),
   periodo_aquisitivo_inicial DATE,
   periodo_aquisitivo_final DATE,
+  periodo_ferias_inicial DATE,
+  periodo_ferias_final DATE,
+  periodo_abono_inicial DATE,
+  periodo_abono_final DATE,
+  base_calculo DECIMAL(15,2),
+  salario_base DECIMAL(15,2),
+  faltas INT,
+  abono INT,
+  adiantar_13 INT,
+  retorno DATE,
+  pagamento DATE,
+  dias INT,
+  valor_media DECIMAL(15,2),
+  base_calculo_inss DECIMAL(15,2),
+  base_calculo_irpf DECIMAL(15,2),
+  base_calculo_fgts DECIMAL(15,2),
   valorSalarioReceber DECIMAL(15,2),
-  pagamento DATE
+  ano_mes VARCHAR(6)
+);
+
+CREATE TABLE ferias_aviso (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  periodo_aquisitivo_inicial DATE,
+  periodo_aquisitivo_final DATE,
+  periodo_ferias_inicial DATE,
+  periodo_ferias_final DATE,
+  data_aviso DATE
+);
+
+CREATE TABLE ferias_controle (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ferias_finalizada VARCHAR(1),
+  total_dias_ferias INT,
+  periodo_aquisitivo_inicial DATE,
+  periodo_aquisitivo_final DATE,
+  abono INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE ferias_det (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_ferias INT,
+  id_colaborador INT,
+  id_evento INT,
+  descricao VARCHAR(150),
+  tipo VARCHAR(1),
+  quantidade DOUBLE,
+  valor DECIMAL(15,2),
+  base_inss INT,
+  base_irpf INT,
+  periodoTexto VARCHAR(30),
+  ano_mes INT
+);
+
+CREATE TABLE ferias_empresa (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_ferias INT,
+  valorTotal DECIMAL(15,2),
+  empresa VARCHAR(150),
+  endereco VARCHAR(150),
+  numero VARCHAR(20),
+  cidade VARCHAR(100),
+  dataExtenso VARCHAR(150),
+  valorExtenso VARCHAR(500)
 );
 
 CREATE TABLE folha (
   id INT AUTO_INCREMENT PRIMARY KEY,
-  id_colaborador INT,
   ano_mes VARCHAR(6),
-  cpf VARCHAR(14),
-  dtPagto DATE
+  id_colaborador INT,
+  nome VARCHAR(150),
+  cpf VARCHAR(20),
+  rg VARCHAR(20),
+  id_cbo INT,
+  descricao_cbo VARCHAR(200),
+  dtPagto DATE,
+  valorBaseFgts DECIMAL(15,2)
 );
 
-CREATE TABLE folha_det (
+CREATE TABLE folha_adiantamento (
   id INT AUTO_INCREMENT PRIMARY KEY,
-  id_folha INT,
+  ano_mes INT,
   id_colaborador INT,
-  ano_mes VARCHAR(6),
+  nome VARCHAR(150),
+  cpf VARCHAR(20),
+  id_cbo INT,
+  descricao_cbo VARCHAR(200)
+);
+
+CREATE TABLE folha_adiantamento_det (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  id_adiantamento INT,
+  id_colaborador INT,
   id_evento INT,
   descricao VARCHAR(100),
   quantidade DOUBLE,
   valor DECIMAL(15,2),
   tipo VARCHAR(1),
+  mes_ano_formatado VARCHAR(10),
+  base_irpf DECIMAL(15,2),
+  ordem INT
+);
+
+CREATE TABLE folha_det (
+  ano_mes INT,
+  mes_ano_formatado VARCHAR(10),
+  id_colaborador INT,
+  id_evento INT,
+  descricao VARCHAR(100),
+  quantidade DECIMAL(15,2),
+  valor DECIMAL(15,2),
+  tipo VARCHAR(1),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  base_adicional_ferias INT,
+  id_folha INT,
+  base_calculo VARCHAR(50),
+  tipo_calculo VARCHAR(10),
+  tipo_processamento VARCHAR(10),
   dtPagto DATE,
-  base_inss INT,
   vrBcCp15 INT,
   vrBcCp20 INT,
-  vrBcCp25 INT
+  vrBcCp25 INT,
+  base_inss INT
+);
+
+CREATE TABLE folha_total (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ano_mes INT,
+  total_folha DECIMAL(15,2),
+  valor_adiantamento DECIMAL(15,2),
+  valor_inss DECIMAL(15,2),
+  valor_irpf DECIMAL(15,2),
+  base_irpf DECIMAL(15,2),
+  base_inss DECIMAL(15,2),
+  valor_fgts DECIMAL(15,2),
+  base_fgts DECIMAL(15,2),
+  valor_atrasos DECIMAL(15,2),
+  base_irpf_adiantamento DECIMAL(15,2)
+);
+
+CREATE TABLE geracao_sefip (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  competencia VARCHAR(6),
+  tipo_folha VARCHAR(50),
+  data_emissao VARCHAR(8),
+  valor_total DECIMAL(15,2),
+  valor_base08 DECIMAL(15,2),
+  valor_base02 DECIMAL(15,2),
+  valor_fgts DECIMAL(15,2),
+  cancelada INT DEFAULT 0,
+  DataRecolheAtraso DATE
+);
+
+CREATE TABLE geracao_sefip_parametros (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_geracao_sefip INT,
+  CodigoRazao INT,
+  ValorReceita DOUBLE,
+  Origem INT,
+  ValorCompensacao DOUBLE,
+  PeriodoDe VARCHAR(6),
+  PeriodoAte VARCHAR(6),
+  CentralizaFGTS INT,
+  ValorProdRuralFisica DOUBLE,
+  ValorProdRuralJuridica DOUBLE,
+  ValorCooperativaTotalPago DOUBLE,
+  ValorCooperativaPercentualRec DOUBLE,
+  ValorCooperativaValorRec DOUBLE,
+  ValorCooperativaAposent15 DOUBLE,
+  ValorCooperativaAposent20 DOUBLE,
+  ValorCooperativaAposent25 DOUBLE,
+  ControlaEmissao INT,
+  TipoFolha INT,
+  TipoRecolhimento INT,
+  CodigoRecolhimento VARCHAR(3),
+  TipoModalidade INT
+);
+
+CREATE TABLE geradora_acidente (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(255)
+);
+
+CREATE TABLE grau_instrucao (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descricao VARCHAR(100)
 );
 
 CREATE TABLE grupo (
@@ -1213,6 +1592,66 @@ CREATE TABLE horario (
   hora2 VARCHAR(5),
   hora3 VARCHAR(5),
   hora4 VARCHAR(5)
+);
+
+CREATE TABLE inss (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  Valor_Teto DECIMAL(15,2),
+  descricao VARCHAR(20)
+);
+
+CREATE TABLE inss_detalhe (
+  id INT NOT NULL,
+  id_inss INT NOT NULL,
+  descricao_legislacao VARCHAR(255),
+  data_publicacao DATE,
+  faixa_inicial DECIMAL(15,2),
+  faixa_final DECIMAL(15,2),
+  percentual DOUBLE,
+  PRIMARY KEY (id_inss, id)
+);
+
+CREATE TABLE irpf (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descricao VARCHAR(6),
+  deducao_dep DOUBLE
+);
+
+CREATE TABLE irpf_detalhe (
+  id INT,
+  id_irpf INT,
+  descricao VARCHAR(100),
+  faixa_inicial DOUBLE,
+  faixa_final DOUBLE,
+  percentual DOUBLE,
+  valor_deduzir DOUBLE
+);
+
+CREATE TABLE memoria_13_salario (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ano_mes INT,
+  parcela INT
+);
+
+CREATE TABLE memoria_formula (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  id_colaborador INT,
+  id_evento INT,
+  formula TEXT,
+  formula_resultado TEXT
+);
+
+CREATE TABLE memoria_formula_13_salario (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  id_colaborador INT,
+  id_evento INT,
+  parcela INT,
+  formula TEXT,
+  formula_resultado TEXT
 );
 
 CREATE TABLE monitoramento_saude (
@@ -1231,6 +1670,55 @@ CREATE TABLE monitoramento_saude (
   ufCRM VARCHAR(2)
 );
 
+CREATE TABLE motivo_afastamento (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(150),
+  codigo_sefip INT
+);
+
+CREATE TABLE motivo_desligamento (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(255)
+);
+INSERT INTO motivo_desligamento (id, descricao) VALUES
+  (1, 'Rescisão com justa causa, por iniciativa do empregador'),
+  (2, 'Rescisão sem justa causa, por iniciativa do empregador'),
+  (3, 'Rescisão antecipada do contrato a termo por iniciativa do empregador'),
+  (4, 'Rescisão antecipada do contrato a termo por iniciativa do empregado'),
+  (5, 'Rescisão por culpa recíproca'),
+  (6, 'Rescisão por término do contrato a termo'),
+  (7, 'Rescisão do contrato de trabalho por iniciativa do empregado'),
+  (10, 'Rescisão por falecimento do empregado'),
+  (17, 'Rescisão indireta do contrato de trabalho'),
+  (33, 'Rescisão por acordo entre as partes (art. 484-A da CLT)');
+
+CREATE TABLE parte_atingida (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(255)
+);
+
+CREATE TABLE provisao_13_salario (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ano INT,
+  base_fgts DECIMAL(15,2) NOT NULL DEFAULT 0,
+  fgts DECIMAL(15,2) NOT NULL DEFAULT 0,
+  inss DECIMAL(15,2) NOT NULL DEFAULT 0,
+  irrf DECIMAL(15,2) NOT NULL DEFAULT 0,
+  pensao DECIMAL(15,2) NOT NULL DEFAULT 0,
+  sn DECIMAL(15,2) NOT NULL DEFAULT 0,
+  fgts_anterior DECIMAL(15,2) NOT NULL DEFAULT 0,
+  inss_anterior DECIMAL(15,2) NOT NULL DEFAULT 0,
+  pensao_anterior DECIMAL(15,2) NOT NULL DEFAULT 0,
+  irrf_anterior DECIMAL(15,2) NOT NULL DEFAULT 0,
+  sn_anterior DECIMAL(15,2) NOT NULL DEFAULT 0
+);
+
+CREATE TABLE raca (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descricao VARCHAR(50)
+);
+
 CREATE TABLE rastreamento (
   id INT AUTO_INCREMENT PRIMARY KEY,
   modulo VARCHAR(20),
@@ -1241,25 +1729,198 @@ CREATE TABLE rastreamento (
   data DATETIME
 );
 
+CREATE TABLE rel_encargos_inss (
+  ano_mes INT,
+  id_colaborador INT,
+  nome VARCHAR(100),
+  tipo VARCHAR(20),
+  tipo_funcionario VARCHAR(1),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  base_calculo DECIMAL(15,2),
+  teto DECIMAL(15,2),
+  taxa DOUBLE,
+  valor DECIMAL(15,2)
+);
+
+CREATE TABLE rel_fgts (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  id_tipo INT,
+  nome VARCHAR(150),
+  fgts_base DECIMAL(15,2),
+  taxa DOUBLE,
+  ano_mes_formatado VARCHAR(7),
+  fgts_valor DECIMAL(15,2),
+  tipo VARCHAR(30),
+  ano_mes INT
+);
+
+CREATE TABLE rel_irrf (
+  ano_mes INT,
+  mes_pagamento VARCHAR(7),
+  id_colaborador INT,
+  nome VARCHAR(150),
+  tipo VARCHAR(30),
+  tipo_funcionario VARCHAR(10),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_registro INT,
+  mes_referencia VARCHAR(7),
+  data_pagamento DATE,
+  base_calculo DECIMAL(15,2),
+  abatimentos DECIMAL(15,2),
+  numero_dependentes INT,
+  dependentes DECIMAL(15,2),
+  taxa DOUBLE,
+  deducao DECIMAL(15,2),
+  valor DECIMAL(15,2),
+  tipo_funcionario_descricao VARCHAR(50),
+  pensao DECIMAL(15,2)
+);
+
+CREATE TABLE rel_liquidos (
+  ano_mes INT,
+  id_colaborador INT,
+  nome VARCHAR(100)
+);
+
+CREATE TABLE rel_pis (
+  id_colaborador INT,
+  ano_mes INT,
+  tipo VARCHAR(20),
+  nome VARCHAR(100),
+  mes_ano_formatado VARCHAR(7),
+  base DECIMAL(15,2),
+  pis DECIMAL(15,2),
+  tipo_funcionario VARCHAR(1),
+  tipo_descricao VARCHAR(50),
+  id INT AUTO_INCREMENT PRIMARY KEY
+);
+
+CREATE TABLE rel_provisao_ferias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nome VARCHAR(150),
+  mes_ano_formatado VARCHAR(7),
+  mes INT,
+  ano INT,
+  ano_mes INT,
+  vc INT NOT NULL DEFAULT 0,
+  contadorAdicional INT NOT NULL DEFAULT 0,
+  somaAdicional DECIMAL(15,2) NOT NULL DEFAULT 0,
+  acumulada_provissao DECIMAL(15,2) NOT NULL DEFAULT 0,
+  acumulada_inss DECIMAL(15,2) NOT NULL DEFAULT 0,
+  acumulada_fgts DECIMAL(15,2) NOT NULL DEFAULT 0,
+  acumulada_pis DECIMAL(15,2) NOT NULL DEFAULT 0,
+  acumulada_13 DECIMAL(15,2) NOT NULL DEFAULT 0,
+  anterior_provissao DECIMAL(15,2) NOT NULL DEFAULT 0,
+  anterior_inss DECIMAL(15,2) NOT NULL DEFAULT 0,
+  anterior_fgts DECIMAL(15,2) NOT NULL DEFAULT 0,
+  anterior_pis DECIMAL(15,2) NOT NULL DEFAULT 0,
+  anterior_13 DECIMAL(15,2) NOT NULL DEFAULT 0,
+  provisionar_provissao DECIMAL(15,2) NOT NULL DEFAULT 0,
+  provisionar_inss DECIMAL(15,2) NOT NULL DEFAULT 0,
+  provisionar_fgts DECIMAL(15,2) NOT NULL DEFAULT 0,
+  provisionar_pis DECIMAL(15,2) NOT NULL DEFAULT 0,
+  provisionar_13 DECIMAL(15,2) NOT NULL DEFAULT 0
+);
+
+CREATE TABLE rel_resumo (
+  ano_mes INT,
+  mes_ano_formatado VARCHAR(7),
+  id_evento INT,
+  descricao VARCHAR(100),
+  quantidade DECIMAL(15,2),
+  valor DECIMAL(15,2)
+);
+
 CREATE TABLE rescisao (
   id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
+  nome VARCHAR(150),
+  salario DECIMAL(15,2),
   data_admissao DATE,
   data_demissao DATE,
-  mtvDeslig VARCHAR(5),
-  id_aviso INT
+  data_pagamento DATE,
+  data_exame DATE,
+  crm_medico BIGINT,
+  estado_crm INT,
+  id_aviso INT,
+  data_aviso DATE,
+  dias_aviso INT,
+  aviso_pago INT,
+  total_aviso INT,
+  id_fgts INT,
+  mtvDeslig VARCHAR(2),
+  saldoFGTS DECIMAL(15,2),
+  depositarFGTS DECIMAL(15,2),
+  descricao_simplificada VARCHAR(150),
+  aviso_previo_empregador INT,
+  sem_aviso_previo INT,
+  ferias_vencidas INT,
+  ferias_proporcionais INT,
+  dispensaSemJustaCausa INT,
+  dispensaComJustaCausa INT,
+  multaFGTS DECIMAL(15,2),
+  recolhimentoFgtsRealizado VARCHAR(1)
 );
 
 CREATE TABLE rescisao_det (
   id INT AUTO_INCREMENT PRIMARY KEY,
+  id_rescisao INT,
+  id_colaborador INT,
+  id_evento INT,
+  descricao VARCHAR(150),
+  quantidade DECIMAL(15,2),
+  valor DECIMAL(15,2),
+  tipo VARCHAR(1),
+  data_pagamento DATE,
+  ano_mes VARCHAR(6),
+  dtPagto DATE
+);
+
+CREATE TABLE rescisao_evento (
+  id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
   ano_mes VARCHAR(6),
   id_evento INT,
-  descricao VARCHAR(100),
-  quantidade DOUBLE,
+  descricao VARCHAR(150),
+  quantidade DECIMAL(15,2),
   valor DECIMAL(15,2),
   tipo VARCHAR(1),
-  dtPagto DATE
+  base_calculo VARCHAR(50),
+  tipo_calculo VARCHAR(1)
+);
+
+CREATE TABLE rpa (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  nome VARCHAR(100),
+  data_pagamento DATE,
+  id_terceiro INT,
+  base_inss DECIMAL(15,2),
+  valor_inss DECIMAL(15,2)
+);
+
+CREATE TABLE salario_minimo (
+  ano_mes INT NOT NULL PRIMARY KEY,
+  valor DECIMAL(15,2)
+);
+
+CREATE TABLE secao (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descricao VARCHAR(100)
+);
+
+CREATE TABLE sefip (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  codigo VARCHAR(6),
+  descricao VARCHAR(255)
+);
+
+CREATE TABLE setor (
+  id_setor INT NOT NULL,
+  id_departamento INT,
+  descricao VARCHAR(100)
 );
 
 CREATE TABLE sindicato (
@@ -1268,8 +1929,67 @@ CREATE TABLE sindicato (
   vlrContribSind DECIMAL(15,2)
 );
 
-CREATE TABLE tipoLogradouro (
+CREATE TABLE tabela_fgts (
   id INT NOT NULL PRIMARY KEY,
-  sigla VARCHAR(5),
+  descricao VARCHAR(150),
+  codigo_fgts VARCHAR(5),
+  codigo_trct VARCHAR(5),
+  codigo_saque_fgts VARCHAR(5),
+  multa INT
+);
+INSERT INTO tabela_fgts (id, descricao, codigo_fgts, codigo_trct, codigo_saque_fgts, multa) VALUES
+  (1, 'Dispensa sem justa causa, por iniciativa do empregador', 'I1', 'SJ2', '01', 40),
+  (2, 'Dispensa por justa causa, por iniciativa do empregador', 'H', 'JC2', '', 0),
+  (3, 'Pedido de demissão', 'J', 'SJ1', '', 0),
+  (4, 'Término do contrato por prazo determinado', 'I3', 'FT1', '04', 0);
+
+CREATE TABLE temp_sefip (
+  vInscricaoEmpresa_30 VARCHAR(14),
+  vPISPASEPCI_30 VARCHAR(20),
+  vDataAdmissao_30 DATE,
+  vCategoriaTrabalhador_30 VARCHAR(2),
+  vNomeTrabalhador_30 VARCHAR(150),
+  vMatriculaEmpregado_30 VARCHAR(11),
+  vNumeroCTPS_30 VARCHAR(20),
+  vSerieCTPS_30 VARCHAR(10),
+  vDataOpcao_30 DATE,
+  vDataNascimento_30 DATE,
+  vCBO_30 VARCHAR(10),
+  vBaseCalculo13SalarioPrevSocialCompetencia_30 DECIMAL(15,2),
+  vValorTotal_30 DECIMAL(15,2),
+  vValorDesconto_30 DECIMAL(15,2),
+  vValorFGTS08_30 DECIMAL(15,2),
+  vValorFGTS02_30 DECIMAL(15,2),
+  vOcorrencia_30 VARCHAR(20)
+);
+
+CREATE TABLE terceiro (
+  id INT NOT NULL PRIMARY KEY,
+  nome VARCHAR(150),
+  cpf VARCHAR(20),
+  pis_pasep VARCHAR(20),
+  data_nascimento DATE,
+  id_cbo INT
+);
+
+CREATE TABLE tipo_aviso (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(150)
+);
+INSERT INTO tipo_aviso (id, descricao) VALUES
+  (1, 'Aviso prévio trabalhado'),
+  (2, 'Aviso prévio trabalhado com redução de 2 horas diárias'),
+  (3, 'Aviso prévio trabalhado com redução de 7 dias corridos'),
+  (4, 'Sem aviso prévio'),
+  (5, 'Aviso prévio indenizado');
+
+CREATE TABLE tipo_dependente (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100)
+);
+
+CREATE TABLE tipologradouro (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  sigla VARCHAR(10),
   descricao VARCHAR(50)
 );

@@ -35,7 +35,7 @@ Public Class TestesESocial
             File.WriteAllBytes(Path.Combine(pasta, "certificado.pfx"), Convert.FromBase64String(certificadoTeste))
         End If
         Limpar("empresa", "configuracoes_esocial", "eventosEsocial", "colaborador", "colaborador_filho", "cbo", "horario", "grupo", "sindicato",
-               "estado", "tipoLogradouro", "deficiencia", "evento", "folha", "folha_det", "decimoterceiro", "decimoterceiro_det", "afastamento",
+               "tipoLogradouro", "deficiencia", "evento", "folha", "folha_det", "decimoterceiro", "decimoterceiro_det", "afastamento",
                "monitoramento_saude", "colaborador_agente_nocivo", "rescisao", "rescisao_det", "ferias")
         For Each codigo In codigos
             Limpar("arquivo_esocial_s_" & codigo, "arquivo_esocial_s_" & codigo & "_inconsistencias")
@@ -45,10 +45,10 @@ Public Class TestesESocial
              "'12.345.678/0001-95', '2062', '99', '0', '0', '2020-01-15', '6201501', '1', '1', '515', 'Rua A', '100', '01001000', '3550308', 'SP')",
              "INSERT INTO configuracoes_esocial (ambiente, prefixo, certificado, senha_certificado, endereco_envio) VALUES ('2 - Produção restrita', '1', '" &
              Path.Combine(pasta, "certificado.pfx") & "', 'senha', '" & endereco & "')",
-             "INSERT INTO estado VALUES (35, 'SP', 'São Paulo')", "INSERT INTO tipoLogradouro VALUES (1, 'R', 'Rua')", "INSERT INTO deficiencia VALUES (1, 'Nenhuma')",
+             "INSERT INTO tipoLogradouro VALUES (1, 'R', 'Rua')", "INSERT INTO deficiencia VALUES (1, 'Nenhuma')",
              "INSERT INTO cbo VALUES (10, '212405', 'Analista de sistemas', '2020-01')", "INSERT INTO horario VALUES (3, 'Comercial', '08:00', '12:00', '13:00', '17:00')",
              "INSERT INTO grupo VALUES (2, 'Administrativo', 3)", "INSERT INTO sindicato VALUES (5, '11222333000181', 150)",
-             "INSERT INTO evento VALUES (1, 'SALARIO', 'P', '1000', '2020-01-01')")
+             "INSERT INTO evento (id, descricao, tipo, codigo_tabela03, data_inclusao) VALUES (1, 'SALARIO', 'P', '1000', '2020-01-01')")
         For Each c In {7, 8}
             Exec("INSERT INTO colaborador (id, nome, cpf, pis_pasep, sexo, id_raca, estado_civil, id_grau_instrucao, data_nascimento, id_nacionalidade, " &
                  "codTipoLogradouro, logradouro, numero, complemento, bairro, cep, id_municipio, id_estado, data_admissao, data_demissao, dtAlteracao, " &
@@ -70,7 +70,7 @@ Public Class TestesESocial
              "hora_trabalhadas, codigo_tipoCat, houve_obito, comunicado_policial, codigo_geradoraAcidente, codigo_iniciativaCat, codigo_localAcidente, codigo_parteAtingida, " &
              "codigo_lateralidadeAtingida, codigo_agenteCausadoro, medico, crm, descricao_uf_crm, data_atendimento, horario_atendimento, indicador_internacao, " &
              "duracao_tratamento, indicador_afastamento, id_cid) VALUES (4, 7, '" & diaDoMes & "', '" & diaDoMes & "', 1, 'Queda', '" & diaDoMes & "', '1', '1030', " &
-             "'0200', '1', 0, 0, '12345678000195', '1', '1', '753030000', '1', '302010300', 'Dr. House', '12345', 'SP', '" & diaDoMes & "', '1100', 'N', '5', 'S', 'S62')",
+             "'0200', '1', 0, 0, '1', '1', '1', '753030000', '1', '302010300', 'Dr. House', '12345', 'SP', '" & diaDoMes & "', '1100', 'N', '5', 'S', 62)",
              "INSERT INTO monitoramento_saude (id, id_colaborador, tpExameOcup, dtAso, resAso, dtExame, procRealizado, obsProc, ordExame, indResult, nmMed, nrCRM, ufCRM) " &
              "VALUES (6, 7, '0', '" & diaDoMes & "', '1', '" & diaDoMes & "', '295', '', '1', '1', 'Dr. House', '12345', 'SP')",
              "INSERT INTO colaborador_agente_nocivo (id_colaborador, dtIniCondicao, dscAtivDes, codAgNoc, dscAgNoc, utilizEPC, eficEpc, utilizEPI, doc_aval_epi, " &
@@ -143,9 +143,10 @@ Public Class TestesESocial
         Dim rs As ADODB.Recordset = Nothing
         Assert.True(classMySQL.Consultar("SELECT * FROM arquivo_esocial_s_" & codigo, rs))
         Assert.True(rs.RecordCount > 0, String.Join(" | ", mensagens))
-        Assert.Equal("201", rs!codigo_geracao)
-        Assert.True(File.Exists(rs!diretorio_geracao))
-        Dim tx2 As String = File.ReadAllText(Replace(rs!diretorio_geracao, "_as.XML", ".TX2"))
+        Assert.Equal("201", rs.Fields("codigo_geracao").Value)
+        Dim arquivo As String = rs.Fields("diretorio_geracao").Value
+        Assert.True(File.Exists(arquivo))
+        Dim tx2 As String = File.ReadAllText(Replace(arquivo, "_as.XML", ".TX2"))
         Assert.Contains(campo, tx2)
     End Sub
 
