@@ -143,7 +143,7 @@ Partial Public Class FrmEsocialSimplificado
 
                     If rstEventos_Esocial.RecordCount > 0 Then
                         Try
-                            id = rstEventos_Esocial.Fields("id").Value
+                            id = rstEventos_Esocial("id").Value
                         Catch ex As Exception
                             id = 0
                         End Try

@@ -154,7 +154,7 @@ Partial Public Class FrmEsocialSimplificado
                     classMySQL.Consultar(sql, RS_EVENTOS, True, True)
                     If RS_EVENTOS.RecordCount > 0 Then
                         Try
-                            contEventos = CInt(RS_EVENTOS.Fields("id").Value)
+                            contEventos = CInt(RS_EVENTOS("id").Value)
                         Catch ex As Exception
                             contEventos = 0
                         End Try

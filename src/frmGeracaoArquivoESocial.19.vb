@@ -161,18 +161,18 @@ Partial Public Class frmGeracaoArquivoESocial
                 If Not mRs.EOF Then
                     ' Dashes are removed so the code can be compared against the list of plain
                     ' digit codes.
-                    mCodigoNaturezaJuridica = Replace(mRs.Fields("nat_juridica").Value, "-", "")
+                    mCodigoNaturezaJuridica = Replace(mRs("nat_juridica").Value, "-", "")
                     ' mCnpj keeps only the first 8 characters when InStr returns 1, meaning the
                     ' code starts the list string; otherwise the whole value is kept. That length
                     ' decides the layout of the ID at 403.
                     If InStr(mNaturezasJuridicas, mCodigoNaturezaJuridica) = 1 Then
-                        mCnpj = Mid(mRs.Fields("cnpj").Value.ToString.Trim, 1, 8)
+                        mCnpj = Mid(mRs("cnpj").Value.ToString.Trim, 1, 8)
                     Else
-                        mCnpj = mRs.Fields("cnpj").Value.ToString.Trim
+                        mCnpj = mRs("cnpj").Value.ToString.Trim
                     End If
                     ' Always digits only, and replaced at 225 by the cnpj read with the accident
                     ' query.
-                    mCnpjEmpresa = DesFormatar(mRs.Fields("cnpj").Value.ToString.Trim)
+                    mCnpjEmpresa = DesFormatar(mRs("cnpj").Value.ToString.Trim)
                 End If
             End If
             ' The same recordset object is reused by every query, so it is closed after each one.
@@ -217,7 +217,7 @@ Partial Public Class frmGeracaoArquivoESocial
 
             If Modulos.classMySQL.Consultar(mSql, mRs, True, True) Then
                 If Not mRs.EOF Then
-                    mCpfEmpregado = DesFormatar(mRs.Fields("cpf").Value.ToString.Trim)
+                    mCpfEmpregado = DesFormatar(mRs("cpf").Value.ToString.Trim)
                     ' A CPF has 11 digits once punctuation is removed.
                     If mCpfEmpregado.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
@@ -228,47 +228,47 @@ Partial Public Class frmGeracaoArquivoESocial
                     Return False
                 End If
                 ' Matricula is the collaborator id, the same value as vIdColaborador.
-                mMatricula = mRs.Fields("id_colaborador").Value.ToString.Trim
+                mMatricula = mRs("id_colaborador").Value.ToString.Trim
                 '
-                mIdVaucher = mRs.Fields("id").Value.ToString.Trim 'id unico do acidente/doença
+                mIdVaucher = mRs("id").Value.ToString.Trim 'id unico do acidente/doença
                 ' The first 10 characters are the date part of the culture-formatted value; CDate
                 ' parses it back later with the current culture.
-                mDataAcidente = Mid(mRs.Fields("data_acidente").Value.ToString.Trim, 1, 10)
-                mDataAfastamento = Mid(mRs.Fields("dataAfastamento").Value.ToString.Trim, 1, 10)
-                mCodigoTipoAcidente = mRs.Fields("codigo_tipoAcidente").Value.ToString.Trim
-                mHoraAcidente = DesFormatar(mRs.Fields("hora_acidente").Value.ToString.Trim)
-                mHorasTrabalhadas = DesFormatar(mRs.Fields("hora_trabalhadas").Value.ToString.Trim)
-                mCodigoTipoCat = mRs.Fields("codigo_tipoCat").Value.ToString.Trim
-                mHouveObito = mRs.Fields("houve_obito").Value.ToString.Trim 'S/N
-                mDataObito = Mid(mRs.Fields("data_obito").Value.ToString.Trim, 1, 10)
-                mComunicadoPolicial = mRs.Fields("comunicado_policial").Value.ToString.Trim
-                mCodigoGeradoraAcidente = mRs.Fields("codigo_geradoraAcidente").Value.ToString.Trim
-                mCodigoIniciativaCat = mRs.Fields("codigo_iniciativaCat").Value.ToString.Trim
-                mCodigoLocalAcidente = mRs.Fields("codigo_localAcidente").Value.ToString.Trim
-                mLogradouro = mRs.Fields("descricao_logradouro").Value.ToString.Trim
-                mNumeroEmpresa = mRs.Fields("numero").Value.ToString.Trim
-                mCepEmpresa = DesFormatar(mRs.Fields("cep").Value.ToString.Trim)
-                mDescricaoEstado = DesFormatar(mRs.Fields("descricao_estado").Value.ToString.Trim)
-                mCnpjEmpresa = DesFormatar(mRs.Fields("cnpj").Value.ToString.Trim)
+                mDataAcidente = Mid(mRs("data_acidente").Value.ToString.Trim, 1, 10)
+                mDataAfastamento = Mid(mRs("dataAfastamento").Value.ToString.Trim, 1, 10)
+                mCodigoTipoAcidente = mRs("codigo_tipoAcidente").Value.ToString.Trim
+                mHoraAcidente = DesFormatar(mRs("hora_acidente").Value.ToString.Trim)
+                mHorasTrabalhadas = DesFormatar(mRs("hora_trabalhadas").Value.ToString.Trim)
+                mCodigoTipoCat = mRs("codigo_tipoCat").Value.ToString.Trim
+                mHouveObito = mRs("houve_obito").Value.ToString.Trim 'S/N
+                mDataObito = Mid(mRs("data_obito").Value.ToString.Trim, 1, 10)
+                mComunicadoPolicial = mRs("comunicado_policial").Value.ToString.Trim
+                mCodigoGeradoraAcidente = mRs("codigo_geradoraAcidente").Value.ToString.Trim
+                mCodigoIniciativaCat = mRs("codigo_iniciativaCat").Value.ToString.Trim
+                mCodigoLocalAcidente = mRs("codigo_localAcidente").Value.ToString.Trim
+                mLogradouro = mRs("descricao_logradouro").Value.ToString.Trim
+                mNumeroEmpresa = mRs("numero").Value.ToString.Trim
+                mCepEmpresa = DesFormatar(mRs("cep").Value.ToString.Trim)
+                mDescricaoEstado = DesFormatar(mRs("descricao_estado").Value.ToString.Trim)
+                mCnpjEmpresa = DesFormatar(mRs("cnpj").Value.ToString.Trim)
                 ' A CNPJ has 14 digits once punctuation is removed.
                 If mCnpjEmpresa.Trim.Length <> 14 Then
                     MsgBox("Cnpj do local do acidente em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
                     Return False
                 End If
-                mCodigoParteAtingida = DesFormatar(mRs.Fields("codigo_parteAtingida").Value.ToString.Trim)
-                mCodigoLateralidade = DesFormatar(mRs.Fields("codigo_lateralidadeAtingida").Value.ToString.Trim)
-                mCodigoAgenteCausador = DesFormatar(mRs.Fields("codigo_agenteCausadoro").Value.ToString.Trim)
+                mCodigoParteAtingida = DesFormatar(mRs("codigo_parteAtingida").Value.ToString.Trim)
+                mCodigoLateralidade = DesFormatar(mRs("codigo_lateralidadeAtingida").Value.ToString.Trim)
+                mCodigoAgenteCausador = DesFormatar(mRs("codigo_agenteCausadoro").Value.ToString.Trim)
                 ' The limits of 70 and 14 match the maximum lengths given for nmEmit and nrOC.
-                mMedico = Mid(DesFormatar(mRs.Fields("medico").Value.ToString.Trim), 1, 70)
-                mCrm = Mid(DesFormatar(mRs.Fields("crm").Value.ToString.Trim), 1, 14)
-                mUfCrm = Mid(DesFormatar(mRs.Fields("descricao_uf_crm").Value.ToString.Trim), 1, 14)
+                mMedico = Mid(DesFormatar(mRs("medico").Value.ToString.Trim), 1, 70)
+                mCrm = Mid(DesFormatar(mRs("crm").Value.ToString.Trim), 1, 14)
+                mUfCrm = Mid(DesFormatar(mRs("descricao_uf_crm").Value.ToString.Trim), 1, 14)
                 '
-                mDataAtendimento = mRs.Fields("data_atendimento").Value.ToString.Trim
-                mHoraAtendimento = mRs.Fields("horario_atendimento").Value.ToString.Trim
-                mIndicadorInternacao = mRs.Fields("indicador_internacao").Value.ToString.Trim
-                mDuracaoTratamento = mRs.Fields("duracao_tratamento").Value.ToString.Trim
-                mIndicadorAfastamento = mRs.Fields("indicador_afastamento").Value.ToString.Trim
-                mIdCid = mRs.Fields("id_cid").Value.ToString.Trim
+                mDataAtendimento = mRs("data_atendimento").Value.ToString.Trim
+                mHoraAtendimento = mRs("horario_atendimento").Value.ToString.Trim
+                mIndicadorInternacao = mRs("indicador_internacao").Value.ToString.Trim
+                mDuracaoTratamento = mRs("duracao_tratamento").Value.ToString.Trim
+                mIndicadorAfastamento = mRs("indicador_afastamento").Value.ToString.Trim
+                mIdCid = mRs("id_cid").Value.ToString.Trim
             End If
             If Not mRs Is Nothing Then
                 mRs.Close()
@@ -472,8 +472,8 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' Only the first two characters are kept and must parse as an integer at 470.
                     ' If the query fails, mAmbiente stays empty and CInt throws into the outer
                     ' handler.
-                    mAmbiente = Strings.Left(mRs.Fields("ambiente").Value.ToString.Trim, 2)
-                    mPrefixoArq = IIf(IsDBNull(mRs.Fields("prefixo").Value), "", mRs.Fields("prefixo").Value)
+                    mAmbiente = Strings.Left(mRs("ambiente").Value.ToString.Trim, 2)
+                    mPrefixoArq = IIf(IsDBNull(mRs("prefixo").Value), "", mRs("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
                     Return False
@@ -686,7 +686,7 @@ Partial Public Class frmGeracaoArquivoESocial
 
                 If Modulos.classMySQL.Consultar(mSql, mRs, True, True) Then
                     If Not mRs.EOF Then
-                        mNumeroAcidente = mRs.Fields("protocolo_retorno").Value.ToString.Trim
+                        mNumeroAcidente = mRs("protocolo_retorno").Value.ToString.Trim
                     End If
                 End If
                 If Not mRs Is Nothing Then

@@ -86,16 +86,16 @@ Partial Public Class frmGeracaoArquivoESocial
 
             If Consultar(vSql, rs) Then
                 If Not rs.EOF Then
-                    vNaturezaJuridica = Replace(rs.Fields("nat_juridica").Value, "-", "")
+                    vNaturezaJuridica = Replace(rs("nat_juridica").Value, "-", "")
                     If (InStr(naturezaJuridica, vNaturezaJuridica) = 1) Then
-                        vCNPJ = Mid(rs.Fields("cnpj").Value.ToString.Trim, 1, 8)
+                        vCNPJ = Mid(rs("cnpj").Value.ToString.Trim, 1, 8)
                     Else
-                        vCNPJ = rs.Fields("cnpj").Value.ToString.Trim
+                        vCNPJ = rs("cnpj").Value.ToString.Trim
                     End If
 
                     ' nrInsc_11 is always written from this 8-character root, whichever form vCNPJ
                     ' took above.
-                    vCnpjBase = Strings.Left(rs.Fields("cnpj").Value.ToString.Trim, 8)
+                    vCnpjBase = Strings.Left(rs("cnpj").Value.ToString.Trim, 8)
 
                 End If
             End If
@@ -118,7 +118,7 @@ Partial Public Class frmGeracaoArquivoESocial
             If Consultar(vSql, rs) Then
                 If Not rs.EOF Then
 
-                    vInfoDeslig_cpfTrab = DesFormatar(rs.Fields("cpfTrab").Value.ToString.Trim)
+                    vInfoDeslig_cpfTrab = DesFormatar(rs("cpfTrab").Value.ToString.Trim)
                     ' After DesFormatar the CPF must be exactly 11 characters.
                     If vInfoDeslig_cpfTrab.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", vbCritical, "Folha.Net")
@@ -127,15 +127,15 @@ Partial Public Class frmGeracaoArquivoESocial
 
                     ' Observacao must start with a dd/MM/yyyy date. Characters 1-2 are the day,
                     ' 4-5 the month and 7-10 the year, reassembled as yyyy-MM-dd.
-                    vInfoDeslig_dtAvPrv = Mid(rs.Fields("dtAvPrv").Value.ToString.Trim, 1, 10)
+                    vInfoDeslig_dtAvPrv = Mid(rs("dtAvPrv").Value.ToString.Trim, 1, 10)
                     vInfoDeslig_dtAvPrv = Mid(vInfoDeslig_dtAvPrv, 7, 4) & "-" & Mid(vInfoDeslig_dtAvPrv, 4, 2) & "-" & Mid(vInfoDeslig_dtAvPrv, 1, 2)
 
-                    vInfoDeslig_dtPrevDeslig = Mid(rs.Fields("dtPrevDeslig").Value.ToString.Trim, 1, 10)
+                    vInfoDeslig_dtPrevDeslig = Mid(rs("dtPrevDeslig").Value.ToString.Trim, 1, 10)
                     vInfoDeslig_dtPrevDeslig = Mid(vInfoDeslig_dtPrevDeslig, 7, 4) & "-" & Mid(vInfoDeslig_dtPrevDeslig, 4, 2) & "-" & Mid(vInfoDeslig_dtPrevDeslig, 1, 2)
 
                     ' The query always yields "1", which maps to 2. Any other non-empty value
                     ' would map to 6, and the numbers are stored back as strings.
-                    vInfoDeslig_tpAvPrevio = rs.Fields("tpAvPrevio").Value.ToString.Trim
+                    vInfoDeslig_tpAvPrevio = rs("tpAvPrevio").Value.ToString.Trim
                     If vInfoDeslig_tpAvPrevio <> String.Empty Then
                         If vInfoDeslig_tpAvPrevio = 1 Then
                             vInfoDeslig_tpAvPrevio = 2
@@ -144,8 +144,8 @@ Partial Public Class frmGeracaoArquivoESocial
                         End If
                     End If
 
-                    vInfoDeslig_nisTrab = rs.Fields("nisTrab").Value.ToString.Trim
-                    vInfoDeslig_matricula = rs.Fields("matricula").Value.ToString.Trim
+                    vInfoDeslig_nisTrab = rs("nisTrab").Value.ToString.Trim
+                    vInfoDeslig_matricula = rs("matricula").Value.ToString.Trim
                 End If
             End If
             If rs IsNot Nothing Then rs.Close()
@@ -223,8 +223,8 @@ Partial Public Class frmGeracaoArquivoESocial
                 If Not rs.EOF Then
                     ' Only the first two characters of ambiente are kept, and CInt at tpAmb_6
                     ' needs them to be numeric.
-                    vRet = Strings.Left(rs.Fields("ambiente").Value.ToString.Trim, 2)
-                    vIdePerVerProc = IIf(IsDBNull(rs.Fields("prefixo").Value), "", rs.Fields("prefixo").Value)
+                    vRet = Strings.Left(rs("ambiente").Value.ToString.Trim, 2)
+                    vIdePerVerProc = IIf(IsDBNull(rs("prefixo").Value), "", rs("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", vbCritical, "Folha.Net")
                     Return False

@@ -98,7 +98,7 @@ Partial Public Class frmGeracaoArquivoESocial
             strSQL = "Select * From " & mySqlDataBase & ".`configuracoes_esocial`"
             If Consultar(strSQL, dt_Sql, True, True) Then
                 If Not dt_Sql.EOF Then
-                    str_ideEvento_tpAmb = CInt(Microsoft.VisualBasic.Left(dt_Sql.Fields("ambiente").Value.ToString.Trim, 2))
+                    str_ideEvento_tpAmb = CInt(Microsoft.VisualBasic.Left(dt_Sql("ambiente").Value.ToString.Trim, 2))
                 Else
                     str_ideEvento_tpAmb = "2"
                 End If
@@ -108,20 +108,20 @@ Partial Public Class frmGeracaoArquivoESocial
             strSQL = "Select * From " & mySqlDataBase & ".`Empresa`"
             If Consultar(strSQL, dt_Sql, True, True) Then
                 If Not dt_Sql.EOF Then
-                    vNaturezaJuridica = IIf(String.IsNullOrEmpty(dt_Sql.Fields("nat_juridica").Value), "", dt_Sql.Fields("nat_juridica").Value)
+                    vNaturezaJuridica = IIf(String.IsNullOrEmpty(dt_Sql("nat_juridica").Value), "", dt_Sql("nat_juridica").Value)
                     If vNaturezaJuridica <> String.Empty Then
                         ' The CNPJ is cut to its first 8 characters only when InStr returns 1.
                         ' Otherwise the full trimmed CNPJ is used. When nat_juridica is empty,
                         ' nrInsc is written blank.
                         If InStr(strListaNaturezaJuridica, vNaturezaJuridica) = 1 Then
-                            sCNPJ_Empresa = Mid(dt_Sql.Fields("cnpj").Value.ToString.Trim, 1, 8)
+                            sCNPJ_Empresa = Mid(dt_Sql("cnpj").Value.ToString.Trim, 1, 8)
                         Else
-                            sCNPJ_Empresa = dt_Sql.Fields("cnpj").Value.ToString.Trim
+                            sCNPJ_Empresa = dt_Sql("cnpj").Value.ToString.Trim
                         End If
                     End If
 
-                    vdata_retorno = IIf(IsDBNull(dt_Sql.Fields("data_inclusao").Value), "", dt_Sql.Fields("data_inclusao").Value).ToString.Trim
-                    scodigo_ente_publico = dt_Sql.Fields("cnpj").Value.ToString.Trim
+                    vdata_retorno = IIf(IsDBNull(dt_Sql("data_inclusao").Value), "", dt_Sql("data_inclusao").Value).ToString.Trim
+                    scodigo_ente_publico = dt_Sql("cnpj").Value.ToString.Trim
                 End If
             End If
             If Not dt_Sql Is Nothing Then dt_Sql.Close()
@@ -140,14 +140,14 @@ Partial Public Class frmGeracaoArquivoESocial
                 strSQL = strSQL & "Where id = '" & Replace(Replace(vColaborador, "\", "\\"), "'", "''") & "'"
                 If Consultar(strSQL, dt_Sql, True, True) Then
                     If Not dt_Sql.EOF Then
-                        sCPF_trabalhador = DesFormatar(dt_Sql.Fields("cpfTrab").Value.ToString.Trim)
+                        sCPF_trabalhador = DesFormatar(dt_Sql("cpfTrab").Value.ToString.Trim)
                         ' After DesFormatar strips formatting, the CPF must be exactly 11
                         ' characters.
                         If sCPF_trabalhador.Trim.Length <> 11 Then
                             MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
                             Return False
                         End If
-                        sNIS_Trabalhador = dt_Sql.Fields("nisTrab").Value.ToString.Trim
+                        sNIS_Trabalhador = dt_Sql("nisTrab").Value.ToString.Trim
                     End If
                 End If
                 If Not dt_Sql Is Nothing Then dt_Sql.Close()
@@ -202,8 +202,8 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' The tpAmb written to the file comes from this second read, using the first
                     ' two characters of ambiente. It must hold a number, or CInt below throws into
                     ' the outer Catch.
-                    vtpamb = Microsoft.VisualBasic.Left(dt_Sql.Fields("ambiente").Value.ToString.Trim, 2)
-                    vverproc = IIf(IsDBNull(dt_Sql.Fields("prefixo").Value), "", dt_Sql.Fields("prefixo").Value)
+                    vtpamb = Microsoft.VisualBasic.Left(dt_Sql("ambiente").Value.ToString.Trim, 2)
+                    vverproc = IIf(IsDBNull(dt_Sql("prefixo").Value), "", dt_Sql("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
                     Return False

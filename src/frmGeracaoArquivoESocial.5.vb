@@ -53,7 +53,7 @@ Partial Public Class frmGeracaoArquivoESocial
             If Consultar(sql, rs, True, True) Then
                 If Not rs.EOF Then
                     ' If the settings table is empty, this falls back to "2".
-                    vAmbiente = CInt(Strings.Left(rs.Fields("ambiente").Value.ToString.Trim, 2))
+                    vAmbiente = CInt(Strings.Left(rs("ambiente").Value.ToString.Trim, 2))
                 Else
                     vAmbiente = "2"
                 End If
@@ -67,32 +67,32 @@ Partial Public Class frmGeracaoArquivoESocial
             sql = "Select * From " & mySqlDataBase & ".`Empresa`"
             If Consultar(sql, rs, True, True) Then
                 If Not rs.EOF Then
-                    vNaturez = IIf(String.IsNullOrEmpty(rs.Fields("nat_juridica").Value), "", rs.Fields("nat_juridica").Value)
+                    vNaturez = IIf(String.IsNullOrEmpty(rs("nat_juridica").Value), "", rs("nat_juridica").Value)
                     If vNaturez <> String.Empty Then
                         ' InStr returns 1 only when vNaturez matches the start of the list string.
                         ' Only then are the first eight CNPJ characters used, both as the
                         ' inscription and as the stored value. Any other position, or no match,
                         ' uses the full CNPJ and the formatted CNPJ.
                         If InStr(vJuditicas, vNaturez) = 1 Then
-                            strCodigoUnico = Mid(rs.Fields("cnpj").Value.ToString.Trim, 1, 8)
-                            vCNPJFMT = Mid(rs.Fields("cnpj").Value.ToString.Trim, 1, 8)
+                            strCodigoUnico = Mid(rs("cnpj").Value.ToString.Trim, 1, 8)
+                            vCNPJFMT = Mid(rs("cnpj").Value.ToString.Trim, 1, 8)
                         Else
-                            strCodigoUnico = rs.Fields("cnpj").Value.ToString.Trim
-                            vCNPJFMT = rs.Fields("cnpj_formatado").Value.ToString.Trim
+                            strCodigoUnico = rs("cnpj").Value.ToString.Trim
+                            vCNPJFMT = rs("cnpj_formatado").Value.ToString.Trim
                         End If
                     End If
-                    vNome = IIf(IsDBNull(rs.Fields("razao_social").Value), "", rs.Fields("razao_social").Value)
-                    strIDEVERSAO = IIf(IsDBNull(rs.Fields("id").Value), "", rs.Fields("id").Value)
+                    vNome = IIf(IsDBNull(rs("razao_social").Value), "", rs("razao_social").Value)
+                    strIDEVERSAO = IIf(IsDBNull(rs("id").Value), "", rs("id").Value)
                     If vNome <> String.Empty Then
                         vNome = Mid(vNome.ToString.Trim, 1, 100)
                     End If
-                    vclass = IIf(IsDBNull(rs.Fields("class_tributaria").Value), "", rs.Fields("class_tributaria").Value)
+                    vclass = IIf(IsDBNull(rs("class_tributaria").Value), "", rs("class_tributaria").Value)
                     ' A null column becomes an empty string, and CBool("") throws, which ends in
                     ' the outer Catch. Otherwise a true value becomes "1" and a false one "0". The
                     ' same holds for pequeno_porte on the next line.
-                    vConstrutora = IIf(Not CBool(IIf(IsDBNull(rs.Fields("ind_construtora").Value), "", rs.Fields("ind_construtora").Value).ToString.Trim), "0", "1")
-                    vPorte = IIf(Not CBool(IIf(IsDBNull(rs.Fields("pequeno_porte").Value), "", rs.Fields("pequeno_porte").Value).ToString.Trim), "0", "1")
-                    vDataInc = IIf(IsDBNull(rs.Fields("data_inclusao").Value), "", rs.Fields("data_inclusao").Value).ToString.Trim
+                    vConstrutora = IIf(Not CBool(IIf(IsDBNull(rs("ind_construtora").Value), "", rs("ind_construtora").Value).ToString.Trim), "0", "1")
+                    vPorte = IIf(Not CBool(IIf(IsDBNull(rs("pequeno_porte").Value), "", rs("pequeno_porte").Value).ToString.Trim), "0", "1")
+                    vDataInc = IIf(IsDBNull(rs("data_inclusao").Value), "", rs("data_inclusao").Value).ToString.Trim
                 End If
             End If
             If rs Is Nothing = False Then
@@ -175,8 +175,8 @@ Partial Public Class frmGeracaoArquivoESocial
             sql = "Select * From configuracoes_esocial "
             If Consultar(sql, rs, True, True) Then
                 If Not rs.EOF Then
-                    vAmbiente_Descricao = Strings.Left(rs.Fields("ambiente").Value.ToString.Trim, 2)
-                    strInscricao = IIf(IsDBNull(rs.Fields("prefixo").Value), "", rs.Fields("prefixo").Value)
+                    vAmbiente_Descricao = Strings.Left(rs("ambiente").Value.ToString.Trim, 2)
+                    strInscricao = IIf(IsDBNull(rs("prefixo").Value), "", rs("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
                     Return False
