@@ -46,7 +46,7 @@ Partial Public Class frmGeracaoArquivoESocial
             NomeArquivo = NomeArquivo & TimeOfDay.Hour.ToString.PadLeft(2, "0") & TimeOfDay.Minute.ToString.PadLeft(2, "0") & TimeOfDay.Second.ToString.PadLeft(2, "0")
             NomeArquivo = NomeArquivo & ".TX2"
 
-            If Not Directory.Exists(Diretorio & "S3000\") Then Directory.CreateDirectory(Diretorio & "S3000\")
+            If Not Directory.Exists(Diretorio & "\S3000\") Then Directory.CreateDirectory(Diretorio & "\S3000\")
             If File.Exists(Diretorio & "\S3000\" & NomeArquivo) Then File.Delete(Diretorio & "\S3000\" & NomeArquivo)
 
             'Codigo Eventos

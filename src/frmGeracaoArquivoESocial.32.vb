@@ -37,20 +37,17 @@ Partial Public Class frmGeracaoArquivoESocial
 
     ''' <summary>Turns X.TX2 into the events' XML, X.XML, beside it.</summary>
     Public Function tecnospeed_gerar_xml_por_tx2(ByVal caminhoTx2 As String) As Boolean
-        Try
-            Dim xml As String = eSocial.GerarXMLporTx2(File.ReadAllText(caminhoTx2))
-            File.WriteAllText(Replace(caminhoTx2, ".TX2", ".XML"), xml)
-            Return True
-        Catch ex As Exception
-            Return False
-        End Try
+        Return PassoComponente(caminhoTx2, Replace(caminhoTx2, ".TX2", ".XML"), AddressOf eSocial.GerarXMLporTx2)
     End Function
 
     ''' <summary>Signs X.XML into X_as.XML, the file that is sent.</summary>
     Public Function tecnospeed_assinar_evento(ByVal caminhoXml As String) As Boolean
+        Return PassoComponente(caminhoXml, Replace(caminhoXml, ".XML", "_as.XML"), AddressOf eSocial.AssinarEvento)
+    End Function
+
+    Private Function PassoComponente(ByVal origem As String, ByVal destino As String, ByVal passo As Func(Of String, String)) As Boolean
         Try
-            Dim xml As String = eSocial.AssinarEvento(File.ReadAllText(caminhoXml))
-            File.WriteAllText(Replace(caminhoXml, ".XML", "_as.XML"), xml)
+            File.WriteAllText(destino, passo(File.ReadAllText(origem)))
             Return True
         Catch ex As Exception
             Return False
