@@ -295,7 +295,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     MsgBox("Erro de comunicação ao web services. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
                     cod_retorno = "500"
                     desc_retorno = "Erro no serviço"
-                    codigo_erro = ""
+                    codigo_erro = "."
                     descricao_retorno = ""
                 Else
                     ' For "201|OK||x|||y": first "|" at 4, "||" at 7, "|||" at 10. This gives code

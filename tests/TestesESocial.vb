@@ -31,6 +31,7 @@ Public Class TestesESocial
             livre.Stop()
             ServicoESocial.Pasta = Path.Combine(pasta, "servico")
             ServicoESocial.Iniciar(endereco)
+            If Directory.Exists(pasta) Then Directory.Delete(pasta, True)
             Directory.CreateDirectory(pasta)
             File.WriteAllBytes(Path.Combine(pasta, "certificado.pfx"), Convert.FromBase64String(certificadoTeste))
         End If
@@ -353,6 +354,18 @@ Public Class TestesESocial
         Assert.Equal(1L, consultas(codigo))
         Assert.Equal(0L, consultas("1000") + consultas("2190") + consultas("5002"))
         Assert.Equal(codigo, Valor("SELECT evento_arquivo_esocial FROM eventosEsocial WHERE id = 3"))
+    End Sub
+
+    <Fact>
+    Public Sub S1300SemServicoQueRespondaFicaRegistradoComErro()
+        Dim livre As New TcpListener(IPAddress.Loopback, 0)
+        livre.Start()
+        Dim porta = CType(livre.LocalEndpoint, IPEndPoint).Port
+        livre.Stop()
+        Exec("UPDATE configuracoes_esocial SET endereco_envio = 'http://127.0.0.1:" & porta & "/'")
+        Dim mensagens = Gerar(13)
+        Assert.Contains(mensagens, Function(m) m.Contains("Erro de comunicação ao web services"))
+        Assert.Equal("500", Valor("SELECT codigo_geracao FROM arquivo_esocial_s_1300"))
     End Sub
 
 End Class
