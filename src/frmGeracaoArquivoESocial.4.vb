@@ -148,8 +148,8 @@ Partial Public Class frmGeracaoArquivoESocial
                             While Not myRS.EOF
                                 xId = myRS.Fields!id.Value
 
-                                ' Here 1 selects the monthly payroll and 2 the 13th salary, unlike
-                                ' GerarS1200, which takes 0 and 1.
+                                ' 1 selects payroll, 13th salary or vacation (2 is the termination pay); the third
+                                ' argument separates the monthly payroll (0) from the 13th salary (1).
                                 GerarS1210(1, xId, 0, xData, "", "", "", 1)
 
                                 myRS.MoveNext()
@@ -170,7 +170,7 @@ Partial Public Class frmGeracaoArquivoESocial
                             While Not myRS.EOF
                                 xId = myRS.Fields!id.Value
 
-                                GerarS1210(2, xId, 0, xData, "", "", "", 1)
+                                GerarS1210(1, xId, 1, xData, "", "", "", 1)
 
                                 myRS.MoveNext()
                             End While
@@ -202,9 +202,8 @@ Partial Public Class frmGeracaoArquivoESocial
                         While Not myRS.EOF
                             xId = myRS.Fields!id.Value
 
-                            ' Here xData is the Date built above, not the yyyyMM string passed to
-                            ' GerarS1210 in the two branches before this one.
-                            GerarS1210(2, xId, 0, xData, "", "", "", 1)
+                            ' The period goes as yyyyMM, as in the two branches before this one.
+                            GerarS1210(2, xId, 0, Format(xData, "yyyyMM"), "", "", "", 1)
 
                             myRS.MoveNext()
                         End While

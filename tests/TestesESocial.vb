@@ -292,7 +292,7 @@ Public Class TestesESocial
 
     <Fact>
     Public Sub EnviaTodasAsPendencias()
-        Enfileirar(1, "S-1000 - Informações do Empregador", "1")
+        Enfileirar(1, "S-1030 - Tabela de Cargos/Empregos Públicos.", "10")
         Enfileirar(2, "S-2206 - Alteração de Contrato de Trabalho", "7")
         Dim frm = Monitor()
         Using envio As New FrmArquivoEsocial, d As New Dialogos(DialogResult.OK)
@@ -366,6 +366,20 @@ Public Class TestesESocial
         Dim mensagens = Gerar(13)
         Assert.Contains(mensagens, Function(m) m.Contains("Erro de comunicação ao web services"))
         Assert.Equal("500", Valor("SELECT codigo_geracao FROM arquivo_esocial_s_1300"))
+    End Sub
+
+    <Theory>
+    <InlineData(False, "vrLiq_24=1500,00")>
+    <InlineData(True, "vrLiq_24=500,00")>
+    Public Sub S1210DoDecimoTerceiroOuDaRescisao(ByVal rescisao As Boolean, ByVal campo As String)
+        Gerar(8, Sub(frm)
+                     frm.rbAnual1210.Checked = True
+                     frm.rbVerbasRescisorias1210.Checked = rescisao
+                     Assert.Equal(Not rescisao, frm.GroupBox12.Enabled)
+                 End Sub)
+        Dim tx2 = File.ReadAllText(Replace(Valor("SELECT diretorio_geracao FROM arquivo_esocial_s_1210 WHERE matricula_colaborador = '7'"), "_as.XML", ".TX2"))
+        Assert.Contains("perApur_7=" & Format(Today, "yyyy-MM"), tx2)
+        Assert.Contains(campo, tx2)
     End Sub
 
 End Class
