@@ -7,7 +7,7 @@ Partial Public Class frmCadastroColaborador
     ''' Opens the employee lookup. Show(Me) is modeless and owned by this form, so this returns at
     ''' once, before any record is picked.
     ''' </summary>
-    Private Sub PesquisaSimples()
+    Private Sub PesquisaSimples() Handles btPesquisar.Click
         Dim x As New Apoio.UI.frmPesquisaSimples
         x.p1FormOrigem = Me
         ' The origin method is passed as plain text, so the compiler does not check it.
@@ -24,7 +24,7 @@ Partial Public Class frmCadastroColaborador
     ''' <summary>
     ''' Same steps as the employee lookup. Only the table, sort order and column sets differ.
     ''' </summary>
-    Private Sub PesquisaSimplesDepto()
+    Private Sub PesquisaSimplesDepto() Handles btPesDepto.Click
         Dim x As New Apoio.UI.frmPesquisaSimples
         x.p1FormOrigem = Me
         x.p2MetodoOrigem = "LocalizarDepto"
@@ -36,7 +36,7 @@ Partial Public Class frmCadastroColaborador
         x.Show(Me)
     End Sub
 
-    Private Sub PesquisaSimplesSecao()
+    Private Sub PesquisaSimplesSecao() Handles btPesqSecao.Click
         Dim x As New Apoio.UI.frmPesquisaSimples
         x.p1FormOrigem = Me
         x.p2MetodoOrigem = "LocalizarSecao"
@@ -48,7 +48,7 @@ Partial Public Class frmCadastroColaborador
         x.Show(Me)
     End Sub
 
-    Private Sub PesquisaSimplesSetor()
+    Private Sub PesquisaSimplesSetor() Handles btPesqSetor.Click
         Dim x As New Apoio.UI.frmPesquisaSimples
         x.p1FormOrigem = Me
         x.p2MetodoOrigem = "LocalizarSetor"

@@ -10,7 +10,7 @@ Partial Public Class frmCadastroColaborador
     ''' Função Calc_CPF => Recebe o CPF para ser Confirmado 
     ''' </summary>
     ''' <remarks>Funçao para verificar se C.P.F é valido</remarks>
-    Public Function Calc_CPF(ByVal valor As String) As Boolean
+    Public Shared Function Calc_CPF(ByVal valor As String) As Boolean
         Dim Dig_10, Dig_11, peso, i As Integer
         peso = 10
         For i = 1 To 9
