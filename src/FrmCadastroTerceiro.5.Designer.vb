@@ -307,8 +307,8 @@ Partial Class FrmCadastroTerceiro
         Me.lvConvenio = New System.Windows.Forms.ListView
         Me.ColumnHeader1 = New System.Windows.Forms.ColumnHeader
         Me.ColumnHeader2 = New System.Windows.Forms.ColumnHeader
-        Me.ColumnHeader10 = New System.Windows.Forms.ColumnHeader
         Me.ColumnHeader9 = New System.Windows.Forms.ColumnHeader
+        Me.ColumnHeader10 = New System.Windows.Forms.ColumnHeader
         Me.ColumnHeader11 = New System.Windows.Forms.ColumnHeader
         Me.ColumnHeader14 = New System.Windows.Forms.ColumnHeader
         Me.txtCodigoConvenio = New System.Windows.Forms.TextBox
@@ -2117,7 +2117,7 @@ Partial Class FrmCadastroTerceiro
         Me.btRemoverConvenio.Name = "btRemoverConvenio"
         Me.btRemoverConvenio.Size = New System.Drawing.Size(51, 39)
         Me.btRemoverConvenio.TabIndex = 11
-        Me.lvConvenio.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader10, Me.ColumnHeader9, Me.ColumnHeader11, Me.ColumnHeader14})
+        Me.lvConvenio.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader9, Me.ColumnHeader10, Me.ColumnHeader11, Me.ColumnHeader14})
         Me.lvConvenio.FullRowSelect = True
         Me.lvConvenio.GridLines = True
         Me.lvConvenio.HideSelection = False
@@ -2132,10 +2132,10 @@ Partial Class FrmCadastroTerceiro
         Me.ColumnHeader1.Width = 55
         Me.ColumnHeader2.Text = "Nome"
         Me.ColumnHeader2.Width = 250
-        Me.ColumnHeader10.Text = "Nascimento"
-        Me.ColumnHeader10.Width = 75
-        Me.ColumnHeader9.Text = "Parentesco"
-        Me.ColumnHeader9.Width = 130
+        Me.ColumnHeader9.Text = "Nascimento"
+        Me.ColumnHeader9.Width = 75
+        Me.ColumnHeader10.Text = "Parentesco"
+        Me.ColumnHeader10.Width = 130
         Me.ColumnHeader11.Text = "CPF"
         Me.ColumnHeader11.Width = 90
         Me.ColumnHeader14.Text = "Tipo"

@@ -23,7 +23,7 @@ Partial Public Class FrmCadastroAutonomos
 
 #Region "Métodos de Pesquisa"
 
-    Private Sub PesquisaSimples()
+    Private Sub PesquisaSimples() Handles btPesquisar.Click
 
         Dim frmP As New Apoio.UI.frmPesquisaSimples
         With frmP

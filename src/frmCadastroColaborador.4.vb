@@ -8,8 +8,16 @@ Partial Public Class frmCadastroColaborador
 
     Private Sub frmCadastroColaborador_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CarregarCombos(Me)
+        ' depto, seção and setor open the searches of frmCadastroColaborador.2.vb
+        LigarCampos(Me, "btPesDepto", "btPesqSecao", "btPesqSetor")
         Novo()
     End Sub
+
+    ''' <summary>The employee's lists: {list, map, child table, query}.</summary>
+    Private ReadOnly Listas(,) As Object = {
+        {"lvFilho", ColunasFilho, "colaborador_filho", Nothing}, {"lvConvenio", ColunasConvenio, "colaborador_convenio", Nothing},
+        {"lvTransporte", ColunasTransporte, "colaborador_transporte", "SELECT ct.*, t.descricao, t.tarifa FROM `colaborador_transporte` ct LEFT JOIN `transporte` t ON t.id = ct.id_transporte WHERE ct.id_colaborador=@p0 ORDER BY ct.id"},
+        {"lvBeneficiario", ColunasBeneficiario, "colaborador_pensao", Nothing}}
 
     Private Sub Novo()
         LimparCadastro(Me)
@@ -23,19 +31,9 @@ Partial Public Class frmCadastroColaborador
 
     ''' <summary>Loads the employee of that code with its lists; an unknown code leaves a new record with that code.</summary>
     Public Sub Localizar(ByVal id As Double)
-        Dim linha As DataRow = LinhaPessoa("colaborador", CLng(id))
         Novo()
-        txtCodigo.Text = Format(id, "00000")
-        If linha Is Nothing Then Exit Sub
-        PreencherRegistro(Me, CamposPessoa, linha)
-        txtCodigoPrincipal.Text = txtCodigo.Text
-        CarregarLista(Me, lvFilho, ColunasFilho, "SELECT * FROM `colaborador_filho` WHERE `id_colaborador`=@p0 ORDER BY `id`", CLng(id))
-        CarregarLista(Me, lvConvenio, ColunasConvenio, "SELECT * FROM `colaborador_convenio` WHERE `id_colaborador`=@p0 ORDER BY `id`", CLng(id))
-        CarregarLista(Me, lvTransporte, ColunasTransporte, "SELECT ct.*, t.descricao, t.tarifa FROM `colaborador_transporte` ct LEFT JOIN `transporte` t ON t.id = ct.id_transporte WHERE ct.id_colaborador=@p0 ORDER BY ct.id", CLng(id))
-        CarregarLista(Me, lvBeneficiario, ColunasBeneficiario, "SELECT * FROM `colaborador_pensao` WHERE `id_colaborador`=@p0 ORDER BY `id`", CLng(id))
-        CarregarAgente(Me, "colaborador_agente_nocivo", "id_colaborador", CLng(id))
+        LocalizarPessoa(Me, "colaborador", Listas, CLng(id))
         CarregarEventos()
-        TotaisConvenio()
         GuardarEndereco()
     End Sub
 
@@ -52,12 +50,11 @@ Partial Public Class frmCadastroColaborador
     End Sub
 
     Private Function EnderecoAlterado() As Boolean
-        Dim atual As Integer = idEstadoAnterior, municipio As Integer = idMunicipioAnterior
-        If cboEstadoColaborador.SelectedIndex >= 0 Then atual = Val(cboEstadoColaborador.SelectedValue & "")
-        If cboMunicipioColaborador.SelectedIndex >= 0 Then municipio = Val(cboMunicipioColaborador.SelectedValue & "")
+        Dim estado As Integer = If(cboEstadoColaborador.SelectedIndex < 0, 0, Val(cboEstadoColaborador.SelectedValue & ""))
+        Dim municipio As Integer = If(cboMunicipioColaborador.SelectedIndex < 0, 0, Val(cboMunicipioColaborador.SelectedValue & ""))
         Return idLogradouroAnterior <> Val(txtIdTipoLogradouro.Text) OrElse logradouroAnterior <> txtDescrLogradouro.Text OrElse
                numeroAnterior <> txtNumero.Text OrElse complementoAnterior <> txtComplemento.Text OrElse bairroAnterior <> txtBairro.Text OrElse
-               cepAnterior <> txtCEP.Text OrElse idEstadoAnterior <> atual OrElse idMunicipioAnterior <> municipio
+               cepAnterior <> txtCEP.Text OrElse idEstadoAnterior <> estado OrElse idMunicipioAnterior <> municipio
     End Function
 
     ''' <summary>A worker without an employment bond: any category but 1 (employee). No category counts as 1.</summary>
@@ -66,36 +63,18 @@ Partial Public Class frmCadastroColaborador
     End Function
 
     Private Sub Salvar()
-        Dim mensagem As String = ""
-        If Not VerificarPessoa(Me, mensagem) Then
-            MsgBox(mensagem, MsgBoxStyle.Exclamation, "Informação requerida")
-            Exit Sub
-        End If
-        Dim id As Long = CLng(txtCodigo.Text)
-        Dim novo As Boolean = txtCodigoPrincipal.Text = ""
-        If novo AndAlso CodigoExiste("colaborador", id) Then
-            MsgBox("Código já existe na base de dados.", MsgBoxStyle.Critical, "Folha.Net")
-            txtCodigo.Focus()
-            Exit Sub
-        End If
-        Dim enderecoMudou As Boolean = Not novo AndAlso EnderecoAlterado()
+        Dim enderecoMudou As Boolean = txtCodigoPrincipal.Text <> "" AndAlso EnderecoAlterado()
         Dim extras As New Dictionary(Of String, Object) From {{"dtAlteracao", Date.Today}, {"ColaboradorSemVinculo", If(SemVinculo(), 1, 0)}}
         If enderecoMudou Then extras.Add("dtAlteracaoEndereco", Date.Today)
+        salvarOK = SalvarPessoa(Me, "colaborador", Listas, extras, "Colaborador", Sub(id, novo) FilaEsocial(id, novo, enderecoMudou))
+        If Not salvarOK Then Exit Sub
+        rbAlteracaoCadastral.Checked = False
+        rbAlteracaoContratual.Checked = False
+        GuardarEndereco()
+    End Sub
 
-        classMySQL.Executar("START TRANSACTION;")
-        salvarOK = GravarRegistro(Me, CamposPessoa, "colaborador", "id", id, novo, extras) AndAlso
-                   GravarLista(Me, lvFilho, ColunasFilho, "colaborador_filho", "id_colaborador", id) AndAlso
-                   GravarLista(Me, lvConvenio, ColunasConvenio, "colaborador_convenio", "id_colaborador", id) AndAlso
-                   GravarLista(Me, lvTransporte, ColunasTransporte, "colaborador_transporte", "id_colaborador", id) AndAlso
-                   GravarLista(Me, lvBeneficiario, ColunasBeneficiario, "colaborador_pensao", "id_colaborador", id) AndAlso
-                   GravarAgente(Me, "colaborador_agente_nocivo", "id_colaborador", id)
-        If Not salvarOK Then
-            classMySQL.Executar("ROLLBACK;")
-            MsgBox("Problemas ao salvar o colaborador." & vbCrLf & classMySQL.UltimoErro, MsgBoxStyle.Exclamation, "Processo cancelado")
-            Exit Sub
-        End If
-
-        'eSocial: admissão (ou registro preliminar) no novo; alteração cadastral e/ou contratual na alteração
+    ''' <summary>The eSocial events of the save: admission (or preliminary registration) of a new worker; change of personal and/or contract data.</summary>
+    Private Sub FilaEsocial(ByVal id As Long, ByVal novo As Boolean, ByVal enderecoMudou As Boolean)
         If novo Then
             If rbCadastroPreliminarSim.Checked Then
                 GravarEventoEsocial("S-2190 - Registro Preliminar de Trabalhador. - " & txtNome.Text, id)
@@ -104,39 +83,20 @@ Partial Public Class frmCadastroColaborador
             Else
                 GravarEventoEsocial("S-2200 - Cadastramento Inicial do Vínculo. - " & txtNome.Text, id)
             End If
-        Else
-            If rbAlteracaoCadastral.Checked OrElse enderecoMudou Then
-                GravarEventoEsocial("S-2205 - Alteração de Dados Cadastrais do Trabalhador. - " & txtNome.Text, id)
-            End If
-            If rbAlteracaoContratual.Checked Then
-                If SemVinculo() Then
-                    GravarEventoEsocial("S-2306 - Trabalhador Sem Vínculo de Emprego/Estatutário - Alteração Contratual. - " & txtNome.Text, id)
-                Else
-                    GravarEventoEsocial("S-2206 - Alteração de Contrato de Trabalho. - " & txtNome.Text, id)
-                End If
-            End If
+            Exit Sub
         End If
-        classMySQL.Executar("COMMIT;")
-
-        txtCodigo.Text = Format(id, "00000")
-        txtCodigoPrincipal.Text = txtCodigo.Text
-        rbAlteracaoCadastral.Checked = False
-        rbAlteracaoContratual.Checked = False
-        GuardarEndereco()
-        MsgBox("Colaborador salvo com sucesso.", MsgBoxStyle.Information, "Salvo com sucesso")
+        If rbAlteracaoCadastral.Checked OrElse enderecoMudou Then
+            GravarEventoEsocial("S-2205 - Alteração de Dados Cadastrais do Trabalhador. - " & txtNome.Text, id)
+        End If
+        If rbAlteracaoContratual.Checked AndAlso SemVinculo() Then
+            GravarEventoEsocial("S-2306 - Trabalhador Sem Vínculo de Emprego/Estatutário - Alteração Contratual. - " & txtNome.Text, id)
+        ElseIf rbAlteracaoContratual.Checked Then
+            GravarEventoEsocial("S-2206 - Alteração de Contrato de Trabalho. - " & txtNome.Text, id)
+        End If
     End Sub
 
     Private Sub Excluir()
-        If txtCodigoPrincipal.Text = "" Then
-            MsgBox("É necessário informar um colaborador antes de excluir.", MsgBoxStyle.Exclamation, "Informação requerida")
-            Exit Sub
-        End If
-        If MsgBox("Deseja realmente excluir esse colaborador?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Excluir colaborador") = MsgBoxResult.No Then Exit Sub
-        If ExcluirPessoa("colaborador", CLng(txtCodigoPrincipal.Text), "id_colaborador", {"colaborador_filho", "colaborador_convenio", "colaborador_transporte",
-                                                                                          "colaborador_pensao", "colaborador_agente_nocivo", "colaborador_evento"}) Then
-            Novo()
-            MsgBox("Colaborador excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
-        End If
+        If ExcluirPessoa(Me, "colaborador", Listas, "Colaborador", "colaborador_evento") Then Novo()
     End Sub
 
     Private Sub btNovo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btNovo.Click
@@ -166,27 +126,6 @@ Partial Public Class frmCadastroColaborador
 #End Region
 
 #Region "Pesquisas"
-
-    Private Sub btPesquisas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPesqCBO.Click, btPesqNacionalidade.Click,
-            btnPesquisarNacionalidadeFilho.Click, btPesquisaTipoLogradouro.Click, btPesquisaHorario.Click, btPesqSindicato.Click, btPesqContrato.Click,
-            btPesqUnidNegocio.Click, btTipoAdmissao.Click, btPesquisaRegimeJornada.Click, btPesquisaTipoJornada.Click, btPesquisaAgente.Click,
-            btPesquisarTipoDependente.Click, btPesquisaTransporte.Click, btPesqEvento.Click
-        AbrirPesquisa(Me, CType(sender, Control).Name)
-    End Sub
-
-    Private Sub btLimpar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btLimparCBO.Click, btLimparNacionalidade.Click,
-            btnExcluirNacionalidadeFilho.Click, btLimparTipoLogradouro.Click, btLimpaHorario.Click, btLimparDepto.Click, btLimparSetor.Click,
-            btLimparSecao.Click, btLimparSindicato.Click, btLimparContrato.Click, btLimparUnidNegocio.Click, btLimpaTipoAdmissao.Click,
-            btLimpaRegimeJornada.Click, btLimparTipoJornada.Click, btLimparAgente.Click, txtLimparTipoDependente.Click, btLimpaTransporte.Click,
-            btLimparEvento.Click
-        LimparPesquisa(Me, CType(sender, Control).Name)
-    End Sub
-
-    Private Sub Codigos_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCodigoCBO.KeyDown,
-            txtCodigoNacionalidade.KeyDown, txtIdNacionalidadeFilho.KeyDown, txtIdTipoLogradouro.KeyDown, txtIdHorario.KeyDown,
-            txtIdTransporte.KeyDown, txtCodigoEvento.KeyDown
-        TeclaPesquisa(Me, CType(sender, Control).Name, e)
-    End Sub
 
     Public Sub LocalizarCBO(ByVal id As Double)
         LocalizarPesquisa(Me, "CBO", id)
@@ -263,77 +202,7 @@ Partial Public Class frmCadastroColaborador
 
 #End Region
 
-#Region "Listas"
-
-    Private Sub btAddFilho_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAddFilho.Click
-        If Trim(txtNomeFilho.Text) = "" Then
-            MsgBox("Informe o nome do dependente.", MsgBoxStyle.Exclamation, "Informação requerida")
-        ElseIf txtCpfFilho.Text <> "" AndAlso (txtCpfFilho.Text.Length <> 11 OrElse Not Calc_CPF(txtCpfFilho.Text)) Then
-            MsgBox("CPF do dependente inválido.", MsgBoxStyle.Exclamation, "Informação requerida")
-        Else
-            AdicionarLinha(Me, lvFilho, ColunasFilho)
-        End If
-    End Sub
-
-    Private Sub btEditar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btEditar.Click
-        EditarLinha(Me, lvFilho, ColunasFilho)
-    End Sub
-
-    Private Sub btDelLista_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btDelFilho.Click, btRemoverConvenio.Click,
-            btRemoverTransporte.Click, btDelBeneficiario.Click
-        Dim lv As ListView = If(sender Is btDelFilho, lvFilho, If(sender Is btRemoverConvenio, lvConvenio, If(sender Is btRemoverTransporte, lvTransporte, lvBeneficiario)))
-        For Each item As ListViewItem In lv.SelectedItems
-            lv.Items.Remove(item)
-        Next
-        TotaisConvenio()
-    End Sub
-
-    Private Sub btAdicionarConvenio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAdicionarConvenio.Click
-        If Trim(txtNomeConvenio.Text) = "" OrElse cmbParentesco.SelectedIndex < 0 Then
-            MsgBox("Informe o nome e o parentesco.", MsgBoxStyle.Exclamation, "Informação requerida")
-            Exit Sub
-        End If
-        AdicionarLinha(Me, lvConvenio, ColunasConvenio)
-        rbConvenio.Checked = True
-        TotaisConvenio()
-    End Sub
-
-    ''' <summary>Annual totals of the health plan: titular, dependants and aggregates.</summary>
-    Private Sub TotaisConvenio()
-        Dim titular, dependente, agregado As Double
-        For Each item As ListViewItem In lvConvenio.Items
-            Dim valor As Double = If(IsNumeric(item.SubItems(convenioValor.Index).Text), CDbl(item.SubItems(convenioValor.Index).Text), 0)
-            item.SubItems(ColumnHeader16.Index).Text = Format(valor / 12, "Standard")
-            If item.SubItems(ColumnHeader14.Index).Text = rbAgregado.Text Then
-                agregado += valor
-            ElseIf Strings.Left(item.SubItems(convenioParentesco.Index).Text, 2) = "01" Then
-                titular += valor
-            Else
-                dependente += valor
-            End If
-        Next
-        txtTotalTitular.Text = Format(titular, "Standard")
-        txtTotalDependente.Text = Format(dependente, "Standard")
-        txtTotalAgregado.Text = Format(agregado, "Standard")
-    End Sub
-
-    Private Sub btIncluirTransporte_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btIncluirTransporte.Click
-        If txtTransporte.Text = "" Then
-            MsgBox("Informe o transporte.", MsgBoxStyle.Exclamation, "Informação requerida")
-            Exit Sub
-        End If
-        AdicionarLinha(Me, lvTransporte, ColunasTransporte)
-    End Sub
-
-    Private Sub btAddBeneficiario_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAddBeneficiario.Click
-        If Trim(txtBeneficiario.Text) = "" OrElse Not IsNumeric(TextBox6.Text) Then
-            MsgBox("Informe o nome e o percentual da pensão.", MsgBoxStyle.Exclamation, "Informação requerida")
-        ElseIf mtbCPF.Text <> "" AndAlso (mtbCPF.Text.Length <> 11 OrElse Not Calc_CPF(mtbCPF.Text)) Then
-            MsgBox("CPF do beneficiário inválido.", MsgBoxStyle.Exclamation, "Informação requerida")
-        Else
-            AdicionarLinha(Me, lvBeneficiario, ColunasBeneficiario)
-        End If
-    End Sub
+#Region "Eventos"
 
     ''' <summary>The employee's fixed and monthly events, straight from colaborador_evento.</summary>
     Private Sub CarregarEventos()
@@ -392,55 +261,10 @@ Partial Public Class frmCadastroColaborador
         If chkEventoFixo.Checked Then txtMesAno.Text = ""
     End Sub
 
-#End Region
-
-#Region "Campos"
-
-    Private Sub cboEstadoColaborador_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboEstadoColaborador.SelectedIndexChanged
-        CarregarMunicipios(cboEstadoColaborador, cboMunicipioColaborador)
-    End Sub
-
-    Private Sub cmbEstadoFilho_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbEstadoFilho.SelectedIndexChanged
-        CarregarMunicipios(cmbEstadoFilho, cmbMunicipioFilho)
-    End Sub
-
-    Private Sub chkDeficiente_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkDeficiente.Click
-        cmbDeficienteFilho.Enabled = chkDeficiente.Checked
-        If Not chkDeficiente.Checked Then cmbDeficienteFilho.SelectedIndex = -1
-    End Sub
-
-    Private Sub cmbCategoria_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbCategoria.TextChanged
+    Private Sub cmbCategoria_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbCategoria.TextChanged, cmbCategoria.SelectedIndexChanged
         ' The preliminary registration (S-2190) is for employees only
         GroupBox17.Enabled = Not SemVinculo()
         If SemVinculo() Then rbCadastroPreliminarNao.Checked = True
-    End Sub
-
-    Private Sub rbCalculoHora_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbCalculoHora.Click
-        txtHoraSemana.Text = "220"
-    End Sub
-
-    Private Sub rbCalculoDia_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbCalculoDia.Click
-        txtHoraSemana.Text = "30"
-    End Sub
-
-    Private Sub Inteiros_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCodigo.KeyPress, txtAnoChegada.KeyPress,
-            txtCartTrabalho.KeyPress, txtSerie.KeyPress, txtHoraSemana.KeyPress, txtCodigoCBO.KeyPress, txtCodigoNacionalidade.KeyPress,
-            txtIdNacionalidadeFilho.KeyPress, txtIdTipoLogradouro.KeyPress, txtIdHorario.KeyPress, txtIdTransporte.KeyPress, txtCodigoEvento.KeyPress,
-            txtDiasUteis.KeyPress, txtDomingo.KeyPress
-        SomenteInteger(e.KeyChar, sender, False)
-    End Sub
-
-    Private Sub Valores_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSalario.KeyPress,
-            txtQuantEvento.KeyPress, txtValorAnualConvenio.KeyPress
-        SomenteDouble(e.KeyChar, sender, False)
-    End Sub
-
-    Private Sub txtSalario_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSalario.LostFocus
-        txtSalario.Text = Format(If(IsNumeric(txtSalario.Text), CDbl(txtSalario.Text), 0), "Standard")
-    End Sub
-
-    Private Sub txtDataAdmissao_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDataAdmissao.KeyPress
-        If e.KeyChar = ChrW(Keys.Enter) Then SelectNextControl(txtDataAdmissao, True, True, True, True)
     End Sub
 
 #End Region

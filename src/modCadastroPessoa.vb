@@ -77,7 +77,7 @@ Module modCadastroPessoa
         {"ColumnHeader11", "txtCpfDependenteConvenio", "cpf", "T"}, {"ColumnHeader14", "rbConvenio|rbAgregado", "tipo", "R:1|2"},
         {"convenioValor", "txtValorAnualConvenio", "valor", "M"},
         {"ColumnHeader1", "txtCodigoConvenio", "id", "T"}, {"ColumnHeader2", "txtNomeConvenio", "nome", "T"},
-        {"ColumnHeader10", "txtDataNascimentoConvenio", "data_nascimento", "D"}}
+        {"ColumnHeader10", "cmbParentesco", "parentesco", "X"}}
 
     Friend ReadOnly ColunasTransporte(,) As String = {
         {"ColumnHeader3", "txtIdTransporte", "id_transporte", "T"}, {"ColumnHeader12", "txtTransporte", "-descricao", "T"},
@@ -596,11 +596,6 @@ Module modCadastroPessoa
         Return mensagem = ""
     End Function
 
-    Friend Function CodigoExiste(ByVal tabela As String, ByVal id As Long) As Boolean
-        Dim rs As ADODB.Recordset = Nothing
-        Return classMySQL.ConsultarParametros("SELECT `id` FROM `" & tabela & "` WHERE `id`=@p0", rs, id) AndAlso Not rs.EOF
-    End Function
-
     ''' <summary>The person's row, or Nothing when the code is unknown.</summary>
     Friend Function LinhaPessoa(ByVal tabela As String, ByVal id As Long) As DataRow
         Dim rs As ADODB.Recordset = Nothing
@@ -608,29 +603,215 @@ Module modCadastroPessoa
         Return rs.Table.Rows(0)
     End Function
 
-    ''' <summary>Rewrites the person's harmful-agent row (none when no agent is chosen).</summary>
-    Friend Function GravarAgente(ByVal frm As Form, ByVal tabela As String, ByVal chave As String, ByVal id As Long) As Boolean
-        If Not classMySQL.ExecutarParametros("DELETE FROM `" & tabela & "` WHERE `" & chave & "`=@p0", id) Then Return False
-        If Trim(Controle(frm, "txtIdCodAgente").Text) = "" Then Return True
-        Return GravarRegistro(frm, CamposAgente, tabela, chave, id, True, Nothing)
+    ''' <summary>
+    ''' Saves the person's row (table tabela), its lists (rows {list, map, child table, query}) and its harmful-agent
+    ''' row in one transaction; antesDoCommit queues what goes with the save (the employee's eSocial events).
+    ''' </summary>
+    Friend Function SalvarPessoa(ByVal frm As Form, ByVal tabela As String, ByVal listas(,) As Object, ByVal extras As Dictionary(Of String, Object),
+                                 ByVal pessoa As String, Optional ByVal antesDoCommit As Action(Of Long, Boolean) = Nothing) As Boolean
+        Dim mensagem As String = ""
+        If Not VerificarPessoa(frm, mensagem) Then
+            MsgBox(mensagem, MsgBoxStyle.Exclamation, "Informação requerida")
+            Return False
+        End If
+        Dim id As Long = CLng(Controle(frm, "txtCodigo").Text)
+        Dim novo As Boolean = Controle(frm, "txtCodigoPrincipal").Text = ""
+        If novo AndAlso LinhaPessoa(tabela, id) IsNot Nothing Then
+            MsgBox("Código já existe na base de dados.", MsgBoxStyle.Critical, "Folha.Net")
+            Return False
+        End If
+        Dim chave As String = "id_" & tabela
+        classMySQL.Executar("START TRANSACTION;")
+        Dim ok As Boolean = GravarRegistro(frm, CamposPessoa, tabela, "id", id, novo, extras) AndAlso
+                            classMySQL.ExecutarParametros("DELETE FROM `" & tabela & "_agente_nocivo` WHERE `" & chave & "`=@p0", id) AndAlso
+                            (Trim(Controle(frm, "txtIdCodAgente").Text) = "" OrElse GravarRegistro(frm, CamposAgente, tabela & "_agente_nocivo", chave, id, True, Nothing))
+        For i As Integer = 0 To listas.GetUpperBound(0)
+            ok = ok AndAlso GravarLista(frm, Controle(frm, listas(i, 0)), listas(i, 1), listas(i, 2), chave, id)
+        Next
+        If Not ok Then
+            classMySQL.Executar("ROLLBACK;")
+            MsgBox("Problemas ao salvar o " & LCase(pessoa) & "." & vbCrLf & classMySQL.UltimoErro, MsgBoxStyle.Exclamation, "Processo cancelado")
+            Return False
+        End If
+        If antesDoCommit IsNot Nothing Then antesDoCommit(id, novo)
+        classMySQL.Executar("COMMIT;")
+        Controle(frm, "txtCodigo").Text = Format(id, "00000")
+        Controle(frm, "txtCodigoPrincipal").Text = Format(id, "00000")
+        MsgBox(pessoa & " salvo com sucesso.", MsgBoxStyle.Information, "Salvo com sucesso")
+        Return True
     End Function
 
-    Friend Sub CarregarAgente(ByVal frm As Form, ByVal tabela As String, ByVal chave As String, ByVal id As Long)
+    ''' <summary>Fills the screen with the person of that code, its lists and its harmful-agent row; False (with the code kept) when unknown.</summary>
+    Friend Function LocalizarPessoa(ByVal frm As Form, ByVal tabela As String, ByVal listas(,) As Object, ByVal id As Long) As Boolean
+        Dim linha As DataRow = LinhaPessoa(tabela, id)
+        Controle(frm, "txtCodigo").Text = Format(id, "00000")
+        If linha Is Nothing Then Return False
+        PreencherRegistro(frm, CamposPessoa, linha)
+        Controle(frm, "txtCodigoPrincipal").Text = Format(id, "00000")
+        Dim chave As String = "id_" & tabela
+        For i As Integer = 0 To listas.GetUpperBound(0)
+            Dim sql As String = If(listas(i, 3), "SELECT * FROM `" & listas(i, 2) & "` WHERE `" & chave & "`=@p0 ORDER BY `id`")
+            CarregarLista(frm, Controle(frm, listas(i, 0)), listas(i, 1), sql, id)
+        Next
         Dim rs As ADODB.Recordset = Nothing
-        If classMySQL.ConsultarParametros("SELECT * FROM `" & tabela & "` WHERE `" & chave & "`=@p0", rs, id) AndAlso Not rs.EOF Then
+        If classMySQL.ConsultarParametros("SELECT * FROM `" & tabela & "_agente_nocivo` WHERE `" & chave & "`=@p0", rs, id) AndAlso Not rs.EOF Then
             PreencherRegistro(frm, CamposAgente, rs.Table.Rows(0))
         End If
-    End Sub
+        TotaisConvenio(frm)
+        Return True
+    End Function
 
-    ''' <summary>Deletes the person's row and its rows in the child tables, in one transaction.</summary>
-    Friend Function ExcluirPessoa(ByVal tabela As String, ByVal id As Long, ByVal chave As String, ByVal filhas() As String) As Boolean
+    ''' <summary>After confirmation, deletes the person's row and its rows in the lists' tables and the others named, in one transaction.</summary>
+    Friend Function ExcluirPessoa(ByVal frm As Form, ByVal tabela As String, ByVal listas(,) As Object, ByVal pessoa As String, ByVal ParamArray outras() As String) As Boolean
+        Dim codigo As String = Controle(frm, "txtCodigoPrincipal").Text
+        If codigo = "" Then
+            MsgBox("É necessário informar um " & LCase(pessoa) & " antes de excluir.", MsgBoxStyle.Exclamation, "Informação requerida")
+            Return False
+        End If
+        If MsgBox("Deseja realmente excluir esse " & LCase(pessoa) & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Excluir " & LCase(pessoa)) = MsgBoxResult.No Then Return False
+        Dim filhas As New List(Of String)(outras) From {tabela & "_agente_nocivo"}
+        For i As Integer = 0 To listas.GetUpperBound(0)
+            filhas.Add(listas(i, 2))
+        Next
         classMySQL.Executar("START TRANSACTION;")
         For Each filha In filhas
-            If Not classMySQL.ExecutarParametros("DELETE FROM `" & filha & "` WHERE `" & chave & "`=@p0", id) Then classMySQL.Executar("ROLLBACK;") : Return False
+            If Not classMySQL.ExecutarParametros("DELETE FROM `" & filha & "` WHERE `id_" & tabela & "`=@p0", CLng(codigo)) Then classMySQL.Executar("ROLLBACK;") : Return False
         Next
-        If Not classMySQL.ExecutarParametros("DELETE FROM `" & tabela & "` WHERE `id`=@p0", id) Then classMySQL.Executar("ROLLBACK;") : Return False
-        Return classMySQL.Executar("COMMIT;")
+        If Not classMySQL.ExecutarParametros("DELETE FROM `" & tabela & "` WHERE `id`=@p0", CLng(codigo)) Then classMySQL.Executar("ROLLBACK;") : Return False
+        classMySQL.Executar("COMMIT;")
+        MsgBox(pessoa & " excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
+        Return True
     End Function
+
+#End Region
+
+#Region "Eventos dos campos"
+
+    ''' <summary>
+    ''' Joins the behaviour the screens share to their controls: lookups (search, clear, Enter/F3 and digits in the
+    ''' code box), digit and amount filters, state → município, the dependant and health-plan lists and their checks.
+    ''' Controls named in proprios keep the handler their form gives them.
+    ''' </summary>
+    Friend Sub LigarCampos(ByVal frm As Form, ByVal ParamArray proprios() As String)
+        Dim achar = Function(nome As String) If(proprios.Contains(nome), Nothing, Controle(frm, nome))
+        For i As Integer = 0 To Pesquisas.GetUpperBound(0)
+            Dim nome As String = Pesquisas(i, 0)
+            Dim botoes() As String = CStr(Pesquisas(i, 7)).Split("|"c)
+            For b As Integer = 0 To botoes.Length - 1
+                Dim bt As Control = achar(botoes(b))
+                If bt Is Nothing Then Continue For
+                If b < botoes.Length - 1 Then
+                    AddHandler bt.Click, Sub() AbrirPesquisa(frm, nome)
+                Else
+                    AddHandler bt.Click, Sub() LimparPesquisa(frm, nome)
+                End If
+            Next
+            Dim cod As Control = achar(Pesquisas(i, 2))
+            If cod Is Nothing OrElse nome = "Agente" Then Continue For
+            AddHandler cod.KeyDown, Sub(s, e) TeclaPesquisa(frm, nome, e)
+            AddHandler cod.KeyPress, Sub(s, e) SomenteInteger(e.KeyChar, s, False)
+        Next
+        For Each nome In {"txtCodigo", "txtAnoChegada", "txtCartTrabalho", "txtSerie", "txtHoraSemana", "txtHoraMes", "txtDiasUteis", "txtDomingo",
+                          "txtFilhoBrasileiro", "txtPis"}
+            Dim c As Control = achar(nome)
+            If c IsNot Nothing Then AddHandler c.KeyPress, Sub(s, e) SomenteInteger(e.KeyChar, s, False)
+        Next
+        For Each nome In {"txtSalario", "txtQuantEvento", "txtValorAnualConvenio", "txtPensao", "TextBox6"}
+            Dim c As Control = achar(nome)
+            If c IsNot Nothing Then AddHandler c.KeyPress, Sub(s, e) SomenteDouble(e.KeyChar, s, False)
+        Next
+        Dim salario As Control = achar("txtSalario")
+        If salario IsNot Nothing Then AddHandler salario.LostFocus, Sub() salario.Text = Format(If(IsNumeric(salario.Text), CDbl(salario.Text), 0), "Standard")
+        For Each par In {New String() {"cboEstadoColaborador", "cboMunicipioColaborador"}, New String() {"cmbEstadoFilho", "cmbMunicipioFilho"}}
+            Dim estado As ComboBox = achar(par(0)), municipio As ComboBox = Controle(frm, par(1))
+            If estado IsNot Nothing Then AddHandler estado.SelectedIndexChanged, Sub() CarregarMunicipios(estado, municipio)
+        Next
+        For Each par In {New String() {"chkDeficiente", "cmbDeficienteFilho"}, New String() {"chkPensao", "txtPensao"}}
+            Dim chk As CheckBox = achar(par(0)), campo As Control = Controle(frm, par(1))
+            If chk Is Nothing Then Continue For
+            AddHandler chk.CheckedChanged, Sub()
+                                               campo.Enabled = chk.Checked
+                                               If chk.Checked Then Exit Sub
+                                               If TypeOf campo Is ComboBox Then CType(campo, ComboBox).SelectedIndex = -1 Else campo.Text = ""
+                                           End Sub
+        Next
+        Dim horas As Control = achar("txtHoraSemana")
+        If horas IsNot Nothing Then
+            AddHandler Controle(frm, "rbCalculoHora").Click, Sub() horas.Text = "220"
+            AddHandler Controle(frm, "rbCalculoDia").Click, Sub() horas.Text = "30"
+        End If
+        Dim admissao As Control = achar("txtDataAdmissao")
+        If admissao IsNot Nothing Then AddHandler admissao.KeyPress, Sub(s, e) If e.KeyChar = ChrW(Keys.Enter) Then frm.SelectNextControl(admissao, True, True, True, True)
+        LigarLista(frm, "lvFilho", ColunasFilho, "btAddFilho", "btDelFilho", "btEditar", achar)
+        LigarLista(frm, "lvConvenio", ColunasConvenio, "btAdicionarConvenio", "btRemoverConvenio", "", achar)
+        LigarLista(frm, "lvTransporte", ColunasTransporte, "btIncluirTransporte", "btRemoverTransporte", "", achar)
+        LigarLista(frm, "lvBeneficiario", ColunasBeneficiario, "btAddBeneficiario", "btDelBeneficiario", "", achar)
+    End Sub
+
+    Private Sub LigarLista(ByVal frm As Form, ByVal lista As String, ByVal mapa(,) As String, ByVal adicionar As String, ByVal remover As String, ByVal editar As String, ByVal achar As Func(Of String, Control))
+        Dim lv As ListView = Controle(frm, lista)
+        If lv Is Nothing Then Exit Sub
+        Dim btAdd As Control = achar(adicionar), btDel As Control = achar(remover)
+        If btAdd IsNot Nothing Then AddHandler btAdd.Click, Sub() If LinhaValida(frm, lista) Then AdicionarLinha(frm, lv, mapa) : TotaisConvenio(frm)
+        If btDel IsNot Nothing Then
+            AddHandler btDel.Click, Sub()
+                                        For Each item As ListViewItem In lv.SelectedItems
+                                            lv.Items.Remove(item)
+                                        Next
+                                        TotaisConvenio(frm)
+                                    End Sub
+        End If
+        Dim btEdit As Control = If(editar = "", Nothing, achar(editar))
+        If btEdit IsNot Nothing Then AddHandler btEdit.Click, Sub() EditarLinha(frm, lv, mapa)
+        If lista = "lvFilho" Then AddHandler lv.DoubleClick, Sub() EditarLinha(frm, lv, mapa)
+    End Sub
+
+    ''' <summary>The fields a list row needs; a CPF, when typed, must be valid.</summary>
+    Private Function LinhaValida(ByVal frm As Form, ByVal lista As String) As Boolean
+        Dim mensagem As String = ""
+        Dim texto = Function(nome As String) Trim(Controle(frm, nome).Text)
+        Select Case lista
+            Case "lvFilho"
+                If texto("txtNomeFilho") = "" Then mensagem = "Informe o nome do dependente."
+                If Not CpfOpcional(texto("txtCpfFilho")) Then mensagem = "CPF do dependente inválido."
+            Case "lvConvenio"
+                If texto("txtNomeConvenio") = "" OrElse CType(Controle(frm, "cmbParentesco"), ComboBox).SelectedIndex < 0 Then mensagem = "Informe o nome e o parentesco."
+            Case "lvTransporte"
+                If texto("txtTransporte") = "" Then mensagem = "Informe o transporte."
+            Case "lvBeneficiario"
+                If texto("txtBeneficiario") = "" OrElse Not IsNumeric(texto("TextBox6")) Then mensagem = "Informe o nome e o percentual da pensão."
+                If Not CpfOpcional(texto("mtbCPF")) Then mensagem = "CPF do beneficiário inválido."
+        End Select
+        If mensagem <> "" Then MsgBox(mensagem, MsgBoxStyle.Exclamation, "Informação requerida")
+        Return mensagem = ""
+    End Function
+
+    Private Function CpfOpcional(ByVal cpf As String) As Boolean
+        Return cpf = "" OrElse (cpf.Length = 11 AndAlso frmCadastroColaborador.Calc_CPF(cpf))
+    End Function
+
+    ''' <summary>Annual totals of the health plan (titular, dependants, aggregates), where the screen shows them.</summary>
+    Friend Sub TotaisConvenio(ByVal frm As Form)
+        Dim lv As ListView = Controle(frm, "lvConvenio")
+        If lv Is Nothing OrElse Controle(frm, "txtTotalTitular") Is Nothing Then Exit Sub
+        Dim titular, dependente, agregado As Double
+        Dim agregadoTexto As String = Controle(frm, "rbAgregado").Text
+        For Each item As ListViewItem In lv.Items
+            ' columns: código, nome, nascimento, parentesco, CPF, tipo, valor anual, valor mensal
+            Dim valor As Double = If(IsNumeric(item.SubItems(6).Text), CDbl(item.SubItems(6).Text), 0)
+            item.SubItems(7).Text = Format(valor / 12, "Standard")
+            If item.SubItems(5).Text = agregadoTexto Then
+                agregado += valor
+            ElseIf Strings.Left(item.SubItems(3).Text, 2) = "01" Then
+                titular += valor
+            Else
+                dependente += valor
+            End If
+        Next
+        Controle(frm, "txtTotalTitular").Text = Format(titular, "Standard")
+        Controle(frm, "txtTotalDependente").Text = Format(dependente, "Standard")
+        Controle(frm, "txtTotalAgregado").Text = Format(agregado, "Standard")
+    End Sub
 
 #End Region
 

@@ -102,7 +102,7 @@ Public Class TestesPessoas
 
         Using d As New Dialogos(DialogResult.Yes), f As New frmCadastroColaborador
             f.Show()
-            f.Localizar(123)
+            Enter(f, "123")
             Assert.Equal("Maria da Silva", f.txtNome.Text)
             Assert.Equal("2.500,50", f.txtSalario.Text)
             Assert.True(f.rbFeminino.Checked)
@@ -134,6 +134,199 @@ Public Class TestesPessoas
             Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM colaborador_filho WHERE id_colaborador = 123")))
             Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM colaborador_evento WHERE id_colaborador = 123")))
             Assert.Equal("", f.txtCodigoPrincipal.Text)
+        End Using
+    End Sub
+
+    ''' <summary>Types the code and presses Enter in it, as the user loads a record.</summary>
+    Private Sub Enter(ByVal f As Form, ByVal codigo As String)
+        modCadastroPessoa.Controle(f, "txtCodigo").Text = codigo
+        f.GetType().GetMethod("txtCodigo_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, New KeyEventArgs(Keys.Enter)})
+    End Sub
+
+    <Fact>
+    Public Sub TerceiroSalvoVoltaPorCodigoEPesquisaMudaESaiDaBase()
+        Tabelas()
+        Using d As New Dialogos(DialogResult.Yes), f As New FrmCadastroTerceiro
+            f.Show()
+            f.txtCodigo.Text = "77"
+            f.txtNome.Text = "José Pereira"
+            f.txtCPF.Text = "11144477735"
+            f.cboTipo.SelectedValue = 2
+            f.txtPis.Text = "12345678900"
+            f.RadioButton1.Checked = True
+            f.cboEstadoColaborador.SelectedValue = 33
+            f.cboMunicipioColaborador.SelectedValue = 3304557
+            AdicionarFilho(f, "Lia Pereira")
+            f.TabControl1.SelectedTab = f.ConvenioMedico
+            f.txtNomeConvenio.Text = "José Pereira"
+            f.cmbParentesco.SelectedIndex = 0
+            f.rbAgregado.Checked = True
+            f.btAdicionarConvenio.PerformClick()
+            f.LocalizarAgente(7)
+            f.btSalvar.PerformClick()
+            Assert.Equal(2, CInt(Valor("SELECT tipo_terceiro FROM terceiro WHERE id = 77")))
+            Assert.Equal("12345678900", Valor("SELECT pis_pasep FROM terceiro WHERE id = 77"))
+            Assert.Equal(3304557, CInt(Valor("SELECT id_municipio FROM terceiro WHERE id = 77")))
+            Assert.Equal("Lia Pereira", Valor("SELECT nome FROM terceiro_filho WHERE id_terceiro = 77"))
+            Assert.Equal(2, CInt(Valor("SELECT tipo FROM terceiro_convenio WHERE id_terceiro = 77")))
+            Assert.Equal("01.01.001", Valor("SELECT codAgNoc FROM terceiro_agente_nocivo WHERE id_terceiro = 77"))
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM eventosEsocial")))
+        End Using
+
+        Using d As New Dialogos(DialogResult.Yes), f As New FrmCadastroTerceiro
+            f.Show()
+            Enter(f, "77")
+            Assert.Equal("José Pereira", f.txtNome.Text)
+            Assert.Equal("Pedreiro", f.cboTipo.Text)
+            Assert.True(f.RadioButton1.Checked)
+            Assert.Equal("Rio de Janeiro", f.cboMunicipioColaborador.Text)
+            Assert.Equal("Agregado", f.lvConvenio.Items(0).SubItems(5).Text)
+            f.txtNome.Text = "José P. Lima"
+            f.btSalvar.PerformClick()
+            Assert.Equal("José P. Lima", Valor("SELECT nome FROM terceiro WHERE id = 77"))
+            Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM terceiro_filho WHERE id_terceiro = 77")))
+
+            f.btNovo.PerformClick()
+            f.btPesquisar.PerformClick()
+            EscolherNaPesquisa("Lima")
+            Assert.Equal("00077", f.txtCodigoPrincipal.Text)
+            f.btExcluir.PerformClick()
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM terceiro")))
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM terceiro_filho")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AutonomoSalvoVoltaPorCodigoEPesquisaMudaESaiDaBase()
+        Tabelas()
+        Using d As New Dialogos(DialogResult.Yes), f As New FrmCadastroAutonomos
+            f.Show()
+            Assert.Equal("220", f.txtHoraMes.Text)
+            f.txtCodigo.Text = "9"
+            f.txtNome.Text = "Carla Dias"
+            f.txtCPF.Text = "12345678909"
+            f.chkAtivo.Checked = True
+            f.txtAdmissao.Value = New Date(2025, 2, 3)
+            f.LocalizarHorario(4)
+            Assert.Equal("08:00", f.txtTotalHoras.Text)
+            f.cboCategoria.SelectedIndex = 0
+            AdicionarFilho(f, "Bia Dias")
+            CType(modCadastroPessoa.Controle(f, "chkPensao"), CheckBox).Checked = True
+            f.btSalvar.PerformClick()
+            Assert.Equal(New Date(2025, 2, 3), CDate(Valor("SELECT data_admissao FROM autonomo WHERE id = 9")))
+            Assert.Equal(1, CInt(Valor("SELECT ativo FROM autonomo WHERE id = 9")))
+            Assert.Equal(701, CInt(Valor("SELECT categoria_esocial FROM autonomo WHERE id = 9")))
+            Assert.Equal(4, CInt(Valor("SELECT id_horario FROM autonomo WHERE id = 9")))
+            Assert.Equal("Bia Dias", Valor("SELECT nome FROM autonomo_filho WHERE id_autonomo = 9"))
+        End Using
+
+        Using d As New Dialogos(DialogResult.Yes), f As New FrmCadastroAutonomos
+            f.Show()
+            Enter(f, "9")
+            Assert.Equal("Carla Dias", f.txtNome.Text)
+            Assert.True(f.chkAtivo.Checked)
+            Assert.Equal("Comercial", f.txtDescricaoHorario.Text)
+            Assert.Single(f.lvFilho.Items)
+            f.txtNome.Text = "Carla Dias Lopes"
+            f.btSalvar.PerformClick()
+            Assert.Equal("Carla Dias Lopes", Valor("SELECT nome FROM autonomo WHERE id = 9"))
+
+            f.btNovo.PerformClick()
+            f.btPesquisar.PerformClick()
+            EscolherNaPesquisa("Lopes")
+            Assert.Equal("Carla Dias Lopes", f.txtNome.Text)
+            f.btExcluir.PerformClick()
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM autonomo")))
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM autonomo_filho")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CpfInvalidoECamposObrigatoriosRecusamOCadastro()
+        Tabelas()
+        Using d As New Dialogos(DialogResult.OK), f As New frmCadastroColaborador
+            f.Show()
+            f.txtCodigo.Text = "5"
+            f.txtCPF.Text = "52998224724"
+            f.btSalvar.PerformClick()
+            Assert.Contains("nome é obrigatório", d.Mensagens.Single())
+            Assert.Contains("CPF inválido", d.Mensagens.Single())
+            f.txtNome.Text = "Sem Nome"
+            f.txtCPF.Text = "529982247"
+            f.btSalvar.PerformClick()
+            Assert.Contains("CPF inválido", d.Mensagens(1))
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM colaborador")))
+            f.TabControl1.SelectedTab = f.Dependentes
+            f.txtNomeFilho.Text = "Filho"
+            f.txtCpfFilho.Text = "11144477736"
+            f.btAddFilho.PerformClick()
+            Assert.Empty(f.lvFilho.Items)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EsocialRecebeAdmissaoEAlteracoesDoEmpregado()
+        Tabelas()
+        Using d As New Dialogos(DialogResult.Yes), f As New frmCadastroColaborador
+            f.Show()
+            f.txtCodigo.Text = "40"
+            f.txtNome.Text = "Rui Alves"
+            f.txtCPF.Text = "52998224725"
+            f.cmbCategoria.SelectedValue = 1
+            f.txtDescrLogradouro.Text = "Rua B"
+            f.btSalvar.PerformClick()
+            Assert.Equal("S-2200", Valor("SELECT LEFT(evento, 6) FROM eventosEsocial WHERE identificador = '40'"))
+            Assert.Equal(ModPrincipal.eSocialPendenteEnvio, Valor("SELECT status FROM eventosEsocial WHERE identificador = '40'"))
+
+            f.btSalvar.PerformClick()
+            Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM eventosEsocial")))
+
+            f.txtDescrLogradouro.Text = "Rua C"
+            f.rbAlteracaoContratual.Checked = True
+            f.btSalvar.PerformClick()
+            Assert.Equal("S-2200,S-2205,S-2206", Valor("SELECT GROUP_CONCAT(LEFT(evento, 6) ORDER BY id) FROM eventosEsocial WHERE identificador = '40'"))
+            Assert.Equal(Date.Today, CDate(Valor("SELECT dtAlteracaoEndereco FROM colaborador WHERE id = 40")))
+            Assert.False(f.rbAlteracaoContratual.Checked)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EsocialRecebeTrabalhadorSemVinculoERegistroPreliminar()
+        Tabelas()
+        Using d As New Dialogos(DialogResult.Yes), f As New frmCadastroColaborador
+            f.Show()
+            f.txtCodigo.Text = "41"
+            f.txtNome.Text = "Diretor"
+            f.txtCPF.Text = "52998224725"
+            f.cmbCategoria.SelectedValue = 701
+            Assert.False(f.GroupBox17.Enabled)
+            f.btSalvar.PerformClick()
+            f.rbAlteracaoContratual.Checked = True
+            f.btSalvar.PerformClick()
+            Assert.Equal(1, CInt(Valor("SELECT ColaboradorSemVinculo FROM colaborador WHERE id = 41")))
+
+            f.btNovo.PerformClick()
+            f.txtCodigo.Text = "42"
+            f.txtNome.Text = "Prelim"
+            f.txtCPF.Text = "11144477735"
+            f.rbCadastroPreliminarSim.Checked = True
+            f.btSalvar.PerformClick()
+            Assert.Equal("41 S-2300,41 S-2306,42 S-2190", Valor("SELECT GROUP_CONCAT(identificador, ' ', LEFT(evento, 6) ORDER BY id) FROM eventosEsocial"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MunicipiosSeguemOEstado()
+        Tabelas()
+        Using f As New frmCadastroColaborador
+            f.Show()
+            Dim nomes = Function() f.cboMunicipioColaborador.Items.Cast(Of DataRowView)().Select(Function(r) r("descricao").ToString()).ToArray()
+            f.cboEstadoColaborador.SelectedValue = 35
+            Assert.Equal({"Campinas", "São Paulo"}, nomes())
+            f.cboEstadoColaborador.SelectedValue = 33
+            Assert.Equal({"Rio de Janeiro"}, nomes())
+            f.cboEstadoColaborador.SelectedIndex = -1
+            Assert.Empty(f.cboMunicipioColaborador.Items)
         End Using
     End Sub
 
