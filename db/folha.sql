@@ -8,13 +8,13 @@ CREATE TABLE agentenocivo (
 );
 
 CREATE TABLE autonomo (
-  id INT NOT NULL PRIMARY KEY,
-  nome VARCHAR(100),
-  cpf VARCHAR(14),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nome VARCHAR(150),
+  cpf VARCHAR(20),
   rg VARCHAR(20),
   orgao VARCHAR(20),
   data_nascimento DATE,
-  sexo VARCHAR(1),
+  sexo VARCHAR(20),
   estado_civil VARCHAR(20),
   id_raca INT,
   descricao_raca VARCHAR(100),
@@ -23,7 +23,7 @@ CREATE TABLE autonomo (
   id_grau_instrucao INT,
   descricao_grau_instrucao VARCHAR(100),
   id_nacionalidade INT,
-  descricao_nacionalidade VARCHAR(100),
+  descricao_nacionalidade VARCHAR(50),
   cnh VARCHAR(20),
   categoria VARCHAR(5),
   dataEmissao DATE,
@@ -35,13 +35,13 @@ CREATE TABLE autonomo (
   bairro VARCHAR(100),
   cep VARCHAR(10),
   id_estado INT,
-  descricao_estado VARCHAR(100),
+  descricao_estado VARCHAR(50),
   id_municipio INT,
   descricao_municipio VARCHAR(100),
   carteira_trabalho VARCHAR(20),
   serie VARCHAR(10),
   id_cbo INT,
-  descricao_cbo VARCHAR(100),
+  descricao_cbo VARCHAR(200),
   data_admissao DATE,
   salario_base DECIMAL(15,2),
   horas_mes DOUBLE,
@@ -49,7 +49,7 @@ CREATE TABLE autonomo (
   calculo_mes_dia INT,
   id_centroCusto INT,
   id_horario INT,
-  pis_pasep VARCHAR(14),
+  pis_pasep VARCHAR(20),
   id_categoria INT,
   descricao_categoria VARCHAR(100),
   ativo INT,
@@ -132,8 +132,8 @@ CREATE TABLE categoria_sefip (
 );
 
 CREATE TABLE cbo (
-  id INT NOT NULL PRIMARY KEY,
-  descricao VARCHAR(100),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descricao VARCHAR(200),
   cbo VARCHAR(10)
 );
 
@@ -143,9 +143,9 @@ CREATE TABLE centrocusto (
 );
 
 CREATE TABLE colaborador (
-  id INT NOT NULL PRIMARY KEY,
-  nome VARCHAR(100),
-  cpf VARCHAR(14),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nome VARCHAR(150),
+  cpf VARCHAR(20),
   rg VARCHAR(20),
   orgao VARCHAR(20),
   id_estado_rg INT,
@@ -154,13 +154,13 @@ CREATE TABLE colaborador (
   sexo VARCHAR(1),
   estado_civil VARCHAR(20),
   id_raca INT,
-  descricao_raca VARCHAR(100),
+  descricao_raca VARCHAR(50),
   id_deficiencia INT,
-  descricao_deficiencia VARCHAR(100),
+  descricao_deficiencia VARCHAR(50),
   id_grau_instrucao INT,
   descricao_grau_instrucao VARCHAR(100),
   id_nacionalidade INT,
-  descricao_nacionalidade VARCHAR(100),
+  descricao_nacionalidade VARCHAR(50),
   ano_chegada VARCHAR(4),
   cnh VARCHAR(20),
   categoria VARCHAR(5),
@@ -172,7 +172,7 @@ CREATE TABLE colaborador (
   nome_conjuge VARCHAR(100),
   cpf_conjuge VARCHAR(14),
   id_banco INT,
-  agencia VARCHAR(20),
+  agencia VARCHAR(10),
   conta VARCHAR(20),
   tipo_conta VARCHAR(1),
   codTipoLogradouro INT,
@@ -182,21 +182,21 @@ CREATE TABLE colaborador (
   bairro VARCHAR(100),
   cep VARCHAR(10),
   id_estado INT,
-  descricao_estado VARCHAR(100),
+  descricao_estado VARCHAR(50),
   id_municipio INT,
   descricao_municipio VARCHAR(100),
-  nome_pai VARCHAR(100),
+  nome_pai VARCHAR(150),
   data_nascimento_pai DATE,
   cpf_pai VARCHAR(14),
   rg_pai VARCHAR(20),
-  nome_mae VARCHAR(100),
+  nome_mae VARCHAR(150),
   data_nascimento_mae DATE,
   cpf_mae VARCHAR(14),
   rg_mae VARCHAR(20),
   carteira_trabalho VARCHAR(20),
   serie VARCHAR(10),
   id_cbo INT,
-  descricao_cbo VARCHAR(100),
+  descricao_cbo VARCHAR(200),
   data_admissao DATE,
   data_demissao DATE,
   salario_base DECIMAL(15,2),
@@ -209,7 +209,7 @@ CREATE TABLE colaborador (
   apontamento_automatico INT,
   entrada_almoco VARCHAR(5),
   saida_almoco VARCHAR(5),
-  pis_pasep VARCHAR(14),
+  pis_pasep VARCHAR(20),
   data_pis DATE,
   id_banco_pis INT,
   id_departamento INT,
@@ -229,7 +229,7 @@ CREATE TABLE colaborador (
   matricula VARCHAR(20),
   email VARCHAR(100),
   id_grupo INT,
-  horario_entre_dias VARCHAR(10),
+  horario_entre_dias INT,
   dtAlteracao DATE,
   dtAlteracaoEndereco DATE,
   ColaboradorSemVinculo INT
@@ -255,7 +255,7 @@ CREATE TABLE colaborador_agente_nocivo (
 CREATE TABLE colaborador_convenio (
   id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
-  nome VARCHAR(100),
+  nome VARCHAR(150),
   data_nascimento DATE,
   parentesco VARCHAR(50),
   cpf VARCHAR(14),
@@ -269,10 +269,10 @@ CREATE TABLE colaborador_evento (
   id_evento INT,
   descricao VARCHAR(100),
   quantidade DOUBLE,
-  valor DECIMAL(15,2),
-  tipo VARCHAR(1),
-  base_calculo VARCHAR(20),
-  tipo_calculo VARCHAR(1),
+  valor DOUBLE,
+  tipo VARCHAR(20),
+  base_calculo VARCHAR(50),
+  tipo_calculo VARCHAR(20),
   fixo INT,
   ano_mes VARCHAR(6),
   dias_uteis INT,
@@ -285,16 +285,16 @@ CREATE TABLE colaborador_evento (
 CREATE TABLE colaborador_filho (
   id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
-  nome VARCHAR(100),
-  cpf VARCHAR(14),
+  nome VARCHAR(150),
+  cpf VARCHAR(20),
   data_nascimento DATE,
   pensao INT,
   valor_pensao DOUBLE,
   id_sexo INT,
-  descricao_sexo VARCHAR(100),
+  descricao_sexo VARCHAR(20),
   creche VARCHAR(3),
   id_nacionalidade INT,
-  descricao_nacionalidade VARCHAR(100),
+  descricao_nacionalidade VARCHAR(50),
   deficiente INT,
   id_deficiencia INT,
   descricao_deficiencia VARCHAR(100),
@@ -302,7 +302,7 @@ CREATE TABLE colaborador_filho (
   descricao_estado VARCHAR(100),
   id_municipio INT,
   descricao_municipio VARCHAR(100),
-  tpDep INT,
+  tpDep VARCHAR(5),
   tpDep_descricao VARCHAR(100),
   depIrrf VARCHAR(1),
   depSf VARCHAR(1)
@@ -311,9 +311,9 @@ CREATE TABLE colaborador_filho (
 CREATE TABLE colaborador_pensao (
   id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
-  nome VARCHAR(100),
+  nome VARCHAR(150),
   cpf VARCHAR(14),
-  sexo VARCHAR(1),
+  sexo VARCHAR(20),
   dependente VARCHAR(3),
   id_banco INT,
   descricao_banco VARCHAR(100),
@@ -322,7 +322,7 @@ CREATE TABLE colaborador_pensao (
   tipo_conta VARCHAR(1),
   tipo_pensao INT,
   descricao_tipo_pensao VARCHAR(100),
-  percentual DOUBLE,
+  percentual DOUBLE NOT NULL DEFAULT 0,
   data_inicio DATE,
   incidencias VARCHAR(6)
 );
@@ -353,7 +353,7 @@ CREATE TABLE deficiencia (
 );
 
 CREATE TABLE departamento (
-  id INT NOT NULL PRIMARY KEY,
+  id INT AUTO_INCREMENT PRIMARY KEY,
   descricao VARCHAR(100)
 );
 
@@ -368,40 +368,16 @@ CREATE TABLE estado (
   sigla VARCHAR(2),
   descricao VARCHAR(50)
 );
-INSERT INTO estado (id, codigo_estado, sigla, descricao) VALUES
-  (11, 11, 'RO', 'Rondônia'),
-  (12, 12, 'AC', 'Acre'),
-  (13, 13, 'AM', 'Amazonas'),
-  (14, 14, 'RR', 'Roraima'),
-  (15, 15, 'PA', 'Pará'),
-  (16, 16, 'AP', 'Amapá'),
-  (17, 17, 'TO', 'Tocantins'),
-  (21, 21, 'MA', 'Maranhão'),
-  (22, 22, 'PI', 'Piauí'),
-  (23, 23, 'CE', 'Ceará'),
-  (24, 24, 'RN', 'Rio Grande do Norte'),
-  (25, 25, 'PB', 'Paraíba'),
-  (26, 26, 'PE', 'Pernambuco'),
-  (27, 27, 'AL', 'Alagoas'),
-  (28, 28, 'SE', 'Sergipe'),
-  (29, 29, 'BA', 'Bahia'),
-  (31, 31, 'MG', 'Minas Gerais'),
-  (32, 32, 'ES', 'Espírito Santo'),
-  (33, 33, 'RJ', 'Rio de Janeiro'),
-  (35, 35, 'SP', 'São Paulo'),
-  (41, 41, 'PR', 'Paraná'),
-  (42, 42, 'SC', 'Santa Catarina'),
-  (43, 43, 'RS', 'Rio Grande do Sul'),
-  (50, 50, 'MS', 'Mato Grosso do Sul'),
-  (51, 51, 'MT', 'Mato Grosso'),
-  (52, 52, 'GO', 'Goiás'),
-  (53, 53, 'DF', 'Distrito Federal');
+INSERT INTO estado (id, codigo_estado, sigla) VALUES
+  (11, 11, 'RO'), (12, 12, 'AC'), (13, 13, 'AM'), (14, 14, 'RR'), (15, 15, 'PA'), (16, 16, 'AP'), (17, 17, 'TO'), (21, 21, 'MA'), (22, 22, 'PI'),
+  (23, 23, 'CE'), (24, 24, 'RN'), (25, 25, 'PB'), (26, 26, 'PE'), (27, 27, 'AL'), (28, 28, 'SE'), (29, 29, 'BA'), (31, 31, 'MG'), (32, 32, 'ES'),
+  (33, 33, 'RJ'), (35, 35, 'SP'), (41, 41, 'PR'), (42, 42, 'SC'), (43, 43, 'RS'), (50, 50, 'MS'), (51, 51, 'MT'), (52, 52, 'GO'), (53, 53, 'DF');
 
 CREATE TABLE evento (
   id INT NOT NULL PRIMARY KEY,
   descricao VARCHAR(100),
   tipo VARCHAR(1),
-  base_calculo VARCHAR(20),
+  base_calculo VARCHAR(50),
   tipo_calculo VARCHAR(1),
   valor DECIMAL(15,2),
   provento INT
@@ -425,7 +401,7 @@ CREATE TABLE eventosEsocial (
 );
 
 CREATE TABLE grau_instrucao (
-  id INT NOT NULL PRIMARY KEY,
+  id INT AUTO_INCREMENT PRIMARY KEY,
   descricao VARCHAR(100)
 );
 
@@ -444,8 +420,8 @@ CREATE TABLE nacionalidade (
 );
 
 CREATE TABLE raca (
-  id INT NOT NULL PRIMARY KEY,
-  descricao VARCHAR(100)
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descricao VARCHAR(50)
 );
 
 CREATE TABLE rastreamento (
@@ -464,7 +440,7 @@ CREATE TABLE regimejornada (
 );
 
 CREATE TABLE secao (
-  id INT NOT NULL PRIMARY KEY,
+  id INT AUTO_INCREMENT PRIMARY KEY,
   descricao VARCHAR(100)
 );
 
@@ -472,7 +448,7 @@ CREATE TABLE setor (
   id INT AUTO_INCREMENT PRIMARY KEY,
   id_departamento INT,
   descricao_departamento VARCHAR(100),
-  id_setor INT,
+  id_setor INT NOT NULL,
   descricao VARCHAR(100)
 );
 
@@ -484,8 +460,8 @@ CREATE TABLE sindicato (
 
 CREATE TABLE terceiro (
   id INT NOT NULL PRIMARY KEY,
-  nome VARCHAR(100),
-  cpf VARCHAR(14),
+  nome VARCHAR(150),
+  cpf VARCHAR(20),
   rg VARCHAR(20),
   orgao VARCHAR(20),
   id_estado_rg INT,
@@ -545,7 +521,7 @@ CREATE TABLE terceiro (
   CodTempoParcial INT,
   unidade_pagamento INT,
   id_centroCusto INT,
-  pis_pasep VARCHAR(14),
+  pis_pasep VARCHAR(20),
   data_pis DATE,
   id_banco_pis INT,
   id_departamento INT,
@@ -643,9 +619,9 @@ CREATE TABLE tipojornada (
 );
 
 CREATE TABLE tipologradouro (
-  id INT NOT NULL PRIMARY KEY,
-  sigla VARCHAR(5),
-  descricao VARCHAR(100)
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  sigla VARCHAR(10),
+  descricao VARCHAR(50)
 );
 
 CREATE TABLE transporte (

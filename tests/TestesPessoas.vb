@@ -63,6 +63,7 @@ Public Class TestesPessoas
         f.btIncluirTransporte.PerformClick()
         f.TabControl1.SelectedTab = f.idPensao
         f.txtBeneficiario.Text = "Ana Souza"
+        f.cboSexoBeneciario.SelectedIndex = 1
         f.TextBox6.Text = "20"
         f.chkSalario.Checked = True
         f.btAddBeneficiario.PerformClick()
