@@ -1,6 +1,3 @@
-Imports Modulos
-Imports Modulos.classPrincipal
-
 Partial Public Class FrmCadastroTerceiro
     Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,3 @@
-Imports Modulos
-Imports Modulos.classPrincipal
-
 Partial Public Class FrmCadastroAutonomos
     Inherits System.Windows.Forms.Form
 

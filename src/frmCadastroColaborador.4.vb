@@ -1,5 +1,4 @@
 Imports Modulos
-Imports Modulos.classPrincipal
 
 Partial Public Class frmCadastroColaborador
     Inherits System.Windows.Forms.Form

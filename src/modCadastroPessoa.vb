@@ -209,7 +209,7 @@ Module modCadastroPessoa
     End Function
 
     ''' <summary>Selects a combo's item by its id (a combo filled from a table) or by "code - ..." or its text.</summary>
-    Friend Sub SelecionarCodigo(ByVal cbo As ComboBox, ByVal codigo As String)
+    Private Sub SelecionarCodigo(ByVal cbo As ComboBox, ByVal codigo As String)
         cbo.SelectedIndex = -1
         If codigo = "" Then Exit Sub
         For i As Integer = 0 To cbo.Items.Count - 1
