@@ -1,6 +1,53 @@
 -- folha.NET: the schema of the tables the program reads and writes, in its plainest form, one table a block
 -- in alphabetical order, and the rows a job needs that no screen enters.
 
+CREATE TABLE afastamento (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  id_autonomo INT,
+  dataAfastamento DATE,
+  dataRetorno DATE,
+  data_fim_afastamento DATE,
+  encerrar INT DEFAULT 0,
+  id_motivo INT,
+  descricao_motivo VARCHAR(150),
+  id_sefip INT,
+  observacao TEXT,
+  mesmo_motivo VARCHAR(1),
+  data_acidente DATE,
+  codigo_tipoAcidente INT,
+  hora_acidente VARCHAR(5),
+  hora_trabalhadas VARCHAR(5),
+  codigo_tipoCat INT,
+  houve_obito VARCHAR(1),
+  data_obito DATE,
+  comunicado_policial VARCHAR(1),
+  codigo_iniciativaCat INT,
+  codigo_localAcidente INT,
+  codigo_lateralidadeAtingida INT,
+  codigo_parteAtingida INT,
+  codigo_agenteCausadoro INT,
+  codigo_geradoraAcidente INT,
+  acidente_transito INT,
+  medico VARCHAR(100),
+  crm VARCHAR(20),
+  descricao_uf_crm VARCHAR(2),
+  data_atendimento DATE,
+  horario_atendimento VARCHAR(5),
+  indicador_internacao VARCHAR(1),
+  duracao_tratamento INT,
+  indicador_afastamento VARCHAR(1),
+  id_cid INT,
+  tipo_estabilidade INT,
+  data_inicial DATE,
+  data_fim DATE
+);
+
+CREATE TABLE agente_causador (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(255)
+);
+
 CREATE TABLE agentenocivo (
   id INT NOT NULL PRIMARY KEY,
   codigo VARCHAR(10),
@@ -13,46 +60,47 @@ CREATE TABLE autonomo (
   cpf VARCHAR(20),
   rg VARCHAR(20),
   orgao VARCHAR(20),
-  data_nascimento DATE,
   sexo VARCHAR(20),
-  estado_civil VARCHAR(20),
+  data_nascimento VARCHAR(20),
+  data_admissao VARCHAR(20),
+  dtAlteracao DATE,
   id_raca INT,
-  descricao_raca VARCHAR(100),
   id_deficiencia INT,
-  descricao_deficiencia VARCHAR(100),
   id_grau_instrucao INT,
-  descricao_grau_instrucao VARCHAR(100),
   id_nacionalidade INT,
   descricao_nacionalidade VARCHAR(50),
-  cnh VARCHAR(20),
-  categoria VARCHAR(5),
-  dataEmissao DATE,
-  dataVencimento DATE,
-  codTipoLogradouro INT,
+  carteira_trabalho VARCHAR(20),
+  serie VARCHAR(10),
+  pis_pasep VARCHAR(20),
+  id_cbo INT,
+  descricao_cbo VARCHAR(200),
+  salario_base DECIMAL(15,2),
+  horas_mes DOUBLE,
+  dia_mes DOUBLE,
+  ativo INT,
   logradouro VARCHAR(150),
   numero VARCHAR(20),
-  complemento VARCHAR(100),
   bairro VARCHAR(100),
+  complemento VARCHAR(100),
   cep VARCHAR(10),
   id_estado INT,
   descricao_estado VARCHAR(50),
   id_municipio INT,
   descricao_municipio VARCHAR(100),
-  carteira_trabalho VARCHAR(20),
-  serie VARCHAR(10),
-  id_cbo INT,
-  descricao_cbo VARCHAR(200),
-  data_admissao DATE,
-  salario_base DECIMAL(15,2),
-  horas_mes DOUBLE,
-  dia_mes DOUBLE,
-  calculo_mes_dia INT,
+  codTipoLogradouro INT,
   id_centroCusto INT,
-  id_horario INT,
-  pis_pasep VARCHAR(20),
   id_categoria INT,
+  estado_civil VARCHAR(20),
+  descricao_raca VARCHAR(100),
+  descricao_deficiencia VARCHAR(100),
+  descricao_grau_instrucao VARCHAR(100),
+  cnh VARCHAR(20),
+  categoria VARCHAR(5),
+  dataEmissao DATE,
+  dataVencimento DATE,
+  calculo_mes_dia INT,
+  id_horario INT,
   descricao_categoria VARCHAR(100),
-  ativo INT,
   sem_vinculo INT,
   gerar_sefip INT,
   casado_brasileiro VARCHAR(3),
@@ -63,8 +111,7 @@ CREATE TABLE autonomo (
   categoria_esocial INT,
   natureza_atividade INT,
   data_inicio_atividade DATE,
-  data_fim_atividade DATE,
-  dtAlteracao DATE
+  data_fim_atividade DATE
 );
 
 CREATE TABLE autonomo_agente_nocivo (
@@ -133,8 +180,8 @@ CREATE TABLE categoria_sefip (
 
 CREATE TABLE cbo (
   id INT AUTO_INCREMENT PRIMARY KEY,
-  descricao VARCHAR(200),
-  cbo VARCHAR(10)
+  cbo VARCHAR(10),
+  descricao VARCHAR(200)
 );
 
 CREATE TABLE centrocusto (
@@ -142,96 +189,109 @@ CREATE TABLE centrocusto (
   descricao VARCHAR(100)
 );
 
+CREATE TABLE cid (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  codigo_cid VARCHAR(10),
+  descricao VARCHAR(255)
+);
+
+CREATE TABLE cipa (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  dataEstabilidade DATE
+);
+
 CREATE TABLE colaborador (
   id INT AUTO_INCREMENT PRIMARY KEY,
   nome VARCHAR(150),
   cpf VARCHAR(20),
   rg VARCHAR(20),
-  orgao VARCHAR(20),
-  id_estado_rg INT,
-  data_emissao_rg DATE,
-  data_nascimento DATE,
-  sexo VARCHAR(1),
-  estado_civil VARCHAR(20),
-  id_raca INT,
-  descricao_raca VARCHAR(50),
-  id_deficiencia INT,
-  descricao_deficiencia VARCHAR(50),
-  id_grau_instrucao INT,
-  descricao_grau_instrucao VARCHAR(100),
-  id_nacionalidade INT,
-  descricao_nacionalidade VARCHAR(50),
-  ano_chegada VARCHAR(4),
   cnh VARCHAR(20),
   categoria VARCHAR(5),
   dataEmissao DATE,
   dataVencimento DATE,
-  numero_titulo VARCHAR(20),
-  zona_titulo VARCHAR(10),
-  secao_titulo VARCHAR(10),
-  nome_conjuge VARCHAR(100),
-  cpf_conjuge VARCHAR(14),
-  id_banco INT,
-  agencia VARCHAR(10),
-  conta VARCHAR(20),
-  tipo_conta VARCHAR(1),
+  data_admissao DATE,
+  salario_base DECIMAL(15,2),
+  horas_mes DOUBLE,
+  calculo_mes_dia INT,
+  id_categoria INT,
+  pis_pasep VARCHAR(20),
+  data_nascimento DATE,
+  ano_chegada VARCHAR(4),
+  estado_civil VARCHAR(20),
+  dtAlteracao DATE,
+  dtAlteracaoEndereco DATE,
+  carteira_trabalho VARCHAR(20),
+  serie VARCHAR(10),
+  id_cbo INT,
+  descricao_cbo VARCHAR(200),
+  id_grau_instrucao INT,
+  descricao_grau_instrucao VARCHAR(100),
   codTipoLogradouro INT,
   logradouro VARCHAR(150),
   numero VARCHAR(20),
-  complemento VARCHAR(100),
   bairro VARCHAR(100),
   cep VARCHAR(10),
   id_estado INT,
   descricao_estado VARCHAR(50),
   id_municipio INT,
   descricao_municipio VARCHAR(100),
-  nome_pai VARCHAR(150),
-  data_nascimento_pai DATE,
-  cpf_pai VARCHAR(14),
-  rg_pai VARCHAR(20),
-  nome_mae VARCHAR(150),
-  data_nascimento_mae DATE,
-  cpf_mae VARCHAR(14),
-  rg_mae VARCHAR(20),
-  carteira_trabalho VARCHAR(20),
-  serie VARCHAR(10),
-  id_cbo INT,
-  descricao_cbo VARCHAR(200),
-  data_admissao DATE,
-  data_demissao DATE,
-  salario_base DECIMAL(15,2),
-  horas_mes DOUBLE,
-  calculo_mes_dia INT,
-  CodTempoParcial INT,
-  unidade_pagamento INT,
-  id_centroCusto INT,
-  id_horario INT,
-  apontamento_automatico INT,
-  entrada_almoco VARCHAR(5),
-  saida_almoco VARCHAR(5),
-  pis_pasep VARCHAR(20),
-  data_pis DATE,
-  id_banco_pis INT,
+  email VARCHAR(100),
+  id_nacionalidade INT,
+  descricao_nacionalidade VARCHAR(50),
   id_departamento INT,
   descricao_departamento VARCHAR(100),
   id_setor INT,
   descricao_setor VARCHAR(100),
   id_secao INT,
   descricao_secao VARCHAR(100),
+  id_centroCusto INT,
+  id_horario INT,
+  horario_entre_dias INT,
+  nome_pai VARCHAR(150),
+  nome_mae VARCHAR(150),
+  sexo VARCHAR(1),
+  id_raca INT,
+  descricao_raca VARCHAR(50),
+  id_deficiencia INT,
+  descricao_deficiencia VARCHAR(50),
+  dia_mes DOUBLE,
+  id_banco INT,
+  agencia VARCHAR(10),
+  conta VARCHAR(20),
+  data_demissao DATE,
+  orgao VARCHAR(20),
+  id_estado_rg INT,
+  data_emissao_rg DATE,
+  numero_titulo VARCHAR(20),
+  zona_titulo VARCHAR(10),
+  secao_titulo VARCHAR(10),
+  nome_conjuge VARCHAR(100),
+  cpf_conjuge VARCHAR(14),
+  tipo_conta VARCHAR(1),
+  complemento VARCHAR(100),
+  data_nascimento_pai DATE,
+  cpf_pai VARCHAR(14),
+  rg_pai VARCHAR(20),
+  data_nascimento_mae DATE,
+  cpf_mae VARCHAR(14),
+  rg_mae VARCHAR(20),
+  CodTempoParcial INT,
+  unidade_pagamento INT,
+  apontamento_automatico INT,
+  entrada_almoco VARCHAR(5),
+  saida_almoco VARCHAR(5),
+  data_pis DATE,
+  id_banco_pis INT,
   id_sindicato INT,
   id_contrato INT,
   id_unidade_negocio INT,
   CodTipoAdmissao INT,
   CodRegimeJornada INT,
   CodTipoJornada INT,
-  id_categoria INT,
   descricao_categoria VARCHAR(100),
   matricula VARCHAR(20),
-  email VARCHAR(100),
   id_grupo INT,
-  horario_entre_dias INT,
-  dtAlteracao DATE,
-  dtAlteracaoEndereco DATE,
   ColaboradorSemVinculo INT
 );
 
@@ -257,9 +317,9 @@ CREATE TABLE colaborador_convenio (
   id_colaborador INT,
   nome VARCHAR(150),
   data_nascimento DATE,
+  tipo INT,
   parentesco VARCHAR(50),
   cpf VARCHAR(14),
-  tipo INT,
   valor DECIMAL(15,2)
 );
 
@@ -270,13 +330,13 @@ CREATE TABLE colaborador_evento (
   descricao VARCHAR(100),
   quantidade DOUBLE,
   valor DOUBLE,
-  tipo VARCHAR(20),
-  base_calculo VARCHAR(50),
   tipo_calculo VARCHAR(20),
   fixo INT,
   ano_mes VARCHAR(6),
+  base_calculo VARCHAR(50),
   dias_uteis INT,
   domingos_feriados INT,
+  tipo VARCHAR(20),
   mes_referencia INT,
   valor_empresa DECIMAL(15,2),
   configuracaoAbono INT
@@ -288,30 +348,31 @@ CREATE TABLE colaborador_filho (
   nome VARCHAR(150),
   cpf VARCHAR(20),
   data_nascimento DATE,
-  pensao INT,
-  valor_pensao DOUBLE,
+  tpDep VARCHAR(5),
+  tpDep_descricao VARCHAR(100),
+  depIrrf VARCHAR(1),
+  depSf VARCHAR(1),
   id_sexo INT,
   descricao_sexo VARCHAR(20),
-  creche VARCHAR(3),
   id_nacionalidade INT,
   descricao_nacionalidade VARCHAR(50),
+  pensao INT,
+  valor_pensao DOUBLE,
+  creche VARCHAR(3),
   deficiente INT,
   id_deficiencia INT,
   descricao_deficiencia VARCHAR(100),
   id_estado INT,
   descricao_estado VARCHAR(100),
   id_municipio INT,
-  descricao_municipio VARCHAR(100),
-  tpDep VARCHAR(5),
-  tpDep_descricao VARCHAR(100),
-  depIrrf VARCHAR(1),
-  depSf VARCHAR(1)
+  descricao_municipio VARCHAR(100)
 );
 
 CREATE TABLE colaborador_pensao (
   id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
   nome VARCHAR(150),
+  percentual DOUBLE NOT NULL DEFAULT 0,
   cpf VARCHAR(14),
   sexo VARCHAR(20),
   dependente VARCHAR(3),
@@ -322,7 +383,6 @@ CREATE TABLE colaborador_pensao (
   tipo_conta VARCHAR(1),
   tipo_pensao INT,
   descricao_tipo_pensao VARCHAR(100),
-  percentual DOUBLE NOT NULL DEFAULT 0,
   data_inicio DATE,
   incidencias VARCHAR(6)
 );
@@ -347,6 +407,52 @@ CREATE TABLE contrato (
   descricao VARCHAR(100)
 );
 
+CREATE TABLE decimoterceiro (
+  id_colaborador INT,
+  nome VARCHAR(150),
+  ano INT,
+  ano_mes INT,
+  parcela INT,
+  dtPagto DATE,
+  valorSalarioReceber DECIMAL(15,2),
+  base_fgts DECIMAL(15,2),
+  valor_fgts DECIMAL(15,2),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  cpf VARCHAR(20),
+  rg VARCHAR(20),
+  id_cbo INT,
+  descricao_cbo VARCHAR(200),
+  base_inss DECIMAL(15,2),
+  base_irpf DECIMAL(15,2),
+  valor_inss DECIMAL(15,2),
+  valor_irpf DECIMAL(15,2),
+  valor_salario_base DECIMAL(15,2),
+  porcentagem DOUBLE,
+  id_usuario INT,
+  data_hora_usuario DATETIME
+);
+
+CREATE TABLE decimoterceiro_det (
+  id_colaborador INT,
+  ano INT,
+  parcela INT,
+  ano_mes INT,
+  id_evento INT,
+  descricao VARCHAR(100),
+  quantidade DECIMAL(15,2),
+  valor DECIMAL(15,2),
+  tipo VARCHAR(1),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  base_inss INT,
+  base_fgts INT,
+  base_irpf INT,
+  base_calculo VARCHAR(50),
+  tipo_calculo VARCHAR(10),
+  tipo_processamento VARCHAR(10),
+  base_adicional_noturno INT,
+  salarioBase DECIMAL(15,2)
+);
+
 CREATE TABLE deficiencia (
   id INT NOT NULL PRIMARY KEY,
   descricao VARCHAR(100)
@@ -357,9 +463,67 @@ CREATE TABLE departamento (
   descricao VARCHAR(100)
 );
 
+CREATE TABLE diastrabalhado (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ano_mes INT,
+  nome VARCHAR(150),
+  adiantamento VARCHAR(1),
+  dias_trabalhados INT
+);
+
 CREATE TABLE empresa (
   id INT AUTO_INCREMENT PRIMARY KEY,
-  razao_social VARCHAR(150)
+  razao_social VARCHAR(150),
+  sigla VARCHAR(20),
+  cnpj VARCHAR(14),
+  cnpj_formatado VARCHAR(20),
+  nat_juridica VARCHAR(10),
+  class_tributaria VARCHAR(2),
+  cnae VARCHAR(10),
+  fpas VARCHAR(3),
+  rat VARCHAR(2),
+  fap DECIMAL(15,4),
+  data_inclusao DATE,
+  ind_construtora INT,
+  pequeno_porte INT,
+  rat_dif_cnae VARCHAR(1),
+  fap_dif_cnae DECIMAL(15,4),
+  proc_rat_dif_cnae VARCHAR(1),
+  proc_fap_dif_cnae VARCHAR(1),
+  susp_rat_dif_cnae VARCHAR(21),
+  susp_fap_dif_cnae VARCHAR(21),
+  proc_dispensa_contr_apr VARCHAR(21),
+  proc_dispensa_contr_pcd VARCHAR(21),
+  descricao_logradouro VARCHAR(150),
+  numero VARCHAR(20),
+  descricao_bairro VARCHAR(100),
+  cep VARCHAR(10),
+  id_municipio VARCHAR(7),
+  descricao_municipio VARCHAR(100),
+  descricao_estado VARCHAR(2),
+  nomePessoaContato VARCHAR(100),
+  cpfPessoaContato VARCHAR(14),
+  dddFoneContato VARCHAR(3),
+  foneContato VARCHAR(10)
+);
+
+CREATE TABLE emprestimo (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nomeBanco VARCHAR(100),
+  parcelas INT,
+  finalizado INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE emprestimodetalhe (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_emprestimo INT,
+  id_colaborador INT,
+  parcela INT,
+  ano_mes INT,
+  prestacao DECIMAL(15,2),
+  prestacaoPago INT NOT NULL DEFAULT 0
 );
 
 CREATE TABLE estado (
@@ -377,10 +541,10 @@ CREATE TABLE evento (
   id INT NOT NULL PRIMARY KEY,
   descricao VARCHAR(100),
   tipo VARCHAR(1),
-  base_calculo VARCHAR(50),
   tipo_calculo VARCHAR(1),
+  provento INT,
   valor DECIMAL(15,2),
-  provento INT
+  base_calculo VARCHAR(50)
 );
 
 CREATE TABLE eventosEsocial (
@@ -400,6 +564,205 @@ CREATE TABLE eventosEsocial (
   recibo VARCHAR(100)
 );
 
+CREATE TABLE fechamento_competencia (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  mes VARCHAR(2),
+  ano VARCHAR(4),
+  fechado INT
+);
+
+CREATE TABLE ferias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nome VARCHAR(150),
+  carteira_trabalho VARCHAR(20),
+  serie VARCHAR(10),
+  periodo_aquisitivo_inicial DATE,
+  periodo_aquisitivo_final DATE,
+  periodo_ferias_inicial DATE,
+  periodo_ferias_final DATE,
+  periodo_abono_inicial DATE,
+  periodo_abono_final DATE,
+  base_calculo DECIMAL(15,2),
+  salario_base DECIMAL(15,2),
+  faltas INT,
+  abono INT,
+  adiantar_13 INT,
+  retorno DATE,
+  pagamento DATE,
+  dias INT,
+  valor_media DECIMAL(15,2),
+  base_calculo_inss DECIMAL(15,2),
+  base_calculo_irpf DECIMAL(15,2),
+  base_calculo_fgts DECIMAL(15,2),
+  valorSalarioReceber DECIMAL(15,2)
+);
+
+CREATE TABLE ferias_aviso (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  periodo_aquisitivo_inicial DATE,
+  periodo_aquisitivo_final DATE,
+  periodo_ferias_inicial DATE,
+  periodo_ferias_final DATE,
+  data_aviso DATE
+);
+
+CREATE TABLE ferias_controle (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ferias_finalizada VARCHAR(1),
+  total_dias_ferias INT,
+  periodo_aquisitivo_inicial DATE,
+  periodo_aquisitivo_final DATE,
+  abono INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE ferias_det (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_ferias INT,
+  id_colaborador INT,
+  id_evento INT,
+  descricao VARCHAR(150),
+  tipo VARCHAR(1),
+  quantidade DOUBLE,
+  valor DECIMAL(15,2),
+  base_inss INT,
+  base_irpf INT,
+  periodoTexto VARCHAR(30),
+  ano_mes INT
+);
+
+CREATE TABLE ferias_empresa (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_ferias INT,
+  valorTotal DECIMAL(15,2),
+  empresa VARCHAR(150),
+  endereco VARCHAR(150),
+  numero VARCHAR(20),
+  cidade VARCHAR(100),
+  dataExtenso VARCHAR(150),
+  valorExtenso VARCHAR(500)
+);
+
+CREATE TABLE folha (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes VARCHAR(6),
+  id_colaborador INT,
+  nome VARCHAR(150),
+  cpf VARCHAR(20),
+  rg VARCHAR(20),
+  id_cbo INT,
+  descricao_cbo VARCHAR(200),
+  dtPagto DATE,
+  valorBaseFgts DECIMAL(15,2)
+);
+
+CREATE TABLE folha_adiantamento (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  id_colaborador INT,
+  nome VARCHAR(150),
+  cpf VARCHAR(20),
+  id_cbo INT,
+  descricao_cbo VARCHAR(200)
+);
+
+CREATE TABLE folha_adiantamento_det (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  id_adiantamento INT,
+  id_colaborador INT,
+  id_evento INT,
+  descricao VARCHAR(100),
+  quantidade DOUBLE,
+  valor DECIMAL(15,2),
+  tipo VARCHAR(1),
+  mes_ano_formatado VARCHAR(10),
+  base_irpf DECIMAL(15,2),
+  ordem INT
+);
+
+CREATE TABLE folha_det (
+  ano_mes INT,
+  mes_ano_formatado VARCHAR(10),
+  id_colaborador INT,
+  id_evento INT,
+  descricao VARCHAR(100),
+  quantidade DECIMAL(15,2),
+  valor DECIMAL(15,2),
+  tipo VARCHAR(1),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  base_adicional_ferias INT,
+  id_folha INT,
+  base_calculo VARCHAR(50),
+  tipo_calculo VARCHAR(10),
+  tipo_processamento VARCHAR(10),
+  dtPagto DATE,
+  vrBcCp15 INT,
+  vrBcCp20 INT,
+  vrBcCp25 INT
+);
+
+CREATE TABLE folha_total (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ano_mes INT,
+  total_folha DECIMAL(15,2),
+  valor_adiantamento DECIMAL(15,2),
+  valor_inss DECIMAL(15,2),
+  valor_irpf DECIMAL(15,2),
+  base_irpf DECIMAL(15,2),
+  base_inss DECIMAL(15,2),
+  valor_fgts DECIMAL(15,2),
+  base_fgts DECIMAL(15,2),
+  valor_atrasos DECIMAL(15,2),
+  base_irpf_adiantamento DECIMAL(15,2)
+);
+
+CREATE TABLE geracao_sefip (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  competencia VARCHAR(6),
+  tipo_folha VARCHAR(50),
+  data_emissao VARCHAR(8),
+  valor_total DECIMAL(15,2),
+  valor_base08 DECIMAL(15,2),
+  valor_base02 DECIMAL(15,2),
+  valor_fgts DECIMAL(15,2),
+  cancelada INT DEFAULT 0,
+  DataRecolheAtraso DATE
+);
+
+CREATE TABLE geracao_sefip_parametros (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_geracao_sefip INT,
+  CodigoRazao INT,
+  ValorReceita DOUBLE,
+  Origem INT,
+  ValorCompensacao DOUBLE,
+  PeriodoDe VARCHAR(6),
+  PeriodoAte VARCHAR(6),
+  CentralizaFGTS INT,
+  ValorProdRuralFisica DOUBLE,
+  ValorProdRuralJuridica DOUBLE,
+  ValorCooperativaTotalPago DOUBLE,
+  ValorCooperativaPercentualRec DOUBLE,
+  ValorCooperativaValorRec DOUBLE,
+  ValorCooperativaAposent15 DOUBLE,
+  ValorCooperativaAposent20 DOUBLE,
+  ValorCooperativaAposent25 DOUBLE,
+  ControlaEmissao INT,
+  TipoFolha INT,
+  TipoRecolhimento INT,
+  CodigoRecolhimento VARCHAR(3),
+  TipoModalidade INT
+);
+
+CREATE TABLE geradora_acidente (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(255)
+);
+
 CREATE TABLE grau_instrucao (
   id INT AUTO_INCREMENT PRIMARY KEY,
   descricao VARCHAR(100)
@@ -414,9 +777,113 @@ CREATE TABLE horario (
   hora4 VARCHAR(5)
 );
 
+CREATE TABLE inss (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  Valor_Teto DECIMAL(15,2),
+  descricao VARCHAR(20)
+);
+
+CREATE TABLE inss_detalhe (
+  id INT NOT NULL,
+  id_inss INT NOT NULL,
+  descricao_legislacao VARCHAR(255),
+  data_publicacao DATE,
+  faixa_inicial DECIMAL(15,2),
+  faixa_final DECIMAL(15,2),
+  percentual DOUBLE,
+  PRIMARY KEY (id_inss, id)
+);
+
+CREATE TABLE irpf (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descricao VARCHAR(6),
+  deducao_dep DOUBLE
+);
+
+CREATE TABLE irpf_detalhe (
+  id INT,
+  id_irpf INT,
+  descricao VARCHAR(100),
+  faixa_inicial DOUBLE,
+  faixa_final DOUBLE,
+  percentual DOUBLE,
+  valor_deduzir DOUBLE
+);
+
+CREATE TABLE memoria_13_salario (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ano_mes INT,
+  parcela INT
+);
+
+CREATE TABLE memoria_formula (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  id_colaborador INT,
+  id_evento INT,
+  formula TEXT,
+  formula_resultado TEXT
+);
+
+CREATE TABLE memoria_formula_13_salario (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  id_colaborador INT,
+  id_evento INT,
+  parcela INT,
+  formula TEXT,
+  formula_resultado TEXT
+);
+
+CREATE TABLE motivo_afastamento (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(150),
+  codigo_sefip INT
+);
+
+CREATE TABLE motivo_desligamento (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(255)
+);
+INSERT INTO motivo_desligamento (id, descricao) VALUES
+  (1, 'Rescisão com justa causa, por iniciativa do empregador'),
+  (2, 'Rescisão sem justa causa, por iniciativa do empregador'),
+  (3, 'Rescisão antecipada do contrato a termo por iniciativa do empregador'),
+  (4, 'Rescisão antecipada do contrato a termo por iniciativa do empregado'),
+  (5, 'Rescisão por culpa recíproca'),
+  (6, 'Rescisão por término do contrato a termo'),
+  (7, 'Rescisão do contrato de trabalho por iniciativa do empregado'),
+  (10, 'Rescisão por falecimento do empregado'),
+  (17, 'Rescisão indireta do contrato de trabalho'),
+  (33, 'Rescisão por acordo entre as partes (art. 484-A da CLT)');
+
 CREATE TABLE nacionalidade (
   id INT NOT NULL PRIMARY KEY,
   descricao VARCHAR(100)
+);
+
+CREATE TABLE parte_atingida (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(255)
+);
+
+CREATE TABLE provisao_13_salario (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ano INT,
+  base_fgts DECIMAL(15,2) NOT NULL DEFAULT 0,
+  fgts DECIMAL(15,2) NOT NULL DEFAULT 0,
+  inss DECIMAL(15,2) NOT NULL DEFAULT 0,
+  irrf DECIMAL(15,2) NOT NULL DEFAULT 0,
+  pensao DECIMAL(15,2) NOT NULL DEFAULT 0,
+  sn DECIMAL(15,2) NOT NULL DEFAULT 0,
+  fgts_anterior DECIMAL(15,2) NOT NULL DEFAULT 0,
+  inss_anterior DECIMAL(15,2) NOT NULL DEFAULT 0,
+  pensao_anterior DECIMAL(15,2) NOT NULL DEFAULT 0,
+  irrf_anterior DECIMAL(15,2) NOT NULL DEFAULT 0,
+  sn_anterior DECIMAL(15,2) NOT NULL DEFAULT 0
 );
 
 CREATE TABLE raca (
@@ -439,17 +906,198 @@ CREATE TABLE regimejornada (
   descricao VARCHAR(100)
 );
 
+CREATE TABLE rel_encargos_inss (
+  ano_mes INT,
+  id_colaborador INT,
+  nome VARCHAR(100),
+  tipo VARCHAR(20),
+  tipo_funcionario VARCHAR(1),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  base_calculo DECIMAL(15,2),
+  teto DECIMAL(15,2),
+  taxa DOUBLE,
+  valor DECIMAL(15,2)
+);
+
+CREATE TABLE rel_fgts (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  id_tipo INT,
+  nome VARCHAR(150),
+  fgts_base DECIMAL(15,2),
+  taxa DOUBLE,
+  ano_mes_formatado VARCHAR(7),
+  fgts_valor DECIMAL(15,2),
+  tipo VARCHAR(30),
+  ano_mes INT
+);
+
+CREATE TABLE rel_irrf (
+  ano_mes INT,
+  mes_pagamento VARCHAR(7),
+  id_colaborador INT,
+  nome VARCHAR(150),
+  tipo VARCHAR(30),
+  tipo_funcionario VARCHAR(10),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_registro INT,
+  mes_referencia VARCHAR(7),
+  data_pagamento DATE,
+  base_calculo DECIMAL(15,2),
+  abatimentos DECIMAL(15,2),
+  numero_dependentes INT,
+  dependentes DECIMAL(15,2),
+  taxa DOUBLE,
+  deducao DECIMAL(15,2),
+  valor DECIMAL(15,2),
+  tipo_funcionario_descricao VARCHAR(50),
+  pensao DECIMAL(15,2)
+);
+
+CREATE TABLE rel_liquidos (
+  ano_mes INT,
+  id_colaborador INT,
+  nome VARCHAR(100)
+);
+
+CREATE TABLE rel_pis (
+  id_colaborador INT,
+  ano_mes INT,
+  tipo VARCHAR(20),
+  nome VARCHAR(100),
+  mes_ano_formatado VARCHAR(7),
+  base DECIMAL(15,2),
+  pis DECIMAL(15,2),
+  tipo_funcionario VARCHAR(1),
+  tipo_descricao VARCHAR(50),
+  id INT AUTO_INCREMENT PRIMARY KEY
+);
+
+CREATE TABLE rel_provisao_ferias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nome VARCHAR(150),
+  mes_ano_formatado VARCHAR(7),
+  mes INT,
+  ano INT,
+  ano_mes INT,
+  vc INT NOT NULL DEFAULT 0,
+  contadorAdicional INT NOT NULL DEFAULT 0,
+  somaAdicional DECIMAL(15,2) NOT NULL DEFAULT 0,
+  acumulada_provissao DECIMAL(15,2) NOT NULL DEFAULT 0,
+  acumulada_inss DECIMAL(15,2) NOT NULL DEFAULT 0,
+  acumulada_fgts DECIMAL(15,2) NOT NULL DEFAULT 0,
+  acumulada_pis DECIMAL(15,2) NOT NULL DEFAULT 0,
+  acumulada_13 DECIMAL(15,2) NOT NULL DEFAULT 0,
+  anterior_provissao DECIMAL(15,2) NOT NULL DEFAULT 0,
+  anterior_inss DECIMAL(15,2) NOT NULL DEFAULT 0,
+  anterior_fgts DECIMAL(15,2) NOT NULL DEFAULT 0,
+  anterior_pis DECIMAL(15,2) NOT NULL DEFAULT 0,
+  anterior_13 DECIMAL(15,2) NOT NULL DEFAULT 0,
+  provisionar_provissao DECIMAL(15,2) NOT NULL DEFAULT 0,
+  provisionar_inss DECIMAL(15,2) NOT NULL DEFAULT 0,
+  provisionar_fgts DECIMAL(15,2) NOT NULL DEFAULT 0,
+  provisionar_pis DECIMAL(15,2) NOT NULL DEFAULT 0,
+  provisionar_13 DECIMAL(15,2) NOT NULL DEFAULT 0
+);
+
+CREATE TABLE rel_resumo (
+  ano_mes INT,
+  mes_ano_formatado VARCHAR(7),
+  id_evento INT,
+  descricao VARCHAR(100),
+  quantidade DECIMAL(15,2),
+  valor DECIMAL(15,2)
+);
+
+CREATE TABLE rescisao (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nome VARCHAR(150),
+  salario DECIMAL(15,2),
+  data_admissao DATE,
+  data_demissao DATE,
+  data_pagamento DATE,
+  data_exame DATE,
+  crm_medico BIGINT,
+  estado_crm INT,
+  id_aviso INT,
+  data_aviso DATE,
+  dias_aviso INT,
+  aviso_pago INT,
+  total_aviso INT,
+  id_fgts INT,
+  mtvDeslig VARCHAR(2),
+  saldoFGTS DECIMAL(15,2),
+  depositarFGTS DECIMAL(15,2),
+  descricao_simplificada VARCHAR(150),
+  aviso_previo_empregador INT,
+  sem_aviso_previo INT,
+  ferias_vencidas INT,
+  ferias_proporcionais INT,
+  dispensaSemJustaCausa INT,
+  dispensaComJustaCausa INT,
+  multaFGTS DECIMAL(15,2),
+  recolhimentoFgtsRealizado VARCHAR(1)
+);
+
+CREATE TABLE rescisao_det (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_rescisao INT,
+  id_colaborador INT,
+  id_evento INT,
+  descricao VARCHAR(150),
+  quantidade DECIMAL(15,2),
+  valor DECIMAL(15,2),
+  tipo VARCHAR(1),
+  data_pagamento DATE
+);
+
+CREATE TABLE rescisao_evento (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ano_mes VARCHAR(6),
+  id_evento INT,
+  descricao VARCHAR(150),
+  quantidade DECIMAL(15,2),
+  valor DECIMAL(15,2),
+  tipo VARCHAR(1),
+  base_calculo VARCHAR(50),
+  tipo_calculo VARCHAR(1)
+);
+
+CREATE TABLE rpa (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  nome VARCHAR(100),
+  data_pagamento DATE,
+  id_terceiro INT,
+  base_inss DECIMAL(15,2),
+  valor_inss DECIMAL(15,2)
+);
+
+CREATE TABLE salario_minimo (
+  ano_mes INT NOT NULL PRIMARY KEY,
+  valor DECIMAL(15,2)
+);
+
 CREATE TABLE secao (
   id INT AUTO_INCREMENT PRIMARY KEY,
   descricao VARCHAR(100)
 );
 
-CREATE TABLE setor (
+CREATE TABLE sefip (
   id INT AUTO_INCREMENT PRIMARY KEY,
-  id_departamento INT,
-  descricao_departamento VARCHAR(100),
+  codigo VARCHAR(6),
+  descricao VARCHAR(255)
+);
+
+CREATE TABLE setor (
   id_setor INT NOT NULL,
-  descricao VARCHAR(100)
+  id_departamento INT,
+  descricao VARCHAR(100),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descricao_departamento VARCHAR(100)
 );
 
 CREATE TABLE sindicato (
@@ -458,15 +1106,51 @@ CREATE TABLE sindicato (
   cnpj_formatado VARCHAR(20)
 );
 
+CREATE TABLE tabela_fgts (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(150),
+  codigo_fgts VARCHAR(5),
+  codigo_trct VARCHAR(5),
+  codigo_saque_fgts VARCHAR(5),
+  multa INT
+);
+INSERT INTO tabela_fgts (id, descricao, codigo_fgts, codigo_trct, codigo_saque_fgts, multa) VALUES
+  (1, 'Dispensa sem justa causa, por iniciativa do empregador', 'I1', 'SJ2', '01', 40),
+  (2, 'Dispensa por justa causa, por iniciativa do empregador', 'H', 'JC2', '', 0),
+  (3, 'Pedido de demissão', 'J', 'SJ1', '', 0),
+  (4, 'Término do contrato por prazo determinado', 'I3', 'FT1', '04', 0);
+
+CREATE TABLE temp_sefip (
+  vInscricaoEmpresa_30 VARCHAR(14),
+  vPISPASEPCI_30 VARCHAR(20),
+  vDataAdmissao_30 DATE,
+  vCategoriaTrabalhador_30 VARCHAR(2),
+  vNomeTrabalhador_30 VARCHAR(150),
+  vMatriculaEmpregado_30 VARCHAR(11),
+  vNumeroCTPS_30 VARCHAR(20),
+  vSerieCTPS_30 VARCHAR(10),
+  vDataOpcao_30 DATE,
+  vDataNascimento_30 DATE,
+  vCBO_30 VARCHAR(10),
+  vBaseCalculo13SalarioPrevSocialCompetencia_30 DECIMAL(15,2),
+  vValorTotal_30 DECIMAL(15,2),
+  vValorDesconto_30 DECIMAL(15,2),
+  vValorFGTS08_30 DECIMAL(15,2),
+  vValorFGTS02_30 DECIMAL(15,2),
+  vOcorrencia_30 VARCHAR(20)
+);
+
 CREATE TABLE terceiro (
   id INT NOT NULL PRIMARY KEY,
   nome VARCHAR(150),
   cpf VARCHAR(20),
+  pis_pasep VARCHAR(20),
+  data_nascimento DATE,
+  id_cbo INT,
   rg VARCHAR(20),
   orgao VARCHAR(20),
   id_estado_rg INT,
   data_emissao_rg DATE,
-  data_nascimento DATE,
   sexo VARCHAR(1),
   estado_civil VARCHAR(20),
   id_raca INT,
@@ -511,7 +1195,6 @@ CREATE TABLE terceiro (
   rg_mae VARCHAR(20),
   carteira_trabalho VARCHAR(20),
   serie VARCHAR(10),
-  id_cbo INT,
   descricao_cbo VARCHAR(100),
   data_admissao DATE,
   data_demissao DATE,
@@ -521,7 +1204,6 @@ CREATE TABLE terceiro (
   CodTempoParcial INT,
   unidade_pagamento INT,
   id_centroCusto INT,
-  pis_pasep VARCHAR(20),
   data_pis DATE,
   id_banco_pis INT,
   id_departamento INT,
@@ -602,6 +1284,17 @@ CREATE TABLE tipo_autonomo (
   id INT NOT NULL PRIMARY KEY,
   descricao VARCHAR(100)
 );
+
+CREATE TABLE tipo_aviso (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(150)
+);
+INSERT INTO tipo_aviso (id, descricao) VALUES
+  (1, 'Aviso prévio trabalhado'),
+  (2, 'Aviso prévio trabalhado com redução de 2 horas diárias'),
+  (3, 'Aviso prévio trabalhado com redução de 7 dias corridos'),
+  (4, 'Sem aviso prévio'),
+  (5, 'Aviso prévio indenizado');
 
 CREATE TABLE tipo_dependente (
   id INT NOT NULL PRIMARY KEY,

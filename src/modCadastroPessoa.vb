@@ -234,7 +234,7 @@ Module modCadastroPessoa
         Dim valor As Object = texto
         Select Case Left(tipo, 1)
             Case "D"
-                valor = If(texto = "", Nothing, CType(CDate(texto), Object))
+                valor = If(texto = "", Nothing, Format(CDate(texto), "yyyy-MM-dd"))
             Case "M"
                 valor = If(IsNumeric(texto), CDbl(texto), 0.0)
             Case "B"

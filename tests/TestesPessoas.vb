@@ -2,16 +2,23 @@
 Public Class TestesPessoas
 
     Private Sub Tabelas()
-        Limpar("colaborador", "colaborador_filho", "colaborador_convenio", "colaborador_transporte", "colaborador_pensao",
-               "colaborador_agente_nocivo", "colaborador_evento", "terceiro", "terceiro_filho", "terceiro_convenio", "terceiro_agente_nocivo",
-               "autonomo", "autonomo_filho", "autonomo_agente_nocivo", "eventosEsocial", "bsmunicipio", "categoria", "evento", "transporte",
-               "tipo_dependente", "cbo", "agentenocivo", "tipo_autonomo", "horario")
-        Exec("INSERT INTO bsmunicipio VALUES (3550308, 'São Paulo', 35), (3509502, 'Campinas', 35), (3304557, 'Rio de Janeiro', 33)",
-             "INSERT INTO categoria VALUES (1, 'Empregado'), (701, 'Contribuinte individual')",
+        Const pessoas As String = "(5, 40, 41, 42, 123)"
+        For Each t In {"colaborador_filho", "colaborador_convenio", "colaborador_transporte", "colaborador_pensao", "colaborador_agente_nocivo", "colaborador_evento"}
+            Exec("DELETE FROM " & t & " WHERE id_colaborador IN " & pessoas)
+        Next
+        Exec("DELETE FROM colaborador WHERE id IN " & pessoas, "DELETE FROM eventosEsocial WHERE identificador IN ('5', '40', '41', '42', '123')",
+             "DELETE FROM terceiro WHERE id = 77", "DELETE FROM terceiro_filho WHERE id_terceiro = 77", "DELETE FROM terceiro_convenio WHERE id_terceiro = 77",
+             "DELETE FROM terceiro_agente_nocivo WHERE id_terceiro = 77", "DELETE FROM autonomo WHERE id = 9", "DELETE FROM autonomo_filho WHERE id_autonomo = 9",
+             "DELETE FROM autonomo_agente_nocivo WHERE id_autonomo = 9", "DELETE FROM bsmunicipio WHERE codIBGE_Estado IN (33, 35)",
+             "DELETE FROM categoria WHERE id IN (1, 701)", "DELETE FROM evento WHERE id = 50", "DELETE FROM transporte WHERE id = 1",
+             "DELETE FROM tipo_dependente WHERE id = 3", "DELETE FROM cbo WHERE id = 10", "DELETE FROM agentenocivo WHERE id = 7",
+             "DELETE FROM tipo_autonomo WHERE id = 2", "DELETE FROM horario WHERE id = 4")
+        Exec("INSERT INTO bsmunicipio (codIBGE, nome, codIBGE_Estado) VALUES (3550308, 'São Paulo', 35), (3509502, 'Campinas', 35), (3304557, 'Rio de Janeiro', 33)",
+             "INSERT INTO categoria (id, descricao) VALUES (1, 'Empregado'), (701, 'Contribuinte individual')",
              "INSERT INTO evento (id, descricao, tipo, tipo_calculo, valor, provento) VALUES (50, 'Hora extra 50%', 'P', 'V', 10, 1)",
-             "INSERT INTO transporte VALUES (1, 'Ônibus', 4.5)", "INSERT INTO tipo_dependente VALUES (3, 'Filho(a)')",
-             "INSERT INTO cbo VALUES (10, 'Analista', '212405')", "INSERT INTO agentenocivo VALUES (7, '01.01.001', 'Ruído')",
-             "INSERT INTO tipo_autonomo VALUES (2, 'Pedreiro')", "INSERT INTO horario VALUES (4, 'Comercial', '08:00', '12:00', '13:00', '17:00')")
+             "INSERT INTO transporte (id, descricao, tarifa) VALUES (1, 'Ônibus', 4.5)", "INSERT INTO tipo_dependente (id, descricao) VALUES (3, 'Filho(a)')",
+             "INSERT INTO cbo (id, descricao, cbo) VALUES (10, 'Analista', '212405')", "INSERT INTO agentenocivo (id, codigo, descricao) VALUES (7, '01.01.001', 'Ruído')",
+             "INSERT INTO tipo_autonomo (id, descricao) VALUES (2, 'Pedreiro')", "INSERT INTO horario (id, descricao, hora1, hora2, hora3, hora4) VALUES (4, 'Comercial', '08:00', '12:00', '13:00', '17:00')")
     End Sub
 
     ''' <summary>Picks the first row the open search window lists for the text.</summary>
@@ -127,7 +134,7 @@ Public Class TestesPessoas
             Assert.Equal("João Souza", Valor("SELECT nome FROM colaborador_filho WHERE id_colaborador = 123"))
 
             f.btPesquisar.PerformClick()
-            EscolherNaPesquisa("Souza")
+            EscolherNaPesquisa("Maria Souza")
             Assert.Equal("00123", f.txtCodigoPrincipal.Text)
 
             f.btExcluir.PerformClick()
@@ -171,7 +178,7 @@ Public Class TestesPessoas
             Assert.Equal("Lia Pereira", Valor("SELECT nome FROM terceiro_filho WHERE id_terceiro = 77"))
             Assert.Equal(2, CInt(Valor("SELECT tipo FROM terceiro_convenio WHERE id_terceiro = 77")))
             Assert.Equal("01.01.001", Valor("SELECT codAgNoc FROM terceiro_agente_nocivo WHERE id_terceiro = 77"))
-            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM eventosEsocial")))
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM eventosEsocial WHERE identificador = '77'")))
         End Using
 
         Using d As New Dialogos(DialogResult.Yes), f As New FrmCadastroTerceiro
@@ -189,11 +196,11 @@ Public Class TestesPessoas
 
             f.btNovo.PerformClick()
             f.btPesquisar.PerformClick()
-            EscolherNaPesquisa("Lima")
+            EscolherNaPesquisa("José P. Lima")
             Assert.Equal("00077", f.txtCodigoPrincipal.Text)
             f.btExcluir.PerformClick()
-            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM terceiro")))
-            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM terceiro_filho")))
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM terceiro WHERE id = 77")))
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM terceiro_filho WHERE id_terceiro = 77")))
         End Using
     End Sub
 
@@ -234,11 +241,11 @@ Public Class TestesPessoas
 
             f.btNovo.PerformClick()
             f.btPesquisar.PerformClick()
-            EscolherNaPesquisa("Lopes")
+            EscolherNaPesquisa("Carla Dias Lopes")
             Assert.Equal("Carla Dias Lopes", f.txtNome.Text)
             f.btExcluir.PerformClick()
-            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM autonomo")))
-            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM autonomo_filho")))
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM autonomo WHERE id = 9")))
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM autonomo_filho WHERE id_autonomo = 9")))
         End Using
     End Sub
 
@@ -256,7 +263,7 @@ Public Class TestesPessoas
             f.txtCPF.Text = "529982247"
             f.btSalvar.PerformClick()
             Assert.Contains("CPF inválido", d.Mensagens(1))
-            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM colaborador")))
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM colaborador WHERE id = 5")))
             f.TabControl1.SelectedTab = f.Dependentes
             f.txtNomeFilho.Text = "Filho"
             f.txtCpfFilho.Text = "11144477736"
@@ -280,7 +287,7 @@ Public Class TestesPessoas
             Assert.Equal(ModPrincipal.eSocialPendenteEnvio, Valor("SELECT status FROM eventosEsocial WHERE identificador = '40'"))
 
             f.btSalvar.PerformClick()
-            Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM eventosEsocial")))
+            Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM eventosEsocial WHERE identificador = '40'")))
 
             f.txtDescrLogradouro.Text = "Rua C"
             f.rbAlteracaoContratual.Checked = True
@@ -312,7 +319,7 @@ Public Class TestesPessoas
             f.txtCPF.Text = "11144477735"
             f.rbCadastroPreliminarSim.Checked = True
             f.btSalvar.PerformClick()
-            Assert.Equal("41 S-2300,41 S-2306,42 S-2190", Valor("SELECT GROUP_CONCAT(identificador, ' ', LEFT(evento, 6) ORDER BY id) FROM eventosEsocial"))
+            Assert.Equal("41 S-2300,41 S-2306,42 S-2190", Valor("SELECT GROUP_CONCAT(identificador, ' ', LEFT(evento, 6) ORDER BY id) FROM eventosEsocial WHERE identificador IN ('41', '42')"))
         End Using
     End Sub
 
