@@ -198,7 +198,6 @@ Partial Public Class frmCadastroColaborador
         LocalizarPesquisa(Me, "Evento", id)
     End Sub
 
-
 #End Region
 
 #Region "Eventos"
