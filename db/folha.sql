@@ -48,6 +48,12 @@ CREATE TABLE agente_causador (
   descricao VARCHAR(255)
 );
 
+CREATE TABLE agentenocivo (
+  id INT NOT NULL PRIMARY KEY,
+  codigo VARCHAR(10),
+  descricao VARCHAR(100)
+);
+
 CREATE TABLE autonomo (
   id INT AUTO_INCREMENT PRIMARY KEY,
   nome VARCHAR(150),
@@ -83,7 +89,77 @@ CREATE TABLE autonomo (
   descricao_municipio VARCHAR(100),
   codTipoLogradouro INT,
   id_centroCusto INT,
-  id_categoria INT
+  id_categoria INT,
+  estado_civil VARCHAR(20),
+  descricao_raca VARCHAR(100),
+  descricao_deficiencia VARCHAR(100),
+  descricao_grau_instrucao VARCHAR(100),
+  cnh VARCHAR(20),
+  categoria VARCHAR(5),
+  dataEmissao DATE,
+  dataVencimento DATE,
+  calculo_mes_dia INT,
+  id_horario INT,
+  descricao_categoria VARCHAR(100),
+  sem_vinculo INT,
+  gerar_sefip INT,
+  casado_brasileiro VARCHAR(3),
+  classificacao_estrangeiro INT,
+  filhos_brasileiros VARCHAR(3),
+  data_chegada DATE,
+  cadastro_inicial VARCHAR(3),
+  categoria_esocial INT,
+  natureza_atividade INT,
+  data_inicio_atividade DATE,
+  data_fim_atividade DATE
+);
+
+CREATE TABLE autonomo_agente_nocivo (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_autonomo INT,
+  dtIniCondicao DATE,
+  dscAtivDes VARCHAR(100),
+  codAgNoc VARCHAR(10),
+  dscAgNoc TEXT,
+  utilizEPC INT,
+  eficEpc VARCHAR(1),
+  utilizEPI INT,
+  cpfRespFormatado VARCHAR(14),
+  ideOC INT,
+  nrOC VARCHAR(20),
+  ufoc INT,
+  doc_aval_epi VARCHAR(100)
+);
+
+CREATE TABLE autonomo_filho (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_autonomo INT,
+  nome VARCHAR(100),
+  cpf VARCHAR(14),
+  data_nascimento DATE,
+  pensao INT,
+  valor_pensao DOUBLE,
+  id_sexo INT,
+  descricao_sexo VARCHAR(100),
+  creche VARCHAR(3),
+  id_nacionalidade INT,
+  descricao_nacionalidade VARCHAR(100),
+  deficiente INT,
+  id_deficiencia INT,
+  descricao_deficiencia VARCHAR(100),
+  id_estado INT,
+  descricao_estado VARCHAR(100),
+  id_municipio INT,
+  descricao_municipio VARCHAR(100),
+  tpDep INT,
+  tpDep_descricao VARCHAR(100),
+  depIrrf VARCHAR(1),
+  depSf VARCHAR(1)
+);
+
+CREATE TABLE banco (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100)
 );
 
 CREATE TABLE bsmunicipio (
@@ -92,10 +168,25 @@ CREATE TABLE bsmunicipio (
   codIBGE_Estado INT
 );
 
+CREATE TABLE categoria (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100)
+);
+
+CREATE TABLE categoria_sefip (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100)
+);
+
 CREATE TABLE cbo (
   id INT AUTO_INCREMENT PRIMARY KEY,
   cbo VARCHAR(10),
   descricao VARCHAR(200)
+);
+
+CREATE TABLE centrocusto (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100)
 );
 
 CREATE TABLE cid (
@@ -168,7 +259,57 @@ CREATE TABLE colaborador (
   id_banco INT,
   agencia VARCHAR(10),
   conta VARCHAR(20),
-  data_demissao DATE
+  data_demissao DATE,
+  orgao VARCHAR(20),
+  id_estado_rg INT,
+  data_emissao_rg DATE,
+  numero_titulo VARCHAR(20),
+  zona_titulo VARCHAR(10),
+  secao_titulo VARCHAR(10),
+  nome_conjuge VARCHAR(100),
+  cpf_conjuge VARCHAR(14),
+  tipo_conta VARCHAR(1),
+  complemento VARCHAR(100),
+  data_nascimento_pai DATE,
+  cpf_pai VARCHAR(14),
+  rg_pai VARCHAR(20),
+  data_nascimento_mae DATE,
+  cpf_mae VARCHAR(14),
+  rg_mae VARCHAR(20),
+  CodTempoParcial INT,
+  unidade_pagamento INT,
+  apontamento_automatico INT,
+  entrada_almoco VARCHAR(5),
+  saida_almoco VARCHAR(5),
+  data_pis DATE,
+  id_banco_pis INT,
+  id_sindicato INT,
+  id_contrato INT,
+  id_unidade_negocio INT,
+  CodTipoAdmissao INT,
+  CodRegimeJornada INT,
+  CodTipoJornada INT,
+  descricao_categoria VARCHAR(100),
+  matricula VARCHAR(20),
+  id_grupo INT,
+  ColaboradorSemVinculo INT
+);
+
+CREATE TABLE colaborador_agente_nocivo (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  dtIniCondicao DATE,
+  dscAtivDes VARCHAR(100),
+  codAgNoc VARCHAR(10),
+  dscAgNoc TEXT,
+  utilizEPC INT,
+  eficEpc VARCHAR(1),
+  utilizEPI INT,
+  cpfRespFormatado VARCHAR(14),
+  ideOC INT,
+  nrOC VARCHAR(20),
+  ufoc INT,
+  doc_aval_epi VARCHAR(100)
 );
 
 CREATE TABLE colaborador_convenio (
@@ -177,7 +318,9 @@ CREATE TABLE colaborador_convenio (
   nome VARCHAR(150),
   data_nascimento DATE,
   tipo INT,
-  parentesco VARCHAR(50)
+  parentesco VARCHAR(50),
+  cpf VARCHAR(14),
+  valor DECIMAL(15,2)
 );
 
 CREATE TABLE colaborador_evento (
@@ -193,7 +336,10 @@ CREATE TABLE colaborador_evento (
   base_calculo VARCHAR(50),
   dias_uteis INT,
   domingos_feriados INT,
-  tipo VARCHAR(20)
+  tipo VARCHAR(20),
+  mes_referencia INT,
+  valor_empresa DECIMAL(15,2),
+  configuracaoAbono INT
 );
 
 CREATE TABLE colaborador_filho (
@@ -209,14 +355,42 @@ CREATE TABLE colaborador_filho (
   id_sexo INT,
   descricao_sexo VARCHAR(20),
   id_nacionalidade INT,
-  descricao_nacionalidade VARCHAR(50)
+  descricao_nacionalidade VARCHAR(50),
+  pensao INT,
+  valor_pensao DOUBLE,
+  creche VARCHAR(3),
+  deficiente INT,
+  id_deficiencia INT,
+  descricao_deficiencia VARCHAR(100),
+  id_estado INT,
+  descricao_estado VARCHAR(100),
+  id_municipio INT,
+  descricao_municipio VARCHAR(100)
 );
 
 CREATE TABLE colaborador_pensao (
   id INT AUTO_INCREMENT PRIMARY KEY,
   id_colaborador INT,
   nome VARCHAR(150),
-  percentual DOUBLE NOT NULL DEFAULT 0
+  percentual DOUBLE NOT NULL DEFAULT 0,
+  cpf VARCHAR(14),
+  sexo VARCHAR(20),
+  dependente VARCHAR(3),
+  id_banco INT,
+  descricao_banco VARCHAR(100),
+  agencia VARCHAR(20),
+  conta VARCHAR(20),
+  tipo_conta VARCHAR(1),
+  tipo_pensao INT,
+  descricao_tipo_pensao VARCHAR(100),
+  data_inicio DATE,
+  incidencias VARCHAR(6)
+);
+
+CREATE TABLE colaborador_transporte (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  id_transporte INT
 );
 
 CREATE TABLE configuracao (
@@ -227,6 +401,11 @@ INSERT INTO configuracao (chave, valor) VALUES
   ('calcular.arredondamento', 'N'),
   ('habilita.evento.dsr', 'N'),
   ('processo.calculo.folha', '');
+
+CREATE TABLE contrato (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100)
+);
 
 CREATE TABLE decimoterceiro (
   id_colaborador INT,
@@ -272,6 +451,11 @@ CREATE TABLE decimoterceiro_det (
   tipo_processamento VARCHAR(10),
   base_adicional_noturno INT,
   salarioBase DECIMAL(15,2)
+);
+
+CREATE TABLE deficiencia (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100)
 );
 
 CREATE TABLE departamento (
@@ -584,6 +768,15 @@ CREATE TABLE grau_instrucao (
   descricao VARCHAR(100)
 );
 
+CREATE TABLE horario (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100),
+  hora1 VARCHAR(5),
+  hora2 VARCHAR(5),
+  hora3 VARCHAR(5),
+  hora4 VARCHAR(5)
+);
+
 CREATE TABLE inss (
   id INT AUTO_INCREMENT PRIMARY KEY,
   ano_mes INT,
@@ -666,6 +859,11 @@ INSERT INTO motivo_desligamento (id, descricao) VALUES
   (17, 'Rescisão indireta do contrato de trabalho'),
   (33, 'Rescisão por acordo entre as partes (art. 484-A da CLT)');
 
+CREATE TABLE nacionalidade (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100)
+);
+
 CREATE TABLE parte_atingida (
   id INT NOT NULL PRIMARY KEY,
   descricao VARCHAR(255)
@@ -701,6 +899,11 @@ CREATE TABLE rastreamento (
   mes_ano VARCHAR(7),
   usuario VARCHAR(50),
   data DATETIME
+);
+
+CREATE TABLE regimejornada (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100)
 );
 
 CREATE TABLE rel_encargos_inss (
@@ -892,7 +1095,15 @@ CREATE TABLE sefip (
 CREATE TABLE setor (
   id_setor INT NOT NULL,
   id_departamento INT,
-  descricao VARCHAR(100)
+  descricao VARCHAR(100),
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descricao_departamento VARCHAR(100)
+);
+
+CREATE TABLE sindicato (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100),
+  cnpj_formatado VARCHAR(20)
 );
 
 CREATE TABLE tabela_fgts (
@@ -935,7 +1146,143 @@ CREATE TABLE terceiro (
   cpf VARCHAR(20),
   pis_pasep VARCHAR(20),
   data_nascimento DATE,
-  id_cbo INT
+  id_cbo INT,
+  rg VARCHAR(20),
+  orgao VARCHAR(20),
+  id_estado_rg INT,
+  data_emissao_rg DATE,
+  sexo VARCHAR(1),
+  estado_civil VARCHAR(20),
+  id_raca INT,
+  descricao_raca VARCHAR(100),
+  id_deficiencia INT,
+  descricao_deficiencia VARCHAR(100),
+  id_grau_instrucao INT,
+  descricao_grau_instrucao VARCHAR(100),
+  id_nacionalidade INT,
+  descricao_nacionalidade VARCHAR(100),
+  ano_chegada VARCHAR(4),
+  cnh VARCHAR(20),
+  categoria VARCHAR(5),
+  dataEmissao DATE,
+  dataVencimento DATE,
+  numero_titulo VARCHAR(20),
+  zona_titulo VARCHAR(10),
+  secao_titulo VARCHAR(10),
+  nome_conjuge VARCHAR(100),
+  cpf_conjuge VARCHAR(14),
+  id_banco INT,
+  agencia VARCHAR(20),
+  conta VARCHAR(20),
+  tipo_conta VARCHAR(1),
+  codTipoLogradouro INT,
+  logradouro VARCHAR(150),
+  numero VARCHAR(20),
+  complemento VARCHAR(100),
+  bairro VARCHAR(100),
+  cep VARCHAR(10),
+  id_estado INT,
+  descricao_estado VARCHAR(100),
+  id_municipio INT,
+  descricao_municipio VARCHAR(100),
+  nome_pai VARCHAR(100),
+  data_nascimento_pai DATE,
+  cpf_pai VARCHAR(14),
+  rg_pai VARCHAR(20),
+  nome_mae VARCHAR(100),
+  data_nascimento_mae DATE,
+  cpf_mae VARCHAR(14),
+  rg_mae VARCHAR(20),
+  carteira_trabalho VARCHAR(20),
+  serie VARCHAR(10),
+  descricao_cbo VARCHAR(100),
+  data_admissao DATE,
+  data_demissao DATE,
+  salario_base DECIMAL(15,2),
+  horas_mes DOUBLE,
+  calculo_mes_dia INT,
+  CodTempoParcial INT,
+  unidade_pagamento INT,
+  id_centroCusto INT,
+  data_pis DATE,
+  id_banco_pis INT,
+  id_departamento INT,
+  descricao_departamento VARCHAR(100),
+  id_setor INT,
+  descricao_setor VARCHAR(100),
+  id_secao INT,
+  descricao_secao VARCHAR(100),
+  id_sindicato INT,
+  id_contrato INT,
+  id_unidade_negocio INT,
+  CodTipoAdmissao INT,
+  CodRegimeJornada INT,
+  CodTipoJornada INT,
+  id_categoria INT,
+  descricao_categoria VARCHAR(100),
+  tipo_terceiro INT,
+  id_categoria_sefip INT,
+  outros_vinculos VARCHAR(1),
+  indicador_outros_vinculos INT,
+  dtAlteracao DATE
+);
+
+CREATE TABLE terceiro_agente_nocivo (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_terceiro INT,
+  dtIniCondicao DATE,
+  dscAtivDes VARCHAR(100),
+  codAgNoc VARCHAR(10),
+  dscAgNoc TEXT,
+  utilizEPC INT,
+  eficEpc VARCHAR(1),
+  utilizEPI INT,
+  cpfRespFormatado VARCHAR(14),
+  ideOC INT,
+  nrOC VARCHAR(20),
+  ufoc INT,
+  doc_aval_epi VARCHAR(100)
+);
+
+CREATE TABLE terceiro_convenio (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_terceiro INT,
+  nome VARCHAR(100),
+  data_nascimento DATE,
+  parentesco VARCHAR(50),
+  cpf VARCHAR(14),
+  tipo INT
+);
+
+CREATE TABLE terceiro_filho (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_terceiro INT,
+  nome VARCHAR(100),
+  cpf VARCHAR(14),
+  data_nascimento DATE,
+  pensao INT,
+  valor_pensao DOUBLE,
+  id_sexo INT,
+  descricao_sexo VARCHAR(100),
+  creche VARCHAR(3),
+  id_nacionalidade INT,
+  descricao_nacionalidade VARCHAR(100),
+  deficiente INT,
+  id_deficiencia INT,
+  descricao_deficiencia VARCHAR(100),
+  id_estado INT,
+  descricao_estado VARCHAR(100),
+  id_municipio INT,
+  descricao_municipio VARCHAR(100),
+  tpDep INT,
+  tpDep_descricao VARCHAR(100),
+  depIrrf VARCHAR(1),
+  depSf VARCHAR(1)
+);
+
+CREATE TABLE tipo_autonomo (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100)
 );
 
 CREATE TABLE tipo_aviso (
@@ -954,8 +1301,29 @@ CREATE TABLE tipo_dependente (
   descricao VARCHAR(100)
 );
 
+CREATE TABLE tipoadmissao (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100)
+);
+
+CREATE TABLE tipojornada (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100)
+);
+
 CREATE TABLE tipologradouro (
   id INT AUTO_INCREMENT PRIMARY KEY,
   sigla VARCHAR(10),
   descricao VARCHAR(50)
+);
+
+CREATE TABLE transporte (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100),
+  tarifa DECIMAL(15,2)
+);
+
+CREATE TABLE unidade_negocio (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100)
 );
