@@ -46,9 +46,9 @@ Public Class TestesESocial
              "'12.345.678/0001-95', '2062', '99', '0', '0', '2020-01-15', '6201501', '1', '1', '515', 'Rua A', '100', '01001000', '3550308', 'SP')",
              "INSERT INTO configuracoes_esocial (ambiente, prefixo, certificado, senha_certificado, endereco_envio) VALUES ('2 - Produção restrita', '1', '" &
              Path.Combine(pasta, "certificado.pfx") & "', 'senha', '" & endereco & "')",
-             "INSERT INTO tipoLogradouro VALUES (1, 'R', 'Rua')", "INSERT INTO deficiencia VALUES (1, 'Nenhuma')",
-             "INSERT INTO cbo VALUES (10, '212405', 'Analista de sistemas', '2020-01')", "INSERT INTO horario VALUES (3, 'Comercial', '08:00', '12:00', '13:00', '17:00')",
-             "INSERT INTO grupo VALUES (2, 'Administrativo', 3)", "INSERT INTO sindicato VALUES (5, '11222333000181', 150)",
+             "INSERT INTO tipoLogradouro (id, sigla, descricao) VALUES (1, 'R', 'Rua')", "INSERT INTO deficiencia (id, descricao) VALUES (1, 'Nenhuma')",
+             "INSERT INTO cbo (id, cbo, descricao, iniValid) VALUES (10, '212405', 'Analista de sistemas', '2020-01')", "INSERT INTO horario (id, descricao, hora1, hora2, hora3, hora4) VALUES (3, 'Comercial', '08:00', '12:00', '13:00', '17:00')",
+             "INSERT INTO grupo (id, descricao, id_horario) VALUES (2, 'Administrativo', 3)", "INSERT INTO sindicato (id, cnpj, vlrContribSind) VALUES (5, '11222333000181', 150)",
              "INSERT INTO evento (id, descricao, tipo, codigo_tabela03, data_inclusao) VALUES (1, 'SALARIO', 'P', '1000', '2020-01-01')")
         For Each c In {7, 8}
             Exec("INSERT INTO colaborador (id, nome, cpf, pis_pasep, sexo, id_raca, estado_civil, id_grau_instrucao, data_nascimento, id_nacionalidade, " &
