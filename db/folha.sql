@@ -54,6 +54,953 @@ CREATE TABLE agentenocivo (
   descricao VARCHAR(100)
 );
 
+CREATE TABLE arquivo_esocial_s_1000 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_empresa INT,
+  tipo_inscricao VARCHAR(20),
+  inscricao VARCHAR(20),
+  class_tributaria VARCHAR(20),
+  cooperativa VARCHAR(20),
+  construtora VARCHAR(20),
+  desoneracao VARCHAR(20),
+  registro_eletronico VARCHAR(20),
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_1000_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_1005 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_empresa INT,
+  tipo_inscricao VARCHAR(20),
+  inscricao VARCHAR(20),
+  cnae VARCHAR(20),
+  rat VARCHAR(20),
+  fap VARCHAR(20),
+  rat_ajustado VARCHAR(20),
+  jovem_aprendiz VARCHAR(20),
+  deficiente VARCHAR(20),
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_1005_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_1010 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  codigo_rubrica VARCHAR(20),
+  descricao_rubrica VARCHAR(100),
+  tipo_rubrica VARCHAR(20),
+  natureza_rubrica VARCHAR(20),
+  incide_irrf VARCHAR(20),
+  incide_fgts VARCHAR(20),
+  incide_inss VARCHAR(20),
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_1010_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_1020 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  codigo_lotacao VARCHAR(20),
+  tipo_lotacao VARCHAR(20),
+  fpas VARCHAR(20),
+  codigo_terceiros VARCHAR(20),
+  tipo VARCHAR(20),
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_1020_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_1030 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  codigo_cargo VARCHAR(20),
+  descricao_cargo VARCHAR(100),
+  cbo VARCHAR(20),
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_1030_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_1050 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  codigo_horario VARCHAR(20),
+  inicio_validade VARCHAR(20),
+  hora_entrada VARCHAR(20),
+  hora_saida VARCHAR(20),
+  duracao VARCHAR(20),
+  horario_flexivel VARCHAR(20),
+  saida_intervalo VARCHAR(20),
+  retorno_intervalo VARCHAR(20),
+  duracao_intervalo VARCHAR(20),
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_1050_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_1200 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  matricula_colaborador VARCHAR(20),
+  competencia VARCHAR(20),
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_1200_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_1210 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  matricula_colaborador VARCHAR(20),
+  competencia VARCHAR(20),
+  tipo_calculo VARCHAR(20),
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_1210_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_1270 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  tipo_inscricao VARCHAR(20),
+  numero_inscricao VARCHAR(20),
+  codigo_lotacao VARCHAR(20),
+  vrBcCp00 DECIMAL(15,2),
+  vrBcCp15 DECIMAL(15,2),
+  vrBcCp20 DECIMAL(15,2),
+  vrBcCp25 DECIMAL(15,2),
+  vrBcCp13 DECIMAL(15,2),
+  vrBcFgts DECIMAL(15,2),
+  vrDescCP DECIMAL(15,2),
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_1270_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_1280 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  retificacao VARCHAR(20),
+  apuracao VARCHAR(20),
+  competencia VARCHAR(20),
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_1280_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_1298 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  competencia VARCHAR(20),
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_1298_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_1299 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  competencia VARCHAR(20),
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_1299_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_1300 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  cnpj_sindical VARCHAR(20),
+  tipo_contribuicao VARCHAR(20),
+  valor_contribuicao VARCHAR(20),
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_1300_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_2190 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nome VARCHAR(100),
+  matricula VARCHAR(20),
+  cpf VARCHAR(20),
+  data_nascimento DATE,
+  data_admissao DATE,
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_2190_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_2200 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  matricula VARCHAR(20),
+  data_admissao DATE,
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_2200_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_2205 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  matricula VARCHAR(20),
+  data_alteracao DATE,
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_2205_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_2206 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  matricula VARCHAR(20),
+  data_alteracao DATE,
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_2206_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_2210 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  matricula VARCHAR(20),
+  cat VARCHAR(20),
+  data_afastamento DATE,
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_2210_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_2220 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  matricula VARCHAR(20),
+  id_monitoramento_saude VARCHAR(20),
+  data_aso DATE,
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_2220_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_2230 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  matricula VARCHAR(20),
+  tipo_arquivo VARCHAR(20),
+  data_afastamento_retorno DATE,
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_2230_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_2240 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  matricula VARCHAR(20),
+  data_inicio_condicao DATE,
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_2240_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_2250 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  matricula VARCHAR(20),
+  data_demissao DATE,
+  dat_desligamento DATE,
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_2250_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_2299 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  matricula VARCHAR(20),
+  data_desligamento DATE,
+  dat_desligamento DATE,
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_2299_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_2300 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  matricula VARCHAR(20),
+  data_inicio DATE,
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_2300_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_2306 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  matricula VARCHAR(20),
+  data_alteracao DATE,
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_2306_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_2399 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  matricula VARCHAR(20),
+  data_termino DATE,
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_2399_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_3000 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  tipo_inscricao VARCHAR(20),
+  inscricao VARCHAR(20),
+  evento VARCHAR(20),
+  id_lote_exclusao VARCHAR(100),
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_3000_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_5002 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  recibo_origem VARCHAR(100),
+  evento_origem VARCHAR(20),
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_5002_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
+CREATE TABLE arquivo_esocial_s_5003 (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  recibo_origem VARCHAR(100),
+  evento_origem VARCHAR(20),
+  usuario VARCHAR(50),
+  data_geracao DATETIME,
+  diretorio_geracao VARCHAR(500),
+  nome_arquivo VARCHAR(100),
+  codigo_geracao VARCHAR(10),
+  descricao_geracao VARCHAR(500),
+  codigo_retorno VARCHAR(10),
+  descricao_retorno VARCHAR(200),
+  data_envio DATETIME,
+  data_retorno DATETIME,
+  protocolo_envio VARCHAR(100),
+  protocolo_retorno VARCHAR(100),
+  id_lote VARCHAR(100)
+);
+
+CREATE TABLE arquivo_esocial_s_5003_inconsistencias (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ocorrencia_codigo VARCHAR(20),
+  ocorrencia_descricao VARCHAR(1000),
+  status VARCHAR(50),
+  id_evento VARCHAR(100),
+  mensagem VARCHAR(500),
+  id_lote VARCHAR(100),
+  evento VARCHAR(10),
+  data_evento DATETIME
+);
+
 CREATE TABLE autonomo (
   id INT AUTO_INCREMENT PRIMARY KEY,
   nome VARCHAR(150),
@@ -181,7 +1128,8 @@ CREATE TABLE categoria_sefip (
 CREATE TABLE cbo (
   id INT AUTO_INCREMENT PRIMARY KEY,
   cbo VARCHAR(10),
-  descricao VARCHAR(200)
+  descricao VARCHAR(200),
+  iniValid VARCHAR(7)
 );
 
 CREATE TABLE centrocusto (
@@ -402,6 +1350,15 @@ INSERT INTO configuracao (chave, valor) VALUES
   ('habilita.evento.dsr', 'N'),
   ('processo.calculo.folha', '');
 
+CREATE TABLE configuracoes_esocial (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ambiente VARCHAR(50),
+  prefixo VARCHAR(10),
+  certificado VARCHAR(255),
+  senha_certificado VARCHAR(100),
+  endereco_envio VARCHAR(255)
+);
+
 CREATE TABLE contrato (
   id INT NOT NULL PRIMARY KEY,
   descricao VARCHAR(100)
@@ -450,7 +1407,8 @@ CREATE TABLE decimoterceiro_det (
   tipo_calculo VARCHAR(10),
   tipo_processamento VARCHAR(10),
   base_adicional_noturno INT,
-  salarioBase DECIMAL(15,2)
+  salarioBase DECIMAL(15,2),
+  dtPagto DATE
 );
 
 CREATE TABLE deficiencia (
@@ -544,7 +1502,9 @@ CREATE TABLE evento (
   tipo_calculo VARCHAR(1),
   provento INT,
   valor DECIMAL(15,2),
-  base_calculo VARCHAR(50)
+  base_calculo VARCHAR(50),
+  codigo_tabela03 VARCHAR(10),
+  data_inclusao DATE
 );
 
 CREATE TABLE eventosEsocial (
@@ -561,7 +1521,8 @@ CREATE TABLE eventosEsocial (
   evento_arquivo_esocial VARCHAR(10),
   evento_exclusao VARCHAR(10),
   data_processamento DATETIME,
-  recibo VARCHAR(100)
+  recibo VARCHAR(100),
+  Observacao VARCHAR(500)
 );
 
 CREATE TABLE fechamento_competencia (
@@ -595,7 +1556,8 @@ CREATE TABLE ferias (
   base_calculo_inss DECIMAL(15,2),
   base_calculo_irpf DECIMAL(15,2),
   base_calculo_fgts DECIMAL(15,2),
-  valorSalarioReceber DECIMAL(15,2)
+  valorSalarioReceber DECIMAL(15,2),
+  ano_mes VARCHAR(6)
 );
 
 CREATE TABLE ferias_aviso (
@@ -701,7 +1663,8 @@ CREATE TABLE folha_det (
   dtPagto DATE,
   vrBcCp15 INT,
   vrBcCp20 INT,
-  vrBcCp25 INT
+  vrBcCp25 INT,
+  base_inss INT
 );
 
 CREATE TABLE folha_total (
@@ -766,6 +1729,12 @@ CREATE TABLE geradora_acidente (
 CREATE TABLE grau_instrucao (
   id INT AUTO_INCREMENT PRIMARY KEY,
   descricao VARCHAR(100)
+);
+
+CREATE TABLE grupo (
+  id INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100),
+  id_horario INT
 );
 
 CREATE TABLE horario (
@@ -835,6 +1804,22 @@ CREATE TABLE memoria_formula_13_salario (
   parcela INT,
   formula TEXT,
   formula_resultado TEXT
+);
+
+CREATE TABLE monitoramento_saude (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  tpExameOcup VARCHAR(5),
+  dtAso DATE,
+  resAso VARCHAR(5),
+  dtExame DATE,
+  procRealizado VARCHAR(10),
+  obsProc VARCHAR(200),
+  ordExame VARCHAR(5),
+  indResult VARCHAR(5),
+  nmMed VARCHAR(100),
+  nrCRM VARCHAR(20),
+  ufCRM VARCHAR(2)
 );
 
 CREATE TABLE motivo_afastamento (
@@ -1050,7 +2035,9 @@ CREATE TABLE rescisao_det (
   quantidade DECIMAL(15,2),
   valor DECIMAL(15,2),
   tipo VARCHAR(1),
-  data_pagamento DATE
+  data_pagamento DATE,
+  ano_mes VARCHAR(6),
+  dtPagto DATE
 );
 
 CREATE TABLE rescisao_evento (
@@ -1103,7 +2090,9 @@ CREATE TABLE setor (
 CREATE TABLE sindicato (
   id INT NOT NULL PRIMARY KEY,
   descricao VARCHAR(100),
-  cnpj_formatado VARCHAR(20)
+  cnpj_formatado VARCHAR(20),
+  cnpj VARCHAR(14),
+  vlrContribSind DECIMAL(15,2)
 );
 
 CREATE TABLE tabela_fgts (

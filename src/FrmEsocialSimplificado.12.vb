@@ -1,11 +1,11 @@
 Imports System
-Imports System.String
 Imports System.Xml.XPath
 Imports ADODB
 
 Imports folha.NET.ModPrincipal
 Imports folha.NET.frmMensagem
 Imports folha.NET.frmGeracaoArquivoESocial
+Imports Modulos
 Imports Modulos.classMySQL
 
 Imports Microsoft.Win32
