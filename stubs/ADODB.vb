@@ -104,6 +104,13 @@ Namespace ADODB
     ''' <summary>The coclass name some files create.</summary>
     Public Class RecordsetClass
         Inherits Recordset
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(tabela As DataTable)
+            MyBase.New(tabela)
+        End Sub
     End Class
 
 End Namespace

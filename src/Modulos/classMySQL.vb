@@ -59,7 +59,8 @@ Namespace Global.Modulos
                 Using cmd = Comando(sql, valores), da As New MySqlDataAdapter(cmd)
                     da.Fill(tabela)
                 End Using
-                rs = New ADODB.Recordset(tabela)
+                ' A caller's RecordsetClass variable, passed ByRef, gets a RecordsetClass back.
+                rs = If(TypeOf rs Is ADODB.RecordsetClass, New ADODB.RecordsetClass(tabela), New ADODB.Recordset(tabela))
                 Return True
             Catch ex As Exception
                 Return Falhou(ex, sql)
