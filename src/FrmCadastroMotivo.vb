@@ -178,7 +178,8 @@ Public Class FrmCadastroMotivo
         ' stored id.
         If txtCodigoPrincipal.Text.Length > 0 Then
             sql = "UPDATE `motivo_afastamento` SET "
-            sql += "descricao='" & Replace(Replace(txtDescricao.Text, "\", "\\"), "'", "''") & "'"
+            sql += "descricao='" & Replace(Replace(txtDescricao.Text, "\", "\\"), "'", "''") & "',"
+            sql += "codigo_sefip=@p0 "
             sql += "WHERE `id`=" & txtCodigoPrincipal.Text
         Else
             'Inserindo novo Motivo
@@ -196,14 +197,16 @@ Public Class FrmCadastroMotivo
                 bPermiteInserir = True
                 sql = "insert into motivo_afastamento set "
                 sql += "id=" & Val(txtCodigo.Text) & ","
-                sql += "descricao='" & Replace(Replace(txtDescricao.Text, "\", "\\"), "'", "''") & "' "
+                sql += "descricao='" & Replace(Replace(txtDescricao.Text, "\", "\\"), "'", "''") & "',"
+                sql += "codigo_sefip=@p0 "
             End If
             Rst.Close()
         End If
 
 
         If bPermiteInserir Then
-            If classMySQL.Executar(sql, True, True, 0) Then
+            ' codigo_sefip holds the id of the sefip row that LocalizarSefip reads back; none picked is 0.
+            If classMySQL.ExecutarParametros(sql, Val(txtIdSefip.Text)) Then
                 ' Setting txtCodigoPrincipal after an insert makes the next save an update. For
                 ' example, "12" becomes "00012".
                 If Not txtCodigoPrincipal.Text.Length > 0 Then
@@ -218,6 +221,12 @@ Public Class FrmCadastroMotivo
 
     Private Sub btNovo_Click(sender As Object, e As EventArgs) Handles btNovo.Click
         classPrincipal.LimparForm(Me)
+    End Sub
+
+    Private Sub btLimpaSefip_Click(sender As Object, e As EventArgs) Handles btLimpaSefip.Click
+        txtIdSefip.Text = ""
+        txtSefip.Text = ""
+        txtCodigoSefip.Text = ""
     End Sub
 
     Private Sub btPesquisaSefip_Click(sender As Object, e As EventArgs) Handles btPesquisaSefip.Click

@@ -263,6 +263,18 @@ Public Class FrmRelogioManual
         Return horas & ":" & minutos_ponto
     End Function
 
+    Private Sub btnRemover_Click(sender As Object, e As EventArgs) Handles btnRemover.Click
+        If lsTratamento.SelectedItems.Count > 0 Then
+            If MsgBox("Deseja excluir o lançamento selecionado?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Excluir lançamento") = MsgBoxResult.No Then Exit Sub
+            ' Only the list is changed; relogio_horarios is written by Efetivar.
+            For Each item As ListViewItem In lsTratamento.SelectedItems
+                item.Remove()
+            Next
+        Else
+            MsgBox("Selecione o lançamento para remover.", MsgBoxStyle.Exclamation, "Folha.Net")
+        End If
+    End Sub
+
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         efetivarInformacoes()
     End Sub

@@ -269,7 +269,8 @@ Public Class frmCadastroINSS
 
         Dim lvIt As System.Windows.Forms.ListViewItem
         For Each lvIt In lvINSS.SelectedItems
-            classMySQL.Executar("DELETE FROM `inss_detalhe` WHERE `id`=" & lvIt.SubItems.Item(0).Text)
+            ' A bracket code repeats across tables, so the table's id is part of the key.
+            classMySQL.ExecutarParametros("DELETE FROM `inss_detalhe` WHERE `id`=@p0 AND `id_inss`=@p1", Val(lvIt.SubItems.Item(0).Text), Val(txtCodigoPrincipal.Text))
             lvIt.Remove()
         Next
     End Sub

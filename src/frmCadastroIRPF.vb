@@ -223,8 +223,9 @@ Public Class frmCadastroIRPF
 
             ' MultiSelect is off, so at most one bracket is selected here.
             For Each lvwLinha In lvIRPF.SelectedItems
-                sql = "DELETE FROM `irpf_detalhe` WHERE `id`=" & Str(Val(lvwLinha.SubItems(0).Text))
-                Executar(sql)
+                ' A bracket code repeats across tables, so the table's id is part of the key.
+                sql = "DELETE FROM `irpf_detalhe` WHERE `id`=@p0 AND `id_irpf`=@p1"
+                classMySQL.ExecutarParametros(sql, Val(lvwLinha.SubItems(0).Text), Val(txtCodigoPrincipal.Text))
                 lvwLinha.Remove()
             Next
         End If
