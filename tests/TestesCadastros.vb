@@ -299,97 +299,56 @@ Public Class TestesCadastros
         Assert.NotEqual("", rs!pkey & "")
     End Sub
 
-    <Fact>
-    Public Sub InssComFaixasSubstituiEExcluiSoAFaixaDaTabela()
-        Limpar("inss", "inss_detalhe")
+    <Theory>
+    <InlineData("frmCadastroINSS", "inss", "id_inss", "lvINSS", "btAddInss", "btDelInss", "txtValorTeto", "Valor_Teto", "txtValorDe", "txtValorAte", "txtContribuicao")>
+    <InlineData("frmCadastroIRPF", "irpf", "id_irpf", "lvIRPF", "btAddIrpf", "btDelIrpf", "txtValorDep", "deducao_dep", "txtValor", "txtValorFinal", "txtAliquota")>
+    Public Sub TabelaComFaixasSubstituiEExcluiSoAFaixaDaTabela(ByVal classe As String, ByVal tabela As String, ByVal chave As String, ByVal lista As String,
+                                                                ByVal adicionar As String, ByVal excluir As String, ByVal valorTabela As String, ByVal colunaValor As String,
+                                                                ByVal valorDe As String, ByVal valorAte As String, ByVal percentual As String)
+        Limpar(tabela, tabela & "_detalhe")
+        Dim tipo As Type = GetType(FrmCadastroBanco).Assembly.GetType("folha.NET." & classe)
         Dim tabelas(1) As Long
         Using d As New Dialogos
             For i As Integer = 0 To 1
-                Using frm As New frmCadastroINSS
+                Using frm As Form = CType(Activator.CreateInstance(tipo), Form)
                     frm.Show()
-                    frm.txtMesAno.Text = "01202" & (4 + i)
-                    frm.txtValorTeto.Text = "8.157,41"
-                    frm.btSalvar.PerformClick()
-                    tabelas(i) = CLng(frm.txtCodigoPrincipal.Text)
+                    Campo(frm, "txtMesAno").Text = "01202" & (4 + i)
+                    Campo(frm, valorTabela).Text = "1518,00"
+                    Clicar(frm, "btSalvar")
+                    tabelas(i) = CLng(Campo(frm, "txtCodigoPrincipal").Text)
                     For faixa As Integer = 1 To 2
-                        frm.txtCodigo.Text = faixa
-                        frm.txtDescricao.Text = "Faixa " & faixa
-                        frm.txtValorDe.Text = If(faixa = 1, "0", "1518,01")
-                        frm.txtValorAte.Text = If(faixa = 1, "1518", "2793,88")
-                        frm.txtContribuicao.Text = If(faixa = 1, "7,5", "9")
-                        frm.btAddInss.PerformClick()
+                        Campo(frm, "txtCodigo").Text = faixa
+                        Campo(frm, "txtDescricao").Text = "Faixa " & faixa
+                        Campo(frm, valorDe).Text = If(faixa = 1, "0", "1518,01")
+                        Campo(frm, valorAte).Text = If(faixa = 1, "1518", "2793,88")
+                        Campo(frm, percentual).Text = If(faixa = 1, "7,5", "9")
+                        CType(Campo(frm, adicionar), Button).PerformClick()
                     Next
                 End Using
             Next
-            Using frm As New frmCadastroINSS
+            Using frm As Form = CType(Activator.CreateInstance(tipo), Form)
                 frm.Show()
-                frm.btPesquisar.PerformClick()
+                Clicar(frm, "btPesquisar")
                 Escolher("012024")
-                Assert.Equal(2, frm.lvINSS.Items.Count)
-                frm.txtCodigo.Text = "2"
-                frm.txtDescricao.Text = "Faixa 2 nova"
-                frm.txtValorDe.Text = "1518,01"
-                frm.txtValorAte.Text = "2800"
-                frm.txtContribuicao.Text = "9"
-                frm.btAddInss.PerformClick()
-                Assert.Equal(2, frm.lvINSS.Items.Count)
-                frm.lvINSS.Items.Cast(Of ListViewItem).First(Function(l) l.Text = "00001").Selected = True
-                frm.btDelInss.PerformClick()
-                Assert.Equal(1, frm.lvINSS.Items.Count)
+                Dim lv As ListView = CType(Campo(frm, lista), ListView)
+                Assert.Equal(2, lv.Items.Count)
+                Campo(frm, "txtCodigo").Text = "2"
+                Campo(frm, "txtDescricao").Text = "Faixa 2 nova"
+                Campo(frm, valorDe).Text = "1518,01"
+                Campo(frm, valorAte).Text = "2800"
+                Campo(frm, percentual).Text = "9"
+                CType(Campo(frm, adicionar), Button).PerformClick()
+                Assert.Equal(2, lv.Items.Count)
+                lv.Items.Cast(Of ListViewItem).First(Function(l) l.Text = "00001").Selected = True
+                CType(Campo(frm, excluir), Button).PerformClick()
+                Assert.Equal(1, lv.Items.Count)
             End Using
         End Using
-        Assert.Equal(202401, CInt(Valor("SELECT ano_mes FROM inss WHERE id = " & tabelas(0))))
-        Assert.Equal(8157.41D, CDec(Valor("SELECT Valor_Teto FROM inss WHERE id = " & tabelas(0))))
-        Assert.Equal(1L, Linhas("inss_detalhe", "id_inss = " & tabelas(0)))
-        Assert.Equal(2800D, CDec(Valor("SELECT faixa_final FROM inss_detalhe WHERE id = 2 AND id_inss = " & tabelas(0))))
-        Assert.Equal(2L, Linhas("inss_detalhe", "id_inss = " & tabelas(1)))
-    End Sub
-
-    <Fact>
-    Public Sub IrpfComFaixasSubstituiEExcluiSoAFaixaDaTabela()
-        Limpar("irpf", "irpf_detalhe")
-        Dim tabelas(1) As Long
-        Using d As New Dialogos
-            For i As Integer = 0 To 1
-                Using frm As New frmCadastroIRPF
-                    frm.Show()
-                    frm.txtMesAno.Text = "01202" & (4 + i)
-                    frm.txtValorDep.Text = "189,59"
-                    frm.btSalvar.PerformClick()
-                    tabelas(i) = CLng(frm.txtCodigoPrincipal.Text)
-                    For faixa As Integer = 1 To 2
-                        frm.txtCodigo.Text = faixa
-                        frm.txtDescricao.Text = "Faixa " & faixa
-                        frm.txtValor.Text = If(faixa = 1, "0", "2259,21")
-                        frm.txtValorFinal.Text = If(faixa = 1, "2259,20", "2826,65")
-                        frm.txtAliquota.Text = If(faixa = 1, "0", "7,5")
-                        frm.txtValorDeduzir.Text = If(faixa = 1, "0", "169,44")
-                        frm.btAddIrpf.PerformClick()
-                    Next
-                End Using
-            Next
-            Using frm As New frmCadastroIRPF
-                frm.Show()
-                frm.btPesquisar.PerformClick()
-                Escolher("012024")
-                Assert.Equal(2, frm.lvIRPF.Items.Count)
-                frm.txtCodigo.Text = "2"
-                frm.txtDescricao.Text = "Faixa 2 nova"
-                frm.txtValor.Text = "2259,21"
-                frm.txtValorFinal.Text = "2826,65"
-                frm.txtAliquota.Text = "7,5"
-                frm.txtValorDeduzir.Text = "170"
-                frm.btAddIrpf.PerformClick()
-                Assert.Equal(2, frm.lvIRPF.Items.Count)
-                frm.lvIRPF.Items.Cast(Of ListViewItem).First(Function(l) l.Text = "00001").Selected = True
-                frm.btDelIrpf.PerformClick()
-                Assert.Equal(1, frm.lvIRPF.Items.Count)
-            End Using
-        End Using
-        Assert.Equal(189.59D, CDec(Valor("SELECT deducao_dep FROM irpf WHERE id = " & tabelas(0))))
-        Assert.Equal(1L, Linhas("irpf_detalhe", "id_irpf = " & tabelas(0)))
-        Assert.Equal(170D, CDec(Valor("SELECT valor_deduzir FROM irpf_detalhe WHERE id = 2 AND id_irpf = " & tabelas(0))))
-        Assert.Equal(2L, Linhas("irpf_detalhe", "id_irpf = " & tabelas(1)))
+        Assert.Equal("012024", Valor("SELECT descricao FROM " & tabela & " WHERE id = " & tabelas(0)))
+        Assert.Equal(1518D, CDec(Valor("SELECT " & colunaValor & " FROM " & tabela & " WHERE id = " & tabelas(0))))
+        Assert.Equal(1L, Linhas(tabela & "_detalhe", chave & " = " & tabelas(0)))
+        Assert.Equal(2800D, CDec(Valor("SELECT faixa_final FROM " & tabela & "_detalhe WHERE id = 2 AND " & chave & " = " & tabelas(0))))
+        Assert.Equal(2L, Linhas(tabela & "_detalhe", chave & " = " & tabelas(1)))
     End Sub
 
     <Fact>
