@@ -41,15 +41,15 @@ Public Class FrmCadastroRubrica
                 txtCodigoPrincipal.Text = Format(id, "00000")
                 txtCodigo.Text = txtCodigoPrincipal.Text
 
-                txtRubrica.Text = CStr(rsTemp.Fields("nome").Value)
-                txtDescricao.Text = CStr(rsTemp.Fields("descricao").Value)
-                txtDataInicial.Value = Format(rsTemp.Fields("dt_inicio").Value, "yyyy-MM-dd")
-                If Not IsDBNull(rsTemp.Fields("termino").Value) Then
+                txtRubrica.Text = CStr(rsTemp("nome").Value)
+                txtDescricao.Text = CStr(rsTemp("descricao").Value)
+                txtDataInicial.Value = Format(rsTemp("dt_inicio").Value, "yyyy-MM-dd")
+                If Not IsDBNull(rsTemp("termino").Value) Then
                     ' dt_final is only shown when termino is 1. Otherwise the picker stays
                     ' unchecked.
-                    If rsTemp.Fields("termino").Value = 1 Then
+                    If rsTemp("termino").Value = 1 Then
                         txtDataFinal.Checked = True
-                        txtDataFinal.Value = Format(rsTemp.Fields("dt_final").Value, "yyyy-MM-dd")
+                        txtDataFinal.Value = Format(rsTemp("dt_final").Value, "yyyy-MM-dd")
                     End If
                 End If
             End If

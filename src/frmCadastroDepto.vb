@@ -59,7 +59,7 @@ Public Class frmCadastroDepto
                 ' The hidden copy marks the record as loaded for Salvar and Excluir.
                 txtCodigoPrincipal.Text = txtCodigo.Text
 
-                txtDescricao.Text = RsDados.Fields("descricao").Value & ""
+                txtDescricao.Text = RsDados("descricao").Value & ""
             End If
 
             'Fecha o recordSet

@@ -138,9 +138,9 @@ Public Class TestesCadastros
     <Fact>
     Public Sub ExclusaoRecusadaEnquantoOutraTabelaUsaOCodigo()
         Limpar("motivo_reajuste", "reajuste_det", "tipo_autonomo", "terceiro", "relogio_cadastro", "relogioConfiguracao")
-        Exec("INSERT INTO motivo_reajuste VALUES (4, 'Dissídio')", "INSERT INTO reajuste_det (id_motivo) VALUES (4)",
-             "INSERT INTO tipo_autonomo VALUES (2, 'Frete', 'FRETE')", "INSERT INTO terceiro VALUES (1, 2)",
-             "INSERT INTO relogio_cadastro VALUES (3, 'Henry')", "INSERT INTO relogioConfiguracao (id_modelo) VALUES (3)")
+        Exec("INSERT INTO motivo_reajuste (id, descricao) VALUES (4, 'Dissídio')", "INSERT INTO reajuste_det (id_motivo) VALUES (4)",
+             "INSERT INTO tipo_autonomo (id, descricao, nome_rubrica) VALUES (2, 'Frete', 'FRETE')", "INSERT INTO terceiro (id, tipo_terceiro) VALUES (1, 2)",
+             "INSERT INTO relogio_cadastro (id, descricao) VALUES (3, 'Henry')", "INSERT INTO relogioConfiguracao (id_modelo) VALUES (3)")
         Using d As New Dialogos
             Using frm As New FrmCadastroMotivoReajuste
                 frm.Show()
@@ -292,11 +292,11 @@ Public Class TestesCadastros
         Dim rs As ADODB.Recordset = Nothing
         classMySQL.Consultar("SELECT * FROM eventosEsocial", rs)
         Assert.Equal(1, rs.RecordCount)
-        Assert.Equal(1, CInt(rs!id))
-        Assert.StartsWith("S-1030", rs!evento)
-        Assert.Equal(ModPrincipal.eSocialPendenteEnvio, rs!status)
-        Assert.Equal("12", rs!identificador)
-        Assert.NotEqual("", rs!pkey & "")
+        Assert.Equal(1, CInt(rs.Fields("id").Value))
+        Assert.StartsWith("S-1030", rs.Fields("evento").Value)
+        Assert.Equal(ModPrincipal.eSocialPendenteEnvio, rs.Fields("status").Value)
+        Assert.Equal("12", rs.Fields("identificador").Value)
+        Assert.NotEqual("", rs.Fields("pkey").Value & "")
     End Sub
 
     <Theory>
@@ -444,13 +444,13 @@ Public Class TestesCadastros
     <Fact>
     Public Sub ReembolsoDePlanoDeSaudeDoDependente()
         Limpar("plano_saude", "plano_saude_reembolso", "colaborador_convenio")
-        Exec("DELETE FROM colaborador WHERE id = 50", "INSERT INTO colaborador (id, nome) VALUES (50, 'Maria')",
+        Exec("DELETE FROM colaborador WHERE id = 50", "INSERT INTO colaborador (id, nome) VALUES (50, 'Maria Reembolso')",
              "INSERT INTO colaborador_convenio (id, id_colaborador, parentesco, nome) VALUES (8, 50, '01 - Titular', 'Maria'), (9, 50, '03 - Filho', 'João')",
              "INSERT INTO plano_saude (id, razao_social) VALUES (3, 'Saúde Boa S.A.')")
         Using frm As New FrmCadastroPlanoSaudeReembolso, d As New Dialogos
             frm.Show()
             frm.btPesqColaborador.PerformClick()
-            Escolher("Maria")
+            Escolher("Maria Reembolso")
             Assert.Equal("008 - Maria", frm.cboDependente.Text)
             frm.rbDependente.Checked = True
             Assert.Equal("009 - João", frm.cboDependente.Text)
@@ -467,11 +467,11 @@ Public Class TestesCadastros
         Dim rs As ADODB.Recordset = Nothing
         classMySQL.Consultar("SELECT * FROM plano_saude_reembolso", rs)
         Assert.Equal(1, rs.RecordCount)
-        Assert.Equal(202503, CInt(rs!ano_mes))
-        Assert.Equal(9, CInt(rs!id_colaborador_convenio))
-        Assert.Equal(150.5D, CDec(rs!valor_reembolso))
-        Assert.Equal("12345678909", rs!cpf)
-        Assert.Equal(3, CInt(rs!id_plano_saude))
+        Assert.Equal(202503, CInt(rs.Fields("ano_mes").Value))
+        Assert.Equal(9, CInt(rs.Fields("id_colaborador_convenio").Value))
+        Assert.Equal(150.5D, CDec(rs.Fields("valor_reembolso").Value))
+        Assert.Equal("12345678909", rs.Fields("cpf").Value)
+        Assert.Equal(3, CInt(rs.Fields("id_plano_saude").Value))
     End Sub
 
     <Fact>
@@ -504,7 +504,7 @@ Public Class TestesCadastros
     <Fact>
     Public Sub ConfiguracaoDoRelogioGravaOLeiauteDoModelo()
         Limpar("relogio_cadastro", "relogioConfiguracao")
-        Exec("INSERT INTO relogio_cadastro VALUES (1, 'Henry'), (2, 'Madis')")
+        Exec("INSERT INTO relogio_cadastro (id, descricao) VALUES (1, 'Henry'), (2, 'Madis')")
         Dim campos() As String = {"txtPosicaoTipoMarcacao", "txtTamanhoTipoMarcacao", "txtPosicaoData", "txtTamanhoData", "txtPosicaoHora", "txtTamanhoHora", "txtPosicaoPis", "txtTamanhoPis"}
         Using d As New Dialogos
             Using frm As New FrmConfiguracaoRelogio
@@ -587,11 +587,11 @@ Public Class TestesCadastros
     <Fact>
     Public Sub MonitoramentoDaSaudeGravaOExameEEnfileiraOS2220()
         Limpar("monitoramento_saude", "eventosEsocial")
-        Exec("DELETE FROM colaborador WHERE id = 60", "INSERT INTO colaborador (id, nome) VALUES (60, 'Ana')")
+        Exec("DELETE FROM colaborador WHERE id = 60", "INSERT INTO colaborador (id, nome) VALUES (60, 'Ana Exame')")
         Using frm As New frmMonitoramentoSaude, d As New Dialogos
             frm.Show()
             frm.btPesqColaborador.PerformClick()
-            Escolher("Ana")
+            Escolher("Ana Exame")
             frm.btPesqExameOcupacional.PerformClick()
             Escolher("periódico")
             frm.cmbResultadoASO.SelectedIndex = 0
@@ -617,19 +617,19 @@ Public Class TestesCadastros
         Dim rs As ADODB.Recordset = Nothing
         classMySQL.Consultar("SELECT * FROM monitoramento_saude", rs)
         Assert.Equal(1, rs.RecordCount)
-        Assert.Equal(60, CInt(rs!id_colaborador))
-        Assert.Equal(1, CInt(rs!tpExameOcup))
-        Assert.Equal(2, CInt(rs!ordExame))
-        Assert.Equal("SP", rs!ufCrm)
-        Assert.Equal("54321", rs!nrCrm)
-        Assert.Equal(New Date(2025, 3, 10), CDate(rs!dtAso))
-        Dim id As String = rs!id.ToString()
+        Assert.Equal(60, CInt(rs.Fields("id_colaborador").Value))
+        Assert.Equal(1, CInt(rs.Fields("tpExameOcup").Value))
+        Assert.Equal(2, CInt(rs.Fields("ordExame").Value))
+        Assert.Equal("SP", rs.Fields("ufCrm").Value)
+        Assert.Equal("54321", rs.Fields("nrCrm").Value)
+        Assert.Equal(New Date(2025, 3, 10), CDate(rs.Fields("dtAso").Value))
+        Dim id As String = rs.Fields("id").Value.ToString()
         classMySQL.Consultar("SELECT * FROM eventosEsocial ORDER BY id", rs)
         Assert.Equal(2, rs.RecordCount)
-        Assert.Equal("S-2220 - Monitoramento da Saúde do Trabalhador. - Ana", rs!evento)
-        Assert.Equal(id, rs!identificador)
-        Assert.Equal("MONITORAMENTO_SAUDE", rs!info_complementar)
-        Assert.Equal(ModPrincipal.eSocialPendenteEnvio, rs!status)
+        Assert.Equal("S-2220 - Monitoramento da Saúde do Trabalhador. - Ana Exame", rs.Fields("evento").Value)
+        Assert.Equal(id, rs.Fields("identificador").Value)
+        Assert.Equal("MONITORAMENTO_SAUDE", rs.Fields("info_complementar").Value)
+        Assert.Equal(ModPrincipal.eSocialPendenteEnvio, rs.Fields("status").Value)
     End Sub
 
     Private Shared Sub Batidas(ByVal frm As FrmRelogioManual, ByVal dia As Date, ByVal ParamArray horas() As String)
@@ -644,11 +644,11 @@ Public Class TestesCadastros
     <Fact>
     Public Sub RelogioManualLancaEEfetivaOMes()
         Limpar("relogio_horarios", "rastreamento")
-        Exec("DELETE FROM colaborador WHERE id = 70", "INSERT INTO colaborador (id, nome) VALUES (70, 'Pedro')")
+        Exec("DELETE FROM colaborador WHERE id = 70", "INSERT INTO colaborador (id, nome) VALUES (70, 'Pedro Ponto')")
         Using frm As New FrmRelogioManual, d As New Dialogos
             frm.Show()
             frm.btPesqColaborador.PerformClick()
-            Escolher("Pedro")
+            Escolher("Pedro Ponto")
             Batidas(frm, New Date(2025, 3, 10), "0800", "1200", "1300", "1730")
             Assert.Equal(1, frm.lsTratamento.Items.Count)
             Assert.Equal("08:30:00", frm.lsTratamento.Items(0).SubItems(8).Text)
@@ -658,17 +658,17 @@ Public Class TestesCadastros
         Assert.Equal(31L, Linhas("relogio_horarios", "id_colaborador = 70 AND ano_mes = '202503'"))
         Dim rs As ADODB.Recordset = Nothing
         classMySQL.Consultar("SELECT * FROM relogio_horarios WHERE id_colaborador = 70 AND data = '2025-03-10'", rs)
-        Assert.Equal("08:00 12:00 13:00 17:30", String.Join(" ", rs!ponto1, rs!ponto2, rs!ponto3, rs!ponto4))
-        Assert.Equal(1, CInt(rs!id_diaSemana))
+        Assert.Equal("08:00 12:00 13:00 17:30", String.Join(" ", rs.Fields("ponto1").Value, rs.Fields("ponto2").Value, rs.Fields("ponto3").Value, rs.Fields("ponto4").Value))
+        Assert.Equal(1, CInt(rs.Fields("id_diaSemana").Value))
         classMySQL.Consultar("SELECT * FROM rastreamento", rs)
-        Assert.Equal("PONTO", rs!modulo)
-        Assert.Equal("202503", rs!ano_mes)
-        Assert.Equal("03/2025", rs!mes_ano)
+        Assert.Equal("PONTO", rs.Fields("modulo").Value)
+        Assert.Equal("202503", rs.Fields("ano_mes").Value)
+        Assert.Equal("03/2025", rs.Fields("mes_ano").Value)
     End Sub
 
     <Fact>
     Public Sub RelogioManualRecusaHorarioForaDeOrdemEDiaRepetidoERemove()
-        Exec("DELETE FROM colaborador WHERE id = 70", "INSERT INTO colaborador (id, nome) VALUES (70, 'Pedro')")
+        Exec("DELETE FROM colaborador WHERE id = 70", "INSERT INTO colaborador (id, nome) VALUES (70, 'Pedro Ponto')")
         Using frm As New FrmRelogioManual, d As New Dialogos
             frm.Show()
             frm.Localizar(70)
