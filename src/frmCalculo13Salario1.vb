@@ -433,7 +433,7 @@ Partial Public Class frmCalculo13Salario
 
                 End If
 
-            ElseIf rbParcela2.Checked Then
+            ElseIf rbParcela2.Checked Or rbParcelaUnica.Checked Then
 
                 ''********************************************************************************
                 ' SEGUNDA PARCELA DÉCIMO TERCEIRO
@@ -638,7 +638,7 @@ Partial Public Class frmCalculo13Salario
                 If pensionista = False Then
 
                     baseIR = Math.Round(baseFGTS, 2)
-                    percIRPF = BuscaIRPF(baseIR, CInt(idColaborador), pensionista, anoMes, qtdDependentes, ValorDesconPensao)
+                    percIRPF = BuscaIRPF(baseFGTS, CInt(idColaborador), pensionista, anoMes, qtdDependentes, ValorDesconPensao)
 
                 Else
                     baseIR = Math.Round(baseFGTS, 2)

@@ -138,7 +138,7 @@ Partial Public Class frmGeracaoArquivoESocial
             '____________________________________________________________________________________________
             '                        Incluindo movimento na ID
             '____________________________________________________________________________________________
-            ID = ID & Year(Today) & Month(Today).ToString().PadLeft(2, "0") & Day(Today).ToString().PadLeft(2, "0")
+            ID = ID & Year(Today) & Month(Today).ToString().PadLeft(2, "0") & DateAndTime.Day(Today).ToString().PadLeft(2, "0")
             ' The clock is read again here, so the ID timestamp can differ by a second from the
             ' one in NomeArquivo.
             ID = ID & TimeOfDay.Hour.ToString().PadLeft(2, "0") & TimeOfDay.Minute.ToString().PadLeft(2, "0") & Second(TimeOfDay).ToString().PadLeft(2, "0")
@@ -295,7 +295,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     MsgBox("Erro de comunicação ao web services. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
                     cod_retorno = "500"
                     desc_retorno = "Erro no serviço"
-                    codigo_erro = ""
+                    codigo_erro = "."
                     descricao_retorno = ""
                 Else
                     ' For "201|OK||x|||y": first "|" at 4, "||" at 7, "|||" at 10. This gives code

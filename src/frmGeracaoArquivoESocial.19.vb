@@ -768,7 +768,7 @@ Partial Public Class frmGeracaoArquivoESocial
             ' The query runs only when a protocol came back; its result replaces the send result
             ' in mInsExecutaHttpRetorno.
             If (mProtocolo <> String.Empty) Then
-                mInsExecutaHttpRetorno = tecnospeed_consultar_lote_eventos(mProtocolo, "2190", 0)
+                mInsExecutaHttpRetorno = tecnospeed_consultar_lote_eventos(mProtocolo, "2210", 0)
             End If
 
             mArquivoXmlGerado = Diretorio & "\" & "S2210" & "\" & Format(mData, "ddMMyyyy") & "\" & CStr(mIdArquivoEsocial) & "\Envio\" & Replace(NomeArquivo, ".TX2", "_as.XML")

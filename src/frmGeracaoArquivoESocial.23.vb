@@ -40,38 +40,38 @@ Partial Public Class frmGeracaoArquivoESocial
 
             NomeArquivo = NomeArquivo & ".TX2"
 
-            Dim vCNPJ As String = Empty
+            Dim vCNPJ As String = String.Empty
             Dim vTpInsc As String = "1"
-            Dim vNrInsc As String = Empty
-            Dim vBase As String = Empty
+            Dim vNrInsc As String = String.Empty
+            Dim vBase As String = String.Empty
             Dim vIdePerTipoArq As String = "1"
             Dim vIdePerTpProc As String = "1"
             Dim vIdePerVerProc As String = Application.ProductVersion
-            Dim vSql As String = Empty
+            Dim vSql As String = String.Empty
             Dim rs As New ADODB.Recordset
 
             Dim naturezaJuridica As String = "1015, 1040, 1074, 1104, 1139, 1163, 1198, 1252, 1287, 1317, 1341"
-            Dim vNaturezaJuridica As String = Empty
+            Dim vNaturezaJuridica As String = String.Empty
 
             Dim vInfoDeslig_tpAmb As String = "1"
-            Dim vInfoDeslig_cpfTrab As String = Empty
-            Dim vInfoDeslig_dtAvPrv As String = Empty
-            Dim vInfoDeslig_dtPrevDeslig As String = Empty
-            Dim vInfoDeslig_tpAvPrevio As String = Empty
-            Dim vInfoDeslig_nisTrab As String = Empty
-            Dim vInfoDeslig_matricula As String = Empty
+            Dim vInfoDeslig_cpfTrab As String = String.Empty
+            Dim vInfoDeslig_dtAvPrv As String = String.Empty
+            Dim vInfoDeslig_dtPrevDeslig As String = String.Empty
+            Dim vInfoDeslig_tpAvPrevio As String = String.Empty
+            Dim vInfoDeslig_nisTrab As String = String.Empty
+            Dim vInfoDeslig_matricula As String = String.Empty
 
             Dim vTotalColaboradores As Long = Nothing
 
-            Dim vRetorno_CodigoStatus As String = Empty
-            Dim vRetorno_DescricaoStatus As String = Empty
-            Dim vRetorno_NumeroLote As String = Empty
-            Dim vRetorno_NumeroProtocoloEnvio As String = Empty
-            Dim vRetorno_DescricaoRetorno As String = Empty
-            Dim vSignupCode As String = Empty
-            Dim vCnpjBase As String = Empty
-            Dim vRet As String = Empty
-            Dim vTipoPerApuracao As String = Empty
+            Dim vRetorno_CodigoStatus As String = String.Empty
+            Dim vRetorno_DescricaoStatus As String = String.Empty
+            Dim vRetorno_NumeroLote As String = String.Empty
+            Dim vRetorno_NumeroProtocoloEnvio As String = String.Empty
+            Dim vRetorno_DescricaoRetorno As String = String.Empty
+            Dim vSignupCode As String = String.Empty
+            Dim vCnpjBase As String = String.Empty
+            Dim vRet As String = String.Empty
+            Dim vTipoPerApuracao As String = String.Empty
 
 
             If vTipoDeEvento = "2" Then
@@ -358,6 +358,7 @@ Partial Public Class frmGeracaoArquivoESocial
             End If
 
             ' inserindo registro na tabela de controle
+            vRetorno_DescricaoRetorno = Diretorio & "\S2250\" & Format(now, "ddMMyyyy") & "\" & vTotalColaboradores & "\Envio\" & Replace(NomeArquivo, ".TX2", "_as.XML")
             vSql = "Insert Into arquivo_esocial_s_2250 ("
 
             vSql = vSql & "matricula, "

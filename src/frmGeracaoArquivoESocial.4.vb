@@ -148,8 +148,8 @@ Partial Public Class frmGeracaoArquivoESocial
                             While Not myRS.EOF
                                 xId = myRS.Fields!id.Value
 
-                                ' Here 1 selects the monthly payroll and 2 the 13th salary, unlike
-                                ' GerarS1200, which takes 0 and 1.
+                                ' 1 selects payroll, 13th salary or vacation (2 is the termination pay); the third
+                                ' argument separates the monthly payroll (0) from the 13th salary (1).
                                 GerarS1210(1, xId, 0, xData, "", "", "", 1)
 
                                 myRS.MoveNext()
@@ -170,7 +170,7 @@ Partial Public Class frmGeracaoArquivoESocial
                             While Not myRS.EOF
                                 xId = myRS.Fields!id.Value
 
-                                GerarS1210(2, xId, 0, xData, "", "", "", 1)
+                                GerarS1210(1, xId, 1, xData, "", "", "", 1)
 
                                 myRS.MoveNext()
                             End While
@@ -202,9 +202,8 @@ Partial Public Class frmGeracaoArquivoESocial
                         While Not myRS.EOF
                             xId = myRS.Fields!id.Value
 
-                            ' Here xData is the Date built above, not the yyyyMM string passed to
-                            ' GerarS1210 in the two branches before this one.
-                            GerarS1210(2, xId, 0, xData, "", "", "", 1)
+                            ' The period goes as yyyyMM, as in the two branches before this one.
+                            GerarS1210(2, xId, 0, Format(xData, "yyyyMM"), "", "", "", 1)
 
                             myRS.MoveNext()
                         End While
@@ -398,6 +397,14 @@ Partial Public Class frmGeracaoArquivoESocial
                     While Not myRS.EOF
                         xId = myRS.Fields!id.Value
 
+                        ' One S-2220 for each of the employee's health records of the month.
+                        Dim rsMonitoramento As New ADODB.Recordset
+                        If classMySQL.ConsultarParametros("Select id From monitoramento_saude Where id_colaborador = @p0 And dtAso Between @p1 And @p2 Order By id", rsMonitoramento, xId, xData, xData2) Then
+                            Do While Not rsMonitoramento.EOF
+                                GerarS2220(xId, rsMonitoramento.Fields("id").Value, "", "", 1)
+                                rsMonitoramento.MoveNext()
+                            Loop
+                        End If
 
                         myRS.MoveNext()
                     End While
@@ -656,6 +663,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     While Not myRS.EOF
                         xId = myRS.Fields!id.Value
 
+                        GerarS3000(xEvento, txtProtocoloS3000.Text, "", xId, xData3)
 
                         myRS.MoveNext()
                     End While
@@ -700,7 +708,9 @@ Partial Public Class frmGeracaoArquivoESocial
                         xId = myRS.Fields!id.Value
 
                         If rbMensal5002.Checked Then
+                            GerarS5002(xId, xAnoMes, 0, 0, 1210)
                         Else
+                            GerarS5002(xId, xAnoMes, 1, 0, 1210)
                         End If
 
                         myRS.MoveNext()
@@ -731,7 +741,9 @@ Partial Public Class frmGeracaoArquivoESocial
                         xId = myRS.Fields!id.Value
 
                         If rbMensal5003.Checked Then
+                            GerarS5003(xId, xAnoMes, 0, 0, 1200)
                         Else
+                            GerarS5003(xId, xAnoMes, 1, 0, 1200)
                         End If
 
                         myRS.MoveNext()

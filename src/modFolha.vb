@@ -746,8 +746,8 @@ Public Module modFolha
     ''' <summary>The net pay of the month, for the summary of net pay (rel_liquidos).</summary>
     Public Sub AddRelLiquido(ByVal idColaborador As Double, ByVal mesAno As String, ByVal mesDescricao As String, ByVal anoMes As Integer, ByVal liquido As Double,
                              Optional ByVal tipoFuncionario As String = "C")
-        Gravar("INSERT INTO rel_liquidos (id_colaborador, nome, ano_mes, mes_ano_formatado, mes_descricao, valor, tipo_funcionario) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6)",
-               idColaborador, NomePessoa(idColaborador, tipoFuncionario), anoMes, mesAno, mesDescricao, liquido, tipoFuncionario)
+        Gravar("INSERT INTO rel_liquidos (id_colaborador, nome, ano_mes, mes_descricao, valor, tipo_funcionario) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)",
+               idColaborador, NomePessoa(idColaborador, tipoFuncionario), anoMes, mesDescricao, liquido, tipoFuncionario)
     End Sub
 
     ''' <summary>
@@ -772,21 +772,21 @@ Public Module modFolha
     Public Sub AddRelEncargosINSS(ByVal idColaborador As Double, ByVal mesAno As String, ByVal baseINSS As Double, ByVal baseTotal As Double, ByVal salarioFamilia As Double,
                                   ByVal outros As Double, ByVal percentual As Double, ByVal valor As Double, ByVal idFaixa As Integer, ByVal anoMes As Integer,
                                   ByVal excedente As Double, Optional ByVal tipoFuncionario As String = "C")
-        AddEncargosINSS("Mensal", idColaborador, mesAno, baseINSS, baseTotal, salarioFamilia, outros, percentual, valor, idFaixa, anoMes, excedente, tipoFuncionario)
+        AddEncargosINSS("Mensal", idColaborador, baseINSS, baseTotal, salarioFamilia, outros, percentual, valor, idFaixa, anoMes, excedente, tipoFuncionario)
     End Sub
 
     ''' <summary>The INSS already paid on the vacation pay of the month (tipo 'Férias'), beside the monthly line.</summary>
     Public Sub AddRelEncargosINSS_Ferias(ByVal idColaborador As Double, ByVal mesAno As String, ByVal valorFerias As Double, ByVal teto As Double, ByVal salarioFamilia As Double,
                                          ByVal outros As Double, ByVal percentual As Double, ByVal valor As Double, ByVal idFaixa As Integer, ByVal anoMes As Integer)
-        AddEncargosINSS("Férias", idColaborador, mesAno, valorFerias, teto, salarioFamilia, outros, percentual, valor, idFaixa, anoMes, 0, "C")
+        AddEncargosINSS("Férias", idColaborador, valorFerias, teto, salarioFamilia, outros, percentual, valor, idFaixa, anoMes, 0, "C")
     End Sub
 
-    Private Sub AddEncargosINSS(ByVal tipo As String, ByVal idColaborador As Double, ByVal mesAno As String, ByVal baseINSS As Double, ByVal baseTotal As Double,
+    Private Sub AddEncargosINSS(ByVal tipo As String, ByVal idColaborador As Double, ByVal baseINSS As Double, ByVal baseTotal As Double,
                                 ByVal salarioFamilia As Double, ByVal outros As Double, ByVal percentual As Double, ByVal valor As Double, ByVal idFaixa As Integer,
                                 ByVal anoMes As Integer, ByVal excedente As Double, ByVal tipoFuncionario As String)
-        Gravar("INSERT INTO rel_encargos_inss (id_colaborador, nome, mes_ano_formatado, base_inss, base_total, salario_familia, outros, percentual, valor, id_faixa, " &
-               "ano_mes, excedente, tipo, tipo_funcionario, tipo_funcionario_descricao) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11, @p12, @p13, @p14)",
-               idColaborador, NomePessoa(idColaborador, tipoFuncionario), mesAno, baseINSS, baseTotal, salarioFamilia, outros, percentual, valor, idFaixa,
+        Gravar("INSERT INTO rel_encargos_inss (id_colaborador, nome, base_calculo, base_total, salario_familia, outros, taxa, valor, id_faixa, " &
+               "ano_mes, excedente, tipo, tipo_funcionario, tipo_funcionario_descricao) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11, @p12, @p13)",
+               idColaborador, NomePessoa(idColaborador, tipoFuncionario), baseINSS, baseTotal, salarioFamilia, outros, percentual, valor, idFaixa,
                anoMes, excedente, tipo, tipoFuncionario, DescricaoFuncionario(tipoFuncionario))
     End Sub
 

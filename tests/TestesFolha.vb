@@ -13,11 +13,11 @@ Public Class TestesFolha
                "folha_adiantamento_det", "decimoterceiro", "decimoterceiro_det", "veiculos.colaborador_salario", "terceiro", "rpa", "tipo_autonomo")
         Exec("DELETE FROM configuracao WHERE chave IN ('calcular.arredondamento', 'habilita.evento.dsr')",
              "INSERT INTO configuracao VALUES ('calcular.arredondamento', 'N'), ('habilita.evento.dsr', 'S')",
-             "INSERT INTO inss VALUES (1, 202401, 'INSS', 7786.02)",
-             "INSERT INTO inss_detalhe (id_inss, faixa_inicial, faixa_final, percentual) VALUES (1, 0, 1412, 7.5), (1, 1412.01, 2666.68, 9), (1, 2666.69, 4000.03, 12), (1, 4000.04, 7786.02, 14)",
-             "INSERT INTO irpf VALUES (1, 'IRPF', 189.59)",
-             "INSERT INTO irpf_detalhe (id_irpf, faixa_inicial, faixa_final, percentual, valor_deduzir) VALUES (1, 0, 2259.20, 0, 0), (1, 2259.20, 2826.65, 7.5, 169.44), " &
-             "(1, 2826.65, 3751.05, 15, 381.44), (1, 3751.05, 4664.68, 22.5, 662.77), (1, 4664.68, 0, 27.5, 896)",
+             "INSERT INTO inss (id, ano_mes, descricao, Valor_Teto) VALUES (1, 202401, 'INSS', 7786.02)",
+             "INSERT INTO inss_detalhe (id, id_inss, faixa_inicial, faixa_final, percentual) VALUES (1, 1, 0, 1412, 7.5), (2, 1, 1412.01, 2666.68, 9), (3, 1, 2666.69, 4000.03, 12), (4, 1, 4000.04, 7786.02, 14)",
+             "INSERT INTO irpf (id, descricao, deducao_dep) VALUES (1, 'IRPF', 189.59)",
+             "INSERT INTO irpf_detalhe (id, id_irpf, faixa_inicial, faixa_final, percentual, valor_deduzir) VALUES (1, 1, 0, 2259.20, 0, 0), (2, 1, 2259.20, 2826.65, 7.5, 169.44), " &
+             "(3, 1, 2826.65, 3751.05, 15, 381.44), (4, 1, 3751.05, 4664.68, 22.5, 662.77), (5, 1, 4664.68, 0, 27.5, 896)",
              "INSERT INTO salario_familia (ano_mes, faixa_inicial, faixa_final, valor) VALUES (202501, 0, 1906.04, 65)",
              "INSERT INTO configuracaoabono (tipoAbono, valorAbono, valorMaximoAbono, aumentarCadaAnoTrabalho) VALUES ('Anuênio', 1, 0, 1)",
              "DELETE FROM evento WHERE id IN (1, 2, 3, 5, 6, 7, 11, 12, 13, 15, 59, 64, 85, 327, 328, 500, 917)",
@@ -79,7 +79,7 @@ Public Class TestesFolha
         Exec("INSERT INTO colaborador_filho (id_colaborador, nome, depIrrf, depSF) VALUES (102, 'A', 'N', 'S'), (102, 'B', 'N', 'S')",
              "INSERT INTO colaborador_pensao (id_colaborador, nome, percentual) VALUES (102, 'Beneficiária', 20)",
              "INSERT INTO emprestimo (id, id_colaborador, finalizado) VALUES (7, 102, 0)",
-             "INSERT INTO emprestimodetalhe (id_emprestimo, id_colaborador, parcela, ano_mes, valor, prestacaoPago) VALUES (7, 102, 1, 202503, 100, 0)")
+             "INSERT INTO emprestimodetalhe (id_emprestimo, id_colaborador, parcela, ano_mes, prestacao, prestacaoPago) VALUES (7, 102, 1, 202503, 100, 0)")
 
         Using d As New Dialogos(DialogResult.OK)
             Using frm = CalcularFolha("032025", 101, 102)
@@ -126,7 +126,7 @@ Public Class TestesFolha
         Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM eventosEsocial WHERE evento LIKE 'S-1200%' AND info_complementar = 'MENSAL'")))
         Assert.Equal(2888.01, CDbl(Valor("SELECT valor FROM rel_liquidos WHERE id_colaborador = 101")))
         Assert.Equal("3322.30|265.78", CStr(Valor("SELECT CONCAT_WS('|', fgts_base, fgts_valor) FROM rel_fgts WHERE id_colaborador = 101")))
-        Assert.Equal("3322.30|12|398.68", CStr(Valor("SELECT CONCAT_WS('|', base_inss, percentual, valor) FROM rel_encargos_inss WHERE id_colaborador = 101 AND tipo = 'Mensal'")))
+        Assert.Equal("3322.30|12|398.68", CStr(Valor("SELECT CONCAT_WS('|', base_calculo, taxa, valor) FROM rel_encargos_inss WHERE id_colaborador = 101 AND tipo = 'Mensal'")))
         Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM rel_provisao_ferias WHERE ano_mes = 202503")))
         Assert.Equal(2200.0 + 1500.0, CDbl(Valor("SELECT valor FROM rel_resumo WHERE ano_mes = 202503 AND id_evento = 1")))
         Assert.Equal("FOLHA", Valor("SELECT modulo FROM rastreamento"))
@@ -162,7 +162,7 @@ Public Class TestesFolha
         ' INSS 14% of the ceiling 7.786,02 = 1.090,04; IRRF (10.000,00 − 1.090,04) × 27,5% − 896,00 = 1.554,24.
         Assert.Equal(1090.04, Linha(103, 2))
         Assert.Equal(1554.24, Linha(103, 3))
-        Assert.Equal("7786.02|10000.00", CStr(Valor("SELECT CONCAT_WS('|', base_inss, base_total) FROM rel_encargos_inss WHERE id_colaborador = 103")))
+        Assert.Equal("7786.02|10000.00", CStr(Valor("SELECT CONCAT_WS('|', base_calculo, base_total) FROM rel_encargos_inss WHERE id_colaborador = 103")))
         ' Discounts 14.644,28 against 10.000,00: the 4.644,28 over is paid now (327) and taken in April (328).
         Assert.Equal(4644.28, Linha(103, 327))
         Assert.Equal(0.0, CDbl(Valor("SELECT valorLiquidoReceber FROM folha WHERE id_colaborador = 103")))
@@ -229,7 +229,7 @@ Public Class TestesFolha
             Assert.Equal(4111.52, CDbl(Valor("SELECT valorLiquidoReceber FROM folha WHERE id_colaborador = 201")))
             Assert.Equal("Tânia|T|4450.00|338.48|04/2025", CStr(Valor("SELECT CONCAT_WS('|', nome, tipo_funcionario, " &
                                                                    "(SELECT base_irpf FROM folha_total WHERE id_colaborador = 201), valor, mes_pagamento) FROM rel_irrf WHERE id_colaborador = 201")))
-            Assert.Equal("5000.00|11|550.00|T", CStr(Valor("SELECT CONCAT_WS('|', base_inss, percentual, valor, tipo_funcionario) FROM rel_encargos_inss WHERE id_colaborador = 201")))
+            Assert.Equal("5000.00|11|550.00|T", CStr(Valor("SELECT CONCAT_WS('|', base_calculo, taxa, valor, tipo_funcionario) FROM rel_encargos_inss WHERE id_colaborador = 201")))
             ' Rui: the month's RPAs, 1.500,00, as one service (64); INSS 165,00; no IRRF.
             Assert.Equal(1500.0, Linha(202, 64))
             Assert.Equal(165.0, Linha(202, 2))
@@ -266,7 +266,7 @@ Public Class TestesFolha
                 Assert.Equal(3, frm.lvDemonstrativo.Items.Count)
                 Assert.Equal("2.302,30", frm.txtTotalLiquido.Text)
                 ' INSS: the salary is its base, with the ceiling; IRRF: the salary less the INSS.
-                Assert.Contains("Evento ( 2 - INSS ) " & vbNewLine & vbNewLine & "   - Horas Trabalhadas no mês : 220" & vbNewLine &
+                Assert.Contains("Evento ( 2 - INSS ) " & vbNewLine & vbNewLine & "   - Horas Trabalhadas no mês : 220,00" & vbNewLine &
                                 "   - Evento Base de Cálculo : " & vbNewLine & "       -  Salário Base Mensalista : 2.530,00" & vbNewLine &
                                 "   - Total Base : 2.530,00" & vbNewLine & "   - Valor Teto INSS : 7.786,02", frm.txtCalculo.Text)
                 Assert.Contains("Fórmula Cálculo : 2.530,00 * ( 8,00 / 100)  = 202,40", frm.txtCalculo.Text)
