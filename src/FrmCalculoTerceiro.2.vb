@@ -13,29 +13,11 @@ Partial Public Class FrmCalculoTerceiro
     ''' type, 1 for those paid only by RPA (no salary in the register) and the rubric of their type.
     ''' </summary>
     Private Sub FrmCalculoTerceiro_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim rs As ADODB.Recordset = Nothing
-
         txtMesAno.Text = MesAnoAberto()
         txtDataPagamento.Value = Date.Today
-
-        lvColaborador.Items.Clear()
-        If classMySQL.Consultar("SELECT t.id, t.nome, t.cpf, t.data_nascimento, t.horas_mes, t.data_admissao, IFNULL(t.tipo_terceiro, 0) tipo, " &
-                                "IF(IFNULL(t.salario_base, 0) > 0, 0, 1) rpa, IFNULL(NULLIF(a.nome_rubrica, ''), 'Pró-Labore') rubrica " &
-                                "FROM terceiro t LEFT JOIN tipo_autonomo a ON a.id = t.tipo_terceiro ORDER BY t.nome", rs) Then
-            Do Until rs.EOF
-                Dim item As ListViewItem = lvColaborador.Items.Add(rs.Fields("id").Value.ToString())
-                item.SubItems.Add(rs.Fields("nome").Value & "")
-                item.SubItems.Add(rs.Fields("cpf").Value & "")
-                item.SubItems.Add(If(IsDBNull(rs.Fields("data_nascimento").Value), "", Format(rs.Fields("data_nascimento").Value, "dd/MM/yyyy")))
-                item.SubItems.Add(rs.Fields("horas_mes").Value & "")
-                item.SubItems.Add(If(IsDBNull(rs.Fields("data_admissao").Value), "", Format(rs.Fields("data_admissao").Value, "dd/MM/yyyy")))
-                item.SubItems.Add(rs.Fields("nome").Value & "")
-                item.SubItems.Add(rs.Fields("tipo").Value.ToString())
-                item.SubItems.Add(rs.Fields("rpa").Value.ToString())
-                item.SubItems.Add(rs.Fields("rubrica").Value & "")
-                rs.MoveNext()
-            Loop
-        End If
+        PreencherLista(lvColaborador, "SELECT t.id, t.nome, t.cpf, DATE_FORMAT(t.data_nascimento, '%d/%m/%Y'), t.horas_mes, DATE_FORMAT(t.data_admissao, '%d/%m/%Y'), t.nome, " &
+                                      "IFNULL(t.tipo_terceiro, 0), IF(IFNULL(t.salario_base, 0) > 0, 0, 1), IFNULL(NULLIF(a.nome_rubrica, ''), 'Pró-Labore') " &
+                                      "FROM terceiro t LEFT JOIN tipo_autonomo a ON a.id = t.tipo_terceiro ORDER BY t.nome")
     End Sub
 
     Private Sub btCalcular_Click(sender As Object, e As EventArgs) Handles btCalcular.Click

@@ -8,28 +8,11 @@ Partial Public Class frmCalculoFolha
     ''' take the transport voucher), and starts on the open period, or the current month when none is open.
     ''' </summary>
     Private Sub frmCalculoFolha_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim rs As ADODB.Recordset = Nothing
-
         txtMesAno.Text = MesAnoAberto()
         txtDataPagamento.Value = Date.Today
-
-        lvColaborador.Items.Clear()
-        If classMySQL.Consultar("SELECT c.id, c.nome, c.cpf, c.data_nascimento, c.horas_mes, c.data_admissao, c.pis_pasep, IFNULL(c.id_centroCusto, 0) centro_custo, " &
-                                "IF(EXISTS(SELECT 1 FROM colaborador_transporte t WHERE t.id_colaborador = c.id), 'S', 'N') vale_transporte " &
-                                "FROM colaborador c WHERE c.data_demissao IS NULL ORDER BY c.nome", rs) Then
-            Do Until rs.EOF
-                Dim item As ListViewItem = lvColaborador.Items.Add(rs.Fields("id").Value.ToString())
-                item.SubItems.Add(rs.Fields("nome").Value & "")
-                item.SubItems.Add(rs.Fields("cpf").Value & "")
-                item.SubItems.Add(If(IsDBNull(rs.Fields("data_nascimento").Value), "", Format(rs.Fields("data_nascimento").Value, "dd/MM/yyyy")))
-                item.SubItems.Add(rs.Fields("horas_mes").Value & "")
-                item.SubItems.Add(If(IsDBNull(rs.Fields("data_admissao").Value), "", Format(rs.Fields("data_admissao").Value, "dd/MM/yyyy")))
-                item.SubItems.Add(rs.Fields("pis_pasep").Value & "")
-                item.SubItems.Add(rs.Fields("centro_custo").Value.ToString())
-                item.SubItems.Add(rs.Fields("vale_transporte").Value & "")
-                rs.MoveNext()
-            Loop
-        End If
+        PreencherLista(lvColaborador, "SELECT c.id, c.nome, c.cpf, DATE_FORMAT(c.data_nascimento, '%d/%m/%Y'), c.horas_mes, DATE_FORMAT(c.data_admissao, '%d/%m/%Y'), " &
+                                      "c.pis_pasep, IFNULL(c.id_centroCusto, 0), IF(EXISTS(SELECT 1 FROM colaborador_transporte t WHERE t.id_colaborador = c.id), 'S', 'N') " &
+                                      "FROM colaborador c WHERE c.data_demissao IS NULL ORDER BY c.nome")
     End Sub
 
     Private Sub btCalcular_Click(sender As Object, e As EventArgs) Handles btCalcular.Click

@@ -890,6 +890,19 @@ Public Module modFolha
         Return Format(Date.Now, "MMyyyy")
     End Function
 
+    ''' <summary>Fills a list with the rows of a query: the first column is the item, the others its sub-items, in order.</summary>
+    Public Sub PreencherLista(ByVal lista As ListView, ByVal sql As String)
+        Dim rs As Recordset = Nothing
+        lista.Items.Clear()
+        If Not classMySQL.Consultar(sql, rs) Then Exit Sub
+        For Each linha As DataRow In rs.Table.Rows
+            Dim item As ListViewItem = lista.Items.Add(linha(0).ToString())
+            For i As Integer = 1 To rs.Table.Columns.Count - 1
+                item.SubItems.Add(linha(i).ToString())
+            Next
+        Next
+    End Sub
+
     ''' <summary>
     ''' Shows in the print preview the pay receipts of the month (mesAno as MMyyyy) of the checked people of
     ''' the list that have a payroll in it, one page a person, from the folha_det lines the calculation saved.
