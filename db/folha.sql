@@ -1078,6 +1078,17 @@ CREATE TABLE autonomo_agente_nocivo (
   doc_aval_epi VARCHAR(100)
 );
 
+CREATE TABLE autonomo_evento (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  id_autonomo INT,
+  id_evento INT,
+  descricao VARCHAR(150),
+  quantidade DOUBLE,
+  valor DECIMAL(15,2),
+  tipo VARCHAR(1)
+);
+
 CREATE TABLE autonomo_filho (
   id INT AUTO_INCREMENT PRIMARY KEY,
   id_autonomo INT,
@@ -1354,7 +1365,7 @@ CREATE TABLE colaborador_evento (
   dias_uteis INT,
   domingos_feriados INT,
   tipo VARCHAR(20),
-  mes_referencia INT,
+  mes_referencia DATE,
   valor_empresa DECIMAL(15,2),
   configuracaoAbono INT
 );
@@ -1418,6 +1429,16 @@ INSERT INTO configuracao (chave, valor) VALUES
   ('calcular.arredondamento', 'N'),
   ('habilita.evento.dsr', 'N'),
   ('processo.calculo.folha', '');
+
+CREATE TABLE configuracaoabono (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  tipoAbono VARCHAR(30),
+  valorAbono DOUBLE,
+  valorMaximoAbono DOUBLE,
+  aumentarCadaAnoTrabalho INT
+);
+INSERT INTO configuracaoabono (tipoAbono, valorAbono, valorMaximoAbono, aumentarCadaAnoTrabalho) VALUES
+  ('Anuênio', 1, 0, 1);
 
 CREATE TABLE configuracoes_esocial (
   id INT AUTO_INCREMENT PRIMARY KEY,
@@ -1583,8 +1604,56 @@ CREATE TABLE evento (
   valor DECIMAL(15,2),
   base_calculo VARCHAR(50),
   codigo_tabela03 VARCHAR(10),
-  data_inclusao DATE
+  data_inclusao DATE,
+  base_inss INT DEFAULT 0,
+  base_fgts INT DEFAULT 0,
+  base_irpf INT DEFAULT 0,
+  base_adicional_noturno INT DEFAULT 0,
+  base_adicional_ferias INT DEFAULT 0,
+  base_periculosidade INT DEFAULT 0,
+  habilitar_calculo_repouso INT DEFAULT 0,
+  base_salarioFamilia INT DEFAULT 0,
+  vrBcCp15 INT DEFAULT 0,
+  vrBcCp20 INT DEFAULT 0,
+  vrBcCp25 INT DEFAULT 0
 );
+INSERT INTO evento (id, descricao, tipo, base_calculo, tipo_calculo, valor, provento, base_inss, base_fgts, base_irpf, base_adicional_noturno, base_periculosidade, base_salarioFamilia) VALUES
+  (1, 'Salário Base Mensalista', 'P', 'Salário Base', 'V', 0, 1, 1, 1, 1, 1, 1, 1),
+  (2, 'INSS', 'D', 'Salário Base', 'P', 0, 0, 0, 0, 0, 0, 0, 0),
+  (3, 'IRRF', 'D', 'Salário Base', 'P', 0, 0, 0, 0, 0, 0, 0, 0),
+  (4, 'Faltas', 'D', 'Horas', 'P', 0, 0, 1, 1, 1, 0, 0, 0),
+  (5, 'Salário Família', 'P', 'Salário Base', 'V', 0, 1, 0, 0, 0, 0, 0, 0),
+  (6, 'FGTS', 'N', 'Salário Base', 'P', 8, 0, 0, 0, 0, 0, 0, 0),
+  (7, 'Anuênio', 'P', 'Salário Base', 'P', 1, 1, 1, 1, 1, 0, 0, 1),
+  (8, 'Adicional Noturno 20%', 'P', 'Horas', 'P', 20, 1, 1, 1, 1, 0, 0, 1),
+  (11, 'D.S.R. s/ Variáveis', 'P', 'Horas', 'P', 0, 1, 1, 1, 1, 0, 0, 1),
+  (12, 'Periculosidade', 'P', 'Salário Base', 'P', 30, 1, 1, 1, 1, 0, 0, 1),
+  (13, 'Hora Extra 50%', 'P', 'Horas', 'P', 50, 1, 1, 1, 1, 0, 0, 1),
+  (14, 'Hora Extra 100%', 'P', 'Horas', 'P', 100, 1, 1, 1, 1, 0, 0, 1),
+  (15, 'Adiantamento Salarial', 'D', 'Salário Base', 'V', 0, 0, 0, 0, 0, 0, 0, 0),
+  (44, 'Adicional Insalubridade', 'P', 'Salário Base', 'P', 20, 1, 1, 1, 1, 0, 0, 1),
+  (55, 'Arredondamento', 'P', 'Salário Base', 'V', 0, 1, 0, 0, 0, 0, 0, 0),
+  (59, 'Pró-Labore', 'P', 'Salário Base', 'V', 0, 1, 1, 0, 1, 0, 0, 0),
+  (64, 'Serviço Autônomo', 'P', 'Salário Base', 'V', 0, 1, 1, 0, 1, 0, 0, 0),
+  (85, 'Empréstimo Consignado', 'D', 'Salário Base', 'V', 0, 0, 0, 0, 0, 0, 0, 0),
+  (86, 'Vale Transporte', 'D', 'Salário Base', 'P', 6, 0, 0, 0, 0, 0, 0, 0),
+  (162, 'Assistência Médica Dependente', 'D', 'Salário Base', 'V', 0, 0, 0, 0, 0, 0, 0, 0),
+  (163, 'Assistência Médica Titular', 'D', 'Salário Base', 'V', 0, 0, 0, 0, 0, 0, 0, 0),
+  (164, 'Assistência Médica Agregado', 'D', 'Salário Base', 'V', 0, 0, 0, 0, 0, 0, 0, 0),
+  (216, 'Atraso', 'D', 'Horas', 'P', 0, 0, 1, 1, 1, 0, 0, 0),
+  (231, 'Sobreaviso', 'P', 'Horas', 'P', 0, 1, 1, 1, 1, 0, 0, 1),
+  (232, 'Desconto Suspensão', 'D', 'Horas', 'P', 0, 0, 1, 1, 1, 0, 0, 0),
+  (327, 'Estouro do mês', 'P', 'Salário Base', 'V', 0, 1, 0, 0, 0, 0, 0, 0),
+  (328, 'Estouro do mês anterior', 'D', 'Salário Base', 'V', 0, 0, 0, 0, 0, 0, 0, 0),
+  (420, 'Repouso Remunerado', 'P', 'Salário Base', 'V', 0, 1, 1, 1, 1, 0, 0, 1),
+  (599, 'Arredondamento pagto anterior', 'D', 'Salário Base', 'V', 0, 0, 0, 0, 0, 0, 0, 0),
+  (917, 'Pensão Alimentícia', 'D', 'Salário Base', 'P', 0, 0, 0, 0, 0, 0, 0, 0),
+  (998, 'Salário Mensalista Afastado Pago', 'P', 'Horas', 'P', 0, 1, 1, 1, 1, 0, 1, 1),
+  (1000, 'Participação nos Lucros (PPR)', 'P', 'Salário Base', 'V', 0, 1, 0, 0, 0, 0, 0, 0),
+  (1001, 'Empréstimo Folha', 'P', 'Salário Base', 'V', 0, 1, 0, 0, 0, 0, 0, 0),
+  (1002, 'Devolução Empréstimo Folha', 'D', 'Salário Base', 'V', 0, 0, 0, 0, 0, 0, 0, 0),
+  (1010, 'Auxílio Doença superior a 15 dias', 'P', 'Salário Base', 'V', 0, 1, 0, 0, 0, 0, 0, 0),
+  (1020, 'Estorno Auxílio Doença superior a 15 dias', 'D', 'Salário Base', 'V', 0, 0, 0, 0, 0, 0, 0, 0);
 
 CREATE TABLE eventosEsocial (
   id INT NOT NULL PRIMARY KEY,
@@ -1608,7 +1677,15 @@ CREATE TABLE fechamento_competencia (
   id INT AUTO_INCREMENT PRIMARY KEY,
   mes VARCHAR(2),
   ano VARCHAR(4),
-  fechado INT
+  fechado INT,
+  abertura DATE,
+  fechamento DATE,
+  nome_abertura VARCHAR(100),
+  cod_usuario_abertura INT,
+  login_usuario_abertura VARCHAR(50),
+  nome_fechamento VARCHAR(100),
+  cod_usuario_fechamento INT,
+  login_usuario_fechamento VARCHAR(50)
 );
 
 CREATE TABLE feriado (
@@ -1704,7 +1781,11 @@ CREATE TABLE folha (
   id_cbo INT,
   descricao_cbo VARCHAR(200),
   dtPagto DATE,
-  valorBaseFgts DECIMAL(15,2)
+  valorBaseFgts DECIMAL(15,2),
+  salario_base DECIMAL(15,2),
+  valorBaseInss DECIMAL(15,2),
+  valorBaseIrpf DECIMAL(15,2),
+  valorLiquidoReceber DECIMAL(15,2)
 );
 
 CREATE TABLE folha_adiantamento (
@@ -1729,7 +1810,8 @@ CREATE TABLE folha_adiantamento_det (
   tipo VARCHAR(1),
   mes_ano_formatado VARCHAR(10),
   base_irpf DECIMAL(15,2),
-  ordem INT
+  ordem INT,
+  dtPagto DATE
 );
 
 CREATE TABLE folha_det (
@@ -1751,7 +1833,13 @@ CREATE TABLE folha_det (
   vrBcCp15 INT,
   vrBcCp20 INT,
   vrBcCp25 INT,
-  base_inss INT
+  base_inss INT,
+  base_fgts INT,
+  base_irpf INT,
+  base_adicional_noturno INT,
+  arquivo_s1220_enviado INT DEFAULT 0,
+  tipo_funcionario VARCHAR(1),
+  mes_referencia DATE
 );
 
 CREATE TABLE folha_total (
@@ -1767,7 +1855,8 @@ CREATE TABLE folha_total (
   valor_fgts DECIMAL(15,2),
   base_fgts DECIMAL(15,2),
   valor_atrasos DECIMAL(15,2),
-  base_irpf_adiantamento DECIMAL(15,2)
+  base_irpf_adiantamento DECIMAL(15,2),
+  base_pis DECIMAL(15,2)
 );
 
 CREATE TABLE geracao_sefip (
@@ -1872,6 +1961,46 @@ CREATE TABLE irpf_detalhe (
   percentual DECIMAL(15,2),
   valor_deduzir DECIMAL(15,2),
   KEY (id_irpf)
+);
+
+CREATE TABLE lancamento_autonomo (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_autonomo INT,
+  ano_mes VARCHAR(6),
+  nome VARCHAR(100),
+  cpf VARCHAR(14),
+  id_cbo VARCHAR(10),
+  descricao_cbo VARCHAR(150),
+  valorPagamento DECIMAL(15,2),
+  pis_pasep VARCHAR(20),
+  valorReceber DECIMAL(15,2),
+  dataExtenso VARCHAR(150),
+  valorExtenso TEXT
+);
+
+CREATE TABLE lancamento_autonomo_det (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes VARCHAR(6),
+  id_Lancamento INT,
+  id_autonomo INT,
+  id_evento INT,
+  descricao VARCHAR(150),
+  quantidade DOUBLE,
+  valor DECIMAL(15,2),
+  tipo VARCHAR(1),
+  base_inss INT,
+  base_irpf INT,
+  mes_ano_formatado VARCHAR(7),
+  tipo_calculo VARCHAR(1)
+);
+
+CREATE TABLE memoria (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  id_colaborador INT,
+  id_evento INT,
+  id_evento_memoria INT,
+  valor DECIMAL(15,2)
 );
 
 CREATE TABLE memoria_13_salario (
@@ -2046,6 +2175,16 @@ CREATE TABLE regimejornada (
   descricao VARCHAR(100)
 );
 
+CREATE TABLE rel_encargos_empresa (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  ano_mes INT,
+  mes_ano_formatado VARCHAR(7),
+  base_fgts DECIMAL(15,2),
+  valor_fgts DECIMAL(15,2),
+  salario_familia DECIMAL(15,2)
+);
+
 CREATE TABLE rel_encargos_inss (
   ano_mes INT,
   id_colaborador INT,
@@ -2056,7 +2195,13 @@ CREATE TABLE rel_encargos_inss (
   base_calculo DECIMAL(15,2),
   teto DECIMAL(15,2),
   taxa DOUBLE,
-  valor DECIMAL(15,2)
+  valor DECIMAL(15,2),
+  base_total DECIMAL(15,2),
+  salario_familia DECIMAL(15,2),
+  outros DECIMAL(15,2),
+  id_faixa INT,
+  excedente DECIMAL(15,2),
+  tipo_funcionario_descricao VARCHAR(30)
 );
 
 CREATE TABLE rel_fgts (
@@ -2097,7 +2242,10 @@ CREATE TABLE rel_irrf (
 CREATE TABLE rel_liquidos (
   ano_mes INT,
   id_colaborador INT,
-  nome VARCHAR(100)
+  nome VARCHAR(100),
+  mes_descricao VARCHAR(30),
+  valor DECIMAL(15,2),
+  tipo_funcionario VARCHAR(1)
 );
 
 CREATE TABLE rel_pis (
@@ -2111,6 +2259,22 @@ CREATE TABLE rel_pis (
   tipo_funcionario VARCHAR(1),
   tipo_descricao VARCHAR(50),
   id INT AUTO_INCREMENT PRIMARY KEY
+);
+
+CREATE TABLE rel_provisao_13salario (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  id_colaborador INT,
+  nome VARCHAR(100),
+  ano_mes INT,
+  mes_ano_formatado VARCHAR(7),
+  mes INT,
+  ano INT,
+  avos INT,
+  salario DECIMAL(15,2),
+  provisao_mes DECIMAL(15,2),
+  provisao_acumulada DECIMAL(15,2),
+  inss DECIMAL(15,2),
+  fgts DECIMAL(15,2)
 );
 
 CREATE TABLE rel_provisao_ferias (
@@ -2255,7 +2419,21 @@ CREATE TABLE rpa (
   data_pagamento DATE,
   id_terceiro INT,
   base_inss DECIMAL(15,2),
-  valor_inss DECIMAL(15,2)
+  valor_inss DECIMAL(15,2),
+  mes_ano VARCHAR(7),
+  valor_bruto DECIMAL(15,2),
+  valor_iss DECIMAL(15,2),
+  descontos DECIMAL(15,2),
+  base_irrf DECIMAL(15,2),
+  valor_irrf DECIMAL(15,2),
+  deducao DECIMAL(15,2),
+  faixa DOUBLE,
+  valor_liquido DECIMAL(15,2),
+  dependente INT,
+  valor_dependente DECIMAL(15,2),
+  obs TEXT,
+  valor_extenso TEXT,
+  cod_receita VARCHAR(10)
 );
 
 CREATE TABLE rubricasfolha (
@@ -2266,6 +2444,16 @@ CREATE TABLE rubricasfolha (
   termino INT,
   dt_final DATE
 );
+
+CREATE TABLE salario_familia (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  faixa_inicial DECIMAL(15,2),
+  faixa_final DECIMAL(15,2),
+  valor DECIMAL(15,2)
+);
+INSERT INTO salario_familia (ano_mes, faixa_inicial, faixa_final, valor) VALUES
+  (202501, 0, 1906.04, 65.00);
 
 CREATE TABLE salario_minimo (
   ano_mes INT NOT NULL PRIMARY KEY,
@@ -2417,7 +2605,8 @@ CREATE TABLE terceiro (
   id_categoria_sefip INT,
   outros_vinculos VARCHAR(1),
   indicador_outros_vinculos INT,
-  dtAlteracao DATE
+  dtAlteracao DATE,
+  dia_mes INT
 );
 
 CREATE TABLE terceiro_agente_nocivo (
@@ -2537,4 +2726,27 @@ CREATE TABLE transporte (
 CREATE TABLE unidade_negocio (
   id INT NOT NULL PRIMARY KEY,
   descricao VARCHAR(100)
+);
+
+CREATE TABLE veiculos.colaborador_salario (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  ano_mes INT,
+  id_colaborador INT,
+  salario_vantagens DECIMAL(15,2),
+  ferias DECIMAL(15,2),
+  um_terco DECIMAL(15,2),
+  inss DECIMAL(15,2),
+  fgts DECIMAL(15,2),
+  pis DECIMAL(15,2),
+  conv_medico DECIMAL(15,2),
+  conv_odonto DECIMAL(15,2),
+  seguro_vida DECIMAL(15,2),
+  vale_alimentacao DECIMAL(15,2),
+  horas_mes DOUBLE,
+  remuneracao_hora DOUBLE,
+  decimo_terceiro DECIMAL(15,2),
+  encargos_hora DOUBLE,
+  beneficios_hora DOUBLE,
+  custo_hora DOUBLE,
+  importado VARCHAR(20)
 );

@@ -1002,7 +1002,7 @@ Partial Public Class FrmCalculoTerceiro
                     If vSE_ListaEventoHorasAbono = 1 Then
                         considerarTempoServicoAbono = True
                         BuscaConfiguracaoAbono(vReferenciaAbono, valorAbono, baseCalculoAbono, tipoContagemAbono)
-                        calcularTempoServico(CInt(vIdColaborador), anosTrabalhoEmpresaPrestador)
+                        calcularTempoServico(CInt(vIdColaborador), anosTrabalhoEmpresaPrestador, txtMesAno.Text)
 
                         ' years * configured value. With counting type "S" and a "P" abono, this
                         ' is a percentage of the base. For example, 4 years * 2 = 8, and 3000.00 *
@@ -1560,7 +1560,7 @@ Partial Public Class FrmCalculoTerceiro
 
                 FormulaLetra = "       - Fórmula Cálculo : ( " & Format(vRefVencimento, "Standard") & " * 11 ) / 100  = " & Format(valorDeducaoBase, "Standard") & vbCrLf
 
-                salvaMemoriaFormula(aMes, CInt(vIdColaborador), 5, LinhaFormula, FormulaLetra, blnOk)
+                salvaMemoriaFormula(aMes, CInt(vIdColaborador), 2, LinhaFormula, FormulaLetra, blnOk)
                 If blnOk = False Then
                     Exit Sub
                 End If
