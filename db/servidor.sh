@@ -33,7 +33,7 @@ if ! sql -e 'SELECT 1' >/dev/null 2>&1; then
         --character-set-server=utf8mb4 --collation-server=utf8mb4_general_ci >"$dados/erro.log" 2>&1 &)
     for _ in $(seq 60); do sql -e 'SELECT 1' >/dev/null 2>&1 && break; sleep 1; done
 fi
-if [ "${banco_novo:-1}" = 1 ] || ! sql -e 'USE folha' 2>/dev/null; then
+banco_do_zero() {
 sql <<'SQL'
 DROP DATABASE IF EXISTS folha;
 DROP DATABASE IF EXISTS veiculos;
@@ -45,7 +45,8 @@ GRANT ALL ON *.* TO 'folha'@'127.0.0.1';
 GRANT ALL ON *.* TO 'folha'@'localhost';
 SQL
 sql folha < "$raiz/db/folha.sql"
-fi
+}
+if [ "${banco_novo:-1}" = 1 ] || ! sql -e 'USE folha' 2>/dev/null; then banco_do_zero; fi
 
 dotnet build "$raiz/src/folhaNET.vbproj" -nologo -v q
 export LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 MONO_IOMAP=all
