@@ -35,8 +35,8 @@ Public Class TestesSefip
         Return New AoAbrir(Of Form)(Sub(f)
                                         If f.GetType().Name <> "DialogForm" Then Exit Sub
                                         Dim dialogo = CType(f.GetType().GetField("owner", campos).GetValue(f), FileDialog)
-                                        CType(GetType(FileDialog).GetField("fileNameComboBox", campos).GetValue(dialogo), ComboBox).Text = caminho
-                                        CType(GetType(FileDialog).GetField("openSaveButton", campos).GetValue(dialogo), Button).PerformClick()
+                                        dialogo.FileName = caminho
+                                        f.DialogResult = DialogResult.OK
                                     End Sub)
     End Function
 
