@@ -245,24 +245,13 @@ Partial Public Class frmCalculo13Salario
         Return modInss.BuscaFaixaINSS(valorBaseTeto, anoMes, perc_inss, idFaixa)
     End Function
 
-    ''' <summary>A pension exists when the employee has beneficiaries; its percentage is the sum of theirs.</summary>
-    Private Sub VerificaPensao(ByVal id_colaborador As Integer, ByRef percentual As Double, ByRef pensionista As Boolean)
-        Dim rs As ADODB.Recordset = Nothing
-        percentual = 0
-        pensionista = False
-        If ConsultarParametros("SELECT COUNT(*) AS `quantidade`, IFNULL(SUM(`percentual`), 0) AS `percentual` FROM `colaborador_pensao` WHERE `id_colaborador` = @p0", rs, id_colaborador) Then
-            pensionista = CInt(rs.Fields("quantidade").Value) > 0
-            percentual = CDbl(rs.Fields("percentual").Value)
-        End If
-    End Sub
-
     ''' <summary>
     ''' The IRRF rate of the base, which loses the dependants' deduction (qtdDep, valorDep); keeps the
     ''' band's deduction in valorDeducao. pensionista marks a base that already lost the dependants.
     ''' </summary>
     Private Function BuscaIRPF(ByRef base As Double, ByVal id_colaborador As Integer, ByVal pensionista As Boolean, ByVal anoMes As Integer,
                                ByRef qtdDep As Integer, ByRef valorDep As Double) As Double
-        qtdDep = If(pensionista, 0, CInt(frmFerias.BuscaQtdeDependentes(id_colaborador)))
+        qtdDep = If(pensionista, 0, CInt(BuscaQtdeDependentesIRPF(id_colaborador)))
         Return modInss.BuscaFaixaIRPF(base, qtdDep, valorDep, valorDeducao)
     End Function
 

@@ -101,7 +101,7 @@ Partial Public Class frmFerias
     ''' COUNT always returns one row, so the result is 0 when the employee has no children flagged
     ''' depirrf = 'S'. It also stays 0 if the query fails.
     ''' </summary>
-    Friend Shared Function BuscaQtdeDependentes(ByVal id_colaborador As Double) As Double
+    Private Function BuscaQtdeDependentes(ByVal id_colaborador As Double) As Double
         Dim vsql As String
         Dim vrec As New Recordset
         Dim qtdeDependentes As Double
