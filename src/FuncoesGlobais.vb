@@ -1,24 +1,45 @@
+Imports ADODB
+
 Namespace Global.Modulos
 
     ''' <summary>Lookups the calculation screens share.</summary>
     Public Module FuncoesGlobais
 
-        ''' <summary>
-        ''' The employee's salary, its hourly value (salary / monthly hours), the monthly hours, the
-        ''' admission date and how the payroll is worked out ("DIA" for daily, "HORA" for hourly). The
-        ''' values stay as the caller passed them when the employee has no row.
-        ''' </summary>
-        Public Sub BuscaSalario(ByVal id_colaborador As Double, ByRef salario_base As Double, ByRef valor_hora As Double, ByRef horas_mensal As Double,
-                                Optional ByRef dataAdmissao As Date = Nothing, Optional ByRef tipoCalculoFolha As String = "")
-            Dim rs As ADODB.Recordset = Nothing
+        '* Purpose    :     Buscar o salário do funcionário
+        Public Sub BuscaSalario(ByVal id_colaborador As Double,
+                                 ByRef salario_base As Double,
+                                 ByRef valor_hora As Double,
+                                 ByRef horas_mensal As Double,
+                                 Optional ByRef dataAdmissao As Date = Nothing,
+                                 Optional ByRef tipoCalculoFolha As String = "")
 
-            If classMySQL.ConsultarParametros("SELECT `data_admissao`, `salario_base`, `horas_mes`, `calculo_mes_dia` FROM `colaborador` WHERE `id` = @p0", rs, id_colaborador) AndAlso Not rs.EOF Then
-                salario_base = rs.Fields("salario_base").Value
-                horas_mensal = rs.Fields("horas_mes").Value
-                valor_hora = salario_base / horas_mensal
-                dataAdmissao = rs.Fields("data_admissao").Value
-                tipoCalculoFolha = If(rs.Fields("calculo_mes_dia").Value & "" = "1", "DIA", "HORA")
+            Dim sql As String
+            Dim rsColaborador As New Recordset
+
+            sql = "SELECT `data_admissao`,`salario_base`,`horas_mes`,`calculo_mes_dia` FROM `colaborador` WHERE `id`=" & id_colaborador
+
+            If classMySQL.Consultar(sql, rsColaborador, True, True) Then
+
+                ' If no employee row exists the ByRef outputs keep the caller's values.
+                If rsColaborador.RecordCount > 0 Then
+                    salario_base = rsColaborador.Fields("salario_base").Value
+                    horas_mensal = rsColaborador.Fields("horas_mes").Value
+                    ' Hourly rate is salary over monthly hours, e.g. 2200 / 220 = 10.
+                    valor_hora = rsColaborador.Fields("salario_base").Value / rsColaborador.Fields("horas_mes").Value
+                    dataAdmissao = rsColaborador.Fields("data_admissao").Value
+
+                    ' Only a value of 1 means daily calculation; anything else is treated as hourly.
+                    If rsColaborador.Fields("calculo_mes_dia").Value = 1 Then
+                        tipoCalculoFolha = "DIA"
+                    Else
+                        tipoCalculoFolha = "HORA"
+                    End If
+
+                End If
+
+                rsColaborador.Close()
             End If
+
         End Sub
 
         ''' <summary>

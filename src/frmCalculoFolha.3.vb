@@ -78,41 +78,4 @@ Partial Public Class frmCalculoFolha
         End If
     End Sub
 
-    '* Purpose    :     Buscar o salário do funcionário
-    Private Sub BuscaSalario(ByVal id_colaborador As Double,
-                             ByRef salario_base As Double,
-                             ByRef valor_hora As Double,
-                             ByRef horas_mensal As Double,
-                             ByRef dataAdmissao As Date,
-                             ByRef tipoCalculoFolha As String)
-
-        Dim sql As String
-        Dim rsColaborador As New Recordset
-
-        sql = "SELECT `data_admissao`,`salario_base`,`horas_mes`,`calculo_mes_dia` FROM `colaborador` WHERE `id`=" & id_colaborador
-
-        If classMySQL.Consultar(sql, rsColaborador, True, True) Then
-
-            ' If no employee row exists the ByRef outputs keep the caller's values.
-            If rsColaborador.RecordCount > 0 Then
-                salario_base = rsColaborador.Fields("salario_base").Value
-                horas_mensal = rsColaborador.Fields("horas_mes").Value
-                ' Hourly rate is salary over monthly hours, e.g. 2200 / 220 = 10.
-                valor_hora = rsColaborador.Fields("salario_base").Value / rsColaborador.Fields("horas_mes").Value
-                dataAdmissao = rsColaborador.Fields("data_admissao").Value
-
-                ' Only a value of 1 means daily calculation; anything else is treated as hourly.
-                If rsColaborador.Fields("calculo_mes_dia").Value = 1 Then
-                    tipoCalculoFolha = "DIA"
-                Else
-                    tipoCalculoFolha = "HORA"
-                End If
-
-            End If
-
-            rsColaborador.Close()
-        End If
-
-    End Sub
-
 End Class
