@@ -1589,11 +1589,6 @@ INSERT INTO estado (id, codigo_estado, sigla) VALUES
   (11, 11, 'RO'), (12, 12, 'AC'), (13, 13, 'AM'), (14, 14, 'RR'), (15, 15, 'PA'), (16, 16, 'AP'), (17, 17, 'TO'), (21, 21, 'MA'), (22, 22, 'PI'),
   (23, 23, 'CE'), (24, 24, 'RN'), (25, 25, 'PB'), (26, 26, 'PE'), (27, 27, 'AL'), (28, 28, 'SE'), (29, 29, 'BA'), (31, 31, 'MG'), (32, 32, 'ES'),
   (33, 33, 'RJ'), (35, 35, 'SP'), (41, 41, 'PR'), (42, 42, 'SC'), (43, 43, 'RS'), (50, 50, 'MS'), (51, 51, 'MT'), (52, 52, 'GO'), (53, 53, 'DF');
-INSERT IGNORE INTO estado (id, codigo_estado, sigla) VALUES
-  (1, 12, 'AC'), (2, 27, 'AL'), (3, 16, 'AP'), (4, 13, 'AM'), (5, 29, 'BA'), (6, 23, 'CE'), (7, 53, 'DF'),
-  (8, 32, 'ES'), (9, 52, 'GO'), (10, 21, 'MA'), (11, 51, 'MT'), (12, 50, 'MS'), (13, 31, 'MG'), (14, 15, 'PA'),
-  (15, 25, 'PB'), (16, 41, 'PR'), (17, 26, 'PE'), (18, 22, 'PI'), (19, 33, 'RJ'), (20, 24, 'RN'), (21, 43, 'RS'),
-  (22, 11, 'RO'), (23, 14, 'RR'), (24, 42, 'SC'), (25, 35, 'SP'), (26, 28, 'SE'), (27, 17, 'TO');
 
 CREATE TABLE evento (
   id INT NOT NULL PRIMARY KEY,
@@ -2034,12 +2029,12 @@ CREATE TABLE monitoramento_saude (
   id_colaborador INT,
   tpExameOcup VARCHAR(5),
   dtAso DATE,
-  resAso VARCHAR(5),
+  resAso INT,
   dtExame DATE,
   procRealizado VARCHAR(10),
   obsProc VARCHAR(200),
-  ordExame VARCHAR(5),
-  indResult VARCHAR(5),
+  ordExame INT,
+  indResult INT,
   nmMed VARCHAR(100),
   nrCRM VARCHAR(20),
   ufCRM VARCHAR(2),

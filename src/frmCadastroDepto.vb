@@ -8,7 +8,7 @@ Public Class frmCadastroDepto
 
     End Sub
 
-    Private Sub btImportar_Click(sender As Object, e As EventArgs)
+    Private Sub btImportar_Click(sender As Object, e As EventArgs) Handles btImportar.Click
 
         Importar()
 

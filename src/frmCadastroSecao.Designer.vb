@@ -35,6 +35,7 @@ Partial Class frmCadastroSecao
         Me.btSalvar = New System.Windows.Forms.ToolStripButton()
         Me.btExcluir = New System.Windows.Forms.ToolStripButton()
         Me.btPesquisar = New System.Windows.Forms.ToolStripButton()
+        Me.btImportar = New System.Windows.Forms.ToolStripButton()
         Me.btFechar = New System.Windows.Forms.ToolStripButton()
         Me.tsMenuPrincipal.SuspendLayout()
         Me.GroupBox1.SuspendLayout()
@@ -43,7 +44,7 @@ Partial Class frmCadastroSecao
         'tsMenuPrincipal
         '
         Me.tsMenuPrincipal.ImageScalingSize = New System.Drawing.Size(32, 32)
-        Me.tsMenuPrincipal.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btNovo, Me.btSalvar, Me.btExcluir, Me.btPesquisar, Me.separador1, Me.btFechar})
+        Me.tsMenuPrincipal.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btNovo, Me.btSalvar, Me.btExcluir, Me.btPesquisar, Me.btImportar, Me.separador1, Me.btFechar})
         Me.tsMenuPrincipal.Location = New System.Drawing.Point(0, 0)
         Me.tsMenuPrincipal.Name = "tsMenuPrincipal"
         Me.tsMenuPrincipal.Size = New System.Drawing.Size(400, 54)
@@ -162,6 +163,16 @@ Partial Class frmCadastroSecao
         Me.btPesquisar.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.btPesquisar.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         '
+        'btImportar
+        '
+        Me.btImportar.Image = My.Resources.Resources.down
+        Me.btImportar.ImageTransparentColor = System.Drawing.Color.Silver
+        Me.btImportar.Name = "btImportar"
+        Me.btImportar.Size = New System.Drawing.Size(57, 51)
+        Me.btImportar.Text = "&Importar"
+        Me.btImportar.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btImportar.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
         'btFechar
         '
         Me.btFechar.Image = My.Resources.Resources.home
@@ -200,6 +211,7 @@ Partial Class frmCadastroSecao
     Friend WithEvents btSalvar As System.Windows.Forms.ToolStripButton
     Friend WithEvents btExcluir As System.Windows.Forms.ToolStripButton
     Friend WithEvents btPesquisar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btImportar As System.Windows.Forms.ToolStripButton
     Friend WithEvents separador1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents btFechar As System.Windows.Forms.ToolStripButton
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox

@@ -11,7 +11,7 @@ Public Class frmCadastroSecao
         Me.Close()
     End Sub
 
-    Private Sub btImportar_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btImportar_Click(sender As System.Object, e As System.EventArgs) Handles btImportar.Click
         Importar()
     End Sub
 

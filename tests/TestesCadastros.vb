@@ -118,6 +118,8 @@ Public Class TestesCadastros
     <InlineData("frmCadastroCategoria", "categoria", "0001   Empregado", "0002   Avulso", "Avulso")>
     <InlineData("frmCadastroRaca", "raca", "0001   Branca", "0002   Preta", "Preta")>
     <InlineData("frmDeficiencia", "deficiencia", "0001   Física", "0002   Auditiva", "Auditiva")>
+    <InlineData("frmCadastroDepto", "departamento", "0001 - Vendas", "0002 - Compras", "Compras")>
+    <InlineData("frmCadastroSecao", "secao", "0001   Corte", "0002   Costura", "Costura")>
     Public Sub ImportacaoDeTextoSubstituiATabela(ByVal classe As String, ByVal tabela As String, ByVal linha1 As String, ByVal linha2 As String, ByVal descricao As String)
         Limpar(tabela)
         Exec("INSERT INTO " & tabela & " (id, descricao) VALUES (99, 'antiga')")
@@ -349,6 +351,20 @@ Public Class TestesCadastros
         Assert.Equal(1L, Linhas(tabela & "_detalhe", chave & " = " & tabelas(0)))
         Assert.Equal(2800D, CDec(Valor("SELECT faixa_final FROM " & tabela & "_detalhe WHERE id = 2 AND " & chave & " = " & tabelas(0))))
         Assert.Equal(2L, Linhas(tabela & "_detalhe", chave & " = " & tabelas(1)))
+    End Sub
+
+    <Theory>
+    <InlineData("frmCadastroINSS", "inss", "txtValorTeto")>
+    <InlineData("frmCadastroIRPF", "irpf", "txtValorDep")>
+    Public Sub TabelaSemMesAnoNaoESalva(ByVal classe As String, ByVal tabela As String, ByVal valorTabela As String)
+        Limpar(tabela)
+        Using frm As Form = CType(Activator.CreateInstance(GetType(FrmCadastroBanco).Assembly.GetType("folha.NET." & classe)), Form), d As New Dialogos
+            frm.Show()
+            Campo(frm, valorTabela).Text = "1518,00"
+            Clicar(frm, "btSalvar")
+            Assert.Contains(d.Mensagens, Function(m) m.EndsWith(": txtMesAno"))
+        End Using
+        Assert.Equal(0L, Linhas(tabela))
     End Sub
 
     <Fact>
@@ -611,6 +627,7 @@ Public Class TestesCadastros
             Assert.Equal("Dra. Clara", frm.txtMedico.Text)
             Assert.Equal("1", frm.txtIdExameOcupacional.Text)
             Assert.Equal("35 - SP", frm.cboEstado.Text)
+            Assert.Equal("02 - Sequencial", frm.cmbOrdemExame.Text)
             frm.txtCRM.Text = "54321"
             frm.btAdicionar.PerformClick()
         End Using

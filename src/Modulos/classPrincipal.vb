@@ -100,7 +100,7 @@ Namespace Global.Modulos
             Dim vazios As New List(Of String)
             For Each c As Control In controles
                 Dim vazio As Boolean = Trim(c.Text) = ""
-                If TypeOf c Is MaskedTextBox Then vazio = Not CType(c, MaskedTextBox).MaskCompleted
+                If TypeOf c Is MaskedTextBox Then vazio = vazio OrElse Not CType(c, MaskedTextBox).MaskCompleted
                 If vazio Then vazios.Add(If(c.Tag IsNot Nothing, c.Tag.ToString(), c.Name))
             Next
             If vazios.Count = 0 Then Return ""
