@@ -11,6 +11,8 @@ faltam=()
 command -v mono >/dev/null || faltam+=(mono-complete)
 command -v xvfb-run >/dev/null || faltam+=(xvfb xauth)
 command -v mariadbd >/dev/null || faltam+=(mariadb-server)
+command -v cupsd >/dev/null || faltam+=(cups)
+[ -e /usr/lib/cups/backend/cups-pdf ] || faltam+=(printer-driver-cups-pdf)
 locale -a 2>/dev/null | grep -qi '^pt_BR.utf8$' || faltam+=(locales)
 if [ ${#faltam[@]} -gt 0 ]; then
     apt-get update -qq
@@ -21,6 +23,9 @@ if ! locale -a 2>/dev/null | grep -qi '^pt_BR.utf8$'; then
     grep -q '^pt_BR.UTF-8' /etc/locale.gen || echo 'pt_BR.UTF-8 UTF-8' >> /etc/locale.gen
     locale-gen >/dev/null
 fi
+# The printer's stand-in: a CUPS queue that writes each print job as a PDF file (in ~/PDF), the default printer.
+pgrep -x cupsd >/dev/null || cupsd
+lpstat -p PDF >/dev/null 2>&1 || { lpadmin -p PDF -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd; lpadmin -d PDF; }
 
 sql() { mariadb --protocol=socket -S "$dados/mysql.sock" -uroot "$@"; }
 if ! sql -e 'SELECT 1' >/dev/null 2>&1; then

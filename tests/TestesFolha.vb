@@ -193,8 +193,8 @@ Public Class TestesFolha
                 Assert.Equal("2.302,30", frm.txtTotalLiquido.Text)
                 Assert.Empty(d.Mensagens)
 
-                ' The receipts: one page for each checked employee with a payroll in the month (Fábio has none). Mono has
-                ' no printer here, so its own preview only warns; the pages are drawn by FechaPrevia.
+                ' The receipts: one page for each checked employee with a payroll in the month (Fábio has none), as
+                ' FechaPrevia counts them.
                 frm.cbMarcarTodos.Checked = True
                 Assert.True(frm.lvColaborador.Items.Cast(Of ListViewItem).All(Function(i) i.Checked))
                 Using impressao As New FechaPrevia
@@ -486,8 +486,8 @@ Public Class TestesFolha
 End Class
 
 ''' <summary>
-''' Prints what the print preview shows once it is on screen (there is no printer here, so it draws the pages
-''' on a bitmap, raising the document's events as a print run does), counts the pages and closes the preview.
+''' Prints what the print preview shows once it is on screen (it draws the pages on a bitmap, raising the
+''' document's events as a print run does), counts the pages and closes the preview.
 ''' </summary>
 Public Class FechaPrevia
     Implements IDisposable
