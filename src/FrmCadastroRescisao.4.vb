@@ -126,20 +126,22 @@ Partial Public Class FrmCadastroRescisao
         If Not temFeriasVencidas Then
 
             ' Newest record first; only the first row's periodo_aquisitivo_final is read, as the
-            ' start of the proportional period.
+            ' start of the proportional period. With no row yet, the first period starts at admission.
             sql = "SELECT * FROM `ferias_controle` WHERE `id_colaborador` = " & codigoColaborador & " ORDER BY `id` DESC"
 
             If classMySQL.Consultar(sql, rsFerias, True, True) Then
 
                 If rsFerias.RecordCount > 0 Then
                     dataInicialFerias = rsFerias.Fields("periodo_aquisitivo_final").Value
-                    dataFinalFerias = dataDemissao
-                    diaDemissao = dataFinalFerias.Day
-                    ' A dismissal after day 15 pushes the end date one month ahead, so DateDiff
-                    ' counts that month. Day 20 adds a month; day 15 does not.
-                    If diaDemissao > 15 Then
-                        dataFinalFerias = dataFinalFerias.AddMonths(1)
-                    End If
+                Else
+                    dataInicialFerias = txtDataAdmissao.Value
+                End If
+                dataFinalFerias = dataDemissao
+                diaDemissao = dataFinalFerias.Day
+                ' A dismissal after day 15 pushes the end date one month ahead, so DateDiff
+                ' counts that month. Day 20 adds a month; day 15 does not.
+                If diaDemissao > 15 Then
+                    dataFinalFerias = dataFinalFerias.AddMonths(1)
                 End If
 
                 rsFerias.Close()
@@ -160,8 +162,7 @@ Partial Public Class FrmCadastroRescisao
 
         End If
 
-        ' DateDiff by month counts calendar month boundaries and ignores the day. When no
-        ' ferias_controle row is found, both dates keep their default value and the count is zero.
+        ' DateDiff by month counts calendar month boundaries and ignores the day.
         mesesCompletos = DateDiff(DateInterval.Month, dataInicialFerias, dataFinalFerias)
 
         'buscar média horas extras

@@ -246,9 +246,9 @@ Public Class TestesRescisao
 
     <Fact>
     Public Sub FecharSemEfetivarDesfazEfetivarGrava()
-        Colaborador(9701, "Gil Transacao", "2021-04-05", "1800")
-        Exec("INSERT INTO ferias_controle (id_colaborador, ferias_finalizada, total_dias_ferias, periodo_aquisitivo_inicial, periodo_aquisitivo_final) VALUES (9701, 'N', 0, '2024-04-05', '2025-04-04')",
-             "DELETE FROM rescisao WHERE id_colaborador = 9701", "INSERT INTO rescisao (id_colaborador, salario) VALUES (9701, 1.00)")
+        ' Admitted in November and never on the Férias screen: no ferias_controle row, the proportional period starts at admission.
+        Colaborador(9701, "Gil Transacao", "2024-11-05", "1800")
+        Exec("DELETE FROM rescisao WHERE id_colaborador = 9701", "INSERT INTO rescisao (id_colaborador, salario) VALUES (9701, 1.00)")
         Using d As New Dialogos(DialogResult.Yes)
             Dim f = Rescisao(9701, New Date(2025, 5, 12))
             f.btCalcular.PerformClick()
@@ -260,6 +260,7 @@ Public Class TestesRescisao
 
             f = Rescisao(9701, New Date(2025, 5, 12))
             f.btCalcular.PerformClick()
+            Assert.Equal("6,00", f.lvDemonstrativo.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "Férias Proporcional").SubItems(3).Text)
             f.btEfetivar.PerformClick()
             f.Close()
             Assert.Equal(0L, CLng(Valor("SELECT @@in_transaction")))
