@@ -91,7 +91,9 @@ Partial Public Class FrmCalculoTerceiro
     ''' </summary>
     Private Function BuscaIRPF(ByRef base As Double, ByVal idTerceiro As Double, ByVal comPensao As Boolean, ByRef valorDependentes As Double,
                                ByRef qtdDependentes As Integer) As Double
-        qtdDependentes = If(comPensao, 0, CInt(BuscaQtdeDependentesIRPF(idTerceiro)))
+        Dim rs As ADODB.Recordset = Nothing
+        qtdDependentes = 0
+        If Not comPensao AndAlso classMySQL.ConsultarParametros("SELECT COUNT(*) quantidade FROM terceiro_filho WHERE id_terceiro = @p0 AND depIrrf = 'S'", rs, idTerceiro) Then qtdDependentes = CInt(rs.Fields("quantidade").Value)
         Return modInss.BuscaFaixaIRPF(base, qtdDependentes, valorDependentes, valorDeducao)
     End Function
 

@@ -10,7 +10,7 @@ Public Class TestesFolha
                "colaborador_pensao", "colaborador_transporte", "colaborador_convenio", "afastamento", "diasTrabalhado", "emprestimo", "emprestimodetalhe",
                "folha", "folha_det", "folha_total", "memoria", "memoria_formula", "rel_liquidos", "rel_irrf", "rel_encargos_inss", "rel_fgts", "rel_pis",
                "rel_resumo", "rel_provisao_13salario", "rel_provisao_ferias", "rel_encargos_empresa", "eventosEsocial", "rastreamento", "ferias",
-               "folha_adiantamento_det", "decimoterceiro", "decimoterceiro_det", "veiculos.colaborador_salario", "terceiro", "rpa", "tipo_autonomo")
+               "folha_adiantamento_det", "decimoterceiro", "decimoterceiro_det", "veiculos.colaborador_salario", "terceiro", "terceiro_filho", "rpa", "tipo_autonomo")
         Exec("DELETE FROM configuracao WHERE chave IN ('calcular.arredondamento', 'habilita.evento.dsr')",
              "INSERT INTO configuracao VALUES ('calcular.arredondamento', 'N'), ('habilita.evento.dsr', 'S')",
              "INSERT INTO inss (id, ano_mes, descricao, Valor_Teto) VALUES (1, 202401, 'INSS', 7786.02)",
@@ -208,10 +208,11 @@ Public Class TestesFolha
     <Fact>
     Public Sub CalculoDeTerceirosProLaboreERpa()
         TabelasDoMes()
-        ' Tânia: pró-labore of 5.000,00; Rui: paid by RPA only, 1.000,00 and 500,00 in March; Sara: RPA, none in March.
+        ' Tânia: pró-labore of 5.000,00, one IRRF dependant; Rui: paid by RPA only, 1.000,00 and 500,00 in March; Sara: RPA, none in March.
         Exec("INSERT INTO tipo_autonomo (id, descricao, nome_rubrica) VALUES (1, 'Diretor', 'Pró-Labore Diretoria')",
              "INSERT INTO terceiro (id, nome, cpf, salario_base, horas_mes, calculo_mes_dia, data_admissao, tipo_terceiro) VALUES " &
              "(201, 'Tânia', '111', 5000, 220, 0, '2020-01-02', 1), (202, 'Rui', '222', NULL, NULL, 0, '2020-01-02', NULL), (203, 'Sara', '333', 0, NULL, 0, '2020-01-02', NULL)",
+             "INSERT INTO terceiro_filho (id_terceiro, nome, depIrrf) VALUES (201, 'Filha', 'S'), (201, 'Outro', 'N')",
              "INSERT INTO rpa (id_terceiro, ano_mes, nome, valor_bruto) VALUES (202, 202503, 'Rui', 1000), (202, 202503, 'Rui', 500), (202, 202502, 'Rui', 700)")
         Using d As New Dialogos(DialogResult.OK), frm As New FrmCalculoTerceiro
             frm.Show()
@@ -221,13 +222,13 @@ Public Class TestesFolha
             frm.btCalcular.PerformClick()
             Assert.Empty(d.Mensagens)
 
-            ' Tânia: INSS 11% of 5.000,00 = 550,00; IRRF (5.000,00 − 550,00) × 22,5% − 662,77 = 338,48; no FGTS.
+            ' Tânia: INSS 11% of 5.000,00 = 550,00; IRRF (5.000,00 − 550,00 − 189,59) × 22,5% − 662,77 = 295,82; no FGTS.
             Assert.Equal("Pró-Labore Diretoria|5000.00", CStr(Valor("SELECT CONCAT_WS('|', descricao, valor) FROM folha_det WHERE id_colaborador = 201 AND id_evento = 59")))
             Assert.Equal(550.0, Linha(201, 2))
-            Assert.Equal(338.48, Linha(201, 3))
+            Assert.Equal(295.82, Linha(201, 3))
             Assert.Equal(0.0, Linha(201, 6))
-            Assert.Equal(4111.52, CDbl(Valor("SELECT valorLiquidoReceber FROM folha WHERE id_colaborador = 201")))
-            Assert.Equal("Tânia|T|4450.00|338.48|04/2025", CStr(Valor("SELECT CONCAT_WS('|', nome, tipo_funcionario, " &
+            Assert.Equal(4154.18, CDbl(Valor("SELECT valorLiquidoReceber FROM folha WHERE id_colaborador = 201")))
+            Assert.Equal("Tânia|T|4260.41|295.82|04/2025", CStr(Valor("SELECT CONCAT_WS('|', nome, tipo_funcionario, " &
                                                                    "(SELECT base_irpf FROM folha_total WHERE id_colaborador = 201), valor, mes_pagamento) FROM rel_irrf WHERE id_colaborador = 201")))
             Assert.Equal("5000.00|11|550.00|T", CStr(Valor("SELECT CONCAT_WS('|', base_calculo, taxa, valor, tipo_funcionario) FROM rel_encargos_inss WHERE id_colaborador = 201")))
             ' Rui: the month's RPAs, 1.500,00, as one service (64); INSS 165,00; no IRRF.
@@ -246,7 +247,7 @@ Public Class TestesFolha
             Dim memoria = Application.OpenForms.OfType(Of FrmMemoriaCalculo).Single()
             Assert.Equal("Tânia", memoria.txtNome.Text)
             Assert.Equal(4, memoria.lvDemonstrativo.Items.Count)
-            Assert.Equal("4.111,52", memoria.txtTotalLiquido.Text)
+            Assert.Equal("4.154,18", memoria.txtTotalLiquido.Text)
             Assert.Contains("( Base INSS * 11) / 100", memoria.txtCalculo.Text)
             memoria.Close()
         End Using
