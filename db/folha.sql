@@ -2000,7 +2000,7 @@ CREATE TABLE memoria (
   id_colaborador INT,
   id_evento INT,
   id_evento_memoria INT,
-  valor DECIMAL(15,2)
+  valor_memoria DECIMAL(15,2)
 );
 
 CREATE TABLE memoria_13_salario (

@@ -499,7 +499,7 @@ Public Module modFolha
     ''' </summary>
     Public Sub salvaMemoria(ByVal anoMes As Integer, ByVal idColaborador As Double, ByVal idEvento As Integer, ByVal idEventoMemoria As Integer,
                             ByVal valor As Double, ByRef sucesso As Boolean)
-        sucesso = Gravar("INSERT INTO memoria (ano_mes, id_colaborador, id_evento, id_evento_memoria, valor) VALUES (@p0, @p1, @p2, @p3, @p4)",
+        sucesso = Gravar("INSERT INTO memoria (ano_mes, id_colaborador, id_evento, id_evento_memoria, valor_memoria) VALUES (@p0, @p1, @p2, @p3, @p4)",
                          anoMes, idColaborador, idEvento, idEventoMemoria, valor)
     End Sub
 

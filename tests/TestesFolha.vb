@@ -121,7 +121,7 @@ Public Class TestesFolha
 
         ' What the month leaves behind: memory of the bases, report rows, the S-1200 of each employee, the audit line, the summary.
         ' (the DSR, booked from its own event's flags, records no memory row)
-        Assert.Equal(3290.0, CDbl(Valor("SELECT SUM(valor) FROM memoria WHERE id_colaborador = 101 AND id_evento_memoria = 2")))
+        Assert.Equal(3290.0, CDbl(Valor("SELECT SUM(valor_memoria) FROM memoria WHERE id_colaborador = 101 AND id_evento_memoria = 2")))
         Assert.True(CLng(Valor("SELECT COUNT(*) FROM memoria_formula WHERE id_colaborador = 101 AND id_evento = 13")) >= 2)
         Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM eventosEsocial WHERE evento LIKE 'S-1200%' AND info_complementar = 'MENSAL'")))
         Assert.Equal(2888.01, CDbl(Valor("SELECT valor FROM rel_liquidos WHERE id_colaborador = 101")))
@@ -256,7 +256,7 @@ Public Class TestesFolha
     <Fact>
     Public Sub MemoriaDeCalculoExplicaAsBases()
         TabelasDoMes()
-        Colaborador(104, "Davi", "2530", "2020-01-02")
+        Colaborador(104, "Davi", "3000", "2020-01-02")
         Using d As New Dialogos(DialogResult.OK)
             CalcularFolha("032025", 104).Dispose()
             Using frm As New FrmMemoriaCalculo
@@ -264,13 +264,14 @@ Public Class TestesFolha
                 frm.txtMesAno.Text = "032025"
                 frm.Localizar(104)
                 Assert.Equal("Davi", frm.txtNome.Text)
-                Assert.Equal(3, frm.lvDemonstrativo.Items.Count)
-                Assert.Equal("2.302,30", frm.txtTotalLiquido.Text)
-                ' INSS: the salary is its base, with the ceiling; IRRF: the salary less the INSS.
+                Assert.Equal(4, frm.lvDemonstrativo.Items.Count)
+                Assert.Equal("2.611,44", frm.txtTotalLiquido.Text)
+                ' INSS: the salary is its base, with the ceiling; IRRF: the salary less the INSS (12% = 360,00).
                 Assert.Contains("Evento ( 2 - INSS ) " & vbNewLine & vbNewLine & "   - Horas Trabalhadas no mês : 220,00" & vbNewLine &
-                                "   - Evento Base de Cálculo : " & vbNewLine & "       -  Salário Base Mensalista : 2.530,00" & vbNewLine &
-                                "   - Total Base : 2.530,00" & vbNewLine & "   - Valor Teto INSS : 7.786,02", frm.txtCalculo.Text)
-                Assert.Contains("Fórmula Cálculo : 2.530,00 * ( 8,00 / 100)  = 202,40", frm.txtCalculo.Text)
+                                "   - Evento Base de Cálculo : " & vbNewLine & "       -  Salário Base Mensalista : 3.000,00" & vbNewLine &
+                                "   - Total Base : 3.000,00" & vbNewLine & "   - Valor Teto INSS : 7.786,02", frm.txtCalculo.Text)
+                Assert.Contains("       -  INSS : 360,00 ( Desconto ) " & vbNewLine & "   - Total Base : 2.640,00", frm.txtCalculo.Text)
+                Assert.Contains("Fórmula Cálculo : 3.000,00 * ( 8,00 / 100)  = 240,00", frm.txtCalculo.Text)
             End Using
             Assert.Empty(d.Mensagens)
         End Using
