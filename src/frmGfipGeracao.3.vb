@@ -10,6 +10,8 @@ Partial Public Class frmGfipGeracao
     'razao, origem, compensação, valor compensação, periodo de e ate, aliquota, valor rat, 
     '******************************************************************************************************
 
+    ''' <summary>The .re file being written, in the Windows code page (1252): one byte a character, 360 a record.</summary>
+    Private arquivoSefip As IO.StreamWriter
 
     Public Function GeracaoDeArquivo(ByVal varCodigoRazao As String,
                                      ByVal varValorReceita As String,
@@ -420,18 +422,17 @@ Partial Public Class frmGfipGeracao
                 Return False
             End If
 
-            ' Closes file number 1 in case an earlier run ended in the outer Catch while it was
-            ' still open. Without this, FileOpen below would fail on a number already in use. Any
-            ' error from this close is ignored.
+            ' Closes the file in case an earlier run ended in the outer Catch while it was
+            ' still open. Any error from this close is ignored.
             Try
-                FileClose(1)
+                If arquivoSefip IsNot Nothing Then arquivoSefip.Close()
             Catch ex As Exception
             End Try
 
 
-            ' Output mode creates the file or empties an existing one. Every record goes through
-            ' file number 1, which is closed only after the footer.
-            FileOpen(1, varArquivoDirIni, OpenMode.Output)
+            ' This creates the file or empties an existing one. Every record goes through
+            ' arquivoSefip, with CR LF after it, which is closed only after the footer.
+            arquivoSefip = New IO.StreamWriter(varArquivoDirIni, False, System.Text.Encoding.GetEncoding(1252)) With {.NewLine = vbCrLf}
 
 
             valorLinha = String.Empty
@@ -495,7 +496,7 @@ Partial Public Class frmGfipGeracao
             ' to that width, and the widths plus the trailing marker add up to 360. Every record
             ' in the file keeps this length, so a width change in any field must be balanced in
             ' that record's filler.
-            PrintLine(1, TAB(0), valorLinha)
+            arquivoSefip.WriteLine(valorLinha)
 
             valorLinha = valorLinha & Strings.Left(DesFormatar(varSalFamilia_10), 15).PadLeft(15, "0")
             'Detalhe de registro do integrantes da empresa
@@ -661,7 +662,7 @@ Partial Public Class frmGfipGeracao
             valorLinha = valorLinha & indicativoBranco
             ' Record 10 adds up to 360 characters, including 45 zeros and 4 spaces of filler
             ' before the marker.
-            PrintLine(1, TAB(0), valorLinha)
+            arquivoSefip.WriteLine(valorLinha)
 
             '*************************************************************
             'Detalhe de registro remuneracao das pessoas empresa
@@ -819,7 +820,7 @@ Partial Public Class frmGfipGeracao
                 valorLinha = valorLinha & indicativoBranco
                 ' Record 12 adds up to 360 characters, including 45 zeros and 6 spaces of filler
                 ' before the marker.
-                PrintLine(1, TAB(0), valorLinha)
+                arquivoSefip.WriteLine(valorLinha)
             End If
 
             vSql = "Select DISTINCT "
@@ -1205,7 +1206,7 @@ Partial Public Class frmGfipGeracao
                         valorLinha = valorLinha & Strings.Left(varBranco_32, 98).PadRight(98, " ")
                         valorLinha = valorLinha & Strings.Left(indicativoBranco, 1).PadRight(1, " ")
                         ' Record 30 adds up to 360 characters, like the header.
-                        PrintLine(1, TAB(0), valorLinha)
+                        arquivoSefip.WriteLine(valorLinha)
 
                         ' This runs after the line for this worker has been written, so nothing it
                         ' does can change that worker's record.
@@ -1303,7 +1304,7 @@ Partial Public Class frmGfipGeracao
                         valorLinha = valorLinha & Strings.Left(varBranco_32, 225).PadRight(225, " ")
                         valorLinha = valorLinha & Strings.Left(indicativoBranco, 1).PadRight(1, " ")
                         ' Record 32 adds up to 360 characters, 225 of them spaces of filler.
-                        PrintLine(1, TAB(0), valorLinha)
+                        arquivoSefip.WriteLine(valorLinha)
 
                         rsGeracaoSefip.MoveNext()
                     Loop
@@ -1328,11 +1329,11 @@ Partial Public Class frmGfipGeracao
             valorLinha = valorLinha & varAcrescimo_00.PadLeft(51, "9")
             valorLinha = valorLinha & varBranco_32.PadLeft(306, " ")
             valorLinha = valorLinha & indicativoBranco
-            PrintLine(1, TAB(0), valorLinha)
+            arquivoSefip.WriteLine(valorLinha)
 
             ' The file is closed before the database update. A failed update still leaves a
             ' complete file, and the success message below is shown in either case.
-            FileClose(1)
+            arquivoSefip.Close()
 
             '****************************************************************
             'salva valor gerado do sefip
@@ -1388,8 +1389,8 @@ Partial Public Class frmGfipGeracao
 
 
         Catch eX As Exception
-            ' Any exception ends the run with its message and returns False. File number 1 may
-            ' still be open at that point; the FileClose at the start of the next run deals with
+            ' Any exception ends the run with its message and returns False. The file may
+            ' still be open at that point; the close at the start of the next run deals with
             ' that.
             MessageBox.Show(eX.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False

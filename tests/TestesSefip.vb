@@ -44,7 +44,7 @@ Public Class TestesSefip
         Limpar("empresa")
         Exec("INSERT INTO empresa (id, razao_social, cnpj, cnpj_formatado, nomePessoaContato, cpfPessoaContato, dddFoneContato, foneContato, descricao_logradouro, numero, " &
              "descricao_bairro, cep, descricao_municipio, descricao_estado, cnae, rat, fpas) VALUES (1, 'Empresa Exemplo Ltda', '12345678000190', '12.345.678/0001-90', " &
-             "'Maria Contato', '111.222.333-44', '11', '33334444', 'Rua das Flores', '100', 'Centro', '01001000', 'Sao Paulo', 'SP', '6201501', '2', '515')")
+             "'Maria Contato', '111.222.333-44', '11', '33334444', 'Rua das Flores', '100', 'Centro', '01001000', 'São Paulo', 'SP', '6201501', '2', '515')")
     End Sub
 
     <Fact>
@@ -79,13 +79,15 @@ Public Class TestesSefip
                 Assert.Equal(1, frm.varCodigoRazao)
                 frm.btGerar.PerformClick()
 
-                Dim linhas() As String = File.ReadAllLines(arquivo)
+                ' One byte a character (Windows-1252), CR LF after each record.
+                Dim linhas() As String = File.ReadAllLines(arquivo, System.Text.Encoding.GetEncoding(1252))
                 Assert.All(linhas, Sub(l) Assert.Equal(360, l.Length))
+                Assert.Equal(linhas.Length * 362, New FileInfo(arquivo).Length)
                 Assert.All(linhas, Sub(l) Assert.EndsWith("*", l))
                 Assert.Equal({"00", "10", "30", "30", "30", "32", "32", "90"}, linhas.Select(Function(l) l.Substring(0, 2)).ToArray())
 
                 Assert.Equal("00" & Space(51) & "11" & "12345678000190" & "Empresa Exemplo Ltda".PadRight(30) & "Maria Contato".PadRight(20) &
-                             "Rua das Flores 100".PadRight(50) & "Centro".PadRight(20) & "01001000" & "Sao Paulo".PadRight(20) & "SP" & "001133334444" &
+                             "Rua das Flores 100".PadRight(50) & "Centro".PadRight(20) & "01001000" & "São Paulo".PadRight(20) & "SP" & "001133334444" &
                              "recursoshumanos@cooperativa.example".PadRight(60) & "202403" & "115" & "1" & " " & Space(8) & "1" & Space(8) & Space(7) &
                              "1" & "12345678000190" & Space(18) & "*", linhas(0))
                 ' Record 10: company, salário família of the month in cents, RAT padded on the right.
