@@ -10,8 +10,6 @@ Partial Public Class frmGfipGeracao
     'razao, origem, compensação, valor compensação, periodo de e ate, aliquota, valor rat, 
     '******************************************************************************************************
 
-    ''' <summary>The .re file being written, in the Windows code page (1252): one byte a character, 360 a record.</summary>
-    Private arquivoSefip As IO.StreamWriter
 
     Public Function GeracaoDeArquivo(ByVal varCodigoRazao As String,
                                      ByVal varValorReceita As String,
@@ -422,17 +420,18 @@ Partial Public Class frmGfipGeracao
                 Return False
             End If
 
-            ' Closes the file in case an earlier run ended in the outer Catch while it was
-            ' still open. Any error from this close is ignored.
+            ' Closes file number 1 in case an earlier run ended in the outer Catch while it was
+            ' still open. Without this, FileOpen below would fail on a number already in use. Any
+            ' error from this close is ignored.
             Try
-                If arquivoSefip IsNot Nothing Then arquivoSefip.Close()
+                FileClose(1)
             Catch ex As Exception
             End Try
 
 
-            ' This creates the file or empties an existing one. Every record goes through
-            ' arquivoSefip, with CR LF after it, which is closed only after the footer.
-            arquivoSefip = New IO.StreamWriter(varArquivoDirIni, False, System.Text.Encoding.GetEncoding(1252)) With {.NewLine = vbCrLf}
+            ' Output mode creates the file or empties an existing one. Every record goes through
+            ' file number 1, which is closed only after the footer.
+            FileOpen(1, varArquivoDirIni, OpenMode.Output)
 
 
             valorLinha = String.Empty
@@ -496,7 +495,7 @@ Partial Public Class frmGfipGeracao
             ' to that width, and the widths plus the trailing marker add up to 360. Every record
             ' in the file keeps this length, so a width change in any field must be balanced in
             ' that record's filler.
-            arquivoSefip.WriteLine(valorLinha)
+            PrintLine(1, TAB(0), valorLinha)
 
             valorLinha = valorLinha & Strings.Left(DesFormatar(varSalFamilia_10), 15).PadLeft(15, "0")
             'Detalhe de registro do integrantes da empresa
@@ -662,7 +661,7 @@ Partial Public Class frmGfipGeracao
             valorLinha = valorLinha & indicativoBranco
             ' Record 10 adds up to 360 characters, including 45 zeros and 4 spaces of filler
             ' before the marker.
-            arquivoSefip.WriteLine(valorLinha)
+            PrintLine(1, TAB(0), valorLinha)
 
             '*************************************************************
             'Detalhe de registro remuneracao das pessoas empresa
@@ -820,7 +819,7 @@ Partial Public Class frmGfipGeracao
                 valorLinha = valorLinha & indicativoBranco
                 ' Record 12 adds up to 360 characters, including 45 zeros and 6 spaces of filler
                 ' before the marker.
-                arquivoSefip.WriteLine(valorLinha)
+                PrintLine(1, TAB(0), valorLinha)
             End If
 
             vSql = "Select DISTINCT "
@@ -1206,7 +1205,7 @@ Partial Public Class frmGfipGeracao
                         valorLinha = valorLinha & Strings.Left(varBranco_32, 98).PadRight(98, " ")
                         valorLinha = valorLinha & Strings.Left(indicativoBranco, 1).PadRight(1, " ")
                         ' Record 30 adds up to 360 characters, like the header.
-                        arquivoSefip.WriteLine(valorLinha)
+                        PrintLine(1, TAB(0), valorLinha)
 
                         ' This runs after the line for this worker has been written, so nothing it
                         ' does can change that worker's record.
@@ -1304,7 +1303,7 @@ Partial Public Class frmGfipGeracao
                         valorLinha = valorLinha & Strings.Left(varBranco_32, 225).PadRight(225, " ")
                         valorLinha = valorLinha & Strings.Left(indicativoBranco, 1).PadRight(1, " ")
                         ' Record 32 adds up to 360 characters, 225 of them spaces of filler.
-                        arquivoSefip.WriteLine(valorLinha)
+                        PrintLine(1, TAB(0), valorLinha)
 
                         rsGeracaoSefip.MoveNext()
                     Loop
@@ -1329,11 +1328,13 @@ Partial Public Class frmGfipGeracao
             valorLinha = valorLinha & varAcrescimo_00.PadLeft(51, "9")
             valorLinha = valorLinha & varBranco_32.PadLeft(306, " ")
             valorLinha = valorLinha & indicativoBranco
-            arquivoSefip.WriteLine(valorLinha)
+            PrintLine(1, TAB(0), valorLinha)
 
             ' The file is closed before the database update. A failed update still leaves a
             ' complete file, and the success message below is shown in either case.
-            arquivoSefip.Close()
+            FileClose(1)
+            ' Mono's FileOpen writes UTF-8: the file goes back to the Windows code page, one byte a character.
+            IO.File.WriteAllText(varArquivoDirIni, IO.File.ReadAllText(varArquivoDirIni), System.Text.Encoding.GetEncoding(1252))
 
             '****************************************************************
             'salva valor gerado do sefip
@@ -1389,8 +1390,8 @@ Partial Public Class frmGfipGeracao
 
 
         Catch eX As Exception
-            ' Any exception ends the run with its message and returns False. The file may
-            ' still be open at that point; the close at the start of the next run deals with
+            ' Any exception ends the run with its message and returns False. File number 1 may
+            ' still be open at that point; the FileClose at the start of the next run deals with
             ' that.
             MessageBox.Show(eX.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False

@@ -12,7 +12,7 @@ Partial Public Class frmGfipGeracao
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Writes type 32 movement records for one employee to arquivoSefip, which must already be
+    ''' Writes type 32 movement records for one employee to file number 1, which must already be
     ''' open. The first pass covers closed leaves (encerrar = 1) and writes two lines each. The
     ''' second pass covers open leaves (encerrar = 0) and writes one line each.
     ''' </summary>
@@ -144,7 +144,7 @@ Partial Public Class frmGfipGeracao
                     vTXT = vTXT & Strings.Left(vCam1_32, 1).PadRight(1, " ")
                     ' Each field is cut with Left before padding, so every line is exactly 360
                     ' characters: 2+1+14+1+14+11+8+2+70+2+8+1+225+1.
-                    arquivoSefip.WriteLine(vTXT)
+                    PrintLine(1, TAB(000), vTXT)
 
 
                     ' Second record for the same closed leave: the return, with fixed occurrence
@@ -178,7 +178,7 @@ Partial Public Class frmGfipGeracao
                     vTXT = vTXT & Strings.Left(vCam2_32, 225).PadRight(225, " ")
                     '-- Asterisco
                     vTXT = vTXT & Strings.Left(vCam1_32, 1).PadRight(1, " ")
-                    arquivoSefip.WriteLine(vTXT)
+                    PrintLine(1, TAB(000), vTXT)
 
                     rstRecordset.MoveNext()
                 Loop
@@ -263,7 +263,7 @@ Partial Public Class frmGfipGeracao
                     vTXT = vTXT & Strings.Left(vCam2_32, 225).PadRight(225, " ")
                     '-- Asterisco
                     vTXT = vTXT & Strings.Left(vCam1_32, 1).PadRight(1, " ")
-                    arquivoSefip.WriteLine(vTXT)
+                    PrintLine(1, TAB(000), vTXT)
 
                     rstRecordset.MoveNext()
                 Loop
