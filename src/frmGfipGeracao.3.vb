@@ -1333,6 +1333,8 @@ Partial Public Class frmGfipGeracao
             ' The file is closed before the database update. A failed update still leaves a
             ' complete file, and the success message below is shown in either case.
             FileClose(1)
+            ' Mono's FileOpen writes UTF-8: the file goes back to the Windows code page, one byte a character.
+            IO.File.WriteAllText(varArquivoDirIni, IO.File.ReadAllText(varArquivoDirIni), System.Text.Encoding.GetEncoding(1252))
 
             '****************************************************************
             'salva valor gerado do sefip
