@@ -69,6 +69,11 @@ Partial Public Class FrmCadastroTerceiro
 
 #Region "Pesquisas"
 
+    ''' <summary>A key on a lookup's search button opens its search, as its Click does.</summary>
+    Private Sub btPesquisa_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles btPesDepto.KeyPress, btPesqCBO.KeyPress, btPesqContrato.KeyPress, btPesqSecao.KeyPress, btPesqSetor.KeyPress, btPesqSindicato.KeyPress, btPesqUnidNegocio.KeyPress
+        AbrirPesquisa(Me, sender.Name)
+    End Sub
+
     Public Sub LocalizarCBO(ByVal id As Double)
         LocalizarPesquisa(Me, "CBO", id)
     End Sub

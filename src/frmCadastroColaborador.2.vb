@@ -24,7 +24,7 @@ Partial Public Class frmCadastroColaborador
     ''' <summary>
     ''' Same steps as the employee lookup. Only the table, sort order and column sets differ.
     ''' </summary>
-    Private Sub PesquisaSimplesDepto() Handles btPesDepto.Click
+    Private Sub PesquisaSimplesDepto() Handles btPesDepto.Click, btPesDepto.KeyPress
         Dim x As New Apoio.UI.frmPesquisaSimples
         x.p1FormOrigem = Me
         x.p2MetodoOrigem = "LocalizarDepto"
@@ -36,7 +36,7 @@ Partial Public Class frmCadastroColaborador
         x.Show(Me)
     End Sub
 
-    Private Sub PesquisaSimplesSecao() Handles btPesqSecao.Click
+    Private Sub PesquisaSimplesSecao() Handles btPesqSecao.Click, btPesqSecao.KeyPress
         Dim x As New Apoio.UI.frmPesquisaSimples
         x.p1FormOrigem = Me
         x.p2MetodoOrigem = "LocalizarSecao"
@@ -48,7 +48,7 @@ Partial Public Class frmCadastroColaborador
         x.Show(Me)
     End Sub
 
-    Private Sub PesquisaSimplesSetor() Handles btPesqSetor.Click
+    Private Sub PesquisaSimplesSetor() Handles btPesqSetor.Click, btPesqSetor.KeyPress
         Dim x As New Apoio.UI.frmPesquisaSimples
         x.p1FormOrigem = Me
         x.p2MetodoOrigem = "LocalizarSetor"

@@ -126,6 +126,11 @@ Partial Public Class frmCadastroColaborador
 
 #Region "Pesquisas"
 
+    ''' <summary>A key on a lookup's search button opens its search, as its Click does.</summary>
+    Private Sub btPesquisa_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles btPesqCBO.KeyPress, btPesqContrato.KeyPress, btPesqSindicato.KeyPress, btPesqUnidNegocio.KeyPress, btPesquisaHorario.KeyPress
+        AbrirPesquisa(Me, sender.Name)
+    End Sub
+
     Public Sub LocalizarCBO(ByVal id As Double)
         LocalizarPesquisa(Me, "CBO", id)
     End Sub
@@ -212,7 +217,7 @@ Partial Public Class frmCadastroColaborador
             Dim it As ListViewItem = lv.Items.Add(Format(rs.Fields("id_evento").Value, "00000"))
             it.Tag = rs.Fields("id").Value
             it.SubItems.Add(rs.Fields("descricao").Value & "")
-            it.SubItems.Add(Format(Val(rs.Fields("quantidade").Value & ""), "Standard"))
+            it.SubItems.Add(Format(If(IsDBNull(rs.Fields("quantidade").Value), 0, rs.Fields("quantidade").Value), "Standard"))
             it.SubItems.Add(If(Val(rs.Fields("fixo").Value & "") = 1, "Sim", "Não"))
             it.SubItems.Add(If(anoMes.Length = 6, Mid(anoMes, 5, 2) & "/" & Strings.Left(anoMes, 4), ""))
             it.SubItems.Add(rs.Fields("dias_uteis").Value & "")

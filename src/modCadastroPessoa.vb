@@ -456,7 +456,7 @@ Module modCadastroPessoa
         Select Case nome
             Case "CBO" : Escrever(frm, "txtNumeroCbo", rs.Fields("cbo").Value & "")
             Case "TipoLogradouro" : Escrever(frm, "txtTipoLogradouro", rs.Fields("sigla").Value & "")
-            Case "Transporte" : Escrever(frm, "txtTarifa", Format(Val(rs.Fields("tarifa").Value & ""), "Standard"))
+            Case "Transporte" : Escrever(frm, "txtTarifa", Format(If(IsDBNull(rs.Fields("tarifa").Value), 0, rs.Fields("tarifa").Value), "Standard"))
             Case "Evento" : Escrever(frm, "txtQuantEvento", "1")
             Case "Horario"
                 For h As Integer = 1 To 4

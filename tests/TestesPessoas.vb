@@ -12,14 +12,16 @@ Public Class TestesPessoas
              "DELETE FROM autonomo_agente_nocivo WHERE id_autonomo = 9", "DELETE FROM bsmunicipio WHERE codIBGE_Estado IN (33, 35)",
              "DELETE FROM categoria WHERE id IN (1, 701)", "DELETE FROM evento WHERE id = 50", "DELETE FROM transporte WHERE id = 1",
              "DELETE FROM tipo_dependente WHERE id = 3", "DELETE FROM cbo WHERE id = 10", "DELETE FROM agentenocivo WHERE id = 7",
-             "DELETE FROM tipo_autonomo WHERE id = 2", "DELETE FROM horario WHERE id = 4", "DELETE FROM departamento WHERE id = 8")
+             "DELETE FROM tipo_autonomo WHERE id = 2", "DELETE FROM horario WHERE id = 4", "DELETE FROM departamento WHERE id = 8",
+             "DELETE FROM setor WHERE id_departamento = 8")
         Exec("INSERT INTO bsmunicipio (codIBGE, nome, codIBGE_Estado) VALUES (3550308, 'São Paulo', 35), (3509502, 'Campinas', 35), (3304557, 'Rio de Janeiro', 33)",
              "INSERT INTO categoria (id, descricao) VALUES (1, 'Empregado'), (701, 'Contribuinte individual')",
              "INSERT INTO evento (id, descricao, tipo, tipo_calculo, valor, provento) VALUES (50, 'Hora extra 50%', 'P', 'V', 10, 1)",
              "INSERT INTO transporte (id, descricao, tarifa) VALUES (1, 'Ônibus', 4.5)", "INSERT INTO tipo_dependente (id, descricao) VALUES (3, 'Filho(a)')",
              "INSERT INTO cbo (id, descricao, cbo) VALUES (10, 'Analista', '212405')", "INSERT INTO agentenocivo (id, codigo, descricao) VALUES (7, '01.01.001', 'Ruído')",
              "INSERT INTO tipo_autonomo (id, descricao) VALUES (2, 'Pedreiro')", "INSERT INTO horario (id, descricao, hora1, hora2, hora3, hora4) VALUES (4, 'Comercial', '08:00', '12:00', '13:00', '17:00')",
-             "INSERT INTO departamento (id, descricao) VALUES (8, 'Vendas Pessoas')")
+             "INSERT INTO departamento (id, descricao) VALUES (8, 'Vendas Pessoas')",
+             "INSERT INTO setor (id_setor, id_departamento, descricao, descricao_departamento) VALUES (7, 8, 'Montagem', 'Vendas Pessoas')")
     End Sub
 
     ''' <summary>Picks the first row the open search window lists for the text.</summary>
@@ -83,6 +85,8 @@ Public Class TestesPessoas
         f.TabControl1.SelectedTab = f.Especificacao
         f.btPesDepto.PerformClick()
         EscolherNaPesquisa("Vendas Pessoas")
+        f.btPesqSetor.PerformClick()
+        EscolherNaPesquisa("Vendas Pessoas")
         Return f
     End Function
 
@@ -97,6 +101,7 @@ Public Class TestesPessoas
             Assert.Equal("F", Valor("SELECT sexo FROM colaborador WHERE id = 123"))
             Assert.Equal("São Paulo", Valor("SELECT descricao_municipio FROM colaborador WHERE id = 123"))
             Assert.Equal("8 Vendas Pessoas", Valor("SELECT CONCAT(id_departamento, ' ', descricao_departamento) FROM colaborador WHERE id = 123"))
+            Assert.Equal("7 Montagem", Valor("SELECT CONCAT(id_setor, ' ', descricao_setor) FROM colaborador WHERE id = 123"))
             Assert.Equal(3, CInt(Valor("SELECT tpDep FROM colaborador_filho WHERE id_colaborador = 123")))
             Assert.Equal(3509502, CInt(Valor("SELECT id_municipio FROM colaborador_filho WHERE id_colaborador = 123")))
             Assert.Equal("S", Valor("SELECT depIrrf FROM colaborador_filho WHERE id_colaborador = 123"))

@@ -3,7 +3,7 @@ Namespace Global.Apoio.UI
     ''' <summary>
     ''' The search window: lists the p7 columns of p3 (filtered by p4 and by the text typed for one p8 column,
     ''' grouped by p10, ordered by p5) under the p6 captions. On a pick it calls the method p2 of the form p1
-    ''' with the id in the first column, then closes.
+    ''' with the id in the column captioned "Código" or "Id" (the sector list leads with its department), else the first, then closes.
     ''' </summary>
     Public Class frmPesquisaSimples
         Inherits Form
@@ -74,7 +74,8 @@ Namespace Global.Apoio.UI
         ''' <summary>Hands the picked row's id to the origin form's method and closes.</summary>
         Public Sub Selecionar()
             If lvResultado.SelectedItems.Count = 0 Then Exit Sub
-            Dim id As String = lvResultado.SelectedItems(0).Text
+            Dim chave As Integer = Enumerable.Range(0, lvResultado.Columns.Count).FirstOrDefault(Function(i) lvResultado.Columns(i).Text = "Código" OrElse lvResultado.Columns(i).Text = "Id")
+            Dim id As String = lvResultado.SelectedItems(0).SubItems(chave).Text
             Close()
             If p9RetornarResultado Then CallByName(p1FormOrigem, p2MetodoOrigem, CallType.Method, CDbl(id))
         End Sub
