@@ -65,6 +65,13 @@ Partial Public Class FrmCadastroTerceiro
         End If
     End Sub
 
+    Private Sub cmbCategoria_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbCategoria.TextChanged, cmbCategoria.SelectedIndexChanged
+        ' The SEFIP category is the one the category register gives the category (categoria.idSefip)
+        Dim rs As ADODB.Recordset = Nothing
+        If Not IsNumeric(cmbCategoria.SelectedValue) OrElse Not Modulos.classMySQL.ConsultarParametros("SELECT `idSefip` FROM `categoria` WHERE `id`=@p0", rs, cmbCategoria.SelectedValue) OrElse rs.EOF Then Exit Sub
+        If Not IsDBNull(rs.Fields("idSefip").Value) Then PreencherPesquisa(Me, "Sefip", rs.Fields("idSefip").Value)
+    End Sub
+
 #End Region
 
 #Region "Pesquisas"

@@ -51,6 +51,13 @@ Partial Public Class FrmCadastroAutonomos
         End If
     End Sub
 
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+        ' the schedule's hours and their total, from the schedule the autônomo has; an unknown code stays as typed
+        Dim codigo As String = txtIdHorario.Text, descricao As String = txtDescricaoHorario.Text
+        If TabControl1.SelectedTab IsNot pessoal OrElse Trim(codigo) = "" OrElse PreencherPesquisa(Me, "Horario", codigo) Then Exit Sub
+        txtIdHorario.Text = codigo : txtDescricaoHorario.Text = descricao
+    End Sub
+
 #End Region
 
 #Region "Pesquisas"

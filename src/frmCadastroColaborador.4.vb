@@ -122,6 +122,11 @@ Partial Public Class frmCadastroColaborador
         End If
     End Sub
 
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+        ' the health plan's annual totals, from its list
+        If TabControl1.SelectedTab Is ConvenioMedico Then TotaisConvenio(Me)
+    End Sub
+
 #End Region
 
 #Region "Pesquisas"

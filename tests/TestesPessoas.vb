@@ -15,7 +15,7 @@ Public Class TestesPessoas
              "DELETE FROM tipo_autonomo WHERE id = 2", "DELETE FROM horario WHERE id = 4", "DELETE FROM departamento WHERE id = 8",
              "DELETE FROM setor WHERE id_departamento = 8")
         Exec("INSERT INTO bsmunicipio (codIBGE, nome, codIBGE_Estado) VALUES (3550308, 'São Paulo', 35), (3509502, 'Campinas', 35), (3304557, 'Rio de Janeiro', 33)",
-             "INSERT INTO categoria (id, descricao) VALUES (1, 'Empregado'), (701, 'Contribuinte individual')",
+             "INSERT INTO categoria (id, descricao, idSefip) VALUES (1, 'Empregado', 1), (701, 'Contribuinte individual', 13)",
              "INSERT INTO evento (id, descricao, tipo, tipo_calculo, valor, provento) VALUES (50, 'Hora extra 50%', 'P', 'V', 10, 1)",
              "INSERT INTO transporte (id, descricao, tarifa) VALUES (1, 'Ônibus', 4.5)", "INSERT INTO tipo_dependente (id, descricao) VALUES (3, 'Filho(a)')",
              "INSERT INTO cbo (id, descricao, cbo) VALUES (10, 'Analista', '212405')", "INSERT INTO agentenocivo (id, codigo, descricao) VALUES (7, '01.01.001', 'Ruído')",
@@ -170,6 +170,7 @@ Public Class TestesPessoas
             f.txtNome.Text = "José Pereira"
             f.txtCPF.Text = "11144477735"
             f.cboTipo.SelectedValue = 2
+            f.cmbCategoria.SelectedValue = 701
             f.txtPis.Text = "12345678900"
             f.RadioButton1.Checked = True
             f.cboEstadoColaborador.SelectedValue = 33
@@ -183,6 +184,7 @@ Public Class TestesPessoas
             f.LocalizarAgente(7)
             f.btSalvar.PerformClick()
             Assert.Equal(2, CInt(Valor("SELECT tipo_terceiro FROM terceiro WHERE id = 77")))
+            Assert.Equal(13, CInt(Valor("SELECT id_categoria_sefip FROM terceiro WHERE id = 77")))
             Assert.Equal("12345678900", Valor("SELECT pis_pasep FROM terceiro WHERE id = 77"))
             Assert.Equal(3304557, CInt(Valor("SELECT id_municipio FROM terceiro WHERE id = 77")))
             Assert.Equal("Lia Pereira", Valor("SELECT nome FROM terceiro_filho WHERE id_terceiro = 77"))
