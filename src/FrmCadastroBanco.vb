@@ -121,7 +121,9 @@ Public Class FrmCadastroBanco
         End If
 
         SQL = "DELETE FROM `banco` WHERE `id`=" & txtCodigoPrincipal.Text
-        classMySQL.Executar(SQL, True, True, 0)
+        If Not classMySQL.Executar(SQL, True, True, 0) Then
+            Exit Sub
+        End If
 
         classPrincipal.LimparForm(Me)
 
@@ -157,8 +159,9 @@ Public Class FrmCadastroBanco
 
         If e.KeyCode = Keys.Enter Then
 
-            If txtCodigo.Text.Length > 0 Then
-                Localizar(CDbl(txtCodigo.Text))
+            Dim idDigitado As Double
+            If txtCodigo.Text.Length > 0 AndAlso Double.TryParse(txtCodigo.Text, idDigitado) Then
+                Localizar(idDigitado)
             End If
 
         ElseIf e.KeyCode = Keys.F3 Then
