@@ -126,11 +126,13 @@ Public Class FrmCadastroCentroCusto
             sql_verif = "SELECT `id`, `descricao` FROM `centrocusto` WHERE `id` = " & Val(txtCodigo.Text)
             Consultar(sql_verif, rsVerif, True, True)
             If rsVerif.RecordCount > 0 Then
+                rsVerif.Close()
                 bSalvar = False
                 MsgBox("Código já existe na base de dados.", vbCritical, "Folha.Net")
                 txtCodigo.Focus()
                 Exit Sub
             Else
+                rsVerif.Close()
                 bSalvar = True
                 sql = "INSERT INTO `centrocusto` SET "
                 sql += "`id`=" & Val(txtCodigo.Text) & ","
