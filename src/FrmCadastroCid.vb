@@ -34,9 +34,10 @@ Public Class FrmCadastroCid
             Exit Sub
         End If
         Dim sql As String = "DELETE FROM `cid` WHERE `id`=" & Val(txtCodigoPrincipal.Text)
-        classMySQL.Executar(sql, True, True, 0)
-        classPrincipal.LimparForm(Me)
-        MsgBox("CID excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
+        If classMySQL.Executar(sql, True, True, 0) Then
+            classPrincipal.LimparForm(Me)
+            MsgBox("CID excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
+        End If
     End Sub
 
     Private Sub PesquisaSimplesCid()
@@ -108,6 +109,7 @@ Public Class FrmCadastroCid
                 sql = sql & "`codigo_cid`='" & TextoSql(txtCodigo.Text) & "', "
                 sql = sql & "`descricao`='" & TextoSql(txtDescricao.Text) & "' "
             End If
+            If rsPesq.State = ADODB.ObjectStateEnum.adStateOpen Then rsPesq.Close()
         End If
         If podeSalvar = True Then
             If classMySQL.Executar(sql, True, True, 0) Then

@@ -258,6 +258,12 @@ Namespace ADODB
             posicao += 1
         End Sub
 
+        Public ReadOnly Property State As Integer
+            Get
+                Return If(tabela Is Nothing, ObjectStateEnum.adStateClosed, ObjectStateEnum.adStateOpen)
+            End Get
+        End Property
+
         Public Sub Close()
             tabela = Nothing
             posicao = 0
@@ -270,6 +276,11 @@ Namespace ADODB
             Return New Field(tabela.Rows(posicao), coluna)
         End Function
     End Class
+
+    Public Enum ObjectStateEnum
+        adStateClosed = 0
+        adStateOpen = 1
+    End Enum
 
     ''' <summary>The coclass name some files create.</summary>
     Public Class RecordsetClass
