@@ -60,11 +60,12 @@ Public Class FrmCadastroEnsino
             ' Deletes by the loaded record's code, not by whatever is currently typed in
             ' txtCodigo.
             SQL = "DELETE FROM `entidadeeducativa` WHERE `id`=" & txtCodigoPrincipal.Text
-            classMySQL.Executar(SQL, True, True, 0)
+            If classMySQL.Executar(SQL, True, True, 0) Then
 
-            classPrincipal.LimparForm(Me)
+                classPrincipal.LimparForm(Me)
 
-            MsgBox("Entidade educativa excluída com sucesso.", MsgBoxStyle.Information, "Confirmação")
+                MsgBox("Entidade educativa excluída com sucesso.", MsgBoxStyle.Information, "Confirmação")
+            End If
         End If
     End Sub
 
@@ -148,7 +149,9 @@ Public Class FrmCadastroEnsino
                 Dim rs As New Recordset
 
                 SQLConsulta = "SELECT `id`, `descricao` FROM `entidadeeducativa` WHERE `id` = " & txtCodigo.Text
-                classMySQL.Consultar(SQLConsulta, rs, True, True)
+                If Not classMySQL.Consultar(SQLConsulta, rs, True, True) Then
+                    Exit Sub
+                End If
                 ' Duplicate codes are checked only on insert; Inclusao = False skips execution
                 ' entirely.
                 If rs.RecordCount > 0 Then
