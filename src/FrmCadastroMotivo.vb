@@ -56,7 +56,7 @@ Public Class FrmCadastroMotivo
     Private Sub Importar()
         ofd.Title = "Abir arquivo texto de Motivos"
         ofd.Filter = "Arquivos Textos (*.txt)|*.txt"
-        ofd.ShowDialog(Me)
+        If ofd.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
         Dim arquivo As String = ofd.FileName
 
@@ -73,8 +73,7 @@ Public Class FrmCadastroMotivo
             classMySQL.Executar("DELETE FROM `motivo_afastamento`", True, True, 0)
             classMySQL.Executar("ANALYZE TABLE `motivo_afastamento`", True, True, 0)
 
-            Dim objArquivo As System.IO.StreamReader
-            objArquivo = New System.IO.StreamReader(arquivo, System.Text.Encoding.UTF8)
+            Using objArquivo As New System.IO.StreamReader(arquivo, System.Text.Encoding.UTF8)
 
             Dim id As Double = 0
             Dim afast_prev As Integer = 0
@@ -89,9 +88,9 @@ Public Class FrmCadastroMotivo
 
                 If linha <> "" Then
                     ' Each line is fixed width: columns 1-4 are the id, 5-10 a second numeric
-                    ' field, and 11 onward the description. A non-numeric id or second field
-                    ' throws, which leaves the emptied table holding only the rows inserted so
-                    ' far.
+                    ' field, and 11 onward the description. A line whose id or second field is
+                    ' not numeric is skipped.
+                    If Not IsNumeric(Mid(linha, 1, 4)) OrElse Not IsNumeric(Mid(linha, 5, 6)) Then Continue Do
                     id = CDbl(Mid(linha, 1, 4))
                     afast_prev = CInt(Mid(linha, 5, 6))
                     descricao = Mid(linha, 11)
@@ -108,13 +107,16 @@ Public Class FrmCadastroMotivo
                     Exit Do
                 End If
             Loop
+            End Using
 
         End If
 
         Me.Enabled = True
         frmAg.Close()
 
-        MsgBox("Importação realizada com sucesso.", MsgBoxStyle.Information, "Importação")
+        If System.IO.File.Exists(arquivo) Then
+            MsgBox("Importação realizada com sucesso.", MsgBoxStyle.Information, "Importação")
+        End If
 
     End Sub
 
@@ -258,9 +260,10 @@ Public Class FrmCadastroMotivo
         If classMySQL.Consultar("SELECT * FROM `sefip` WHERE `id`=" & id, Rst, True, True) Then
             If Rst.RecordCount > 0 Then
                 txtIdSefip.Text = Format(id, "00000")
-                txtSefip.Text = Replace(Rst.Fields("descricao").Value, "'", "''") & ""
-                txtCodigoSefip.Text = Replace(Rst.Fields("codigo").Value, "'", "''") & ""
+                txtSefip.Text = Rst.Fields("descricao").Value & ""
+                txtCodigoSefip.Text = Rst.Fields("codigo").Value & ""
             End If
+            Rst.Close()
         End If
 
     End Sub

@@ -6,21 +6,27 @@ Public Class TestesCadastros
 
     ''' <summary>
     ''' Answers the program's open-file dialog while a test runs: the test puts the file in the dialog's FileName
-    ''' beforehand, and a timer presses OK on the dialog Mono draws as a form of its own.
+    ''' beforehand, and a timer types it into the dialog Mono draws as a form of its own and presses its Open button.
     ''' </summary>
     Private Class ArquivoEscolhido
         Implements IDisposable
 
         Private WithEvents relogio As New Timer With {.Interval = 50}
+        Private ReadOnly arquivo As String
 
         Public Sub New(ByVal dialogo As FileDialog, ByVal arquivo As String)
             dialogo.FileName = arquivo
+            Me.arquivo = arquivo
             relogio.Start()
         End Sub
 
         Private Sub relogio_Tick(sender As Object, e As EventArgs) Handles relogio.Tick
+            Const campos As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                If f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then f.DialogResult = DialogResult.OK
+                If f.GetType().FullName <> "System.Windows.Forms.CommonDialog+DialogForm" Then Continue For
+                Dim dialogo = CType(f.GetType().GetField("owner", campos).GetValue(f), FileDialog)
+                CType(GetType(FileDialog).GetField("fileNameComboBox", campos).GetValue(dialogo), ComboBox).Text = arquivo
+                GetType(FileDialog).GetMethod("OnClickOpenSaveButton", campos).Invoke(dialogo, {Nothing, EventArgs.Empty})
             Next
         End Sub
 
