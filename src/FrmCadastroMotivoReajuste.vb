@@ -31,7 +31,7 @@ Public Class FrmCadastroMotivoReajuste
         End If
 
         SQL = "DELETE FROM `motivo_reajuste` WHERE `id`=" & txtCodigoPrincipal.Text
-        classMySQL.Executar(SQL, True, True, 0)
+        If Not classMySQL.Executar(SQL, True, True, 0) Then Exit Sub
         classPrincipal.LimparForm(Me)
         MsgBox("Motivo do reajuste excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
     End Sub
@@ -107,9 +107,10 @@ Public Class FrmCadastroMotivoReajuste
 
             Dim rs As New RecordsetClass
             Dim SQLRet As String = "SELECT `id`, `descricao` FROM `motivo_reajuste` WHERE `id` = " & txtCodigo.Text
-            classMySQL.Consultar(SQLRet, rs, True, True)
+            If Not classMySQL.Consultar(SQLRet, rs, True, True) Then Exit Sub
             If rs.RecordCount > 0 Then
                 MsgBox("Código já existe na base de dados.", MsgBoxStyle.Critical, "Folha.Net")
+                rs.Close()
                 txtCodigo.Focus()
                 Exit Sub
             End If
