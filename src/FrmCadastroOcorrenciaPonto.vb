@@ -30,10 +30,11 @@ Public Class FrmCadastroOcorrenciaPonto
             End If
 
             strQuery = "DELETE FROM `ocorrenciaPonto` WHERE `id`=" & txtCodigoPrincipal.Text
-            Call Executar(strQuery, True, True, 0)
-            Call LimparForm(Me)
+            If Executar(strQuery, True, True, 0) Then
+                Call LimparForm(Me)
 
-            MsgBox("Ocorrência excluída com sucesso.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Confirmação")
+                MsgBox("Ocorrência excluída com sucesso.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Confirmação")
+            End If
         End If
 
     End Sub
