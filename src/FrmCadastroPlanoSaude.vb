@@ -45,9 +45,10 @@ Public Class FrmCadastroPlanoSaude
         If MsgBox("Deseja realmente excluir esse plano de saúde?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Excluir plano de saúde") = MsgBoxResult.No Then
             Exit Sub
         Else
-            Executar("DELETE FROM `plano_saude` WHERE `id`=" & txtCodigoPrincipal.Text, True, True, 0)
-            LimparForm(Me)
-            MsgBox("Plano de saúde excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
+            If Executar("DELETE FROM `plano_saude` WHERE `id`=" & txtCodigoPrincipal.Text, True, True, 0) Then
+                LimparForm(Me)
+                MsgBox("Plano de saúde excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
+            End If
         End If
 
     End Sub
@@ -194,7 +195,7 @@ Public Class FrmCadastroPlanoSaude
         End If
 
         ' The mask drops its literals, so this is empty until at least one digit is typed.
-        If Not txtCNPJ.Text.Length > 0 Then
+        If Not txtCNPJ.Text.Length = 14 Then
             VerificarCampos = False
             mensagem = mensagem & "O Campo CNPJ é obrigátorio" & vbNewLine
         End If
