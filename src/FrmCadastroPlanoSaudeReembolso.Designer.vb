@@ -323,7 +323,7 @@ Partial Class FrmCadastroPlanoSaudeReembolso
         '
         Me.txtNomeRazaoSocial.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtNomeRazaoSocial.Location = New System.Drawing.Point(124, 56)
-        Me.txtNomeRazaoSocial.MaxLength = 6
+        Me.txtNomeRazaoSocial.MaxLength = 150
         Me.txtNomeRazaoSocial.Name = "txtNomeRazaoSocial"
         Me.txtNomeRazaoSocial.Size = New System.Drawing.Size(424, 20)
         Me.txtNomeRazaoSocial.TabIndex = 44
