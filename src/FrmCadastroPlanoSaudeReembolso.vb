@@ -112,7 +112,7 @@ Public Class FrmCadastroPlanoSaudeReembolso
             If reg.RecordCount > 0 Then
                 While reg.EOF = False
                     ' Pads the id to three digits, so id 7 shows as "007 - name"; Salvar takes the
-                    ' first three characters as the id.
+                    ' characters before " - " as the id.
                     cboDependente.Items.Add(Format(reg.Fields("id").Value, "000") & " - " & reg.Fields("nome").Value)
                     reg.MoveNext()
                 End While
@@ -174,7 +174,7 @@ Public Class FrmCadastroPlanoSaudeReembolso
                 ' The code is shown padded to five digits; Val in Salvar reads it back as the
                 ' number.
                 txtCodigoPlanoSaude.Text = Format(id, "00000")
-                txtPlanoSaude.Text = Replace(reg.Fields("razao_social").Value, "'", "''") & ""
+                txtPlanoSaude.Text = reg.Fields("razao_social").Value & ""
             End If
             reg.Close()
         End If
@@ -274,9 +274,9 @@ Public Class FrmCadastroPlanoSaudeReembolso
             sql &= "ano_mes=" & anoMes & ","
             sql &= "id_colaborador=" & Val(txtCodigoColaborador.Text) & ","
             If cboDependente.Text.Length > 0 Then
-                ' Reads back the three-digit id prefix written by carregarDependente, so both
+                ' Reads back the id prefix written by carregarDependente, so both
                 ' formats must change together.
-                sql &= "id_colaborador_convenio=" & Strings.Left(cboDependente.SelectedItem, 3) & ","
+                sql &= "id_colaborador_convenio=" & Split(CStr(cboDependente.SelectedItem), " - ")(0) & ","
             End If
             ' Strips thousand dots, then turns the decimal comma into a dot before Val. Str always
             ' writes a dot, so "1.234,56" goes to "1234,56", then "1234.56", and is sent as "
