@@ -9,7 +9,7 @@ Imports Apoio.UI
 
 Public Class FrmCadastroRPA
     ''' <summary>
-    ''' Sum of base_irrf over this contractor's payments already saved in the period.
+    ''' Sum of valor_bruto minus valor_inss over this contractor's payments already saved in the period.
     ''' LocalizarAtuais fills it and calcular adds it to the new base, so tax is worked out on the
     ''' month's combined base.
     ''' </summary>
@@ -19,6 +19,10 @@ Public Class FrmCadastroRPA
     ''' so only the difference is withheld on the new payment.
     ''' </summary>
     Private valorDescontoIR As Double
+    ''' <summary>
+    ''' Set when the rel_irrf write fails and the transaction was rolled back, so Salvar keeps the form.
+    ''' </summary>
+    Private falhaRelIRPF As Boolean
 
 #Region " PESQUISA TERCEIRO PADRÃO "
 
@@ -198,7 +202,7 @@ Public Class FrmCadastroRPA
                 ' people's tax.
                 If txtCodigoColaborador.Text <> "" Then
 
-                    valorBaseIR += Rs.Fields("base_irrf").Value
+                    valorBaseIR += Rs.Fields("valor_bruto").Value - Rs.Fields("valor_inss").Value
                     valorDescontoIR += Rs.Fields("valor_irrf").Value
 
                 End If
@@ -283,8 +287,8 @@ Public Class FrmCadastroRPA
             ' INSS 330.
             valorINSS = baseINSS * 11 / 100
 
-            ' Adds the bases already saved this period. With gross 3000, INSS 330 and no earlier
-            ' payments, the base is 2670.
+            ' Adds the gross minus INSS already saved this period. With gross 3000, INSS 330 and
+            ' no earlier payments, the base is 2670.
             baseIRRF = (valorBruto - valorINSS) + valorBaseIR
 
             Dim valorDependente As Double
@@ -380,15 +384,16 @@ Public Class FrmCadastroRPA
                 End If
                 Rs2.Close()
             End If
+            Rs1.Close()
         End If
 
     End Function
 
     ''' <summary>
-    ''' Recalculation runs on leaving or pressing Enter in gross, ISS or discounts. Editing the
-    ''' dependents count alone does not trigger it.
+    ''' Recalculation runs on leaving or pressing Enter in gross, ISS or discounts, and on leaving
+    ''' the dependents count.
     ''' </summary>
-    Private Sub txtValorBruto_LostFocus(sender As Object, e As EventArgs) Handles txtValorBruto.LostFocus
+    Private Sub txtValorBruto_LostFocus(sender As Object, e As EventArgs) Handles txtValorBruto.LostFocus, txtNumeroDependente.LostFocus
         calcular()
     End Sub
 
@@ -539,6 +544,7 @@ Public Class FrmCadastroRPA
             ' year, unlike the two-digit mes_referencia.
             mes_pagamento = mes & "/" & ano
 
+            falhaRelIRPF = False
             If txtCodigoPrincipal.Text.Length = 0 Then
                 ' Read right after the rpa insert, so the new row's id links to
                 ' rel_irrf.id_registro. No other insert may run between the two.
@@ -554,6 +560,10 @@ Public Class FrmCadastroRPA
                 UPDRelIRPF(txtCodigoColaborador.Text, dtpagamento, txtValorBruto.Text, txtValorINSS.Text, txtNumeroDependente.Text, txtValorDependente.Text,
                            txtFaixa.Text, txtDeducao.Text, txtValorIRRF.Text, anoMes, mes_pagamento, id_rpa)
 
+            End If
+
+            If falhaRelIRPF Then
+                Exit Sub
             End If
 
             classMySQL.Executar("COMMIT;", True, True, 0)
@@ -600,6 +610,7 @@ Public Class FrmCadastroRPA
 
         If Not classMySQL.Executar(sql, True, True, 0) Then
             MsgBox("Problemas ao processar os Eventos Internos da folha.", MsgBoxStyle.Exclamation, "Processo cancelado")
+            falhaRelIRPF = True
             classMySQL.Executar("ROLLBACK", True, True, 0)
             Exit Sub
         Else
@@ -642,6 +653,7 @@ Public Class FrmCadastroRPA
 
         If Not classMySQL.Executar(sql, True, True, 0) Then
             MsgBox("Problemas ao processar os Eventos Internos da folha.", MsgBoxStyle.Exclamation, "Processo cancelado")
+            falhaRelIRPF = True
             classMySQL.Executar("ROLLBACK", True, True, 0)
             Exit Sub
         Else
@@ -712,10 +724,23 @@ Public Class FrmCadastroRPA
             Exit Sub
         End If
 
-        ' Deletes only the rpa row, by its id.
+        ' Deletes the rpa row, by its id, and its linked rel_irrf entry in one transaction.
+        classMySQL.Executar("START TRANSACTION;", True, True, 0)
+        sql = "DELETE FROM `rel_irrf` WHERE `id_registro`=" & txtCodigoPrincipal.Text & " AND `tipo`='RPA'"
+        If Not classMySQL.Executar(sql, True, True, 0) Then
+            classMySQL.Executar("ROLLBACK", True, True, 0)
+            MsgBox("Problemas ao excluir o RPA.", MsgBoxStyle.Exclamation, "Processo cancelado")
+            Exit Sub
+        End If
+
         sql = "DELETE FROM `rpa` WHERE `id`=" & txtCodigoPrincipal.Text
 
-        classMySQL.Executar(sql, True, True, 0)
+        If Not classMySQL.Executar(sql, True, True, 0) Then
+            classMySQL.Executar("ROLLBACK", True, True, 0)
+            MsgBox("Problemas ao excluir o RPA.", MsgBoxStyle.Exclamation, "Processo cancelado")
+            Exit Sub
+        End If
+        classMySQL.Executar("COMMIT;", True, True, 0)
 
         MsgBox("RPA excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
         limparCampos()
