@@ -129,6 +129,7 @@ Public Class FrmCadastroRelogio
             If rs.RecordCount > 0 Then
                 MsgBox("Código já existe na base de dados.", MsgBoxStyle.Critical, "Folha.Net")
                 txtCodigo.Focus()
+                rs.Close()
                 Exit Sub
             End If
             '
@@ -174,17 +175,19 @@ Public Class FrmCadastroRelogio
         ' A model referenced by a clock configuration cannot be deleted.
         If rs.RecordCount > 0 Then
             MsgBox("Exclusão Cancelada. Modelo está sendo usado na Configuração do Relógio.", MsgBoxStyle.Critical, "Folha.Net")
+            rs.Close()
             Exit Sub
         End If
 
         Dim Query As String
         '
         Query = "DELETE FROM `relogio_cadastro` WHERE `id`=" & Val(txtCodigoPrincipal.Text)
-        Executar(Query, True, True, 0)
-        ' Unlocks the code field for the next new record.
-        txtCodigo.Enabled = True
-        LimparForm(Me)
-        MsgBox("Modelo excluído com sucesso.", vbInformation, "Confirmação")
+        If Executar(Query, True, True, 0) Then
+            ' Unlocks the code field for the next new record.
+            txtCodigo.Enabled = True
+            LimparForm(Me)
+            MsgBox("Modelo excluído com sucesso.", vbInformation, "Confirmação")
+        End If
         rs.Close()
     End Sub
 End Class
