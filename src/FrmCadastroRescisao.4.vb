@@ -7,6 +7,8 @@ Imports folha.NET.modEventos
 Partial Public Class FrmCadastroRescisao
     Inherits System.Windows.Forms.Form
 
+    Private eventoSalvo As Boolean
+
     Private Sub txtValorDepositarFGTS_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtValorDepositarFGTS.KeyPress
         classPrincipal.SomenteDouble(e.KeyChar, txtValorDepositarFGTS, False)
     End Sub
@@ -375,8 +377,8 @@ Partial Public Class FrmCadastroRescisao
                     rsAuxID.Close()
                 End If
 
-                ' Any failure while building or running the insert is swallowed. The flag is still
-                ' cleared and the trail still written.
+                ' Any failure while building or running the insert is reported. The flag is then kept
+                ' and the trail is not written.
                 Try
 
                     ID += 1
@@ -399,10 +401,14 @@ Partial Public Class FrmCadastroRescisao
                     ' A non-numeric collaborator code throws here, so no report row is inserted.
                     sql &= "'" & CType(txtCodigoColaborador.Text, Long) & "') "
 
-                    classMySQL.Executar(sql, True, True, 0)
+                    If classMySQL.Executar(sql, True, True, 0) = False Then
+                        MsgBox("Problemas ao registrar o evento do eSocial.", MsgBoxStyle.Exclamation, "Processo cancelado")
+                        Exit Sub
+                    End If
 
                 Catch ex As Exception
-
+                    MsgBox("Problemas ao registrar o evento do eSocial.", MsgBoxStyle.Exclamation, "Processo cancelado")
+                    Exit Sub
                 End Try
 
                 ' After this, another click only shows the cancel message until the flag is set
@@ -532,6 +538,7 @@ Partial Public Class FrmCadastroRescisao
         'salvando
 
         AddEvento(txtCodigoColaborador.Text)
+        If Not eventoSalvo Then Exit Sub
 
         MsgBox("Evento salvo com sucesso.", MsgBoxStyle.Information, "Folha.Net")
 
@@ -585,6 +592,7 @@ Partial Public Class FrmCadastroRescisao
     End Function
 
     Private Sub AddEvento(ByVal id_colaborador As Integer)
+        eventoSalvo = False
         Dim quantidade As String = Nothing
         Dim valor As String = Nothing
         If Not NumeroSql(txtQuantEvento.Text, quantidade) OrElse Not NumeroSql(txtValor.Text, valor) Then
@@ -609,6 +617,7 @@ Partial Public Class FrmCadastroRescisao
             MsgBox("Problemas ao salvar o Evento.", MsgBoxStyle.Exclamation, "Processo cancelado")
             Exit Sub
         End If
+        eventoSalvo = True
     End Sub
 
     Private Function NumeroSql(ByVal texto As String, ByRef resultado As String) As Boolean
