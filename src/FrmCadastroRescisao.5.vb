@@ -184,12 +184,13 @@ Partial Public Class FrmCadastroRescisao
         sql = sql & " AND `base_adicional_ferias` = 1"
         sql = sql & " GROUP BY `id_evento`"
         If classMySQL.Consultar(sql, rs, True, True) Then
-            If rs.RecordCount > 0 Then
+            Do While Not rs.EOF
                 If Not IsDBNull(rs.Fields("valor").Value) Then
                     valorAdicionalFerias = valorAdicionalFerias + rs.Fields("valor").Value
                     valorAdicionalFerias = Math.Round(valorAdicionalFerias, 2)
                 End If
-            End If
+                rs.MoveNext()
+            Loop
             rs.Close()
         End If
     End Sub
@@ -208,7 +209,7 @@ Partial Public Class FrmCadastroRescisao
             Do While Not rs.EOF
                 AddEvento(rs.Fields("id_evento").Value, rs.Fields("descricao").Value, rs.Fields("quantidade").Value, rs.Fields("valor").Value, rs.Fields("tipo").Value, id_colaborador, Sucesso)
                 ' Stops at the first AddEvento failure, so later items are not added.
-                If Not Sucesso Then Exit Sub
+                If Not Sucesso Then Exit Do
                 rs.MoveNext()
             Loop
             rs.Close()
