@@ -103,7 +103,9 @@ Public Class FrmCadastroRubrica
                 Dim rsTemp As New ADODB.Recordset, sSQL As String
                 ' Before inserting, checks that the typed code is not already used as an id.
                 sSQL = "SELECT `id`, `descricao` FROM `rubricasfolha` WHERE `id` = " & Val(txtCodigo.Text)
-                Consultar(sSQL, rsTemp, True, True)
+                If Not Consultar(sSQL, rsTemp, True, True) Then
+                    Exit Sub
+                End If
 
                 If rsTemp.RecordCount > 0 Then
 
@@ -185,11 +187,12 @@ Public Class FrmCadastroRubrica
                 Exit Sub
             End If
             sSQL = "DELETE FROM `rubricasfolha` WHERE `id`=" & txtCodigoPrincipal.Text
-            Executar(sSQL, True, True, 0)
+            If Executar(sSQL, True, True, 0) Then
 
-            LimparForm(Me)
+                LimparForm(Me)
 
-            MsgBox("Rubrica excluída com sucesso.", MsgBoxStyle.Information, "Confirmação")
+                MsgBox("Rubrica excluída com sucesso.", MsgBoxStyle.Information, "Confirmação")
+            End If
         End If
 
     End Sub
