@@ -19,7 +19,7 @@ Public Class FrmCadastroSalarioMinimo
     Private Sub Salvar()
 
         ' With literals and prompts excluded, Length is zero only when no digit was typed.
-        If Me.txtMesAno.Text.Length <= 0 Then
+        If Me.txtMesAno.Text.Length < 6 OrElse Val(Mid(Me.txtMesAno.Text, 1, 2)) < 1 OrElse Val(Mid(Me.txtMesAno.Text, 1, 2)) > 12 Then
             MsgBox("Mês/Ano vigente é obrigatório.", MsgBoxStyle.Critical, "Folha.Net")
 
 
@@ -101,8 +101,13 @@ Public Class FrmCadastroSalarioMinimo
         nAnoMes = Mid(Me.txtMesAno.Text, 3, 4) & Mid(Me.txtMesAno.Text, 1, 2)
 
         Dim sSQL As String
+        Dim linhas As Integer
         sSQL = "DELETE FROM `salario_minimo` WHERE `ano_mes`=" & nAnoMes
-        Modulos.classMySQL.Executar(sSQL, True, True, 0)
+        If Not Modulos.classMySQL.Executar(sSQL, True, True, linhas) Then Exit Sub
+        If linhas <= 0 Then
+            MsgBox("Não existe registro para esse mês/ano na base de dados.", MsgBoxStyle.Exclamation, "Folha.Net")
+            Exit Sub
+        End If
 
         Me.txtMesAno.Text = ""
         Me.txtValor.Text = 0
