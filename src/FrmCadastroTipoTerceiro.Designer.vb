@@ -134,7 +134,7 @@ Partial Class FrmCadastroTipoTerceiro
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(58, 13)
         Me.Label3.TabIndex = 4
-        Me.Label3.Text = "Descrição:"
+        Me.Label3.Text = "Rubrica:"
         '
         'txtDescricao
         '
