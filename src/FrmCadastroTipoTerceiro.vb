@@ -157,7 +157,10 @@ Public Class FrmCadastroTipoTerceiro
                 rs.Close()
             End If
             sql = "DELETE FROM `tipo_autonomo` WHERE `id`=" & txtCodigoPrincipal.Text
-            Executar(sql, True, True, 0)
+            If Not Executar(sql, True, True, 0) Then
+                MsgBox("Problemas ao excluir o tipo do autônomo.", MsgBoxStyle.Exclamation, "Processo cancelado")
+                Exit Sub
+            End If
             MsgBox("Registro excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
             LimparTela()
             BuscarTipos()
