@@ -64,6 +64,7 @@ Public Class FrmCadastroTransporte
                 ' and the text Salvar converts back.
                 Me.txtTarifa.Text = Replace(rs.Fields("tarifa").Value, ".", ",")
             End If
+            rs.Close()
         End If
     End Sub
     Private Sub Excluir()
@@ -75,9 +76,10 @@ Public Class FrmCadastroTransporte
         If MsgBox("Deseja realmente excluir esse transporte?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Excluir transporte") = MsgBoxResult.No Then Exit Sub
 
         strSQL = "DELETE FROM `transporte` WHERE `id`=" & Str(Val(Me.txtCodigoPrincipal.Text))
-        classMySQL.Executar(strSQL, True, True, 0)
-        LimparForm(Me)
-        MsgBox("Transporte excluída com sucesso.", MsgBoxStyle.Information, "Confirmação")
+        If classMySQL.Executar(strSQL, True, True, 0) Then
+            LimparForm(Me)
+            MsgBox("Transporte excluída com sucesso.", MsgBoxStyle.Information, "Confirmação")
+        End If
     End Sub
     Private Sub Salvar()
         Dim mensagem As String = ""
@@ -105,7 +107,7 @@ Public Class FrmCadastroTransporte
             rs = New ADODB.Recordset
             strSQLQuery = "SELECT `id`, `descricao` " _
                         & "FROM `transporte` WHERE `id` = " & Str(Val(Me.txtCodigo.Text))
-            Call classMySQL.Consultar(strSQLQuery, rs, True, True)
+            If Not classMySQL.Consultar(strSQLQuery, rs, True, True) Then Exit Sub
             If rs.RecordCount > 0 Then
                 MsgBox("Código já existe na base de dados.", MsgBoxStyle.Critical, "Folha.Net")
                 Me.txtCodigo.Focus()
