@@ -51,9 +51,10 @@ Public Class FrmCadastroUnidadeNegocio
 
         sql = "DELETE FROM `unidade_negocio` WHERE `id`=" & txtCodigoPrincipal.Text
 
-        classMySQL.Executar(sql, True, True, 0)
-        classPrincipal.LimparForm(Me)
-        MsgBox("Unidade de Negócio excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
+        If classMySQL.Executar(sql, True, True, 0) Then
+            classPrincipal.LimparForm(Me)
+            MsgBox("Unidade de Negócio excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
+        End If
 
     End Sub
 
@@ -130,7 +131,9 @@ Public Class FrmCadastroUnidadeNegocio
             'insere
             tRs = New Recordset
             Sql1 = "SELECT `id`, `descricao` FROM `unidade_negocio` WHERE `id` = " & txtCodigo.Text
-            classMySQL.Consultar(Sql1, tRs, True, True)
+            If Not classMySQL.Consultar(Sql1, tRs, True, True) Then
+                Exit Sub
+            End If
 
             ' A code that already exists blocks the insert and leaves sOK False, so nothing is
             ' executed.
