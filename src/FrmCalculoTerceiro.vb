@@ -37,6 +37,9 @@ Partial Public Class FrmCalculoTerceiro
         ' commit of this run.
         Call classMySQL.Executar("START TRANSACTION;", True, True, 0)
 
+        Dim blnConcluido As Boolean = False
+        Try
+
         ' Only checked rows are processed. The sub-item positions 0, 6, 7, 8 and 9 must match the
         ' list's column layout.
         For Each LstItem As ListViewItem In lvColaborador.CheckedItems
@@ -439,6 +442,9 @@ Partial Public Class FrmCalculoTerceiro
                                 vBaseAbono = CStr(Rst.Fields("base_calculo").Value)
                                 vTipoCalculoAbono = CStr(Rst.Fields("tipo_calculo").Value)
                                 vTipoAbono = CStr(Rst.Fields("tipo").Value)
+                                If Not IsDBNull(Rst.Fields("valor").Value) Then
+                                    vValorAbonoFixo = CDbl(Rst.Fields("valor").Value)
+                                End If
                                 vReferenciaTipoAbonoINSS = vCalcularVencimentoReferencia
                                 vReferenciaTipoAbonoFGTS = vRefReferencia
                                 vReferenciaTipoAbonoIRRF = vCalcularDeducaoReferencia
@@ -1113,7 +1119,7 @@ Partial Public Class FrmCalculoTerceiro
                     End If
 
                 Else
-                    limpaMemoria(aMes, CInt(vIdColaborador), vIdEventoAbono)
+                    limpaMemoria(aMes, CInt(vIdColaborador), ABONO)
                 End If
 
                 ' Events posted from here on carry an empty mes_referencia.
@@ -1150,11 +1156,12 @@ Partial Public Class FrmCalculoTerceiro
                     vMediaDSR = 220
 
                     ' For sources other than "DIA", the hours worked come from vRefSalarioNormal,
-                    ' which only the paid-leave event adds to, minus any atraso hours. A "DIA"
-                    ' source always keeps 220 and gets the full percentage.
+                    ' which only the paid-leave event adds to, minus any atraso hours. While it is
+                    ' still 0, 220 is used instead. A "DIA" source always keeps 220 and gets the
+                    ' full percentage.
                     If vTipoOrigemReferencia <> "DIA" Then
 
-                        If vRefSalarioNormal <> 220 Then
+                        If vRefSalarioNormal <> 220 And vRefSalarioNormal <> 0 Then
                             If bExecutouAtraso = True Then
                                 vMediaDSR = vRefSalarioNormal - vRefAtrasoQuantidade
                             Else
@@ -1240,7 +1247,7 @@ Partial Public Class FrmCalculoTerceiro
                     End If
 
                 Else
-                    limpaMemoria(aMes, CInt(vIdColaborador), vIdEventoPericulosidade)
+                    limpaMemoria(aMes, CInt(vIdColaborador), PERICULOSIDADE)
 
                 End If
 
@@ -1255,7 +1262,7 @@ Partial Public Class FrmCalculoTerceiro
                     If vReferenciaTipoHoraFaltaINSS = True Then
                         vRefVencimento = vRefVencimento - vValorDescontoFalta
 
-                        vTotalComissao = vTotalComissao + vValorDescontoFalta
+                        vTotalComissao = vTotalComissao - vValorDescontoFalta
 
                         salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHoraFalta, 2, vValorDescontoFalta, blnOk)
                         If blnOk = False Then
@@ -1352,7 +1359,7 @@ Partial Public Class FrmCalculoTerceiro
                     End If
 
                 Else
-                    limpaMemoria(aMes, CInt(vIdColaborador), vIdEventoHoraNoturno)
+                    limpaMemoria(aMes, CInt(vIdColaborador), ADICIONAL_NOTURNO_20)
                 End If
 
                 If vCalcularHoraExtra50 = True Then
@@ -1695,6 +1702,7 @@ Partial Public Class FrmCalculoTerceiro
 
                     ' The second withholding is posted only when both the rate and the reduced
                     ' base are positive and the result is above 10.
+                    valorDescontoIRRF = 0
                     If valorDeducaoIrrf > 0 And vRefDeducao > 0 Then
 
                         valorDescontoIRRF = vRefDeducao * (valorDeducaoIrrf / 100) - valorDeducaoFixoIRRF
@@ -1828,6 +1836,12 @@ Partial Public Class FrmCalculoTerceiro
 
             End If
         Next
+            blnConcluido = True
+        Finally
+            If blnConcluido = False Then
+                Call classMySQL.Executar("ROLLBACK;", True, True, 0)
+            End If
+        End Try
 
         ' Reached only when no helper reported a failure for any provider.
         Call classMySQL.Executar("COMMIT;", True, True, 0)
