@@ -14,8 +14,8 @@ Public Class FrmConfiguracaoRelogio
     End Sub
     ''' <summary>
     ''' Fills the model list with items shaped "NN - descricao", for example id 7 becomes "07 - "
-    ''' plus the description. Left(item, 2) reads the id back and Mid(item, 6) the description, so
-    ''' both depend on this exact shape.
+    ''' plus the description. The text before the first " - " is read back as the id and the text
+    ''' after it as the description, so both depend on this exact shape.
     ''' </summary>
     Private Sub carregarModelos()
         Dim sql As String
@@ -50,11 +50,11 @@ Public Class FrmConfiguracaoRelogio
             sqlExecutar = "update relogioConfiguracao set "
         Else
             sqlExecutar = "insert into relogioConfiguracao set "
-            sqlExecutar = sqlExecutar & "id_modelo=" & Microsoft.VisualBasic.Left(cmbModeloRelogio.SelectedItem, 2) & ","
+            sqlExecutar = sqlExecutar & "id_modelo=" & Microsoft.VisualBasic.Left(cmbModeloRelogio.SelectedItem, InStr(cmbModeloRelogio.SelectedItem, " - ") - 1) & ","
         End If
         ' Backslashes and single quotes are doubled so the description stays inside the quoted SQL
         ' string.
-        sqlExecutar = sqlExecutar & "descricao_modelo='" & Replace(Replace(Microsoft.VisualBasic.Mid(cmbModeloRelogio.SelectedItem, 6), "\", "\\"), "'", "''") & "',"
+        sqlExecutar = sqlExecutar & "descricao_modelo='" & Replace(Replace(Microsoft.VisualBasic.Mid(cmbModeloRelogio.SelectedItem, InStr(cmbModeloRelogio.SelectedItem, " - ") + 3), "\", "\\"), "'", "''") & "',"
         ' Val returns 0 for text that does not start with a digit, so "x" is saved as 0. MaxLength
         ' 2 keeps each entry to at most two characters.
         sqlExecutar = sqlExecutar & "posicao_tipo_marcacao=" & CInt(Val(txtPosicaoTipoMarcacao.Text)) & ","
@@ -74,7 +74,7 @@ Public Class FrmConfiguracaoRelogio
         ' After a first insert the code is kept, so the next save updates that row instead of
         ' inserting it again.
         If txtCodigoPrincipal.Text.Length <= 0 Then
-            txtCodigoPrincipal.Text = Microsoft.VisualBasic.Left(cmbModeloRelogio.SelectedItem, 2)
+            txtCodigoPrincipal.Text = Microsoft.VisualBasic.Left(cmbModeloRelogio.SelectedItem, InStr(cmbModeloRelogio.SelectedItem, " - ") - 1)
         End If
         MsgBox("Configuração do Relógio salvo com sucesso.", MsgBoxStyle.Information, "Sucesso ao salvar")
     End Sub
@@ -148,8 +148,8 @@ Public Class FrmConfiguracaoRelogio
 
     Private Sub cmbModeloRelogio_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbModeloRelogio.SelectedIndexChanged
         If cmbModeloRelogio.Text <> "" Then
-            ' The two-character id text, such as "07", is converted to the Integer parameter.
-            carregarDetalheConfiguracao(Microsoft.VisualBasic.Left(cmbModeloRelogio.SelectedItem, 2))
+            ' The id text before " - ", such as "07", is converted to the Integer parameter.
+            carregarDetalheConfiguracao(Microsoft.VisualBasic.Left(cmbModeloRelogio.SelectedItem, InStr(cmbModeloRelogio.SelectedItem, " - ") - 1))
         End If
     End Sub
 
