@@ -55,7 +55,7 @@ Partial Public Class FrmEsocialSimplificado
             ' A termination row must match both the worker id and the termination date. When
             ' either differs, the join drops the event and the function leaves with every field
             ' empty.
-            vSql += "Inner Join " & classPrincipal.mySqlDataBase & ".`rescisao` r ON ev.matricula = r.id_colaborador and ev.dat_desligamento = r.data_demissao "
+            vSql += "Inner Join " & classPrincipal.mySqlDataBase & ".`rescisao` r ON ev.matricula = r.id_colaborador and ev.data_desligamento = r.data_demissao "
             ' This is an inner join, so a termination with no detail lines yields no row at all.
             vSql += "Inner Join " & classPrincipal.mySqlDataBase & ".`rescisao_det` rd ON r.id = rd.id_rescisao "
             vSql += "Where ev.id = '" & vIdEvento & "' "
@@ -90,7 +90,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Function
@@ -227,7 +227,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Function
