@@ -67,7 +67,7 @@ Partial Public Class FrmEsocialSimplificado
 
 
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
 
 
@@ -138,7 +138,7 @@ Partial Public Class FrmEsocialSimplificado
 
 
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
 
 
