@@ -24,7 +24,7 @@ Partial Public Class FrmEsocialSimplificado
     ''' Handles the deletion menu for the selected event rows. For each row it stores a pending
     ''' S-3000 entry in eventosEsocial, looks up the worker or period where the event type needs it,
     ''' generates the deletion file and marks the entry 'Enviado' only if generation returns True.
-    ''' Any exception is caught by the outer Try and ends the whole run without a message.
+    ''' Any exception is caught by the outer Try and ends the whole run with a message.
     ''' </summary>
     Private Sub mnEnviarExclusao_Click(sender As System.Object, e As System.EventArgs) Handles mnEnviarExclusao.Click
 
@@ -120,12 +120,13 @@ Partial Public Class FrmEsocialSimplificado
                     ' The key of the event being deleted. It goes into both the description and
                     ' info_complementar, and is passed to GerarS3000.
                     chaveEvento = it.SubItems.Item(16).Text.ToString.Trim
+                    competenciaEvento = String.Empty
 
                     statusEvento = it.SubItems.Item(3).Text.ToString.Trim
                     id_colaborador_Pai = it.SubItems.Item(8).Text.ToString.Trim
                     nome_Tabela_Origem = it.SubItems.Item(13).Text.ToString.Trim
                     ' CInt throws on empty or non-numeric text. The outer Try then ends the whole
-                    ' run silently, before any row is inserted.
+                    ' run with a message, before any row is inserted.
                     idPai = CInt(it.SubItems.Item(10).Text.ToString.Trim)
 
                     ' The comparison uppercases the status, so "Autorizado" also passes. Any other
@@ -183,46 +184,49 @@ Partial Public Class FrmEsocialSimplificado
                         sSQL = sSQL & "'" & Replace(Replace(chaveEvento, "\", "\\"), "'", "''") & "', "
                         sSQL = sSQL & "'" & eventoEsocial & "') "
 
-                        ' If the insert fails, the error is ignored here and the steps below still
-                        ' run with this guid. In that case the later update matches no row.
-                        classMySQL.Executar(sSQL, True, True, 0)
+                        ' If the insert fails, a message is shown and the loop continues with the
+                        ' next selected row.
+                        If Not classMySQL.Executar(sSQL, True, True, 0) Then
+                            MsgBox("Erro ao gravar o evento de exclusão.", MsgBoxStyle.Critical, "Folha.Net")
+                            Continue For
+                        End If
                     Catch ex As Exception
-
+                        MsgBox("Erro ao gravar o evento de exclusão.", MsgBoxStyle.Critical, "Folha.Net")
+                        Continue For
                     End Try
 
                     Dim frmGeracao As New frmGeracaoArquivoESocial
 
                     ' Table and period events (1000 to 1299, 5002, 5003) pass an empty worker id.
-                    ' After a successful send these branches leave the method, so later selected
-                    ' rows are not processed.
+                    ' After a successful send these branches move on to the next selected row.
                     If eventoEsocial = "1000" Then
                         If frmGeracao.GerarS3000("S-" & eventoEsocial, chaveEvento, guid, "", competenciaEvento) = True Then
                             sSQL = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & guid & "' "
                             classMySQL.Executar(sSQL, True, True, 0)
-                            Exit Sub
+                            Continue For
                         End If
                     ElseIf eventoEsocial = "1005" Then
                         If frmGeracao.GerarS3000("S-" & eventoEsocial, chaveEvento, guid, "", competenciaEvento) = True Then
                             sSQL = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & guid & "' "
                             classMySQL.Executar(sSQL, True, True, 0)
-                            Exit Sub
+                            Continue For
                         End If
                     ElseIf eventoEsocial = "1010" Then
                         If frmGeracao.GerarS3000("S-" & eventoEsocial, chaveEvento, guid, "", competenciaEvento) = True Then
                             sSQL = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & guid & "' "
                             classMySQL.Executar(sSQL, True, True, 0)
-                            Exit Sub
+                            Continue For
                         End If
                     ElseIf eventoEsocial = "1020" Then
                         If frmGeracao.GerarS3000("S-" & eventoEsocial, chaveEvento, guid, "", competenciaEvento) = True Then
                             sSQL = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & guid & "' "
                             classMySQL.Executar(sSQL, True, True, 0)
-                            Exit Sub
+                            Continue For
                         End If
                     ElseIf eventoEsocial = "1200" Then
                         ' For 1200 and 1210, the period comes from the parent record found by
-                        ' column 10. If no record is found, competenciaEvento keeps its earlier
-                        ' value, which starts empty.
+                        ' column 10. If no record is found, competenciaEvento stays empty for
+                        ' this row.
                         sSQL = "Select * From arquivo_esocial_s_1200 Where id = '" & idPai & "' "
                         classMySQL.Consultar(sSQL, rstEventos_Esocial, True, True)
                         If rstEventos_Esocial.RecordCount > 0 Then
@@ -245,7 +249,7 @@ Partial Public Class FrmEsocialSimplificado
                         If frmGeracao.GerarS3000("S-" & eventoEsocial, chaveEvento, guid, id_colaborador_Pai, competenciaEvento) = True Then
                             sSQL = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & guid & "' "
                             classMySQL.Executar(sSQL, True, True, 0)
-                            Exit Sub
+                            Continue For
                         End If
                     ElseIf eventoEsocial = "1210" Then
                         sSQL = "Select * From arquivo_esocial_s_1210 Where id = '" & idPai & "' "
@@ -266,31 +270,31 @@ Partial Public Class FrmEsocialSimplificado
                         If frmGeracao.GerarS3000("S-" & eventoEsocial, chaveEvento, guid, id_colaborador_Pai, competenciaEvento) = True Then
                             sSQL = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & guid & "' "
                             classMySQL.Executar(sSQL, True, True, 0)
-                            Exit Sub
+                            Continue For
                         End If
                     ElseIf eventoEsocial = "1270" Then
                         If frmGeracao.GerarS3000("S-" & eventoEsocial, chaveEvento, guid, "", competenciaEvento) = True Then
                             sSQL = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & guid & "' "
                             classMySQL.Executar(sSQL, True, True, 0)
-                            Exit Sub
+                            Continue For
                         End If
                     ElseIf eventoEsocial = "1280" Then
                         If frmGeracao.GerarS3000("S-" & eventoEsocial, chaveEvento, guid, "", competenciaEvento) = True Then
                             sSQL = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & guid & "' "
                             classMySQL.Executar(sSQL, True, True, 0)
-                            Exit Sub
+                            Continue For
                         End If
                     ElseIf eventoEsocial = "1298" Then
                         If frmGeracao.GerarS3000("S-" & eventoEsocial, chaveEvento, guid, "", competenciaEvento) = True Then
                             sSQL = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & guid & "' "
                             classMySQL.Executar(sSQL, True, True, 0)
-                            Exit Sub
+                            Continue For
                         End If
                     ElseIf eventoEsocial = "1299" Then
                         If frmGeracao.GerarS3000("S-" & eventoEsocial, chaveEvento, guid, "", competenciaEvento) = True Then
                             sSQL = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & guid & "' "
                             classMySQL.Executar(sSQL, True, True, 0)
-                            Exit Sub
+                            Continue For
                         End If
                     ElseIf eventoEsocial = "2190" Then
                         ' The worker events from here on do not leave the method after success, so
@@ -447,20 +451,32 @@ Partial Public Class FrmEsocialSimplificado
                         If frmGeracao.GerarS3000("S-" & eventoEsocial, chaveEvento, guid, "", competenciaEvento) = True Then
                             sSQL = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & guid & "' "
                             classMySQL.Executar(sSQL, True, True, 0)
-                            Exit Sub
+                            Continue For
                         End If
                     ElseIf eventoEsocial = "5003" Then
                         If frmGeracao.GerarS3000("S-" & eventoEsocial, chaveEvento, guid, "", competenciaEvento) = True Then
                             sSQL = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & guid & "' "
                             classMySQL.Executar(sSQL, True, True, 0)
-                            Exit Sub
+                            Continue For
+                        End If
+                    ElseIf eventoEsocial = "1030" Or eventoEsocial = "1050" Or eventoEsocial = "1300" Then
+                        ' S-1300 has a period: the month of the row's date (column 14), as its resend takes it.
+                        If eventoEsocial = "1300" Then competenciaEvento = Format(CDate(it.SubItems.Item(14).Text), "yyyyMM")
+                        If frmGeracao.GerarS3000("S-" & eventoEsocial, chaveEvento, guid, "", competenciaEvento) = True Then
+                            sSQL = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & guid & "' "
+                            classMySQL.Executar(sSQL, True, True, 0)
+                        End If
+                    ElseIf eventoEsocial = "2250" Then
+                        If frmGeracao.GerarS3000("S-" & eventoEsocial, chaveEvento, guid, id_colaborador_Pai, competenciaEvento) = True Then
+                            sSQL = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & guid & "' "
+                            classMySQL.Executar(sSQL, True, True, 0)
                         End If
                     End If
 
                 End If
             Next
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Folha.Net")
         End Try
     End Sub
 
