@@ -25,7 +25,7 @@ Partial Public Class FrmEsocialSimplificado
     ''' </summary>
     Private Sub mnEnviar_Click(sender As Object, e As EventArgs) Handles mnEnviar.Click
 
-        ' Any exception below ends the handler with no message, because the Catch is empty. This
+        ' Any exception below ends the handler with an error message. This
         ' includes a CInt or CDate that cannot convert an empty or non-numeric value.
         Try
 
@@ -433,12 +433,11 @@ Partial Public Class FrmEsocialSimplificado
                 Exit Sub
             End If
 
-            ' Reached only when the code matches none of the branches above, since each branch
-            ' ends with Exit Sub. The list is therefore not reloaded after a send.
-            CarregarEventos()
-
         Catch ex As Exception
-
+            MsgBox("Erro ao enviar o evento: " & ex.Message, MsgBoxStyle.Critical, "Folha.Net")
+        Finally
+            ' Runs whichever branch ends the handler, so the list is reloaded after each send.
+            CarregarEventos()
         End Try
 
     End Sub
