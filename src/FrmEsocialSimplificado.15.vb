@@ -48,6 +48,9 @@ Partial Public Class FrmEsocialSimplificado
             competencia = lvDados.SubItems.Item(14).Text
             descResultado = lvDados.SubItems.Item(15).Text
         Next
+        If lvEventos.SelectedItems.Count = 0 Then
+            Exit Sub
+        End If
         ' IFNULL applies per row, so on an empty table MAX still returns NULL. The Catch below
         ' turns that into 0, which makes the first id 1.
         Ssql = "SELECT Max(Ifnull(id,0)) As Id FROM eventosEsocial "
@@ -63,8 +66,8 @@ Partial Public Class FrmEsocialSimplificado
         If Not Rst Is Nothing Then
             Rst.Close()
         End If
-        ' From here on, any exception is caught by the empty Catch at the end of the method. No
-        ' message is shown, and if the insert already ran, the row keeps its pending status.
+        ' From here on, any exception is caught by the Catch at the end of the method, which shows
+        ' its message. If the insert already ran, the row keeps its pending status.
         Try
             ' This GUID is the only key the status updates below use to find the row just
             ' inserted. It must go into the insert and be reused unchanged in every update.
@@ -242,7 +245,7 @@ Partial Public Class FrmEsocialSimplificado
 
                 ' Without a period on the list row, the current month is used. Otherwise CDate
                 ' parses the text with the current culture, and text it cannot parse throws into
-                ' the outer empty Catch.
+                ' the outer Catch.
                 If (competencia = String.Empty) Then
                     competencia = Format(Date.Now, "yyyyMM")
                 Else
@@ -591,7 +594,7 @@ Partial Public Class FrmEsocialSimplificado
                     Exit Sub
                 End If
 
-                If (Mid(competencia, 6, 2) = "12") Then
+                If (Month(CDate(competencia)) = 12) Then
                     tpApuracao = 1
                 Else
                     tpApuracao = 0
@@ -634,7 +637,7 @@ Partial Public Class FrmEsocialSimplificado
                     Exit Sub
                 End If
 
-                If (Mid(competencia, 6, 2) = "12") Then
+                If (Month(CDate(competencia)) = 12) Then
                     tpApuracao = 1
                 Else
                     tpApuracao = 0
@@ -653,6 +656,11 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            MsgBox("Erro no reenvio do evento: " & ex.Message, MsgBoxStyle.Critical, "Folha.Net")
+        Finally
+            If Rst.State = ObjectStateEnum.adStateOpen Then
+                Rst.Close()
+            End If
         End Try
 
     End Sub
