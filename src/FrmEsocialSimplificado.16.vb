@@ -13,8 +13,7 @@ Partial Public Class FrmEsocialSimplificado
 
             Dim sSql As String = String.Empty
             Dim rsSelect As New ADODB.Recordset
-            ' Declared outside the loop, so an unlisted code in column 11 keeps the previous
-            ' selected item's value, or 0 on the first item.
+            ' Declared outside the loop; items with an unlisted code in column 11 are skipped.
             Dim codigoEvento As Integer = 0
             Dim pkey As String = String.Empty
             Dim reciboAtivo As String = String.Empty
@@ -88,6 +87,8 @@ Partial Public Class FrmEsocialSimplificado
                         codigoEvento = "5002"
                     ElseIf item.SubItems(11).Text.ToString.Trim = "5003" Then
                         codigoEvento = "5003"
+                    Else
+                        Continue For
                     End If
 
                     ' Columns used: 16 is the active receipt, 3 the batch status and 8 the
@@ -158,19 +159,22 @@ Partial Public Class FrmEsocialSimplificado
                         sSql = sSql & "'" & codigoEvento & "', "
                         sSql = sSql & "'" & reciboAtivo.Replace("\", "\\").Replace("'", "''") & "', "
                         sSql = sSql & "NULL) "
-                        ' If this insert fails, the error is dropped and the file generation below
-                        ' still runs with this pkey.
-                        Call classMySQL.Executar(sSql, True, True, 0)
+                        ' If this insert fails, the error is shown and this item is skipped.
+                        If Not classMySQL.Executar(sSql, True, True, 0) Then
+                            MsgBox(classMySQL.UltimoErro, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                            Continue For
+                        End If
 
 
                     Catch ex As Exception
-
+                        MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                        Continue For
                     End Try
 
                     ' Each generator receives the pkey of the row just inserted. Status becomes
                     ' 'Enviado' only when the generator returns True; otherwise the row stays at
                     ' eSocialPendenteEnvio.
-                    Dim enviaarquivo As New frmGeracaoArquivoESocial
+                    Using enviaarquivo As New frmGeracaoArquivoESocial
 
                     If codigoEvento = "1000" Then
                         If enviaarquivo.GerarS1000(1, pkey, 3) = True Then
@@ -204,12 +208,14 @@ Partial Public Class FrmEsocialSimplificado
 
                     End If
 
+                    End Using
+
                 End If
 
             Next
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
         End Try
 
     End Sub
