@@ -119,10 +119,11 @@ Partial Public Class FrmEsocialSimplificado
                     COD_IDENTIFICADOR = li.SubItems(8).Text.ToString.Trim
                     TIPO_COMPETENCIA = li.SubItems(13).Text.ToString.Trim
                     ID_EVENTO = li.SubItems(10).Text.ToString.Trim
+                    COMPETENCIA = String.Empty
 
-                    ' S-1298 and S-1299 are refused before the confirmation prompt, and nothing is
-                    ' recorded for them.
-                    If cont = CDbl("1298") Or cont = CDbl("1299") Then
+                    ' S-1298, S-1299 and the codes with no generator below are refused before the
+                    ' confirmation prompt, and nothing is recorded for them.
+                    If cont = CDbl("1298") Or cont = CDbl("1299") Or cont = CDbl("1030") Or cont = CDbl("1050") Or cont = CDbl("1300") Or cont = CDbl("2250") Or cont = CDbl("2299") Then
                         MsgBox("Evento não está autorizado a utilizar este layout", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
                         Exit Sub
                     End If
@@ -165,8 +166,8 @@ Partial Public Class FrmEsocialSimplificado
                         RS_EVENTOS.Close()
                     End If
 
-                    ' Any failure of this insert is ignored. Generation below still runs with the
-                    ' pkey just created, and the status Update then matches no row.
+                    ' Any failure of this insert is reported and leaves the handler, so no file is
+                    ' generated without its tracking row.
                     Try
                         contEventos = contEventos + 1
 
@@ -199,10 +200,14 @@ Partial Public Class FrmEsocialSimplificado
                         sql += "'" & EscaparSql(IDRecibo) & "', "
                         sql += "NULL) "
 
-                        classMySQL.Executar(sql, True, True, 0)
+                        If Not classMySQL.Executar(sql, True, True, 0) Then
+                            MsgBox("Erro ao registrar o evento de retificação: " & classMySQL.UltimoErro, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                            Exit Sub
+                        End If
 
                     Catch ex As Exception
-
+                        MsgBox("Erro ao registrar o evento de retificação: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                        Exit Sub
                     End Try
 
                     ' A new generator form is created for each processed row.
@@ -226,7 +231,7 @@ Partial Public Class FrmEsocialSimplificado
 
                     If cont = CDbl("1010") Then
                         ' CInt throws when the identifier in column 8 is not numeric. The outer
-                        ' Catch then ends the handler with no message, and the row inserted above
+                        ' Catch then reports the error and ends the handler, and the row inserted above
                         ' stays pending.
                         If frm.GerarS1010(1, CInt(COD_IDENTIFICADOR), pkey, 2) = True Then
                             sql = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & pkey & "' "
@@ -253,6 +258,7 @@ Partial Public Class FrmEsocialSimplificado
                                 COMPETENCIA = Replace(RS_EVENTOS.Fields("competencia").Value, "-", "")
                             Catch ex As Exception
                                 MsgBox("Erro na obtenção da competência.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                                RS_EVENTOS.Close()
                                 Exit Sub
                             End Try
                         End If
@@ -260,8 +266,8 @@ Partial Public Class FrmEsocialSimplificado
                             RS_EVENTOS.Close()
                         End If
 
-                        ' Also covers a lookup that returned no row, since COMPETENCIA then keeps
-                        ' its earlier value.
+                        ' Also covers a lookup that returned no row, since COMPETENCIA is cleared for
+                        ' each row and then stays empty.
                         If COMPETENCIA = String.Empty Then
                             MsgBox("Erro na obtenção da competência.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
                             Exit Sub
@@ -290,6 +296,7 @@ Partial Public Class FrmEsocialSimplificado
                                 COMPETENCIA = Replace(RS_EVENTOS.Fields("competencia").Value, "-", "")
                             Catch ex As Exception
                                 MsgBox("Erro na obtenção da competência.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                                RS_EVENTOS.Close()
                                 Exit Sub
                             End Try
                         End If
@@ -330,6 +337,7 @@ Partial Public Class FrmEsocialSimplificado
                                 COMPETENCIA = Microsoft.VisualBasic.Mid(COMPETENCIA, 7, 4) & "-" & Microsoft.VisualBasic.Mid(COMPETENCIA, 4, 2)
                             Catch ex As Exception
                                 MsgBox("Erro na obtenção da competência.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                                RS_EVENTOS.Close()
                                 Exit Sub
                             End Try
                         End If
@@ -359,6 +367,7 @@ Partial Public Class FrmEsocialSimplificado
                                 ano_aquisicao_provento_ferias = Microsoft.VisualBasic.Left(RS_EVENTOS.Fields("apuracao").Value, 10)
                             Catch ex As Exception
                                 MsgBox("Erro na obtenção das informações da tabela do eSocial.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                                RS_EVENTOS.Close()
                                 Exit Sub
                             End Try
                         End If
@@ -422,6 +431,7 @@ Partial Public Class FrmEsocialSimplificado
                                 COD_IDENTIFICADOR = Microsoft.VisualBasic.Left(RS_EVENTOS.Fields("matricula").Value, 10)
                             Catch ex As Exception
                                 MsgBox("Erro na obtenção do colaborador.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                                RS_EVENTOS.Close()
                                 Exit Sub
                             End Try
                         End If
@@ -446,6 +456,7 @@ Partial Public Class FrmEsocialSimplificado
                                 COD_IDENTIFICADOR = Microsoft.VisualBasic.Left(RS_EVENTOS.Fields("id_monitoramento_saude").Value, 10)
                             Catch ex As Exception
                                 MsgBox("Erro na obtenção do colaborador.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                                RS_EVENTOS.Close()
                                 Exit Sub
                             End Try
                         End If
@@ -470,6 +481,7 @@ Partial Public Class FrmEsocialSimplificado
                                 COMPETENCIA = Microsoft.VisualBasic.Mid(COMPETENCIA, 7, 4) & "-" & Microsoft.VisualBasic.Mid(COMPETENCIA, 4, 2)
                             Catch ex As Exception
                                 MsgBox("Erro na obtenção da competência.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                                RS_EVENTOS.Close()
                                 Exit Sub
                             End Try
                         End If
@@ -495,6 +507,7 @@ Partial Public Class FrmEsocialSimplificado
                                 COD_IDENTIFICADOR = RS_EVENTOS.Fields("matricula").Value
                             Catch ex As Exception
                                 MsgBox("Erro na obtenção da competência.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                                RS_EVENTOS.Close()
                                 Exit Sub
                             End Try
                         End If
@@ -541,6 +554,7 @@ Partial Public Class FrmEsocialSimplificado
                                 EVENTO_ORIGEM = RS_EVENTOS.Fields("evento_origem").Value
                             Catch ex As Exception
                                 MsgBox("Erro na obtenção das informações da tabela do eSocial.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                                RS_EVENTOS.Close()
                                 Exit Sub
                             End Try
                         End If
@@ -549,7 +563,7 @@ Partial Public Class FrmEsocialSimplificado
                         End If
 
                         ' Here the receipt and evento_origem also go through CInt, so both must be
-                        ' numeric. Otherwise the outer Catch ends the handler silently.
+                        ' numeric. Otherwise the outer Catch reports the error and ends the handler.
                         If frm.GerarS5002(CInt(COD_IDENTIFICADOR), COMPETENCIA, 1, CInt(IDRecibo), CInt(EVENTO_ORIGEM), pkey, 2) = True Then
                             sql = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & pkey & "' "
                             classMySQL.Executar(sql, True, True, 0)
@@ -568,6 +582,7 @@ Partial Public Class FrmEsocialSimplificado
                                 EVENTO_ORIGEM = RS_EVENTOS.Fields("evento_origem").Value
                             Catch ex As Exception
                                 MsgBox("Erro na obtenção das informações da tabela do eSocial.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                                RS_EVENTOS.Close()
                                 Exit Sub
                             End Try
                         End If
@@ -583,7 +598,7 @@ Partial Public Class FrmEsocialSimplificado
                 End If
             Next
         Catch ex As Exception
-
+            MsgBox("Erro ao gerar o evento de retificação: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
         End Try
     End Sub
 
