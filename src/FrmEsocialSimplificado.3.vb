@@ -22,15 +22,15 @@ Partial Public Class FrmEsocialSimplificado
     ''' status and type checkboxes restrict the rows.
     ''' </summary>
     Private Sub CarregarEventos()
-        ' Any exception ends the method without a message. lvEventos keeps the rows added up to
+        ' Any exception ends the method with a message. lvEventos keeps the rows added up to
         ' that point.
+        ' One recordset is used for both the configuration read and the event query, and it is
+        ' closed after each.
+        Dim Rst As New ADODB.Recordset
         Try
             'Esta função irá carregar eventos já gravados a partir da tabela eventosEsocial que foram gerados -------------------------------------------------
 
             Dim Sql As String = String.Empty
-            ' One recordset is used for both the configuration read and the event query, and it is
-            ' closed after each.
-            Dim Rst As New ADODB.Recordset
             Dim dGeracao As String = String.Empty
             Dim dEnvio As String = String.Empty
             Dim dProcessamento As String = String.Empty
@@ -38,6 +38,7 @@ Partial Public Class FrmEsocialSimplificado
             Dim sCodigosTipo As String = String.Empty
             Dim dData As String = String.Empty
             Dim Ambiente As String = String.Empty
+            Dim sFiltroRetorno As String = String.Empty
 
             ' The configuration is read into Rst before the main query. Rst is reused for that
             ' query, so it is closed right after.
@@ -65,7 +66,7 @@ Partial Public Class FrmEsocialSimplificado
             sCodigosTransmissao = "'0', "
 
             ' 'Enviado - Aguardando processamento', 'Processado' and 'Autorizado' all add the same
-            ' code '201'. The SQL filter tests only codigo_geracao, and those three states differ
+            ' code '201'. For them the SQL filter tests only codigo_geracao, and those three states differ
             ' only in codigo_retorno and descricao_retorno, so checking any one of them lists all
             ' three. A code added more than once in the IN list does not change the result.
             For Each Li As ListViewItem In lvTransmissao.Items
@@ -80,10 +81,10 @@ Partial Public Class FrmEsocialSimplificado
                 If Li.Checked And Li.Text = "Autorizado" Then
                     sCodigosTransmissao = sCodigosTransmissao & "'201', "
                 End If
-                ' The status filter matches these codes against codigo_geracao. In the CASE, the
-                ' label 'Rejeitado no processamento' comes from codigo_retorno = '407'.
+                ' This status is matched on codigo_retorno, because in the CASE the label
+                ' 'Rejeitado no processamento' comes from codigo_retorno = '407'.
                 If Li.Checked And Li.Text = "Rejeitado no processamento" Then
-                    sCodigosTransmissao = sCodigosTransmissao & "'406', '407', "
+                    sFiltroRetorno = "or ev.codigo_retorno='407' "
                 End If
                 If Li.Checked And Li.Text = "Rejeitado no envio" Then
                     sCodigosTransmissao = sCodigosTransmissao & "'401', '402', '403', '404', '405', "
@@ -226,12 +227,14 @@ Partial Public Class FrmEsocialSimplificado
             ' The transmission filter is added only while cbMarcarTodosTransmissao is checked.
             ' When it is unchecked, this branch is not restricted by status.
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 ' The second closing parenthesis ends the branch opened with "(Select". The same
                 ' text closes every branch below.
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             ' Every branch from here to the S-3000 one repeats the first branch with only the
             ' per-event table and its event code changed. A change to the CASE, the column list or
@@ -256,10 +259,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_1005 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '1005' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -281,10 +286,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_1010 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '1010' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -306,10 +313,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_1020 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '1020' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -331,10 +340,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_1030 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '1030' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -356,10 +367,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_1050 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '1050' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -381,10 +394,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_1200 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '1200' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -406,10 +421,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_1210 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '1210' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -431,10 +448,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_1270 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '1270' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -456,10 +475,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_1280 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '1280' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -481,10 +502,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_1298 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '1298' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -506,10 +529,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_1299 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '1299' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -531,10 +556,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_1300 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '1300' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -556,10 +583,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_2190 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '2190' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -581,10 +610,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_2200 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '2200' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -606,10 +637,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_2205 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '2205' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -631,10 +664,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_2206 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '2206' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -656,10 +691,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_2210 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '2210' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -681,10 +718,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_2220 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '2220' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -706,10 +745,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_2230 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '2230' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -731,10 +772,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_2240 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '2240' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -756,10 +799,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_2250 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '2250' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -781,10 +826,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_2299 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '2299' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -806,10 +853,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_2300 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '2300' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -831,10 +880,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_2306 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '2306' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
             Sql = Sql & "UNION "
             Sql = Sql & "(Select e.id, e.evento As tipo, e.usuario, "
@@ -856,10 +907,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_2399 ev ON e.id_arquivo_esocial = ev.id And e.evento_arquivo_esocial = '2399' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
 
 
@@ -886,10 +939,12 @@ Partial Public Class FrmEsocialSimplificado
             Sql = Sql & "Inner Join arquivo_esocial_s_3000 ev ON e.id_arquivo_esocial = ev.id And substring(e.evento,1,6) = 'S-3000' "
             Sql = Sql & "Where 1 = 1 "
             If cbMarcarTodosTransmissao.Checked Then
-                Sql = Sql & "And ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") "
+                Sql = Sql & "And (ev.codigo_geracao in (" & sCodigosTransmissao.Trim & ") " & sFiltroRetorno & ") "
             End If
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
 
 
@@ -912,17 +967,19 @@ Partial Public Class FrmEsocialSimplificado
 
             If cbMarcarTodosTipo.Checked Then
                 Sql = Sql & "And (" & sCodigosTipo.Trim & ")) "
+            Else
+                Sql = Sql & ") "
             End If
 
             ' Placed after the last parenthesized branch, this ORDER BY sorts the whole union by
             ' id, highest first.
             Sql = Sql & "Order By Id Desc "
 
-            ' The list is cleared only when the query returns rows. With zero rows, or a failed
-            ' query, lvEventos keeps whatever it showed before.
+            ' The list is cleared whenever the query runs. After a failed query, lvEventos keeps
+            ' whatever it showed before.
             If classMySQL.Consultar(Sql, Rst, True, True) Then
+                lvEventos.Items.Clear()
                 If Rst.RecordCount > 0 Then
-                    lvEventos.Items.Clear()
                     Do While Not Rst.EOF
                         ' These strings only decide whether a date column gets a value. The
                         ' pending branch returns '' rather than NULL for data_geracao and
@@ -944,17 +1001,17 @@ Partial Public Class FrmEsocialSimplificado
                         lvEventos.Items(lvEventos.Items.Count - 1).SubItems.Add(IIf(IsDBNull(Rst.Fields("usuario").Value), "", Rst.Fields("usuario").Value))
                         lvEventos.Items(lvEventos.Items.Count - 1).SubItems.Add(IIf(IsDBNull(Rst.Fields("situacao").Value), "", Rst.Fields("situacao").Value))
                         If dGeracao <> String.Empty Then
-                            lvEventos.Items(lvEventos.Items.Count - 1).SubItems.Add(Format(CDate(Rst.Fields("data_geracao").Value), "dd/MM/yyyy hh:mm:ss"))
+                            lvEventos.Items(lvEventos.Items.Count - 1).SubItems.Add(Format(CDate(Rst.Fields("data_geracao").Value), "dd/MM/yyyy HH:mm:ss"))
                         Else
                             lvEventos.Items(lvEventos.Items.Count - 1).SubItems.Add("")
                         End If
                         If dEnvio <> String.Empty Then
-                            lvEventos.Items(lvEventos.Items.Count - 1).SubItems.Add(Format(CDate(Rst.Fields("data_envio").Value), "dd/MM/yyyy hh:mm:ss"))
+                            lvEventos.Items(lvEventos.Items.Count - 1).SubItems.Add(Format(CDate(Rst.Fields("data_envio").Value), "dd/MM/yyyy HH:mm:ss"))
                         Else
                             lvEventos.Items(lvEventos.Items.Count - 1).SubItems.Add("")
                         End If
                         If dProcessamento <> String.Empty Then
-                            lvEventos.Items(lvEventos.Items.Count - 1).SubItems.Add(Format(CDate(Rst.Fields("data_processamento").Value), "dd/MM/yyyy hh:mm:ss"))
+                            lvEventos.Items(lvEventos.Items.Count - 1).SubItems.Add(Format(CDate(Rst.Fields("data_processamento").Value), "dd/MM/yyyy HH:mm:ss"))
                         Else
                             lvEventos.Items(lvEventos.Items.Count - 1).SubItems.Add("")
                         End If
@@ -985,7 +1042,10 @@ Partial Public Class FrmEsocialSimplificado
                 Rst.Close()
             End If
         Catch ex As Exception
-
+            If Rst.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                Rst.Close()
+            End If
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 #End Region
