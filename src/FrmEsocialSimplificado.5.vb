@@ -7,8 +7,8 @@ Partial Public Class FrmEsocialSimplificado
 
     ''' <summary>
     ''' Reads the single S-1010 pay item row with this id into locals. When the query fails or no
-    ''' row matches, it returns without loading anything. Exceptions end in the empty Catch, so the
-    ''' caller only sees the Boolean result.
+    ''' row matches, it returns without loading anything. Exceptions are shown in a message box
+    ''' before the function returns False.
     ''' </summary>
     Public Function MostrarEvento1010(ByVal vIdEvento As Long) As Boolean
         Try
@@ -44,14 +44,17 @@ Partial Public Class FrmEsocialSimplificado
                     vIrrf = IIf(IsDBNull(rsEvento("incide_irrf").Value), "", rsEvento("incide_irrf").Value)
                     vFgts = IIf(IsDBNull(rsEvento("incide_fgts").Value), "", rsEvento("incide_fgts").Value)
                     vInss = IIf(IsDBNull(rsEvento("incide_inss").Value), "", rsEvento("incide_inss").Value)
+                    rsEvento.Close()
+                    MostrarEvento1010 = True
                 Else
+                    rsEvento.Close()
                     Exit Function
                 End If
             Else
                 Exit Function
             End If
         Catch ex As Exception
-
+            MsgBox("Erro ao carregar o evento S-1010: " & ex.Message, MsgBoxStyle.Critical, "Folha.Net")
         End Try
     End Function
 
@@ -88,14 +91,17 @@ Partial Public Class FrmEsocialSimplificado
                     vTerceiros = IIf(IsDBNull(rsEvento("codigo_terceiros").Value), "", rsEvento("codigo_terceiros").Value)
                     vTipo = IIf(IsDBNull(rsEvento("tipo").Value), "", rsEvento("tipo").Value)
                     vInscricao = IIf(IsDBNull(rsEvento("inscricao").Value), "", rsEvento("inscricao").Value)
+                    rsEvento.Close()
+                    MostrarEvento1020 = True
                 Else
+                    rsEvento.Close()
                     Exit Function
                 End If
             Else
                 Exit Function
             End If
         Catch ex As Exception
-
+            MsgBox("Erro ao carregar o evento S-1020: " & ex.Message, MsgBoxStyle.Critical, "Folha.Net")
         End Try
     End Function
 
@@ -123,14 +129,17 @@ Partial Public Class FrmEsocialSimplificado
                     vCodigo = IIf(IsDBNull(rsEvento("codigo_cargo").Value), "", rsEvento("codigo_cargo").Value)
                     vDescricao = IIf(IsDBNull(rsEvento("descricao_cargo").Value), "", rsEvento("descricao_cargo").Value)
                     vCBO = IIf(IsDBNull(rsEvento("cbo").Value), "", rsEvento("cbo").Value)
+                    rsEvento.Close()
+                    MostrarEvento1030 = True
                 Else
+                    rsEvento.Close()
                     Exit Function
                 End If
             Else
                 Exit Function
             End If
         Catch ex As Exception
-
+            MsgBox("Erro ao carregar o evento S-1030: " & ex.Message, MsgBoxStyle.Critical, "Folha.Net")
         End Try
     End Function
 
@@ -176,14 +185,17 @@ Partial Public Class FrmEsocialSimplificado
                     vSaidaIntervalo = IIf(IsDBNull(rsEvento("saida_intervalo").Value), "", rsEvento("saida_intervalo").Value)
                     vRetornoIntervalo = IIf(IsDBNull(rsEvento("retorno_intervalo").Value), "", rsEvento("retorno_intervalo").Value)
                     vDuracaoIntervalo = IIf(IsDBNull(rsEvento("duracao_intervalo").Value), "", rsEvento("duracao_intervalo").Value)
+                    rsEvento.Close()
+                    MostrarEvento1050 = True
                 Else
+                    rsEvento.Close()
                     Exit Function
                 End If
             Else
                 Exit Function
             End If
         Catch ex As Exception
-
+            MsgBox("Erro ao carregar o evento S-1050: " & ex.Message, MsgBoxStyle.Critical, "Folha.Net")
         End Try
     End Function
 
@@ -192,12 +204,13 @@ Partial Public Class FrmEsocialSimplificado
     ''' fills in the dependants list.
     ''' </summary>
     Public Function MostrarEvento1200(ByVal vIdEvento As Long) As Boolean
+        Dim tabelaTemp As String = String.Empty
         Try
             Dim sSql As String = String.Empty
             Dim rsEvento As New Recordset
             ' The name includes the current date and time of day, so repeated calls give different
             ' table names.
-            Dim tabelaTemp As String = "Evento1200_Temp_" & usuario.ToString & Now.Date & Now.TimeOfDay.ToString
+            tabelaTemp = "Evento1200_Temp_" & Modulos.classPrincipal.usuario.id & "_" & Now.ToString("yyyyMMddHHmmssfff")
             Dim vDependentes As String = String.Empty
             Dim numero As Integer = 0
 
@@ -244,6 +257,7 @@ Partial Public Class FrmEsocialSimplificado
             sSql &= "Where ev.id = '" & vIdEvento & "' "
             If Not Executar(sSql, True, True, 0) Then
                 MsgBox("Erro ao salvar registro na tabela temporária do eSocial.", MsgBoxStyle.Critical, "Folha.Net")
+                If ExisteTabela(tabelaTemp) Then ExcluirTabela(tabelaTemp)
                 ' The cursor is reset before each early exit, so the form does not stay with a
                 ' busy cursor.
                 Me.Cursor = Cursors.Default
@@ -255,7 +269,7 @@ Partial Public Class FrmEsocialSimplificado
             ' '01' are left out. Each entry starts with its code, and entries are sorted by it, so
             ' "02 A" comes before "03 B".
             sSql = "Select concat(substring(cc.parentesco,1,2), ' ', cc.nome) As dependente "
-            sSql &= "From " & mySqlDataBase & "." & tabelaTemp & " temp "
+            sSql &= "From (Select Distinct matricula_colaborador From " & mySqlDataBase & "." & tabelaTemp & ") temp "
             sSql &= "Inner Join " & mySqlDataBase & ".`colaborador_convenio` cc ON temp.matricula_colaborador = cc.id_colaborador "
             sSql &= "Where substring(cc.parentesco,1,2) <> '01' "
             sSql &= "Order By substring(cc.parentesco,1,2) "
@@ -276,6 +290,7 @@ Partial Public Class FrmEsocialSimplificado
                         rsEvento.MoveNext()
                     Loop
                 End If
+                rsEvento.Close()
             End If
 
             ' With no dependants the Update is skipped, and the column stays NULL.
@@ -287,6 +302,7 @@ Partial Public Class FrmEsocialSimplificado
                 sSql &= "SET dependentes = '" & Replace(vDependentes, "'", "''") & "' "
                 If Not Executar(sSql, True, True, 0) Then
                     MsgBox("Erro ao salvar os dependentes na tabela temporária do eSocial.", MsgBoxStyle.Critical, "Folha.Net")
+                    If ExisteTabela(tabelaTemp) Then ExcluirTabela(tabelaTemp)
                     Me.Cursor = Cursors.Default
                     MostrarEvento1200 = False
                     Exit Function
@@ -297,13 +313,16 @@ Partial Public Class FrmEsocialSimplificado
             If ExisteTabela(tabelaTemp) Then
                 ExcluirTabela(tabelaTemp)
             End If
+            MostrarEvento1200 = True
         Catch ex As Exception
+            MsgBox("Erro ao carregar o evento S-1200: " & ex.Message, MsgBoxStyle.Critical, "Folha.Net")
+            If tabelaTemp <> String.Empty AndAlso ExisteTabela(tabelaTemp) Then ExcluirTabela(tabelaTemp)
         End Try
     End Function
 
     ''' <summary>
-    ''' Loads one S-1210 payment. vIdEvento selects the row for the info_complementar lookup and the
-    ''' vacation query, while the payroll query filters on vEvento.
+    ''' Loads one S-1210 payment. vIdEvento selects the row for the info_complementar lookup and for
+    ''' both the vacation and the payroll queries.
     ''' </summary>
     Public Function MostrarEvento1210(ByVal vEvento As Long, ByVal vIdEvento As Long) As Boolean
         Try
@@ -361,7 +380,7 @@ Partial Public Class FrmEsocialSimplificado
                 sSql &= "Inner Join " & mySqlDataBase & ".`colaborador` c ON ev.matricula_colaborador = c.id "
                 sSql &= "Inner Join " & mySqlDataBase & ".`folha` f ON ev.matricula_colaborador = f.id_colaborador And ev.competencia = f.ano_mes "
                 sSql &= "Inner Join " & mySqlDataBase & ".`folha_det` fdet ON f.id = fdet.id_folha "
-                sSql &= "Where ev.id = '" & vEvento & "' "
+                sSql &= "Where ev.id = '" & vIdEvento & "' "
             End If
             If Consultar(sSql, rsEvento, True, True) Then
                 ' Only the first row is read. When the folha has several folha_det lines, only the
@@ -373,14 +392,17 @@ Partial Public Class FrmEsocialSimplificado
                     vApuracao = IIf(IsDBNull(rsEvento("tipo_calculo").Value), "", rsEvento("tipo_calculo").Value)
                     vPagto = IIf(IsDBNull(rsEvento("dtPagto").Value), "", rsEvento("dtPagto").Value)
                     vValor = IIf(IsDBNull(rsEvento("valor").Value), "", rsEvento("valor").Value)
+                    rsEvento.Close()
+                    MostrarEvento1210 = True
                 Else
+                    rsEvento.Close()
                     Exit Function
                 End If
             Else
                 Exit Function
             End If
         Catch ex As Exception
-
+            MsgBox("Erro ao carregar o evento S-1210: " & ex.Message, MsgBoxStyle.Critical, "Folha.Net")
         End Try
     End Function
 
