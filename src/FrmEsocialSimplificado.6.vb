@@ -70,6 +70,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, "arquivo_esocial_s_1270", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
 
         End Try
     End Function
@@ -107,6 +108,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, "arquivo_esocial_s_1280", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
 
         End Try
     End Function
@@ -137,6 +139,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, "arquivo_esocial_s_1298", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
 
         End Try
     End Function
@@ -166,6 +169,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, "arquivo_esocial_s_1299", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
 
         End Try
     End Function
@@ -203,6 +207,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, "arquivo_esocial_s_1300", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
 
         End Try
     End Function
@@ -248,6 +253,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, "arquivo_esocial_s_2190", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
 
         End Try
     End Function
