@@ -10,9 +10,9 @@ Partial Public Class FrmEsocialSimplificado
     ''' stay empty.
     ''' </summary>
     Public Function MostrarEvento2200(vIdEvento As Long) As Boolean
+        Dim rs As New ADODB.Recordset
         Try
             Dim vSql As String = String.Empty
-            Dim rs As New ADODB.Recordset
             Dim vMatricula As String = String.Empty
             Dim vNome As String = String.Empty
             Dim vPisPasep As String = String.Empty
@@ -124,7 +124,9 @@ Partial Public Class FrmEsocialSimplificado
 
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+        Finally
+            If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
         End Try
     End Function
 
@@ -133,9 +135,9 @@ Partial Public Class FrmEsocialSimplificado
     ''' while every other value comes from the colaborador's current data.
     ''' </summary>
     Public Function MostrarEvento2205(vIdEvento As Long) As Boolean
+        Dim rs As New ADODB.Recordset
         Try
             Dim vSql As String = String.Empty
-            Dim rs As New ADODB.Recordset
             Dim vDataAlteracao As String = String.Empty
             Dim vMatricula As String = String.Empty
             Dim vNome As String = String.Empty
@@ -217,7 +219,9 @@ Partial Public Class FrmEsocialSimplificado
 
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+        Finally
+            If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
         End Try
     End Function
 
