@@ -11,9 +11,9 @@ Partial Public Class FrmEsocialSimplificado
     ''' strings.
     ''' </summary>
     Public Function MostrarEvento2206(vIdEvento As Long) As Boolean
+        Dim vRs As New ADODB.Recordset
         Try
             Dim vSql As String = ""
-            Dim vRs As New ADODB.Recordset
             Dim vDataAlteracao As String = ""
             Dim vMatricula As String = ""
             Dim vNome As String = ""
@@ -83,7 +83,9 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+        Finally
+            If vRs.State = ADODB.ObjectStateEnum.adStateOpen Then vRs.Close()
         End Try
     End Function
 
@@ -96,9 +98,9 @@ Partial Public Class FrmEsocialSimplificado
     ''' strings.
     ''' </summary>
     Public Function MostrarEvento2210(vIdEvento As Long) As Boolean
+        Dim vRs As New ADODB.Recordset
         Try
             Dim vSql As String = ""
-            Dim vRs As New ADODB.Recordset
             Dim vCpf As String = ""
             Dim vMatricula As String = ""
             Dim vDataAfastamento As String = ""
@@ -189,7 +191,9 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+        Finally
+            If vRs.State = ADODB.ObjectStateEnum.adStateOpen Then vRs.Close()
         End Try
     End Function
 
