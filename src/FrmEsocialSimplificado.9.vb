@@ -88,6 +88,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Folha.Net")
         End Try
     End Function
 
@@ -139,6 +140,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Folha.Net")
         End Try
     End Function
 
@@ -217,6 +219,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Folha.Net")
         End Try
     End Function
 
@@ -267,6 +270,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Folha.Net")
         End Try
     End Function
 
