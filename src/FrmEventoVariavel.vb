@@ -3,6 +3,8 @@ Imports Modulos.classPrincipal
 Imports Modulos.classMySQL
 Public Class FrmEventoVariavel
 
+    Private eventoSalvo As Boolean
+
     Private Sub btFechar_Click( _
                     ByVal sender As System.Object, _
                     ByVal e As System.EventArgs) Handles btFechar.Click
@@ -192,6 +194,8 @@ Public Class FrmEventoVariavel
 
             End While
 
+            rs.Close()
+
         End If
 
     End Sub
@@ -353,12 +357,14 @@ Public Class FrmEventoVariavel
         Dim quantidade As Decimal
         Dim valor As Decimal
 
-        ' The quantity box may hold "." group separators and a "," decimal. Both are normalised
+        eventoSalvo = False
+
+        ' The quantity and value boxes may hold "." group separators and a "," decimal. Both are normalised
         ' before the invariant-culture parse: "1.234,50" becomes "1234.50". Any failed parse
         ' cancels the save before SQL is built.
         If Not Integer.TryParse(txtCodigoEvento.Text, idEvento) _
             OrElse Not Decimal.TryParse(Replace(Replace(txtQuantEvento.Text, ".", ""), ",", "."), Globalization.NumberStyles.Number, Globalization.CultureInfo.InvariantCulture, quantidade) _
-            OrElse Not Decimal.TryParse(txtValor.Text.Replace(",", "."), Globalization.NumberStyles.Number, Globalization.CultureInfo.InvariantCulture, valor) Then
+            OrElse Not Decimal.TryParse(Replace(Replace(txtValor.Text, ".", ""), ",", "."), Globalization.NumberStyles.Number, Globalization.CultureInfo.InvariantCulture, valor) Then
             MsgBox("Problemas ao salvar o Evento.", MsgBoxStyle.Exclamation, "Processo cancelado")
             Return
         End If
@@ -399,6 +405,7 @@ Public Class FrmEventoVariavel
         If Not Executar(sSql, True, True, 0) Then
             MsgBox("Problemas ao salvar o Evento.", MsgBoxStyle.Exclamation, "Processo cancelado")
         Else
+            eventoSalvo = True
         End If
 
     End Sub
@@ -482,7 +489,7 @@ Public Class FrmEventoVariavel
         End If
 
         If txtMesAnoReferencia.Text.Length <= 0 Then
-            mensagem = "Mês/Ano é obrigatório." & vbNewLine
+            mensagem = mensagem & "Mês/Ano é obrigatório." & vbNewLine
             VerificarCampos = False
         End If
     End Function
@@ -501,6 +508,8 @@ Public Class FrmEventoVariavel
         txtDataReferencia.Visible = False
         lblDataReferencia.Visible = False
         chkConfiguracaoAbono.Visible = False
+        chkConfiguracaoAbono.Checked = False
+        txtQuantEvento.Enabled = True
 
     End Sub
 
@@ -609,11 +618,13 @@ Public Class FrmEventoVariavel
 
             AddEvento(txtCodigoColaborador.Text)
 
-            MsgBox("Evento salvo com sucesso.", MsgBoxStyle.Information, "Folha.Net")
-            limparCampos()
-            ' The list is reloaded from the database so it shows the stored row, including the
-            ' columns copied from evento.
-            LocalizarEventosAtuais()
+            If eventoSalvo Then
+                MsgBox("Evento salvo com sucesso.", MsgBoxStyle.Information, "Folha.Net")
+                limparCampos()
+                ' The list is reloaded from the database so it shows the stored row, including the
+                ' columns copied from evento.
+                LocalizarEventosAtuais()
+            End If
 
         End If
 
