@@ -12,6 +12,8 @@ Imports folha.NET.modVariavelPesq
 ''' </summary>
 Public Class FrmEventosAutonomo
 
+    Private eventoSalvo As Boolean
+
     Private Sub btFechar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btFechar.Click
         Me.Close()
     End Sub
@@ -120,7 +122,7 @@ Public Class FrmEventosAutonomo
         ' This swaps "MMYYYY" into YYYYMM: "032024" gives Mid(3,4) = "2024" and Mid(1,2) = "03",
         ' so 202403. AddEvento and VerificarEventExistente build ano_mes the same way, and the
         ' three must stay in step.
-        mesAno = Mid(txtMesAnoReferencia.Text, 3, 4) & Mid(txtMesAnoReferencia.Text, 1, 2)
+        mesAno = Val(Mid(txtMesAnoReferencia.Text, 3, 4) & Mid(txtMesAnoReferencia.Text, 1, 2))
 
         strSQL = "SELECT * "
         strSQL = strSQL & "FROM autonomo_evento "
@@ -197,7 +199,7 @@ Public Class FrmEventosAutonomo
     End Sub
 
     Private Sub DelEvento(ByVal id As Double, ByVal id_autonomo As Double)
-        Dim strDel As String = "delete from autonomo_evento where id_autonomo =" & id_autonomo & " And id_evento=" & id
+        Dim strDel As String = "delete from autonomo_evento where id_autonomo =" & id_autonomo & " And id_evento=" & id & " And ano_mes=" & Val(Mid(txtMesAnoReferencia.Text, 3, 4) & Mid(txtMesAnoReferencia.Text, 1, 2))
         classMySQL.Executar(strDel, True, True, 0)
     End Sub
 
@@ -270,6 +272,9 @@ Public Class FrmEventosAutonomo
         End If
 
         AddEvento(txtCodigoColaborador.Text)
+        If Not eventoSalvo Then
+            Exit Sub
+        End If
 
         MsgBox("Evento salvo com sucesso.", MsgBoxStyle.Information, "Folha.Net")
 
@@ -282,6 +287,11 @@ Public Class FrmEventosAutonomo
     Private Function VerificarCampos(ByRef mensagem As String) As Boolean
 
         VerificarCampos = True
+
+        If Not (txtCodigoColaborador.Text.Trim.Length > 0) Then
+            mensagem = "Código do autônomo é obrigatório." + vbNewLine
+            VerificarCampos = False
+        End If
 
         If Not (txtCodigoEvento.Text.Length > 0) Then
             mensagem = "Código do evento é obrigatório." + vbNewLine
@@ -323,7 +333,8 @@ Public Class FrmEventosAutonomo
         ' The type is read from the evento row when the insert runs, not from lblTipoOperacao.
         strSQL &= "tipo=(select tipo from evento where id=" & Val(txtCodigoEvento.Text) & ")"
 
-        If Not classMySQL.Executar(strSQL, True, True, 0) Then
+        eventoSalvo = classMySQL.Executar(strSQL, True, True, 0)
+        If Not eventoSalvo Then
             MsgBox("Problemas ao salvar o Evento.", MsgBoxStyle.Exclamation, "Processo cancelado")
             Exit Sub
         End If
