@@ -227,6 +227,7 @@ Public Class FrmEventosRescisao
             Exit Sub
         Else
             AddEvento(txtCodigoColaborador.Text)
+            If eventoSalvo = False Then Exit Sub
             MsgBox("Evento salvo com sucesso.", MsgBoxStyle.Information, "Folha.Net")
 
             Dim itm As New ListViewItem
@@ -289,6 +290,8 @@ Public Class FrmEventosRescisao
         Return result
     End Function
 
+    Private eventoSalvo As Boolean
+
     Private Sub AddEvento(id_colaborador As Integer)
         Dim sql As String = "insert into rescisao_evento set "
         sql &= "id_colaborador=" & id_colaborador & ","
@@ -306,7 +309,8 @@ Public Class FrmEventosRescisao
         sql &= "base_calculo=(select `base_calculo` from `evento` where `id`=" & Val(txtCodigoEvento.Text) & "),"
         sql &= "tipo_calculo=(select `tipo_calculo` from `evento` where `id`=" & Val(txtCodigoEvento.Text) & ")"
 
-        If Executar(sql, True, True, 0) = False Then
+        eventoSalvo = Executar(sql, True, True, 0)
+        If eventoSalvo = False Then
             MsgBox("Problemas ao salvar o Evento.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Processo cancelado")
             Exit Sub
         End If
