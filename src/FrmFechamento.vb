@@ -198,10 +198,12 @@ Public Class FrmFechamento
                     If (rs.Fields("mes").Value).ToString = sMesAtual Then
                         MsgBox("Esta competência já está em aberto.", vbCritical, "Folha.Net")
                         txtAno.Focus()
+                        rs.Close()
                         Exit Sub
                     Else
                         MsgBox("A competência de " & sMes.ToString.Trim.ToUpper & " / " & sAno.ToString.Trim.ToUpper & " esta em aberto, é necessário fechá-la para abrir outra competência.", vbCritical, "Folha.Net")
                         txtAno.Focus()
+                        rs.Close()
                         Exit Sub
                     End If
                 End If
@@ -265,6 +267,7 @@ Public Class FrmFechamento
 
                         MsgBox("A competência de " & sMes.ToString.Trim.ToUpper & " / " & sAno.ToString.Trim.ToUpper & " não foi aberta, é necessário abrir uma competência anterior e fechá-la antes de executar essa competência.", vbCritical, "Folha.Net")
                         txtAno.Focus()
+                        rs.Close()
                         Exit Sub
                     End If
                 End If
@@ -278,6 +281,11 @@ Public Class FrmFechamento
 
                 'Ok, tudo OK, então podemos executar a competência
                 If sCompAberto <> String.Empty Then
+                    If lvFechamentos.SelectedItems(0).SubItems(2).Text = "Sim" Then
+                        MsgBox("A competência selecionada já está fechada.", vbCritical, "Folha.Net")
+                        txtAno.Focus()
+                        Exit Sub
+                    End If
                     ' Answering No leaves the row untouched.
                     If MsgBox("Deseja realmente abrir a competência de " & sCompAberto.ToString.Trim.ToUpper & "?", vbQuestion + vbYesNo, "Abrir competência.") = vbNo Then
                         Exit Sub
@@ -358,16 +366,16 @@ Public Class FrmFechamento
                 strSql = "Select * From fechamento_competencia Where id = " & CInt(lvFechamentos.SelectedItems(0).Text)
                 If classMySQL.Consultar(strSql, rs, True, True) Then
                     If rs.RecordCount > 0 Then
-                        ' The stored state is converted to text and compared with a number. State
+                        ' The stored state is converted to text and compared as text. State
                         ' 2 (never opened) or 1 (already closed) stops the close. Otherwise,
                         ' including when the lookup returns no row, the close goes ahead.
-                        If (rs.Fields("fechado").Value).ToString = 2 Then
+                        If (rs.Fields("fechado").Value).ToString = "2" Then
                             MsgBox("A competência selecionada ainda não foi aberta.", vbCritical, "Folha.Net")
                             txtAno.Focus()
                             Exit Sub
                         End If
 
-                        If (rs.Fields("fechado").Value).ToString = 1 Then
+                        If (rs.Fields("fechado").Value).ToString = "1" Then
                             MsgBox("A competência selecionada já está fechada.", vbCritical, "Folha.Net")
                             txtAno.Focus()
                             Exit Sub
