@@ -17,9 +17,9 @@ Partial Public Class FrmGeracaoArquivoDirf
         ' text counts as accepted.
         Try
             Dim valor As String = String.Empty
-            Dim tamanho As Integer = texto.ToString.Trim.Length
-            ' The loop reads the untrimmed text but only as far as the trimmed length. An empty or
-            ' all-space value skips the loop and returns True.
+            Dim tamanho As Integer = texto.ToString.Length
+            ' The loop reads every character of the untrimmed text. An empty value skips the loop
+            ' and an all-space value returns True.
             For i As Integer = 1 To tamanho
                 valor = Mid(texto, i, 1)
                 ' Only digits reject the text. Punctuation and other symbols still pass, so
