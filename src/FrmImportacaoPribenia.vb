@@ -36,6 +36,7 @@ Public Class FrmImportacaoPribenia
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
             ' Below, only File.Exists on FileName decides whether anything is read. The value
             ' returned by ShowDialog is not checked.
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
             Dim arquivo As String = ofd.FileName
             ' The wait screen opens and the form is disabled before the file check. Every way out
@@ -172,6 +173,7 @@ Public Class FrmImportacaoPribenia
         Try
             Me.ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
             Dim arquivo As String = ofd.FileName
             telaAguarde.Show(Me)
@@ -242,6 +244,7 @@ Public Class FrmImportacaoPribenia
         Try
             Me.ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
             Dim arquivo As String = ofd.FileName
             telaAguarde.Show(Me)
@@ -309,6 +312,7 @@ Public Class FrmImportacaoPribenia
         Try
             Me.ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
             Dim arquivo As String = ofd.FileName
             telaAguarde.Show(Me)
@@ -351,7 +355,7 @@ Public Class FrmImportacaoPribenia
         sql = "update colaborador set "
         ' Comma decimals become dots first, so "1500,50" is written as 1500.50. With a thousands
         ' dot, "1.500,50" becomes "1.500.50", which NumeroSql does not parse and sends quoted.
-        sql = sql & "salario_base=" & NumeroSql(salario.Replace(",", ".")) & " "
+        sql = sql & "salario_base=" & NumeroSql(Replace(salario, ",", ".")) & " "
         sql = sql & " where id=" & NumeroSql(codFuncionario)
         If Not Modulos.classMySQL.Executar(sql, True, True, 0) Then
             Exit Sub
@@ -364,6 +368,7 @@ Public Class FrmImportacaoPribenia
         Try
             Me.ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
             Dim arquivo As String = ofd.FileName
             telaAguarde.Show(Me)
@@ -468,6 +473,7 @@ Public Class FrmImportacaoPribenia
         If AdoSortido.RecordCount > 0 Then
             id_colTipoLogradouro = AdoSortido.Fields("id").Value
         End If
+        AdoSortido.Close()
     End Sub
     ''' <summary>
     ''' Both ByRef outputs are reset to empty and 0 before the lookup. They keep those values when
@@ -484,6 +490,7 @@ Public Class FrmImportacaoPribenia
             nomeMunicipio = AdoSortido.Fields("nome").Value
             codigoEstado = AdoSortido.Fields("codIBGE_Estado").Value
         End If
+        AdoSortido.Close()
     End Sub
 
 
@@ -496,6 +503,7 @@ Public Class FrmImportacaoPribenia
         Try
             Me.ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
             Dim arquivo As String = ofd.FileName
             telaAguarde.Show(Me)
@@ -593,6 +601,7 @@ Public Class FrmImportacaoPribenia
         Try
             Me.ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
             Dim arquivo As String = ofd.FileName
             telaAguarde.Show(Me)
@@ -653,6 +662,7 @@ Public Class FrmImportacaoPribenia
         Try
             Me.ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
             Dim arquivo As String = ofd.FileName
             telaAguarde.Show(Me)
@@ -769,6 +779,7 @@ Public Class FrmImportacaoPribenia
         Try
             Me.ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
             Dim arquivo As String = ofd.FileName
             telaAguarde.Show(Me)
@@ -848,6 +859,7 @@ Public Class FrmImportacaoPribenia
             codigoSetor = AdoSortido.Fields("id_setor").Value
             codigoDepartamento = AdoSortido.Fields("id_departamento").Value
         End If
+        AdoSortido.Close()
     End Sub
 
     Private Sub menuHorario_Click(sender As Object, e As EventArgs) Handles menuHorario.Click
@@ -859,6 +871,7 @@ Public Class FrmImportacaoPribenia
         Try
             Me.ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
             Dim arquivo As String = ofd.FileName
             telaAguarde.Show(Me)
@@ -917,6 +930,7 @@ Public Class FrmImportacaoPribenia
         Try
             Me.ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
             Dim arquivo As String = ofd.FileName
             telaAguarde.Show(Me)
@@ -1031,6 +1045,7 @@ Public Class FrmImportacaoPribenia
         Try
             Me.ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
             Dim arquivo As String = ofd.FileName
             telaAguarde.Show(Me)
@@ -1117,8 +1132,8 @@ Public Class FrmImportacaoPribenia
     End Sub
 
     ''' <summary>
-    ''' Unlike the employee import, dates are written as the cell's text, without the yyyy-MM-dd
-    ''' rebuild, so what MySQL receives depends on how the cell converted to text. Race, deficiency
+    ''' Unlike the employee import, a date cell that cannot be read is not an error: a readable
+    ''' date is written as yyyy-MM-dd and any other text is written as read. Race, deficiency
     ''' and education are written as ids from the sheet, not looked up by description, and sexo is
     ''' stored as given.
     ''' </summary>
@@ -1126,8 +1141,8 @@ Public Class FrmImportacaoPribenia
         Dim sql As String = ""
         sql = "insert into autonomo set "
         sql = sql & "id=" & NumeroSql(codTerceiro) & ","
-        sql = sql & "data_nascimento='" & TextoSql(dataNascimento) & "',"
-        sql = sql & "data_admissao='" & TextoSql(dataAdmissao) & "',"
+        sql = sql & "data_nascimento='" & TextoSql(DataSql(dataNascimento)) & "',"
+        sql = sql & "data_admissao='" & TextoSql(DataSql(dataAdmissao)) & "',"
         sql = sql & "nome='" & TextoSql(nome) & "',"
 
         sql = sql & "rg='" & TextoSql(rg) & "',"
@@ -1145,7 +1160,7 @@ Public Class FrmImportacaoPribenia
         sql = sql & "id_cbo=" & NumeroSql(funcao) & ","
         sql = sql & "descricao_cbo='" & TextoSql(descr_funcao) & "',"
         sql = sql & "orgao='" & TextoSql(orgao) & "',"
-        sql = sql & "salario_base=" & NumeroSql(salario.Replace(",", ".")) & ","
+        sql = sql & "salario_base=" & NumeroSql(Replace(salario, ",", ".")) & ","
         ' horas_mes and dia_mes are fixed at 220 and 30 for every contractor. The sheet has no
         ' columns for them.
         sql = sql & "horas_mes=220, "
@@ -1167,6 +1182,7 @@ Public Class FrmImportacaoPribenia
         Try
             Me.ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
             Dim arquivo As String = ofd.FileName
             telaAguarde.Show(Me)
@@ -1285,6 +1301,7 @@ Public Class FrmImportacaoPribenia
         Try
             Me.ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
             Dim arquivo As String = ofd.FileName
             telaAguarde.Show(Me)
@@ -1374,6 +1391,7 @@ Public Class FrmImportacaoPribenia
         Try
             Me.ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
             Dim arquivo As String = ofd.FileName
             telaAguarde.Show(Me)
@@ -1477,11 +1495,11 @@ Public Class FrmImportacaoPribenia
     'Números e valores lógicos seguem como estão; outros textos vão entre aspas simples.
     Private Function NumeroSql(ByVal valor As String) As String
         Dim numero As Decimal
-        ' Nothing or a blank string is returned unchanged, so the caller's statement gets nothing
-        ' after its "=". Only salvarEventos tests for a blank cell first and leaves the column
+        ' Nothing or a blank string is written as NULL, so the caller's statement still has a
+        ' value after its "=". Only salvarEventos tests for a blank cell first and leaves the column
         ' out.
         If valor Is Nothing OrElse valor.Trim() = "" Then
-            Return valor
+            Return "NULL"
         End If
         ' Parsing uses the invariant culture with NumberStyles.Float. So "1500.5", "-3" and "1e3"
         ' pass and are written bare, while "1500,5" and "1.500,50" fail and fall through to the
@@ -1496,6 +1514,14 @@ Public Class FrmImportacaoPribenia
         End If
         ' Any other text is escaped and quoted, and MySQL converts it to the column's type.
         Return "'" & TextoSql(valor) & "'"
+    End Function
+
+    'Converte uma data lida da planilha para yyyy-MM-dd; outros textos seguem como estão.
+    Private Function DataSql(ByVal valor As String) As String
+        If IsDate(valor) Then
+            Return Format(CDate(valor), "yyyy-MM-dd")
+        End If
+        Return valor
     End Function
 
 End Class
