@@ -13,6 +13,7 @@ Public Class FrmLancamentoAutonomo
     Public valorBaseTeto As Double = 0
     Public qtdeDependenteIRRF As Integer = 0
     Public valorDeducao As Double = 0
+    Private falhaEvento As Boolean = False
 
     Private Sub btFechar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btFechar.Click
         Me.Close()
@@ -92,11 +93,11 @@ Public Class FrmLancamentoAutonomo
 
             If objRs.RecordCount > 0 Then
 
-                Me.txtNome.Text = objRs.Fields("nome").Value.Replace("'", "''").ToString
+                Me.txtNome.Text = objRs.Fields("nome").Value.ToString
                 Me.txtCodigoAutonomo.Text = objRs.Fields("id").Value.ToString
                 Me.txtCPF.Text = objRs.Fields("cpf").Value.ToString
                 Me.txtIdCBO.Text = objRs.Fields("id_cbo").Value.ToString
-                Me.txtCBO.Text = objRs.Fields("descricao_cbo").Value.Replace("'", "''").ToString
+                Me.txtCBO.Text = objRs.Fields("descricao_cbo").Value.ToString
                 Me.txtPIS.Text = objRs.Fields("pis_pasep").Value.ToString
             End If
         End If
@@ -314,6 +315,7 @@ Public Class FrmLancamentoAutonomo
             ' A failed insert or update rolls back inside AddEvento or atualizarLancamentoValor,
             ' but the loop still goes on to COMMIT and to the next worker.
             classMySQL.Executar("START TRANSACTION;", True, True, 0)
+            falhaEvento = False
 
             Dim id_autonomo As Double
             Dim nome_autonomo As String
@@ -335,6 +337,7 @@ Public Class FrmLancamentoAutonomo
             Dim base_inss_evento As Boolean = False
             Dim base_irpf_evento As Boolean = False
             Dim liquido As Double
+            Dim total_descontos As Double = 0
             Dim teto As Double
 
             ' A code shown as "00001" converts to 1.
@@ -399,6 +402,10 @@ Public Class FrmLancamentoAutonomo
 
                         End If
 
+                        If rs.Fields("tipo").Value = "D" Then
+                            total_descontos = total_descontos + rs.Fields("valor").Value
+                        End If
+
                         rs.MoveNext()
 
                     Loop
@@ -448,10 +455,12 @@ Public Class FrmLancamentoAutonomo
 
             End If
 
-            ' Only INSS is subtracted from the payment. Example: 2.000,00 less 220,00 gives
-            ' 1.780,00.
-            liquido = valor_pagamento - (valor_inss)
-            Me.atualizarLancamentoValor(ano_mes, id_autonomo, liquido)
+            ' INSS, IRPF and discount events are subtracted from the payment. Example: 2.000,00
+            ' less 220,00 of INSS alone gives 1.780,00.
+            liquido = valor_pagamento - (valor_inss + valor_irpf + total_descontos)
+            If Not falhaEvento Then
+                Me.atualizarLancamentoValor(ano_mes, id_autonomo, liquido)
+            End If
 
             classMySQL.Executar("COMMIT;", True, True, 0)
 
@@ -469,6 +478,10 @@ Public Class FrmLancamentoAutonomo
     Private Sub AddEvento(ByVal ano_mes As String, ByVal id_evento As Double, ByVal descricao As String, ByVal quantidade As Double, ByVal valor As Double, ByVal base_inss As Integer, ByVal base_irpf As Integer, ByVal tipo As String, ByVal id_autonomo As Double, ByVal mes_ano_formatado As String, ByVal tipoCalculo As String, ByVal idLancamento As Integer)
 
 
+        If falhaEvento Then
+            Exit Sub
+        End If
+
         Dim sqlSwap As String = "insert into lancamento_Autonomo_det set "
         sqlSwap += "ano_mes='" & EscaparTextoSql(ano_mes) & "',"
         sqlSwap += "id_Lancamento=" & idLancamento & ","
@@ -485,10 +498,11 @@ Public Class FrmLancamentoAutonomo
         sqlSwap += "mes_ano_formatado='" & EscaparTextoSql(mes_ano_formatado) & "',"
         sqlSwap += "tipo_calculo='" & EscaparTextoSql(tipoCalculo) & "'"
 
-        ' The caller is not told about a failure. It keeps adding lines after the rollback.
+        ' After a failure, falhaEvento makes later calls for the same worker add nothing.
         If Not classMySQL.Executar(sqlSwap, True, True, 0) Then
             MsgBox("Problemas ao processar os Eventos Internos do lançamento do autônomo.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Processo cancelado")
             classMySQL.Executar("ROLLBACK", True, True, 0)
+            falhaEvento = True
 
             Exit Sub
         End If

@@ -460,9 +460,9 @@ Public Class TestesFolha
                 frm.btSalvar.PerformClick()
                 Assert.Equal(1, frm.lvAutonomo.CheckedItems.Count)
                 frm.btCalcular.PerformClick()
-                ' INSS 11% of 3.500,00 = 385,00; IRPF (3.500,00 − 385,00) × 15% − 381,44 = 85,81; the net is the payment less the INSS.
+                ' INSS 11% of 3.500,00 = 385,00; IRPF (3.500,00 − 385,00) × 15% − 381,44 = 85,81; the net is the payment less the INSS and the IRPF.
                 Assert.Equal("999:3000.00|600:500.00|2:385.00|3:85.81", CStr(Valor("SELECT GROUP_CONCAT(CONCAT(id_evento, ':', valor) ORDER BY id_Lancamento SEPARATOR '|') FROM lancamento_Autonomo_det WHERE id_autonomo = 301")))
-                Assert.Equal("2615.00|dois mil, seiscentos e quinze reais", CStr(Valor("SELECT CONCAT_WS('|', valorReceber, valorExtenso) FROM lancamento_Autonomo WHERE id_autonomo = 301")))
+                Assert.Equal("2529.19|dois mil, quinhentos e vinte e nove reais e dezenove centavos", CStr(Valor("SELECT CONCAT_WS('|', valorReceber, valorExtenso) FROM lancamento_Autonomo WHERE id_autonomo = 301")))
                 Assert.StartsWith("Niterói, " & Date.Now.Day & " de ", CStr(Valor("SELECT dataExtenso FROM lancamento_Autonomo WHERE id_autonomo = 301")))
                 Assert.Equal("AUTONOMO", Valor("SELECT modulo FROM rastreamento"))
 
