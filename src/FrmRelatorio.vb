@@ -204,7 +204,7 @@ Partial Public Class FrmRelatorio
         If txtCodColaborador.Text <> "" Then
             ' The text is converted to a number for this comparison, so a code of 0 or below adds
             ' no employee filter.
-            If txtCodColaborador.Text > 0 Then
+            If Val(txtCodColaborador.Text) > 0 Then
                 sSQL &= " AND `id_colaborador` = " & Val(txtCodColaborador.Text)
             End If
         End If
@@ -263,7 +263,7 @@ Partial Public Class FrmRelatorio
         sSQL = "SELECT * FROM `rel_encargos_inss` WHERE `ano_mes` = " & ano_mes
 
         If txtCodColaborador.Text <> "" Then
-            If txtCodColaborador.Text > 0 Then
+            If Val(txtCodColaborador.Text) > 0 Then
                 sSQL &= " AND `id_colaborador` = " & Val(txtCodColaborador.Text)
             End If
         End If
