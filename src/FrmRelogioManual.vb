@@ -180,22 +180,22 @@ Public Class FrmRelogioManual
             ret = False
             mensagem = mensagem & "O Campo colaborador é obrigátorio" & vbNewLine
         End If
-        If txtManhaEntrada.Text.Length <= 0 Then
+        If txtManhaEntrada.Text.Length < 4 Then
             mensagem = mensagem & "O Campo Entrada manhã é obrigátoria" & vbNewLine
             ret = False
         End If
 
-        If txtManhaSaida.Text.Length <= 0 Then
+        If txtManhaSaida.Text.Length < 4 Then
             ret = False
             mensagem = mensagem & "O Campo Saída manhã é obrigátoria" & vbNewLine
         End If
 
-        If txtTardeEntrada.Text.Length <= 0 Then
+        If txtTardeEntrada.Text.Length < 4 Then
             ret = False
             mensagem = mensagem & "O Campo Entrada tarde é obrigátoria" & vbNewLine
         End If
 
-        If txtTardeSaida.Text.Length <= 0 Then
+        If txtTardeSaida.Text.Length < 4 Then
             ret = False
             mensagem = mensagem & "O Campo Saída tarde é obrigátoria" & vbNewLine
         End If
@@ -318,6 +318,8 @@ Public Class FrmRelogioManual
         sql1 = "START TRANSACTION;"
         classMySQL.Executar(sql1, True, True, 0)
 
+        Try
+
         For cont = 0 To lsTratamento.Items.Count - 1
             ano = Year(CDate(lsTratamento.Items.Item(cont).SubItems(data).Text))
             mes = Month(CDate(lsTratamento.Items.Item(cont).SubItems(data).Text))
@@ -390,6 +392,15 @@ Public Class FrmRelogioManual
 
             contReg = contReg + 1
         Next
+        Catch ex As Exception
+            Dim sql5 As String
+            sql5 = "ROLLBACK;"
+            classMySQL.Executar(sql5, True, True, 0)
+            Me.Enabled = True
+            frm.Close()
+            MsgBox(ex.Message, vbExclamation, "Atenção")
+            Exit Sub
+        End Try
 
         Dim sql3 As String
         sql3 = "COMMIT;"
@@ -414,6 +425,7 @@ Public Class FrmRelogioManual
         Try
             ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
             Dim nome_arquivo_dados = ofd.FileName
             frm.Show(Me)
@@ -553,6 +565,12 @@ Public Class FrmRelogioManual
                 Next
             End If
             rs.Close()
+        Else
+            registroSalvoOK = False
+            Dim sql8 As String
+            sql8 = "ROLLBACK;"
+            classMySQL.Executar(sql8, True, True, 0)
+            Exit Sub
         End If
 
         registroSalvoOK = True
