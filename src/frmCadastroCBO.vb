@@ -64,7 +64,7 @@ Public Class frmCadastroCBO
         Dim file As String
         ofd.Title = "Abir arquivo texto de CBOs"
         ofd.Filter = "Arquivos Textos (*.txt)|*.txt"
-        ofd.ShowDialog(Me)
+        If ofd.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         file = ofd.FileName
 
         Dim aguarde As New Apoio.UI.frmAguarde
@@ -96,8 +96,8 @@ Public Class frmCadastroCBO
                 ' The first blank line ends the import, and any lines after it are ignored.
                 If linha <> "" Then
                     ' Each line is fixed width: characters 1-4 are the id, 5-10 the CBO code and
-                    ' the rest the description. A non-numeric id or code fails conversion after
-                    ' the table has already been emptied.
+                    ' the rest the description. A line with a non-numeric id or code is skipped.
+                    If Not IsNumeric(Mid(linha, 1, 4)) OrElse Not IsNumeric(Mid(linha, 5, 6)) Then Continue Do
                     id = Mid(linha, 1, 4)
                     cbo = Mid(linha, 5, 6)
                     desc = Mid(linha, 11)
@@ -113,6 +113,7 @@ Public Class frmCadastroCBO
                 End If
 
             Loop
+            txt.Close()
 
 
         End If
@@ -209,7 +210,10 @@ Public Class frmCadastroCBO
             ' A new code is checked first so that inserting a duplicate id shows a message instead
             ' of running the INSERT.
             sqlV = "SELECT `id`, `descricao` FROM `cbo` WHERE `id` = " & codigo
-            classMySQL.Consultar(sqlV, rstTemp, True, True)
+            If Not classMySQL.Consultar(sqlV, rstTemp, True, True) Then
+                MsgBox("Não foi possível verificar o código na base de dados.", MsgBoxStyle.Critical, "Folha.Net")
+                Exit Sub
+            End If
 
             If rstTemp.RecordCount > 0 Then
                 valid = False
@@ -296,8 +300,13 @@ Public Class frmCadastroCBO
 
     Private Sub txtCBO_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtCBO.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtCBO.Text.Length > 0 Then
-                Localizar(txtCBO.Text)
+            Dim codigoCBO As Long
+            If txtCBO.Text.Length > 0 AndAlso Long.TryParse(txtCBO.Text, codigoCBO) Then
+                Dim rstCBO As New ADODB.Recordset
+                If classMySQL.ConsultarParametros("SELECT `id` FROM `cbo` WHERE `cbo`=@p0", rstCBO, codigoCBO) Then
+                    If rstCBO.RecordCount > 0 Then Localizar(CDbl(rstCBO.Fields("id").Value))
+                    rstCBO.Close()
+                End If
             End If
         ElseIf e.KeyCode = Keys.F3 Then
             PesquisaSimples()
