@@ -85,10 +85,10 @@ Public Class frmCadastroCategoria
         With Me.ofd
             .Title = "Abir arquivo texto das categorias"
             .Filter = "Arquivos Textos (*.txt)|*.txt"
-            Call .ShowDialog(Me)
+            If .ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
 
-        ' The dialog result is not checked; only File.Exists below decides whether anything is
+        ' A cancelled dialog returns above; File.Exists below still decides whether anything is
         ' deleted and imported.
         Dim arquivoTexto As String = Me.ofd.FileName
 
@@ -120,8 +120,8 @@ Public Class frmCadastroCategoria
                 stLinha = objArquivo.ReadLine()
                 ' Columns 1 to 4 hold the code and text from column 8 on is the description;
                 ' columns 5 to 7 are skipped. A line "0012   Example" gives id 12 and description
-                ' "Example". A line whose first four characters are not numeric makes the
-                ' conversion to Double throw.
+                ' "Example". A line whose first four characters are not numeric is skipped.
+                If Not IsNumeric(Mid(stLinha, 1, 4)) Then Continue While
                 inCodigo = Mid(stLinha, 1, 4)
                 ' Mid returns an empty string when the line is shorter than 8 characters, so such
                 ' a line is inserted with an empty description.
@@ -132,6 +132,7 @@ Public Class frmCadastroCategoria
                 stSQL = stSQL & "`descricao`='" & EscaparTexto(stNome) & "'"
                 Call classMySQL.Executar(stSQL, True, True, 0)
             End While
+            objArquivo.Close()
         End If
 
         Me.Enabled = True
