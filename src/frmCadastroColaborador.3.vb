@@ -33,6 +33,7 @@ Partial Public Class frmCadastroColaborador
         Calc_CPF = True
         If Val(Mid$(valor, 10, 1)) <> Dig_10 Then Calc_CPF = False
         If Val(Mid$(valor, 11, 1)) <> Dig_11 Then Calc_CPF = False
+        If String.IsNullOrEmpty(valor) OrElse valor = New String(valor.Chars(0), valor.Length) Then Calc_CPF = False
     End Function
 
 #End Region
