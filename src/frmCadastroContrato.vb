@@ -89,7 +89,7 @@ Public Class frmCadastroContrato
         Dim c As String = "DELETE FROM `contrato` WHERE `id`=" & txtCodigoPrincipal.Text
 
         'executa a exclusão
-        Call classMySQL.Executar(c, True, True, 0)
+        If Not classMySQL.Executar(c, True, True, 0) Then Exit Sub
         ' Clearing the form empties txtCodigoPrincipal, so the next save is an insert.
         Call classPrincipal.LimparForm(Me)
         MsgBox("Contrato excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
@@ -213,6 +213,7 @@ Public Class frmCadastroContrato
                 c += "`descricao`='" & Replace(Replace(txtDescricao.Text, "\", "\\"), "'", "''") & "' "
 
             End If
+            rs.Close()
 
         End If
 
