@@ -27,10 +27,11 @@ Public Class frmCadastroDepto
             strSQL = "DELETE FROM `departamento` " & _
                      "WHERE `id`=" & CLng(txtCodigoPrincipal.Text)
 
-            classMySQL.Executar(strSQL, True, True, 0)
-            classPrincipal.LimparForm(Me)
+            If classMySQL.Executar(strSQL, True, True, 0) Then
+                classPrincipal.LimparForm(Me)
 
-            MsgBox("Departamento excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
+                MsgBox("Departamento excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
+            End If
 
         Else
             MsgBox("É necessário informar um departamento antes de excluir.", MsgBoxStyle.Exclamation, "Informação requerida")
@@ -77,7 +78,7 @@ Public Class frmCadastroDepto
 
         ofd.Title = "Abrir arquivo texto de departamentos"
         ofd.Filter = "Arquivos Textos (*.txt)|*.txt"
-        ofd.ShowDialog(Me)
+        If ofd.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
 
         localArq = ofd.FileName()
 
@@ -86,8 +87,7 @@ Public Class frmCadastroDepto
         ' The form stays disabled while the import runs.
         Me.Enabled = False
 
-        ' Nothing is deleted unless the path left in the dialog exists, which is the only check
-        ' against a cancelled dialog.
+        ' Nothing is deleted unless the chosen path exists.
         If System.IO.File.Exists(localArq) Then
 
             'Exclui todos os departamentos
@@ -110,7 +110,8 @@ Public Class frmCadastroDepto
                 ' Fixed layout: the code is the first four characters and the description starts
                 ' at column 8, skipping columns 5 to 7. For example, "0012 - VENDAS" gives code 12
                 ' and description "VENDAS". A line whose first four characters are not numeric
-                ' makes CDbl raise an error.
+                ' is skipped.
+                If Not IsNumeric(Mid(linha, 1, 4)) Then Continue Do
                 codigo = CDbl(Mid(linha, 1, 4))
                 descricao = Mid(linha, 8)
 
@@ -123,6 +124,7 @@ Public Class frmCadastroDepto
                 classMySQL.Executar(strSQL, True, True, 0)
 
             Loop
+            arqTexto.Close()
 
         End If
 
@@ -225,7 +227,7 @@ Public Class frmCadastroDepto
             'Verifica se já existe um departamento com esse código na base de dados
             strSQLConsulta = "SELECT `id`, `descricao` FROM `departamento` " &
                              "WHERE `id` = " & codigo
-            classMySQL.Consultar(strSQLConsulta, RsCliente, True, True)
+            If Not classMySQL.Consultar(strSQLConsulta, RsCliente, True, True) Then Exit Sub
 
             ' Any existing row with this id blocks the insert.
             If RsCliente.RecordCount > 0 Then
