@@ -70,7 +70,7 @@ Public Class FrmCadastroFeriado
                   MsgBoxStyle.YesNo, "Excluir Feriado") = vbNo = True Then Exit Sub
 
         sSQL = "DELETE FROM `feriado` WHERE `id`=" & txtCodigoPrincipal.Text
-        classMySQL.Executar(sSQL, True, True, 0)
+        If Not classMySQL.Executar(sSQL, True, True, 0) Then Exit Sub
         classPrincipal.LimparForm(Me)
         MsgBox("Feriado excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
     End Sub
