@@ -63,6 +63,7 @@ Public Class FrmCadastroHistorico
             If rs.RecordCount > 0 Then
                 MsgBox("Código já existe na base de dados.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
                 txtCodigo.Focus()
+                rs.Close()
                 Exit Sub
             End If
 
@@ -104,9 +105,10 @@ Public Class FrmCadastroHistorico
 
         str_sql = "DELETE FROM `historico_conta` WHERE `id`=" & txtCodigoPrincipal.Text
 
-        classMySQL.Executar(str_sql, True, True)
-        LimparForm(Me)
-        MsgBox("histórico excluído com sucesso.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Confirmação")
+        If classMySQL.Executar(str_sql, True, True) Then
+            LimparForm(Me)
+            MsgBox("histórico excluído com sucesso.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Confirmação")
+        End If
 
     End Sub
 
@@ -158,6 +160,7 @@ Public Class FrmCadastroHistorico
                 txtDescricao.Text = rs.Fields("descricao").Value & ""
             End If
 
+            rs.Close()
         End If
     End Sub
 
