@@ -50,7 +50,7 @@ Public Class frmCadastroINSS
                     If ContaInne.RecordCount > 0 Then
                         Do While Not ContaInne.EOF
                             lvINSS.Items.Add(Format(ContaInne.Fields("id").Value, "00000"))
-                            lvINSS.Items(lvINSS.Items.Count - 1).SubItems.Add(Replace(ContaInne.Fields("descricao_legislacao").Value.ToString, "'", "''"))
+                            lvINSS.Items(lvINSS.Items.Count - 1).SubItems.Add(ContaInne.Fields("descricao_legislacao").Value.ToString)
                             lvINSS.Items(lvINSS.Items.Count - 1).SubItems.Add(ContaInne.Fields("faixa_inicial").Value.ToString)
                             lvINSS.Items(lvINSS.Items.Count - 1).SubItems.Add(ContaInne.Fields("faixa_final").Value.ToString)
                             lvINSS.Items(lvINSS.Items.Count - 1).SubItems.Add(ContaInne.Fields("percentual").Value.ToString)
@@ -195,19 +195,6 @@ Public Class frmCadastroINSS
 
         Dim codigo As String = ValorSql(txtCodigo.Text)
 
-        ' A typed code causes the existing bracket with that code to be deleted first, so the
-        ' insert below replaces it.
-        If txtCodigo.Text.Length > 0 AndAlso codigo IsNot Nothing Then
-            classMySQL.Executar("DELETE FROM `inss_detalhe` WHERE `id`=" & codigo & " AND `id_inss` = " & txtCodigoPrincipal.Text)
-            Dim l As System.Windows.Forms.ListViewItem
-            For Each l In lvINSS.Items
-                ' Compared as numbers because the list holds "00012" while the box may hold "12".
-                If Convert.ToDouble(l.SubItems(0).Text) = Convert.ToDouble(txtCodigo.Text) Then
-                    l.Remove()
-                End If
-            Next
-        End If
-
         If txtDescricao.Text.Length <= 0 Then
             MsgBox("É necessário informar a descrição para continuar.", MsgBoxStyle.Exclamation, "Informação requerida")
             Exit Sub
@@ -224,6 +211,19 @@ Public Class frmCadastroINSS
             Exit Sub
         End If
 
+        ' A typed code causes the existing bracket with that code to be deleted first, so the
+        ' insert below replaces it.
+        If txtCodigo.Text.Length > 0 AndAlso codigo IsNot Nothing Then
+            classMySQL.Executar("DELETE FROM `inss_detalhe` WHERE `id`=" & codigo & " AND `id_inss` = " & txtCodigoPrincipal.Text)
+            Dim l As System.Windows.Forms.ListViewItem
+            For Each l In lvINSS.Items
+                ' Compared as numbers because the list holds "00012" while the box may hold "12".
+                If Convert.ToDouble(l.SubItems(0).Text) = Convert.ToDouble(txtCodigo.Text) Then
+                    l.Remove()
+                End If
+            Next
+        End If
+
         Dim fItem As New System.Windows.Forms.ListViewItem
         Dim sql As String = "INSERT INTO `inss_detalhe` SET "
 
@@ -238,7 +238,9 @@ Public Class frmCadastroINSS
         sql = sql & "`faixa_final`=" & valorAte & ","
         sql = sql & "`percentual`=" & contribuicao
 
-        classMySQL.Executar(sql)
+        If classMySQL.Executar(sql) = False Then
+            Exit Sub
+        End If
 
         ' Padded to five digits to match the ids Localizar shows.
         fItem = lvINSS.Items.Add(txtCodigo.Text.PadLeft(5, "0"c))
