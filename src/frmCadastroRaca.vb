@@ -61,7 +61,7 @@ Public Class frmCadastroRaca
                 ' UPDATE for this id.
                 txtCodigo.Text = Format(id, "00000")
                 txtCodigoPrincipal.Text = txtCodigo.Text
-                txtDescricao.Text = Replace(rs.Fields("descricao").Value, "'", "''") & ""
+                txtDescricao.Text = rs.Fields("descricao").Value & ""
             End If
             rs.Close()
         End If
@@ -71,8 +71,9 @@ Public Class frmCadastroRaca
         Dim sPath As String
         ofd.Title = "Abir arquivo texto de Raça/Cor"
         ofd.Filter = "Arquivos Textos (*.txt)|*.txt"
-        ofd.ShowDialog(Me)
+        If ofd.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         sPath = ofd.FileName
+        If Not System.IO.File.Exists(sPath) Then Exit Sub
         Dim frm As New Apoio.UI.frmAguarde
         frm.Show(Me)
         'Vou reimportar tudo do zero...
@@ -93,8 +94,8 @@ Public Class frmCadastroRaca
                 sLinha = stFile.ReadLine()
                 ' Each line is fixed-layout: the code is in characters 1 to 4, and the description
                 ' runs from character 8 to the end of the line. A line whose first four characters
-                ' are not numeric fails the implicit conversion to Double and raises an exception.
-                ' By then the table has already been emptied.
+                ' are not numeric, such as a blank line, is skipped.
+                If Not IsNumeric(Microsoft.VisualBasic.Mid(sLinha, 1, 4)) Then Continue Do
                 nCod = Microsoft.VisualBasic.Mid(sLinha, 1, 4)
                 sCod = Microsoft.VisualBasic.Mid(sLinha, 8)
                 sTex = "INSERT INTO `raca` SET "
@@ -102,6 +103,7 @@ Public Class frmCadastroRaca
                 sTex = sTex & "descricao='" & sCod.Replace("\", "\\").Replace("'", "''") & "'"
                 classMySQL.Executar(sTex, True, True, 0)
             Loop
+            stFile.Close()
         End If
         Me.Enabled = True
         frm.Close()
