@@ -55,7 +55,7 @@ Public Class frmCadastroSecao
 
         ofd.Title = "Abrir arquivo texto de seções"
         ofd.Filter = "Arquivos Textos (*.txt)|*.txt"
-        ofd.ShowDialog(Me)
+        If ofd.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
         Dim arquivo As String = ofd.FileName
         Dim frm As New frmAguarde
@@ -73,7 +73,7 @@ Public Class frmCadastroSecao
             Call classMySQL.Executar(strSQL, True, True)
             strSQL = "ANALYZE TABLE secao"
             Call classMySQL.Executar(strSQL, True, True)
-            Dim lerArquivo = New System.IO.StreamReader(arquivo, Encoding.UTF8)
+            Using lerArquivo As New System.IO.StreamReader(arquivo, Encoding.UTF8)
 
             While Not lerArquivo.EndOfStream
 
@@ -81,7 +81,8 @@ Public Class frmCadastroSecao
                 ' Each line holds the code in columns 1-4 and the description from column 8 on;
                 ' columns 5-7 are skipped. For example, "0012   VENDAS" gives id 12 and
                 ' description "VENDAS".
-                Dim cod As Double = Mid(linha, 1, 4)
+                Dim cod As Double
+                If Not Double.TryParse(Mid(linha, 1, 4), cod) Then Continue While
                 Dim desc = Mid(linha, 8)
 
                 strSQL = "insert into secao set "
@@ -91,11 +92,12 @@ Public Class frmCadastroSecao
                 Call classMySQL.Executar(strSQL, True, True)
 
             End While
+            End Using
         End If
 
         Me.Enabled = True
         frm.Close()
-        MsgBox("Importação realizada com sucesso.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Importação")
+        If System.IO.File.Exists(arquivo) Then MsgBox("Importação realizada com sucesso.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Importação")
 
     End Sub
 
