@@ -66,8 +66,14 @@ Partial Public Class frmCalculo13Salario
             '***********************************************************************************
             rs = New ADODB.Recordset
             totalReceitas = 0
+            '********************************************************************************************************
+            'INICIANDO TRANSAÇÃO
+            '*********************************************************************************************************
+            sSQL = "START TRANSACTION;"
+            Executar(sSQL)
+
             ' These deletes make a rerun replace the same employee, year and instalment. They run
-            ' before START TRANSACTION, so the ROLLBACK below does not bring the rows back.
+            ' inside the transaction, so the ROLLBACK below brings the rows back.
             sSQL = "DELETE FROM `decimoTerceiro` WHERE `id_colaborador`=" & idColaborador & " AND `ano`=" & sCompetencia & " AND `parcela`=" & parcela
             Executar(sSQL)
 
@@ -168,12 +174,6 @@ Partial Public Class frmCalculo13Salario
                 parcela2Porcentagem(percentual, CInt(idColaborador), CInt(sCompetencia))
             End If
 
-            '********************************************************************************************************
-            'INICIANDO TRANSAÇÃO
-            '*********************************************************************************************************
-            sSQL = "START TRANSACTION;"
-            Executar(sSQL)
-
             '**************************************************************************************************
             'Inseriro todo o colaborador 
             'Sem qualquer cálculo
@@ -200,7 +200,7 @@ Partial Public Class frmCalculo13Salario
             ' separator, 1234,56 must become 1234.56 before MySQL will read it as a number.
             sSQL &= "`valor_salario_base`=" & Replace(salario, ",", ".") & ","
 
-            sSQL &= "`porcentagem`=" & percentual & ","
+            sSQL &= "`porcentagem`=" & Replace(percentual, ",", ".") & ","
             sSQL &= "`base_inss`= 0, "
             sSQL &= "`valor_inss`= 0, "
             sSQL &= "`base_fgts`= 0, "
@@ -369,7 +369,7 @@ Partial Public Class frmCalculo13Salario
                     formulaCalculoValor = "       - Fórmula Cálculo : ( " & Format(mediaAdicNoturno, "Standard") & " * " & Format(percentual, "Standard") & " / 100 = " & Format(valorAdicNoturno, "Standard") & vbCrLf
                     salvaMemoriaFormula(anoMes, idColaborador, modEventos.DECIMO_TERCEIRO_MEDIA_ADICIONAL_NOTURNO, formulaCalculo, formulaCalculoValor, parcela)
 
-                    AddEvento(modEventos.DECIMO_TERCEIRO_MEDIA_ADICIONAL_NOTURNO, "13º - Média Adicional Noturno", qtd_meses, valorAdicNoturno, 1, 1, 1, 1, "13º - Média Hora Extra", "V", "EI", "P", idColaborador, sCompetencia, salario, parcela, CStr(anoMes))
+                    AddEvento(modEventos.DECIMO_TERCEIRO_MEDIA_ADICIONAL_NOTURNO, "13º - Média Adicional Noturno", qtd_meses, valorAdicNoturno, 1, 1, 1, 1, "13º - Média Adicional Noturno", "V", "EI", "P", idColaborador, sCompetencia, salario, parcela, CStr(anoMes))
                     baseFgtsMensal = baseFgtsMensal + valorAdicNoturno
                     totalBaseFgts = totalBaseFgts + valorAdicNoturno
                     totalReceitas = totalReceitas + valorAdicNoturno
@@ -515,7 +515,7 @@ Partial Public Class frmCalculo13Salario
                 End If
 
                 If mediaAdicNoturno > 0 Then
-                    AddEvento(modEventos.DECIMO_TERCEIRO_MEDIA_ADICIONAL_NOTURNO, "13º - Média Adicional Noturno", qtd_meses, mediaAdicNoturno, 1, 1, 1, 1, "13º - Média Hora Extra", "V", "EI", "P", idColaborador, sCompetencia, salario, parcela, CStr(anoMes))
+                    AddEvento(modEventos.DECIMO_TERCEIRO_MEDIA_ADICIONAL_NOTURNO, "13º - Média Adicional Noturno", qtd_meses, mediaAdicNoturno, 1, 1, 1, 1, "13º - Média Adicional Noturno", "V", "EI", "P", idColaborador, sCompetencia, salario, parcela, CStr(anoMes))
                     baseFgtsMensal = baseFgtsMensal + mediaAdicNoturno
                     totalBaseFgts = totalBaseFgts + mediaAdicNoturno
                     basePrev = basePrev + mediaAdicNoturno
