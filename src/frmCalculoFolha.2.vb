@@ -230,6 +230,7 @@ Partial Public Class frmCalculoFolha
             ' not processed.
             SalvaDadosPrincipaisFolha(periodoAtual, colaborador, dataCalculo, regSalario, inconsistencia)
             If inconsistencia = False Then
+                DesfazerProcessamento(rsLeitura)
                 Exit Sub
             End If
 
@@ -250,6 +251,7 @@ Partial Public Class frmCalculoFolha
                     AddEvento(contaEvento, "Salário Base Mensalista", quantidadeHorasTrabalhadasMes, regSalario, 1, 1, 1, 1, 0, "Salário Base", "V", "EI", "P", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
                     '[TRATAMENTO EVENTO SALARIO BASE MENSALISTA - V/D]
                     If inconsistencia = False Then
+                        DesfazerProcessamento(rsLeitura)
                         Exit Sub
                     End If
 
@@ -264,6 +266,7 @@ Partial Public Class frmCalculoFolha
                     baseSalarioHorasEvento = baseSalarioHorasEvento + (regSalario / quantidadeHorasTrabalhadasMes)
 
                 ElseIf quantidadeHorasTrabalhadasMes > 0 Then
+                    baseSalarioHoras = regSalario
                     If tipoColaborador = 1 Then
                         AddEvento(contaEvento, "Pró-Labore", quantidadeHorasTrabalhadasMes, baseSalarioHoras, 1, 1, 1, 1, 0, "Pró-Labore", "V", "EI", "P", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
                     Else
@@ -272,6 +275,7 @@ Partial Public Class frmCalculoFolha
 
                     '[TRATAMENTO EVENTO SALARIO BASE MENSALISTA - V/D]
                     If inconsistencia = False Then
+                        DesfazerProcessamento(rsLeitura)
                         Exit Sub
                     End If
 
@@ -294,6 +298,7 @@ Partial Public Class frmCalculoFolha
                     End If
                     '[TRATAMENTO EVENTO SALARIO BASE MENSALISTA - H/D]
                     If inconsistencia = False Then
+                        DesfazerProcessamento(rsLeitura)
                         Exit Sub
                     End If
 
@@ -306,6 +311,7 @@ Partial Public Class frmCalculoFolha
                     baseSalarioHorasEvento = baseSalarioHorasEvento + (regSalario / quantidadeHorasTrabalhadasMes)
 
                 ElseIf quantidadeHorasTrabalhadasMes > 0 Then
+                    baseSalarioHoras = regSalario
                     If tipoColaborador = 1 Then
                         AddEvento(contaEvento, "Pró-Labore", quantidadeHorasTrabalhadasMes, baseSalarioHoras, 1, 1, 1, 1, 0, "Pró-Labore", "V", "EI", "P", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
                     Else
@@ -314,6 +320,7 @@ Partial Public Class frmCalculoFolha
 
                     '[TRATAMENTO EVENTO SALARIO BASE MENSALISTA - H/D]
                     If inconsistencia = False Then
+                        DesfazerProcessamento(rsLeitura)
                         Exit Sub
                     End If
 
@@ -341,6 +348,7 @@ Partial Public Class frmCalculoFolha
                     AddEvento(5, "Salário Família", qtdeFilho, valorSalarioFamilia, 0, 0, 0, 0, 0, "Salário Base", "V", "EI", "P", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
                     '[TRATAMENTO EVENTO SALARIO FAMILIA - V/D]
                     If inconsistencia = False Then
+                        DesfazerProcessamento(rsLeitura)
                         Exit Sub
                     End If
                     vltBruto = vltBruto + valorSalarioFamilia
@@ -497,6 +505,7 @@ Partial Public Class frmCalculoFolha
                             AddEvento(rsLeitura!id_evento, rsLeitura!descricao, rsLeitura!quantidade, AdicionalNoturnoObtidoPorHoraNoturna, inBaseINSS, inBaseFgts, inBaseIRPF, inBasePer, inBaseIns, rsLeitura!base_calculo, rsLeitura!tipo_calculo, "EF", rsLeitura!tipo, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
                             '[TRATAMENTO DO EVENTO ADICIONAL NOTURNO]
                             If inconsistencia = False Then
+                                DesfazerProcessamento(rsLeitura)
                                 Exit Sub
                             End If
 
@@ -548,6 +557,7 @@ Partial Public Class frmCalculoFolha
                             AddEvento(rsLeitura!id_evento, rsLeitura!descricao, 6, VT_Final, inBaseINSS, inBaseFgts, inBaseIRPF, inBasePer, inBaseIns, rsLeitura!base_calculo, rsLeitura!tipo_calculo, "EF", rsLeitura!tipo, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
                             '[TRATAMENTO DO EVENTO VALE TRANSPORTE]
                             If inconsistencia = False Then
+                                DesfazerProcessamento(rsLeitura)
                                 Exit Sub
                             End If
 
@@ -601,6 +611,7 @@ Partial Public Class frmCalculoFolha
                                 AddEvento(rsLeitura!id_evento, rsLeitura!descricao, baseCalcAbono, valorAbonoProcessado, inBaseINSS, inBaseFgts, inBaseIRPF, inBasePer, inBaseIns, rsLeitura!base_calculo, rsLeitura!tipo_calculo, "EF", rsLeitura!tipo, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
                                 '[TRATAMENTO DO EVENTO ABONO]
                                 If inconsistencia = False Then
+                                    DesfazerProcessamento(rsLeitura)
                                     Exit Sub
                                 End If
 
@@ -610,6 +621,7 @@ Partial Public Class frmCalculoFolha
                                 AddEvento(rsLeitura!id_evento, rsLeitura!descricao, rsLeitura!quantidade, rsLeitura!valor, inBaseINSS, inBaseFgts, inBaseIRPF, inBasePer, inBaseIns, rsLeitura!base_calculo, rsLeitura!tipo_calculo, "EF", rsLeitura!tipo, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
                                 '[TRATAMENTO DO EVENTO ABONO]
                                 If inconsistencia = False Then
+                                    DesfazerProcessamento(rsLeitura)
                                     Exit Sub
                                 End If
 
@@ -620,6 +632,8 @@ Partial Public Class frmCalculoFolha
                             If inBaseIRPF = True Then baseIrpfAnt = baseIrpfAnt + valorAbonoProcessado
                             If flagEventoPericulosidade = True Then basePericulosidade = basePericulosidade + valorAbonoProcessado
                             If flagBaseDSR = True Then baseDSR = baseDSR + valorAbonoProcessado
+
+                            vltBruto = vltBruto + valorAbonoProcessado
 
                         ElseIf rsLeitura!id_evento = modEventos.FALTA Then
                             flagFalta = True
@@ -686,6 +700,7 @@ Partial Public Class frmCalculoFolha
                             AddEvento(rsLeitura!id_evento, rsLeitura!descricao, rsLeitura!quantidade, valorSM_perc, inBaseINSS, inBaseFgts, inBaseIRPF, inBasePer, inBaseIns, rsLeitura!base_calculo, rsLeitura!tipo_calculo, "EF", rsLeitura!tipo, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
                             '[TRATAMENTO EVENTO ADICIONAL DE INSALUBRIDADE]
                             If inconsistencia = False Then
+                                DesfazerProcessamento(rsLeitura)
                                 Exit Sub
                             End If
 
@@ -712,6 +727,7 @@ Partial Public Class frmCalculoFolha
                             AddEvento(rsLeitura!id_evento, rsLeitura!descricao, rsLeitura!quantidade, baseHorasEvento, inBaseINSS, inBaseFgts, inBaseIRPF, inBasePer, inBaseIns, rsLeitura!base_calculo, rsLeitura!tipo_calculo, "EF", rsLeitura!tipo, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
                             '[TRATAMENTO DO EVENTO SALARIO MENSALISTA AFASTADO PAGO]
                             If inconsistencia = False Then
+                                DesfazerProcessamento(rsLeitura)
                                 Exit Sub
                             End If
 
@@ -815,6 +831,7 @@ Partial Public Class frmCalculoFolha
                                     AddEvento(rsLeitura!id_evento, rsLeitura!descricao, rsLeitura!quantidade, baseHorasEvento, inBaseINSS, inBaseFgts, inBaseIRPF, inBasePer, inBaseIns, rsLeitura!base_calculo, rsLeitura!tipo_calculo, "EF", rsLeitura!tipo, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
                                     '[TRATAMENTO EVENTO ADIANTAMENTO DE SALÁRIO]
                                     If inconsistencia = False Then
+                                        DesfazerProcessamento(rsLeitura)
                                         Exit Sub
                                     End If
 
@@ -850,6 +867,7 @@ Partial Public Class frmCalculoFolha
                                 AddEvento(rsLeitura!id_evento, rsLeitura!descricao, rsLeitura!quantidade, baseHorasEvento, inBaseINSS, inBaseFgts, inBaseIRPF, inBasePer, inBaseIns, rsLeitura!base_calculo, rsLeitura!tipo_calculo, "EF", rsLeitura!tipo, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
 
                                 If inconsistencia = False Then
+                                    DesfazerProcessamento(rsLeitura)
                                     Exit Sub
                                 End If
 
@@ -940,6 +958,7 @@ Partial Public Class frmCalculoFolha
                         AddEvento(modEventos.DSR_S_VARIAVEIS, "D.S.R. S/Variáveis", txtDiasUteis.Text & "," & dsrAuxiliar, DsrVariavelCalculo, rsLeitura!base_inss, rsLeitura!base_fgts, rsLeitura!base_irpf, 0, 0, "Horas", "P", "EF", "P", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, Cp15, Cp20, Cp25, dataCalculo, inconsistencia)
 
                         If inconsistencia = False Then
+                            DesfazerProcessamento(rsLeitura)
                             Exit Sub
                         End If
 
@@ -969,6 +988,7 @@ Partial Public Class frmCalculoFolha
 
                 '[TRATAMENTO DO EVENTO PERICULOSIDADE]
                 If inconsistencia = False Then
+                    DesfazerProcessamento(rsLeitura)
                     Exit Sub
                 End If
 
@@ -1001,6 +1021,7 @@ Partial Public Class frmCalculoFolha
                 AddEvento(codigoEvento, descricaoEvento, quantidadeEvento, AtrasoLiquido, atrasoBase, atrasoInss, atrasoFgts, 0, 0, baseCalculoEvento, simboloCalculoEvento, "EF", tipoEvMovimentado, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
 
                 If inconsistencia = False Then
+                    DesfazerProcessamento(rsLeitura)
                     Exit Sub
                 End If
 
@@ -1027,6 +1048,7 @@ Partial Public Class frmCalculoFolha
                 AddEvento(codigoFalta, descricaoFalta, quantidadeFalta, FaltaBruto, pFaltaBaseINSS, pFaltaBaseFGTS, pFaltaBaseIRRF, 0, 0, baseCalculoFalta, simboloCalculoFalta, "EF", tipoFalta, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
 
                 If inconsistencia = False Then
+                    DesfazerProcessamento(rsLeitura)
                     Exit Sub
                 End If
             End If
@@ -1044,6 +1066,7 @@ Partial Public Class frmCalculoFolha
                 AddEvento(codigo_repouso, descricao_repouso, quantidade_repouso, valorRepouso, aplicaDsrRepouso, aplicaDsrRepousoHoras, aplicaDsrRepousoIrpfMomento, 0, 0, base_calculo, simbolo_calculo, "EF", tipo_repouso, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
 
                 If inconsistencia = False Then
+                    DesfazerProcessamento(rsLeitura)
                     Exit Sub
                 End If
 
@@ -1082,6 +1105,7 @@ Partial Public Class frmCalculoFolha
                     AddEvento(2, "INSS", perc_inss, valor_inss, 0, 0, 1, 0, 0, "Pró-Labore", "P", "EI", "D", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
                     '[TRATAMENTO DO EVENTO INSS]
                     If inconsistencia = False Then
+                        DesfazerProcessamento(rsLeitura)
                         Exit Sub
                     End If
                 End If
@@ -1092,6 +1116,7 @@ Partial Public Class frmCalculoFolha
 
                 valor_inss = BuscaINSS(baseInss, periodoAtual, colaborador, inconsistencia)
                 If inconsistencia = False Then
+                    DesfazerProcessamento(rsLeitura)
                     Exit Sub
                 End If
 
@@ -1107,6 +1132,7 @@ Partial Public Class frmCalculoFolha
                     '[TRATAMENTO EVENTO INSS]
                     AddEvento(2, "INSS", perc_inss, valor_inss, 0, 0, 1, 0, 0, "Salário Base", "P", "EI", "D", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
                     If inconsistencia = False Then
+                        DesfazerProcessamento(rsLeitura)
                         Exit Sub
                     End If
                 End If
@@ -1150,12 +1176,13 @@ Partial Public Class frmCalculoFolha
                 If valorIrrfPPR > 0 Then percIrrf = valorIrrfPPR
 
                 ' Tax of 10 or less is not posted and not added to the deductions. A value of
-                ' exactly 10 is also not zeroed further down, because that check uses < 10.
+                ' exactly 10 is also zeroed further down.
                 If irrfFinal > 10 Then
                     '[INICIO O TRATAMENTO DO EVENTO DE IRRF]
                     AddEvento(3, "IRPF", percIrrf, irrfFinal, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "D", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
 
                     If inconsistencia = False Then
+                        DesfazerProcessamento(rsLeitura)
                         Exit Sub
                     End If
 
@@ -1180,6 +1207,7 @@ Partial Public Class frmCalculoFolha
                 AddEvento(codigo_pensao, descricao_pensao, quantidade_pensao, valorPensao, 0, 0, 0, 0, 0, base_calculo_pensao, simbolo_calculo_pensao, "EF", tipo_pensao, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
 
                 If inconsistencia = False Then
+                    DesfazerProcessamento(rsLeitura)
                     Exit Sub
                 End If
 
@@ -1197,24 +1225,27 @@ Partial Public Class frmCalculoFolha
                 AddEvento(6, "FGTS", percFgts, regFGTS, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "N", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
 
                 If inconsistencia = False Then
+                    DesfazerProcessamento(rsLeitura)
                     Exit Sub
                 End If
 
                 AddRelFGTS(percFgts, baseFgtsAnt, regFGTS, colaborador, periodoAtual, mesAno, inconsistencia)
 
                 If inconsistencia = False Then
+                    DesfazerProcessamento(rsLeitura)
                     Exit Sub
                 End If
             End If
 
-            'SE O IRPF FOR MENOR DO QUE 10 DEVE SER ZERADO
-            If irrfFinal < 10 Then
+            'SE O IRPF FOR MENOR OU IGUAL A 10 DEVE SER ZERADO
+            If irrfFinal <= 10 Then
                 irrfFinal = 0
             End If
 
             addFolhaTotal(colaborador, periodoAtual, vltBruto, valorAdiantamentoSalarial, valor_inss, irrfFinal, baseIRRF, baseInss, regFGTS, baseFgtsAnt, AtrasoLiquido, inconsistencia, qtdHorasGastasMes)
 
             If inconsistencia = False Then
+                DesfazerProcessamento(rsLeitura)
                 Exit Sub
             End If
 
@@ -1310,6 +1341,11 @@ Partial Public Class frmCalculoFolha
 
         modLocal.GravaRastreamentoFolha("Calculo Folha - Geração dos Recibos referente ao mês :  " & mesAno, periodoAtual, mesAno)
 
+    End Sub
+
+    Private Sub DesfazerProcessamento(ByVal rs As ADODB.Recordset)
+        If Not rs Is Nothing AndAlso rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+        Modulos.classMySQL.Executar("ROLLBACK;", True, True, 0)
     End Sub
 
 End Class
