@@ -168,8 +168,8 @@ Partial Public Class frmCalculoFolha
                 If rs.RecordCount > 0 Then
                     valorFeriasINSS = CDbl(rs.Fields("valor").Value)
                 End If
+                rs.Close()
             End If
-            rs.Close()
         End If
     End Sub
 
@@ -191,8 +191,8 @@ Partial Public Class frmCalculoFolha
                 valorTeto = CDbl(rs.Fields("faixa_final").Value)
                 valorTeto = Math.Round(valorTeto, 2)
             End If
+            rs.Close()
         End If
-        rs.Close()
     End Sub
 
     Private Sub BuscaSalarioMinimo(ByRef valorMinimo As Double)
