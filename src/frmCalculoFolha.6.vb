@@ -71,9 +71,11 @@ Partial Public Class frmCalculoFolha
             Sucesso = False
 
             ' Opened once for the whole run. Nothing between here and the COMMIT after the loop is
-            ' committed per employee, and the only explicit ROLLBACK is in the overdraft branch.
+            ' committed per employee, and leaving before the COMMIT rolls the transaction back.
             strInsert = "START TRANSACTION;"
             classMySQL.Executar(strInsert, True, True, 0)
+            Dim transacaoConcluida As Boolean = False
+            Try
 
             ' configuração de arredondamento do líquido
             configArredondamento = classPrincipal.GetConfig("calcular.arredondamento", Nothing, "", "")
@@ -499,6 +501,7 @@ Partial Public Class frmCalculoFolha
                                     eventoBaseCalculoAbono = REGRecordsetConfig.Fields("base_calculo").Value
                                     eventoTipoCalculoAbono = REGRecordsetConfig.Fields("tipo_calculo").Value
                                     eventoTipoAbono = REGRecordsetConfig.Fields("tipo").Value
+                                    valorAbonoFixo = REGRecordsetConfig.Fields("valor").Value
 
                                     baseINSSAbono = baseINSSEvento
                                     baseFGTSAbono = baseFGTSEvento
@@ -1352,7 +1355,7 @@ Partial Public Class frmCalculoFolha
                                 End If
                             Else
                                 If atraso Then horasTrabalhadasMes = 220 - eventoQuantidadeAtraso
-                                If todasFaltas Then horasTrabalhadasMes = 220 - eventoQuantidadefaltas
+                                If todasFaltas Then horasTrabalhadasMes = 220
                             End If
                         End If
 
@@ -1456,9 +1459,9 @@ Partial Public Class frmCalculoFolha
                     horasTrabalhadasMes = 220
                     If tipoCalculoSalario <> "DIA" Then
                         If baseDiasMes > 220 Then baseDiasMes = horasTrabalhadasMes
-                        ' Lateness and absence hours both come off whenever either flag is set; a
-                        ' missing one contributes 0.
-                        If atraso Or todasFaltas Then horasTrabalhadasMes -= eventoQuantidadeAtraso + eventoQuantidadefaltas
+                        ' Lateness hours come off here; absence hours come off with the collected
+                        ' total below.
+                        If atraso Then horasTrabalhadasMes -= eventoQuantidadeAtraso
                     End If
 
                     horasTrabalhadasMes -= totalHorasDesconto
@@ -2045,6 +2048,7 @@ Partial Public Class frmCalculoFolha
                     ' Atualiza valor do Total base de IRPF
                     atualizarFolhaIrpf(idColaborador, mesAnoPagamento, ValorRefIRPFTotal)
                     regValoresDeducao = valorDeducao
+                    ValorIRRF = 0
 
                     If IRPFRef > 0 And totalBaseIRPF > 0 Then
 
@@ -2101,8 +2105,8 @@ Partial Public Class frmCalculoFolha
                 If Not Sucesso Then Exit Sub
 
                 ' Aqui verifica se o valor do IRRF é menor que o Valor mínimo para desconto em folha
-                If ValorIRRF < 10 Then
-                    ' For the reports, an IRRF under 10 counts as none.
+                If ValorIRRF <= 10 Then
+                    ' For the reports, an IRRF of 10 or less counts as none.
                     ValorIRRF = 0
                 End If
 
@@ -2291,6 +2295,13 @@ Partial Public Class frmCalculoFolha
             ' Reached only when every checked employee finished without an early exit.
             strInsert = "COMMIT;"
             classMySQL.Executar(strInsert, True, True, 0)
+            transacaoConcluida = True
+            Finally
+                If Not transacaoConcluida Then
+                    If REGRecordsetConfig.State = ObjectStateEnum.adStateOpen Then REGRecordsetConfig.Close()
+                    classMySQL.Executar("ROLLBACK", True, True, 0)
+                End If
+            End Try
 
             ' The summary, the course-order update and the trace entry run after the COMMIT,
             ' outside the transaction.
