@@ -74,9 +74,10 @@ Public Class frmDeficiencia
 
         ofd.Title = "Abir arquivo texto de Deficiência"
         ofd.Filter = "Arquivos Textos (*.txt)|*.txt"
-        ofd.ShowDialog(Me)
+        If ofd.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
 
         Dim arquivo As String = ofd.FileName
+        If Not File.Exists(arquivo) Then Exit Sub
 
         Dim frm As New Apoio.UI.frmAguarde
         frm.Show(Me)
@@ -87,7 +88,7 @@ Public Class frmDeficiencia
             Executar(strSQL, True, True, 0)
             strSQL = "analyze table deficiencia"
             Executar(strSQL, True, True, 0)
-            Dim ler As StreamReader = New StreamReader(arquivo, System.Text.Encoding.UTF8)
+            Using ler As StreamReader = New StreamReader(arquivo, System.Text.Encoding.UTF8)
             Dim cont As Double = 0
             Dim descricao As String = ""
 
@@ -96,7 +97,7 @@ Public Class frmDeficiencia
             While Not ler.EndOfStream
 
                 Dim linha As String = ler.ReadLine()
-                cont = Mid(linha, 1, 4)
+                If Not Double.TryParse(Mid(linha, 1, 4), cont) Then Continue While
                 descricao = Mid(linha, 8)
 
                 insert = "insert into deficiencia set "
@@ -106,6 +107,7 @@ Public Class frmDeficiencia
                 Executar(insert, True, True, 0)
 
             End While
+            End Using
         End If
 
         Me.Enabled = True
