@@ -6,7 +6,8 @@ Public Class TestesCadastros
 
     ''' <summary>
     ''' Answers the program's open-file dialog while a test runs: the test puts the file in the dialog's FileName
-    ''' beforehand, and a timer types it into the dialog Mono draws as a form of its own and presses its Open button.
+    ''' beforehand, and a timer types it into the dialog Mono draws as a form of its own and presses its Open button
+    ''' (given Nothing, its Cancel button).
     ''' </summary>
     Private Class ArquivoEscolhido
         Implements IDisposable
@@ -15,7 +16,7 @@ Public Class TestesCadastros
         Private ReadOnly arquivo As String
 
         Public Sub New(ByVal dialogo As FileDialog, ByVal arquivo As String)
-            dialogo.FileName = arquivo
+            If arquivo IsNot Nothing Then dialogo.FileName = arquivo
             Me.arquivo = arquivo
             relogio.Start()
         End Sub
@@ -25,6 +26,10 @@ Public Class TestesCadastros
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                 If f.GetType().FullName <> "System.Windows.Forms.CommonDialog+DialogForm" Then Continue For
                 Dim dialogo = CType(f.GetType().GetField("owner", campos).GetValue(f), FileDialog)
+                If arquivo Is Nothing Then
+                    GetType(FileDialog).GetMethod("OnClickCancelButton", campos).Invoke(dialogo, {Nothing, EventArgs.Empty})
+                    Continue For
+                End If
                 CType(GetType(FileDialog).GetField("fileNameComboBox", campos).GetValue(dialogo), ComboBox).Text = arquivo
                 GetType(FileDialog).GetMethod("OnClickOpenSaveButton", campos).Invoke(dialogo, {Nothing, EventArgs.Empty})
             Next
@@ -140,6 +145,32 @@ Public Class TestesCadastros
             Assert.Equal(0L, Linhas(tabela, "id = 99"))
             CallByName(frm, "Localizar", CallType.Method, 2.0)
             Assert.Equal(descricao, Campo(frm, "txtDescricao").Text)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData("frmCadastroCBO", "cbo", "0002252210Contador")>
+    <InlineData("frmCadastroCategoria", "categoria", "0002   Avulso")>
+    <InlineData("frmCadastroRaca", "raca", "0002   Preta")>
+    <InlineData("frmDeficiencia", "deficiencia", "0002   Auditiva")>
+    <InlineData("frmCadastroDepto", "departamento", "0002 - Compras")>
+    <InlineData("frmCadastroSecao", "secao", "0002   Costura")>
+    Public Sub ImportacaoPulaCabecalhoELinhaEmBrancoENaoReimportaAoCancelar(ByVal classe As String, ByVal tabela As String, ByVal linha As String)
+        Limpar(tabela)
+        Dim txt As String = ArquivoTexto("Código Descrição", linha, "")
+        Using frm As Form = CType(Activator.CreateInstance(GetType(FrmCadastroBanco).Assembly.GetType("folha.NET." & classe)), Form), d As New Dialogos
+            frm.Show()
+            Dim ofd = CType(frm.GetType().GetProperty("ofd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), FileDialog)
+            Using New ArquivoEscolhido(ofd, txt)
+                Clicar(frm, "btImportar")
+            End Using
+            Assert.Equal(1L, Linhas(tabela, "id = 2"))
+            Exec("INSERT INTO " & tabela & " (id, descricao) VALUES (99, 'nova')")
+            Using New ArquivoEscolhido(ofd, Nothing)
+                Clicar(frm, "btImportar")
+            End Using
+            Assert.Equal(2L, Linhas(tabela))
+            Assert.Single(d.Mensagens, Function(m) m.Contains("Importação realizada com sucesso."))
         End Using
     End Sub
 
