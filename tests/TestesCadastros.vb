@@ -405,6 +405,35 @@ Public Class TestesCadastros
     End Sub
 
     <Fact>
+    Public Sub FaixaDoInssMostraOApostrofoENaoEApagadaPorUmaInclusaoRecusada()
+        Limpar("inss", "inss_detalhe")
+        Exec("INSERT INTO inss (id, ano_mes, descricao) VALUES (1, 202401, '012024')",
+             "INSERT INTO inss_detalhe (id, id_inss, descricao_legislacao, data_publicacao, faixa_inicial, faixa_final, percentual) VALUES (1, 1, 'Portaria d''Agosto', '2024-01-01', 0, 1518, 7.5)")
+        Using frm As New frmCadastroINSS, d As New Dialogos
+            frm.Show()
+            frm.Localizar(1)
+            Assert.Equal("Portaria d'Agosto", frm.lvINSS.Items(0).SubItems(1).Text)
+            frm.txtCodigo.Text = "1"
+            frm.btAddInss.PerformClick()
+            Assert.Contains(d.Mensagens, Function(m) m.Contains("É necessário informar a descrição"))
+            Assert.Equal(1, frm.lvINSS.Items.Count)
+        End Using
+        Assert.Equal(1L, Linhas("inss_detalhe"))
+    End Sub
+
+    <Fact>
+    Public Sub RacaComApostrofoCarregadaESalvaNaoDobra()
+        Limpar("raca")
+        Exec("INSERT INTO raca (id, descricao) VALUES (3, 'Parda d''Oeste')")
+        Using frm As New frmCadastroRaca, d As New Dialogos
+            frm.Show()
+            frm.Localizar(3)
+            Clicar(frm, "btSalvar")
+        End Using
+        Assert.Equal("Parda d'Oeste", Valor("SELECT descricao FROM raca WHERE id = 3"))
+    End Sub
+
+    <Fact>
     Public Sub PprIncluiCarregaEAltera()
         Limpar("ppr")
         Using frm As New FrmCadastroPRL, d As New Dialogos
