@@ -38,7 +38,7 @@ Public Class frmCadastroIRPF
                     If rsIrpfDet.RecordCount > 0 Then
                         Do While Not rsIrpfDet.EOF
                             lvIRPF.Items.Add(Format(rsIrpfDet.Fields("id").Value, "00000"))
-                            lvIRPF.Items(lvIRPF.Items.Count - 1).SubItems.Add(Replace(rsIrpfDet.Fields("descricao").Value.ToString(), "'", "''"))
+                            lvIRPF.Items(lvIRPF.Items.Count - 1).SubItems.Add(rsIrpfDet.Fields("descricao").Value.ToString())
                             lvIRPF.Items(lvIRPF.Items.Count - 1).SubItems.Add(rsIrpfDet.Fields("faixa_inicial").Value.ToString())
                             lvIRPF.Items(lvIRPF.Items.Count - 1).SubItems.Add(rsIrpfDet.Fields("faixa_final").Value.ToString())
                             lvIRPF.Items(lvIRPF.Items.Count - 1).SubItems.Add(rsIrpfDet.Fields("percentual").Value.ToString())
@@ -152,6 +152,10 @@ Public Class frmCadastroIRPF
         Dim lvwLinha As ListViewItem
         Dim sql As String
 
+        If Not (txtDescricao.Text.Length > 0) Then
+            MsgBox("É necessário informar a descrição para continuar.", MsgBoxStyle.Exclamation, "Informação requerida")
+            Exit Sub
+        End If
 
         ' A filled code means the bracket is being replaced. Its old row is deleted from the table
         ' and the list, then inserted again below.
@@ -169,14 +173,6 @@ Public Class frmCadastroIRPF
             Next
         End If
 
-
-        ' This check runs after the delete, so a code with an empty description removes that
-        ' bracket without putting it back.
-        If Not (txtDescricao.Text.Length > 0) Then
-            MsgBox("É necessário informar a descrição para continuar.", MsgBoxStyle.Exclamation, "Informação requerida")
-            Exit Sub
-        End If
-
         lvwLinha = New ListViewItem()
         sql = "INSERT INTO `irpf_detalhe` SET "
         ' An empty code becomes 0 through Val.
@@ -190,7 +186,7 @@ Public Class frmCadastroIRPF
         sql &= "`percentual`=" & Str(Val(txtAliquota.Text.Replace(",", "."))) & ","
         sql &= "`valor_deduzir`=" & Str(Val(txtValorDeduzir.Text.Replace(",", ".")))
 
-        Executar(sql)
+        If Not Executar(sql) Then Exit Sub
 
         ' Padded to five digits to match the "00000" format that Localizar uses for ids loaded
         ' from the database.
