@@ -52,8 +52,8 @@ Public Class frmSefip
             If rs.RecordCount > 0 Then
                 txtCodigo.Text = Format(id, "00000")
                 txtCodigoPrincipal.Text = txtCodigo.Text
-                txtCodigoSefip.Text = Replace(rs.Fields("codigo").Value, "'", "''") & ""
-                txtDescricao.Text = Replace(rs.Fields("descricao").Value, "'", "''") & ""
+                txtCodigoSefip.Text = rs.Fields("codigo").Value & ""
+                txtDescricao.Text = rs.Fields("descricao").Value & ""
             End If
         End If
     End Sub
