@@ -385,11 +385,11 @@ Public Class frmMonitoramentoSaude
             If rs.RecordCount > 0 Then
                 txtCodigoPrincipal.Text = Format(rs.Fields("id").Value, "00000")
                 txtCodigoColaborador.Text = rs.Fields("id_colaborador").Value
-                txtNome.Text = Replace(rs.Fields("nome").Value, "'", "''")
+                txtNome.Text = rs.Fields("nome").Value
                 txtDataASO.Value = Format(rs.Fields("dtAso").Value, "dd/MM/yyyy")
                 txtDataExame.Value = Format(rs.Fields("dtExame").Value, "dd/MM/yyyy")
                 txtproximoExame.Value = Format(rs.Fields("dtProximoExame").Value, "dd/MM/yyyy")
-                txtObservacao.Text = Replace(rs.Fields("obsProc").Value, "'", "''")
+                txtObservacao.Text = rs.Fields("obsProc").Value
 
                 If Not IsDBNull(rs.Fields("resAso").Value) Then
                     ' Each combo is matched on its "NN - " prefix. FindString returns -1 when
@@ -409,8 +409,8 @@ Public Class frmMonitoramentoSaude
                     cboEstado.Text = rs.Fields("id_ufCrm").Value & " - " & rs.Fields("ufCrm").Value
                 End If
 
-                txtMedico.Text = Replace(rs.Fields("nmMed").Value, "'", "''")
-                txtCRM.Text = Replace(rs.Fields("nrCrm").Value, "'", "''")
+                txtMedico.Text = rs.Fields("nmMed").Value
+                txtCRM.Text = rs.Fields("nrCrm").Value
 
                 If Not IsDBNull(rs.Fields("tpExameOcup").Value) Then
                     LocalizarExameOcupacao(CDbl(rs.Fields("tpExameOcup").Value.ToString))
@@ -458,7 +458,7 @@ Public Class frmMonitoramentoSaude
                 End If
 
                 lw.SubItems.Add(Format(rs.Fields("dtExame").Value, "dd/MM/yyyy"))
-                lw.SubItems.Add(Replace(rs.Fields("nmMed").Value, "'", "''"))
+                lw.SubItems.Add(rs.Fields("nmMed").Value & "")
 
                 rs.MoveNext()
             Loop
