@@ -404,21 +404,23 @@ Public Class TestesCadastros
         Assert.Equal(0L, Linhas(tabela))
     End Sub
 
-    <Fact>
-    Public Sub FaixaDoInssMostraOApostrofoENaoEApagadaPorUmaInclusaoRecusada()
-        Limpar("inss", "inss_detalhe")
-        Exec("INSERT INTO inss (id, ano_mes, descricao) VALUES (1, 202401, '012024')",
-             "INSERT INTO inss_detalhe (id, id_inss, descricao_legislacao, data_publicacao, faixa_inicial, faixa_final, percentual) VALUES (1, 1, 'Portaria d''Agosto', '2024-01-01', 0, 1518, 7.5)")
-        Using frm As New frmCadastroINSS, d As New Dialogos
+    <Theory>
+    <InlineData("frmCadastroINSS", "inss", "lvINSS", "btAddInss", "(id, id_inss, descricao_legislacao, data_publicacao) VALUES (1, 1, 'Portaria d''Agosto', '2024-01-01')")>
+    <InlineData("frmCadastroIRPF", "irpf", "lvIRPF", "btAddIrpf", "(id, id_irpf, descricao) VALUES (1, 1, 'Portaria d''Agosto')")>
+    Public Sub FaixaMostraOApostrofoENaoEApagadaPorUmaInclusaoRecusada(ByVal classe As String, ByVal tabela As String, ByVal lista As String, ByVal adicionar As String, ByVal faixa As String)
+        Limpar(tabela, tabela & "_detalhe")
+        Exec("INSERT INTO " & tabela & " (id, descricao) VALUES (1, '012024')", "INSERT INTO " & tabela & "_detalhe " & faixa)
+        Using frm As Form = CType(Activator.CreateInstance(GetType(FrmCadastroBanco).Assembly.GetType("folha.NET." & classe)), Form), d As New Dialogos
             frm.Show()
-            frm.Localizar(1)
-            Assert.Equal("Portaria d'Agosto", frm.lvINSS.Items(0).SubItems(1).Text)
-            frm.txtCodigo.Text = "1"
-            frm.btAddInss.PerformClick()
+            CallByName(frm, "Localizar", CallType.Method, 1.0)
+            Dim lv As ListView = CType(Campo(frm, lista), ListView)
+            Assert.Equal("Portaria d'Agosto", lv.Items(0).SubItems(1).Text)
+            Campo(frm, "txtCodigo").Text = "1"
+            CType(Campo(frm, adicionar), Button).PerformClick()
             Assert.Contains(d.Mensagens, Function(m) m.Contains("É necessário informar a descrição"))
-            Assert.Equal(1, frm.lvINSS.Items.Count)
+            Assert.Equal(1, lv.Items.Count)
         End Using
-        Assert.Equal(1L, Linhas("inss_detalhe"))
+        Assert.Equal(1L, Linhas(tabela & "_detalhe"))
     End Sub
 
     <Fact>
