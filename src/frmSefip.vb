@@ -65,6 +65,7 @@ Public Class frmSefip
     Private Sub Importar()
         ofd.Title = "Abir arquivo texto de SEFIPs"
         ofd.Filter = "Arquivos Textos (*.txt)|*.txt"
+        ofd.FileName = ""
         ofd.ShowDialog(Me)
         Dim arquivoNome As String = ofd.FileName
 
@@ -101,7 +102,8 @@ Public Class frmSefip
 
                 If linha <> "" Then
                     ' Mid is 1-based. The id text is converted implicitly, so "0012" becomes 12;
-                    ' the code is text, such as "I1" or "Z5".
+                    ' the code is text, such as "I1" or "Z5". A line with a non-numeric id is skipped.
+                    If Not IsNumeric(Mid(linha, 1, 4)) Then Continue While
                     id = Mid(linha, 1, 4)
                     codigo = Trim(Mid(linha, 5, 6))
                     descricao = Mid(linha, 11)
@@ -117,6 +119,7 @@ Public Class frmSefip
                     Exit While
                 End If
             End While
+            StrReader.Close()
         End If
 
         Me.Enabled = True
