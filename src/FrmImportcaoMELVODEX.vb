@@ -18,6 +18,7 @@ Public Class FrmImportcaoMELVODEX
 
             ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
 
             Dim arquivo = ofd.FileName
@@ -256,6 +257,7 @@ Public Class FrmImportcaoMELVODEX
 
             ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
 
             Dim arquivo = ofd.FileName
@@ -385,6 +387,7 @@ Public Class FrmImportcaoMELVODEX
 
             ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
 
             Dim arquivo = ofd.FileName
@@ -536,6 +539,7 @@ Public Class FrmImportcaoMELVODEX
 
             ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
 
             Dim arquivo = ofd.FileName
@@ -668,6 +672,7 @@ Public Class FrmImportcaoMELVODEX
 
             ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
 
             Dim arquivo = ofd.FileName
@@ -762,6 +767,7 @@ Public Class FrmImportcaoMELVODEX
 
             ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
 
             Dim arquivo = ofd.FileName
@@ -865,6 +871,7 @@ Public Class FrmImportcaoMELVODEX
 
             ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
 
             Dim arquivo = ofd.FileName
@@ -1004,6 +1011,7 @@ Public Class FrmImportcaoMELVODEX
 
             ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
 
             Dim arquivo = ofd.FileName
@@ -1101,6 +1109,7 @@ Public Class FrmImportcaoMELVODEX
 
             ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
 
             Dim arquivo = ofd.FileName
@@ -1186,6 +1195,7 @@ Public Class FrmImportcaoMELVODEX
 
             ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
 
             Dim arquivo = ofd.FileName
@@ -1263,6 +1273,7 @@ Public Class FrmImportcaoMELVODEX
 
             ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
 
             Dim arquivo = ofd.FileName
@@ -1351,6 +1362,7 @@ Public Class FrmImportcaoMELVODEX
 
             ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
 
             Dim arquivo = ofd.FileName
@@ -1450,6 +1462,7 @@ Public Class FrmImportcaoMELVODEX
 
             ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
 
             Dim arquivo = ofd.FileName
@@ -1546,6 +1559,7 @@ Public Class FrmImportcaoMELVODEX
 
             ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
 
             Dim arquivo = ofd.FileName
@@ -1666,6 +1680,7 @@ Public Class FrmImportcaoMELVODEX
 
             ofd.Title = "Abir arquivo texto de exportação do ponto"
             ofd.Filter = "Arquivos Excel (*.xlsx)|*.xlsx"
+            ofd.FileName = ""
             ofd.ShowDialog(Me)
 
             Dim arquivo = ofd.FileName
