@@ -1738,9 +1738,9 @@ Partial Public Class FrmCalculoTerceiro
 
                 atualizarFolhaFgts(CInt(vIdColaborador), aMes, 0)
 
-                ' Withholding below 10 is stored as 0 in the folha totals, matching the rule that
-                ' such amounts are not posted as an IRRF event.
-                If valorDescontoIRRF < 10 Then
+                ' Withholding of 10 or less is stored as 0 in the folha totals, matching the rule
+                ' that such amounts are not posted as an IRRF event.
+                If valorDescontoIRRF <= 10 Then
                     valorDescontoIRRF = 0
                 End If
                 addFolhaTotal(CInt(vIdColaborador), aMes, vTotalProventos, vSeparada, valorDeducaoBase, valorDescontoIRRF, vBaseIrrf, vRefVencimento, 0, 0, vValorDescontoAtraso, blnOk)
