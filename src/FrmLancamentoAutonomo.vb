@@ -286,7 +286,9 @@ Public Class FrmLancamentoAutonomo
         End If
         Dim ano_mes As String = Mid(Me.txtMesAno.Text, 3, 4) + Mid(Me.txtMesAno.Text, 1, 2)
         sql = "delete from lancamento_Autonomo where id_autonomo=" & Val(Me.txtCodigoAutonomo.Text) & " and ano_mes = '" & EscaparTextoSql(ano_mes) & "'"
-        classMySQL.Executar(sql, True, True, 0)
+        If (classMySQL.Executar(sql, True, True, 0) = False) Then
+            Exit Sub
+        End If
 
         Me.limparCampos()
         carregarLancamentos(ano_mes)
