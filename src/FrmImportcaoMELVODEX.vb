@@ -335,7 +335,7 @@ Public Class FrmImportcaoMELVODEX
         Dim descDepartamento As String = ""
         Dim descSecao As String = ""
         Dim descSetor As String = ""
-        Dim salario2 As String = salario.Replace(".", "").Replace(",", ".")
+        Dim salario2 As String = If(salario = "", "NULL", salario.Replace(".", "").Replace(",", "."))
         Dim estadoCivil2 As String
 
         If estadoCivil = "Casado(a)" Then
