@@ -309,6 +309,17 @@ Public Class TestesFolha
             frm.btSalvar.PerformClick()
             Assert.Equal(2, frm.dgvBloco1.Rows.Count)
             Assert.Empty(d.Mensagens)
+            ' A third counts each earlier payment once: (890,00 + 2.670,00 + 890,00) × 22,5% − 662,77 − 152,56 = 185,92.
+            frm.Localizar(202)
+            frm.txtValorBruto.Text = "1000"
+            Chamar(frm, "txtValorBruto_KeyDown", New KeyEventArgs(Keys.Enter))
+            Assert.Equal("185,92", frm.txtValorIRRF.Text)
+
+            ' Deleting a payment takes its line of the IRRF report with it.
+            frm.dgvBloco1.CurrentCell = frm.dgvBloco1.Rows(1).Cells(0)
+            Chamar(frm, "dgvBloco1_DoubleClick")
+            frm.btExcluir.PerformClick()
+            Assert.Equal("1|1", CStr(Valor("SELECT CONCAT_WS('|', (SELECT COUNT(*) FROM rpa), COUNT(*)) FROM rel_irrf WHERE tipo = 'RPA'")))
 
             ' The receipt goes to the report viewer with the terceiro's documents as parameters.
             frm.dgvBloco1.CurrentCell = frm.dgvBloco1.Rows(0).Cells(0)
