@@ -488,6 +488,16 @@ Public Class TestesFolha
                 Assert.Equal(4, relatorio.Dados().Rows.Count)
                 relatorio.Close()
             End Using
+
+            ' Removing the month's event leaves the same event of another month.
+            Exec("INSERT INTO autonomo_evento (ano_mes, id_autonomo, id_evento, valor, tipo) VALUES (202001, 301, 600, 200, 'P')")
+            Using frm As New FrmEventosAutonomo
+                frm.Show()
+                frm.Localizar(301)
+                frm.lv.Items(0).Selected = True
+                frm.btnRemover.PerformClick()
+            End Using
+            Assert.Equal("202001", CStr(Valor("SELECT GROUP_CONCAT(ano_mes) FROM autonomo_evento WHERE id_autonomo = 301")))
         End Using
     End Sub
 
