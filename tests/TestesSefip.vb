@@ -296,6 +296,24 @@ Public Class TestesSefip
     End Sub
 
     <Fact>
+    Public Sub PribeniaImportaTerceirosComDatasECelulasVazias()
+        Limpar("autonomo")
+        ' Row 701 has no salary, education or CBO.
+        Dim arquivo As String = Planilha("FUNCIONARIO",
+                                         {701, "Ana Terceira", "111", New Date(1985, 11, 30), "RG1", "SSP", 1, 0, Nothing, Nothing, "CT1", "001", Nothing, New Date(2021, 8, 3), "F", 1, "123", ""},
+                                         {702, "Bruno Terceiro", "222", New Date(1990, 1, 2), "RG2", "SSP", 1, 0, 7, 2124, "CT2", "002", 1500.5, New Date(2022, 3, 4), "M", 1, "456", "Analista"})
+        Dim frm As New FrmImportacaoPribenia
+        Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
+            frm.Show()
+            frm.menuTerceiros.PerformClick()
+        End Using
+        frm.Close()
+
+        Assert.Equal({"701|1985-11-30|2021-08-03", "702|1990-01-02|2022-03-04|7|2124|1500.50"},
+                     Enumerable.Range(701, 2).Select(Function(id) CStr(Valor("SELECT CONCAT_WS('|', id, data_nascimento, data_admissao, id_grau_instrucao, id_cbo, salario_base) FROM autonomo WHERE id = " & id))).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub MelvodexImportaColaborador()
         Limpar("colaborador", "tipologradouro", "bsmunicipio", "cbo")
         Exec("INSERT INTO tipologradouro (id, sigla) VALUES (4, 'R')",
