@@ -254,6 +254,26 @@ Public Class TestesFolha
     End Sub
 
     <Fact>
+    Public Sub TerceiroComPericulosidadeEAbonoFixo()
+        TabelasDoMes()
+        ' Lia: pró-labore of 3.000,00 on 220 hours, with periculosidade of 30% and an abono of a fixed 100,00.
+        Exec("INSERT INTO tipo_autonomo (id, descricao, nome_rubrica) VALUES (1, 'Diretor', 'Pró-Labore Diretoria')",
+             "INSERT INTO terceiro (id, nome, cpf, salario_base, horas_mes, calculo_mes_dia, data_admissao, tipo_terceiro) VALUES (204, 'Lia', '444', 3000, 220, 0, '2020-01-02', 1)")
+        EventoDoMes(204, 12, "30", "30")
+        EventoDoMes(204, 7, "1", "100")
+        Using d As New Dialogos(DialogResult.OK), frm As New FrmCalculoTerceiro
+            frm.Show()
+            frm.txtMesAno.Text = "032025"
+            frm.txtDataPagamento.Value = New Date(2025, 4, 5)
+            frm.cbMarcarTodos.Checked = True
+            frm.btCalcular.PerformClick()
+            Assert.Empty(d.Mensagens)
+        End Using
+        Assert.Equal(900.0, Linha(204, 12))
+        Assert.Equal(100.0, Linha(204, 7))
+    End Sub
+
+    <Fact>
     Public Sub MemoriaDeCalculoExplicaAsBases()
         TabelasDoMes()
         Colaborador(104, "Davi", "3000", "2020-01-02")
