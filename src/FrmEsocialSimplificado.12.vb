@@ -115,6 +115,8 @@ Partial Public Class FrmEsocialSimplificado
                         eventoEsocial = "5002"
                     ElseIf it.SubItems.Item(11).Text.ToString.Trim = "5003" Then
                         eventoEsocial = "5003"
+                    Else
+                        Continue For
                     End If
 
                     ' The key of the event being deleted. It goes into both the description and
