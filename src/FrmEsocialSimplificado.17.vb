@@ -109,6 +109,8 @@ Partial Public Class FrmEsocialSimplificado
                         cont = CInt("5002")
                     ElseIf li.SubItems(11).Text.ToString.Trim = "5003" Then
                         cont = CInt("5003")
+                    Else
+                        Continue For
                     End If
 
                     ' The column map for the rest of the handler is: 3 status, 8 identifier, 10
