@@ -99,8 +99,8 @@ Partial Public Class FrmEsocialSimplificado
 
 
                     ' These codes are rejected here and must be excluded through S-3000. Only
-                    ' 1000, 1005, 1010, 1020, 1030, 1050 and 1300 continue.
-                    If codigoEvento = "1200" Or codigoEvento = "1210" Or codigoEvento = "1270" Or codigoEvento = "1298" Or codigoEvento = "1299" Or codigoEvento = "2190" Or codigoEvento = "2200" Or codigoEvento = "2205" Or codigoEvento = "2210" Or codigoEvento = "2220" Or codigoEvento = "2230" Or codigoEvento = "2240" Or codigoEvento = "2299" Or codigoEvento = "2300" Or codigoEvento = "2306" Or codigoEvento = "2399" Or codigoEvento = "1280" Or codigoEvento = "5002" Or codigoEvento = "5003" Then
+                    ' 1000, 1005, 1010 and 1020 continue.
+                    If codigoEvento = "1030" Or codigoEvento = "1050" Or codigoEvento = "1300" Or codigoEvento = "1200" Or codigoEvento = "1210" Or codigoEvento = "1270" Or codigoEvento = "1298" Or codigoEvento = "1299" Or codigoEvento = "2190" Or codigoEvento = "2200" Or codigoEvento = "2205" Or codigoEvento = "2210" Or codigoEvento = "2220" Or codigoEvento = "2230" Or codigoEvento = "2240" Or codigoEvento = "2299" Or codigoEvento = "2300" Or codigoEvento = "2306" Or codigoEvento = "2399" Or codigoEvento = "1280" Or codigoEvento = "5002" Or codigoEvento = "5003" Then
                         MsgBox("Evento não está autorizado a utilizar este layout, utilize o evento S-3000", MsgBoxStyle.Critical, "Folha.Net")
                         ' Exit Sub ends the whole handler, so any selected items after this one
                         ' are not processed either.
