@@ -250,9 +250,9 @@ Partial Public Class FrmEsocialSimplificado
             cSQL &= "(Select cnpj From " & classPrincipal.mySqlDataBase & ".`empresa` Limit 1) As estabelecimento "
             cSQL &= "From " & classPrincipal.mySqlDataBase & ".`arquivo_esocial_s_2250` ev "
             cSQL &= "Inner Join " & classPrincipal.mySqlDataBase & ".`colaborador` c ON ev.matricula = c.id "
-            ' The termination is matched on the worker and on ev.dat_desligamento equal to
-            ' r.data_demissao. The data_demissao selected above is the event's own column.
-            cSQL &= "Inner Join " & classPrincipal.mySqlDataBase & ".`rescisao` r ON ev.matricula = r.id_colaborador and ev.dat_desligamento = r.data_demissao "
+            ' The termination is matched on the worker and on ev.data_demissao equal to
+            ' r.data_demissao.
+            cSQL &= "Inner Join " & classPrincipal.mySqlDataBase & ".`rescisao` r ON ev.matricula = r.id_colaborador and ev.data_demissao = r.data_demissao "
             cSQL &= "Where ev.id = '" & vIdEvento & "' "
             If classMySQL.Consultar(cSQL, rsTemp, True, True) Then
                 If rsTemp.RecordCount > 0 Then
