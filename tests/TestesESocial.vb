@@ -239,6 +239,22 @@ Public Class TestesESocial
     End Sub
 
     <Fact>
+    Public Sub ExcluiPeloS3000UmEventoDeTabelaSemExclusaoPropria()
+        Enfileirar(1, "S-1030 - Tabela de Cargos/Empregos Públicos.", "10")
+        Dim frm = Monitor()
+        Escolher(frm, 1, frm.mnEnviar)
+        Assert.Equal("Enviado - Aguardando processamento", Linha(frm, 1).SubItems(3).Text)
+        Autorizar(frm, 1)
+
+        Assert.Contains("não está autorizado a utilizar este layout", Escolher(frm, 1, frm.mnRetificacao).Single())
+        Assert.Contains("utilize o evento S-3000", Escolher(frm, 1, frm.mnEnviarExclusaoEvento).Single())
+        Escolher(frm, 1, frm.mnEnviarExclusao)
+        Assert.Equal("Enviado", Valor("SELECT status FROM eventosEsocial WHERE evento_exclusao = '1030'"))
+        Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM eventosEsocial")))
+        Assert.Contains("tpEvento_11=S-1030", ArquivoGerado("3000"))
+    End Sub
+
+    <Fact>
     Public Sub ExcluiUmEventoDeTabelaPeloSeuLayout()
         Enfileirar(1, "S-1000 - Informações do Empregador", "1")
         Dim frm = Monitor()
