@@ -55,7 +55,7 @@ Public Class FrmCadastroCentroCusto
         End If
 
         sql = "DELETE FROM `centrocusto` WHERE `id`=" & txtCodigoPrincipal.Text
-        Executar(sql, True, True, 0)
+        If Not Executar(sql, True, True, 0) Then Exit Sub
         LimparForm(Me)
         MsgBox("Centro de custo excluído com sucesso.", vbInformation, "Confirmação")
 

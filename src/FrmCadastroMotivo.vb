@@ -22,7 +22,7 @@ Public Class FrmCadastroMotivo
             Exit Sub
         End If
 
-        classMySQL.Executar("DELETE FROM `motivo_afastamento` WHERE `id`=" & txtCodigoPrincipal.Text, True, True, 0)
+        If Not classMySQL.Executar("DELETE FROM `motivo_afastamento` WHERE `id`=" & txtCodigoPrincipal.Text, True, True, 0) Then Exit Sub
 
         classPrincipal.LimparForm(Me)
 
