@@ -102,7 +102,7 @@ Public Class FrmCadastroEmpresa
             Exit Sub
         End If
 
-        classMySQL.ExecutarParametros("DELETE FROM `empresa` WHERE `id`=@p0", CInt(txtCodigoPrincipal.Text))
+        If Not classMySQL.ExecutarParametros("DELETE FROM `empresa` WHERE `id`=@p0", CInt(txtCodigoPrincipal.Text)) Then Exit Sub
 
         classPrincipal.LimparForm(Me)
 

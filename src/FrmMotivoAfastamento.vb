@@ -47,7 +47,7 @@ Public Class FrmMotivoAfastamento
             Exit Sub
         End If
 
-        Call classMySQL.Executar("delete from motivo_afastamento where id=" & Val(txtCodigoPrincipal.Text), True, True, 0)
+        If Not classMySQL.Executar("delete from motivo_afastamento where id=" & Val(txtCodigoPrincipal.Text), True, True, 0) Then Exit Sub
         Call classPrincipal.LimparForm(Me)
         MsgBox("Motivo excluído com sucesso.", vbInformation + vbOKOnly, "Confirmação")
     End Sub

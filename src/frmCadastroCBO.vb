@@ -23,7 +23,7 @@ Public Class frmCadastroCBO
 
         sql = "DELETE FROM `cbo` " & _
                 "WHERE `id`=" & CLng(txtCodigoPrincipal.Text)
-        classMySQL.Executar(sql, True, True, 0)
+        If Not classMySQL.Executar(sql, True, True, 0) Then Exit Sub
 
         classPrincipal.LimparForm(Me)
 

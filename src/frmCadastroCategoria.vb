@@ -31,7 +31,7 @@ Public Class frmCadastroCategoria
         ' txtCodigo, so editing the code box after a lookup never changes which row is removed.
         sSQL = "DELETE FROM `categoria` WHERE `id`=" & Val(txtCodigoPrincipal.Text)
 
-        Call classMySQL.Executar(sSQL, True, True, 0)
+        If Not classMySQL.Executar(sSQL, True, True, 0) Then Exit Sub
 
         'Limpa o form
         Call classPrincipal.LimparForm(Me)

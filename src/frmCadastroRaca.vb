@@ -39,7 +39,7 @@ Public Class frmCadastroRaca
         Else
             If MsgBox("Deseja realmente excluir essa raça/cor?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Excluir CBO") = MsgBoxResult.Yes Then
                 sSQL = "DELETE FROM `raca` WHERE `id`=" & Val(txtCodigoPrincipal.Text)
-                Call classMySQL.Executar(sSQL, True, True, 0)
+                If Not classMySQL.Executar(sSQL, True, True, 0) Then Exit Sub
                 Call classPrincipal.LimparForm(Me)
                 MsgBox("Raça/Cor excluído com sucesso.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Confirmação")
             End If

@@ -25,7 +25,7 @@ Public Class frmCadastroSecao
         If MsgBox("Deseja realmente excluir esse seção?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Excluir seção") = MsgBoxResult.No Then Exit Sub
 
         Dim strSQL As String = "DELETE FROM `secao` WHERE `id`=" & CLng(txtCodigoPrincipal.Text)
-        Call classMySQL.Executar(strSQL, True, True)
+        If Not classMySQL.Executar(strSQL, True, True) Then Exit Sub
         LimparForm(Me)
         MsgBox("Seção excluída com sucesso.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Confirmação")
 

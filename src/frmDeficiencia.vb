@@ -45,7 +45,7 @@ Public Class frmDeficiencia
 
         Dim strSQL As String = "delete from deficiencia where id=" & txtCodigoPrincipal.Text
 
-        Executar(strSQL, True, True, 0)
+        If Not Executar(strSQL, True, True, 0) Then Exit Sub
 
         LimparForm(Me)
 
