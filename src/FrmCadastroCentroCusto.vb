@@ -29,7 +29,7 @@ Public Class FrmCadastroCentroCusto
 
         Select Case e.KeyCode
             Case Keys.Enter
-                If txtCodigo.Text.Length > 0 Then Localizar(CDbl(txtCodigo.Text))
+                If IsNumeric(txtCodigo.Text) Then Localizar(CDbl(txtCodigo.Text))
             Case Keys.F3
                 PesquisaSimples()
         End Select

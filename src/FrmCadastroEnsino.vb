@@ -29,7 +29,7 @@ Public Class FrmCadastroEnsino
             ' ********************************************************************************
             ' Se a tecla for [ENTER], procura o dado digitado no campo.
             ' ********************************************************************************
-            If txtCodigo.Text.Length > 0 Then
+            If IsNumeric(txtCodigo.Text) Then
                 Localizar(CDbl(txtCodigo.Text))
             End If
         ElseIf e.KeyCode = System.Windows.Forms.Keys.F3 Then

@@ -96,7 +96,7 @@ Public Class FrmCadastroOcorrenciaPonto
 
         If e.KeyCode = Keys.Enter Then
 
-            If txtCodigo.Text.Length > 0 Then Call Localizar(txtCodigo.Text)
+            If IsNumeric(txtCodigo.Text) Then Call Localizar(txtCodigo.Text)
 
         Else
             If e.KeyCode = Keys.F3 Then

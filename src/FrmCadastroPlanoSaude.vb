@@ -24,7 +24,7 @@ Public Class FrmCadastroPlanoSaude
 
     Private Sub txtCodigo_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtCodigo.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtCodigo.Text.Length > 0 Then Localizar(txtCodigo.Text)
+            If IsNumeric(txtCodigo.Text) Then Localizar(txtCodigo.Text)
         ElseIf e.KeyCode = Keys.F3 Then
             PesquisaSimples()
         End If

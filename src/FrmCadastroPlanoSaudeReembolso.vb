@@ -40,7 +40,7 @@ Public Class FrmCadastroPlanoSaudeReembolso
         If (e.KeyCode = Keys.Enter) Then
             If (txtCodigoColaborador.Text.Trim = "") Then
                 btLimparColaborador.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoColaborador.Text) Then
                 ' Keeps Enter from going on to KeyPress once the lookup runs.
                 e.SuppressKeyPress = True
                 Call Localizar(txtCodigoColaborador.Text)
@@ -141,7 +141,7 @@ Public Class FrmCadastroPlanoSaudeReembolso
 
     Private Sub txtCodigoPlanoSaude_KeyDown(sender As Object, e As KeyEventArgs) Handles txtCodigoPlanoSaude.KeyDown
         If (e.KeyCode = Keys.Enter) Then
-            If txtCodigoPlanoSaude.Text.Length > 0 Then
+            If IsNumeric(txtCodigoPlanoSaude.Text) Then
                 Call LocalizarPlanoSaude(CDbl(txtCodigoPlanoSaude.Text))
             End If
         ElseIf (e.KeyCode = Keys.F3) Then

@@ -21,7 +21,7 @@ Public Class FrmCadastroTransporte
     Private Sub txtCodigo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCodigo.KeyDown
         If (e.KeyCode = Keys.Enter) Then
             ' An empty code is skipped because converting "" to Double throws.
-            If (txtCodigo.Text.Length > 0) Then
+            If IsNumeric(txtCodigo.Text) Then
                 Me.Localizar(txtCodigo.Text)
             End If
         ElseIf e.KeyCode = Keys.F3 Then
