@@ -18,7 +18,7 @@ Partial Public Class FrmAfastamento
             ' Enter on an empty code box clears the form instead of searching.
             If txtCodigoColaborador.Text.Trim = "" Then
                 btLimparColaborador.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoColaborador.Text) Then
                 ' Suppressing the key keeps the Enter from reaching the KeyPress filter and the
                 ' text box.
                 e.SuppressKeyPress = True

@@ -138,7 +138,7 @@ Public Class FrmCadastroEmpresa
 
         If e.KeyCode = Keys.Enter Then
 
-            If txtCodigo.Text.Length > 0 Then
+            If IsNumeric(txtCodigo.Text) Then
                 Localizar(CDbl(txtCodigo.Text))
             End If
 

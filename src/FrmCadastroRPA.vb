@@ -753,7 +753,7 @@ Public Class FrmCadastroRPA
 
     Private Sub txtCodigoColaborador_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCodigoColaborador.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtCodigoColaborador.Text.Length > 0 Then
+            If IsNumeric(txtCodigoColaborador.Text) Then
                 Localizar(CDbl(txtCodigoColaborador.Text))
             End If
         ElseIf e.KeyCode = Keys.F3 Then

@@ -38,7 +38,7 @@ Public Class FrmCadastroRelogio
 
     Private Sub txtCodigo_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCodigo.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtCodigo.Text.Length > 0 Then
+            If IsNumeric(txtCodigo.Text) Then
                 ' The text is converted to Double by this call; the KeyPress filter keeps it
                 ' numeric.
                 Localizar(txtCodigo.Text)

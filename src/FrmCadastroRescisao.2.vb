@@ -170,7 +170,7 @@ Partial Public Class FrmCadastroRescisao
             ' Pressing Enter on an empty code clears the employee instead of searching.
             If txtCodigoColaborador.Text.Trim = "" Then
                 btLimparColaborador.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoColaborador.Text) Then
                 ' This stops Enter from also raising KeyPress once the lookup runs.
                 e.SuppressKeyPress = True
                 Localizar(txtCodigoColaborador.Text)
@@ -197,7 +197,7 @@ Partial Public Class FrmCadastroRescisao
         If e.KeyCode = Keys.Enter Then
             If txtCodigoMotivo.Text.Trim = "" Then
                 btLimparMotivo.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoMotivo.Text) Then
                 e.SuppressKeyPress = True
                 LocalizarMotivoDesligamento(txtCodigoMotivo.Text)
             End If

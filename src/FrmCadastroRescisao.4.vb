@@ -646,7 +646,7 @@ Partial Public Class FrmCadastroRescisao
         If e.KeyCode = Keys.Enter Then
             If txtCodigoEvento.Text.Trim = "" Then
                 btLimparEvento.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoEvento.Text) Then
                 ' Suppressing the key stops Enter from reaching the textbox after the lookup.
                 e.SuppressKeyPress = True
                 LocalizarEvento(txtCodigoEvento.Text)

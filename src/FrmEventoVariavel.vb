@@ -20,7 +20,7 @@ Public Class FrmEventoVariavel
             ' Enter on an empty code box acts as the clear button.
             If txtCodigoColaborador.Text.Trim = "" Then
                 btLimparColaborador.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoColaborador.Text) Then
                 ' Suppressing the key keeps Enter from reaching KeyPress after the lookup.
                 e.SuppressKeyPress = True
                 Localizar(txtCodigoColaborador.Text)
@@ -38,7 +38,7 @@ Public Class FrmEventoVariavel
         If e.KeyCode = Keys.Enter Then
             If txtCodigoEvento.Text.Trim = "" Then
                 btLimparEvento.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoEvento.Text) Then
                 e.SuppressKeyPress = True
                 LocalizarEvento(txtCodigoEvento.Text)
             End If

@@ -37,7 +37,7 @@ Public Class FrmEventosAutonomo
         If e.KeyCode = Keys.Enter Then
             If txtCodigoColaborador.Text.Trim = "" Then
                 btLimparColaborador.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoColaborador.Text) Then
                 ' This keeps the Enter from going on as a key press.
                 e.SuppressKeyPress = True
                 Localizar(txtCodigoColaborador.Text)
@@ -55,7 +55,7 @@ Public Class FrmEventosAutonomo
         If e.KeyCode = Keys.Enter Then
             If txtCodigoEvento.Text.Trim = "" Then
                 btLimparEvento.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoEvento.Text) Then
                 e.SuppressKeyPress = True
                 LocalizarEvento(txtCodigoEvento.Text)
             End If

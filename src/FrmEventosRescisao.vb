@@ -17,7 +17,7 @@ Public Class FrmEventosRescisao
             ' searching.
             If txtCodigoColaborador.Text.Trim = "" Then
                 btLimparColaborador.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoColaborador.Text) Then
                 ' SuppressKeyPress keeps the Enter key from also reaching KeyPress.
                 e.SuppressKeyPress = True
                 Localizar(txtCodigoColaborador.Text)
@@ -116,7 +116,7 @@ Public Class FrmEventosRescisao
         If e.KeyCode = Keys.Enter Then
             If txtCodigoEvento.Text.Trim = "" Then
                 btLimparEvento.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoEvento.Text) Then
                 e.SuppressKeyPress = True
                 LocalizarEvento(txtCodigoEvento.Text)
             End If

@@ -41,7 +41,7 @@ Public Class FrmLancamentoAutonomo
                     Me.btPesqAutonomo.PerformClick()
                     Exit Sub
 
-                Else
+                ElseIf IsNumeric(Me.txtCodigoAutonomo.Text) Then
 
                     ' Stops the Enter key from being processed further once the lookup runs.
                     e.SuppressKeyPress = True

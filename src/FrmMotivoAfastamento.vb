@@ -26,7 +26,7 @@ Public Class FrmMotivoAfastamento
 
     Private Sub txtCodigo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCodigo.KeyDown
         Select Case e.KeyCode
-            Case Keys.Enter : If txtCodigo.Text.Length > 0 Then Call Localizar(txtCodigo.Text)
+            Case Keys.Enter : If IsNumeric(txtCodigo.Text) Then Call Localizar(txtCodigo.Text)
             Case Keys.F3 : Call PesquisaSimplesMotivo()
         End Select
     End Sub

@@ -37,7 +37,7 @@ Public Class FrmRelogioManual
         If e.KeyCode = Keys.Enter Then
             If txtCodigoColaborador.Text.Trim = "" Then
                 btLimparColaborador.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoColaborador.Text) Then
                 ' Stops the Enter key from also reaching the text box after the lookup has handled
                 ' it.
                 e.SuppressKeyPress = True

@@ -161,7 +161,7 @@ Public Class frmCadastroCategoria
 
     Private Sub txtCodigo_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCodigo.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtCodigo.Text.Length > 0 Then
+            If IsNumeric(txtCodigo.Text) Then
                 Call Localizar(txtCodigo.Text)
             End If
         ElseIf e.KeyCode = Keys.F3 Then
@@ -360,7 +360,7 @@ Public Class frmCadastroCategoria
             ' the clear button.
             If txtIdSefip.Text.Trim = "" Then
                 btLimpaSefip.PerformClick()
-            Else
+            ElseIf IsNumeric(txtIdSefip.Text) Then
                 ' Stops the Enter key from also raising KeyPress.
                 e.SuppressKeyPress = True
                 Call LocalizarSefip(txtIdSefip.Text)
@@ -383,7 +383,7 @@ Public Class frmCadastroCategoria
         If e.KeyCode = Keys.Enter Then
             If txtIdEsocial.Text.Trim = "" Then
                 btLimpaEsocial.PerformClick()
-            Else
+            ElseIf IsNumeric(txtIdEsocial.Text) Then
                 e.SuppressKeyPress = True
                 Call LocalizarEsocial(txtIdEsocial.Text)
             End If

@@ -116,7 +116,7 @@ Partial Public Class frmCadastroColaborador
 
     Private Sub txtCodigo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCodigo.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtCodigo.Text.Length > 0 Then e.SuppressKeyPress = True : Localizar(txtCodigo.Text)
+            If IsNumeric(txtCodigo.Text) Then e.SuppressKeyPress = True : Localizar(txtCodigo.Text)
         ElseIf e.KeyCode = Keys.F3 Then
             PesquisaSimples()
         End If

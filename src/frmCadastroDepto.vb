@@ -167,7 +167,7 @@ Public Class frmCadastroDepto
     Private Sub txtCodigo_KeyDown(sender As Object, e As KeyEventArgs) Handles txtCodigo.KeyDown
 
         If e.KeyCode = Keys.Enter Then
-            If txtCodigo.Text.Length > 0 Then
+            If IsNumeric(txtCodigo.Text) Then
                 Call Localizar(txtCodigo.Text)
             End If
         ElseIf e.KeyCode = Keys.F3 Then

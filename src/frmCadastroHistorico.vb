@@ -130,7 +130,7 @@ Public Class FrmCadastroHistorico
 
     Private Sub txtCodigo_KeyDown(sender As Object, e As KeyEventArgs) Handles txtCodigo.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtCodigo.Text.Length > 0 Then Localizar(CDbl(txtCodigo.Text))
+            If IsNumeric(txtCodigo.Text) Then Localizar(CDbl(txtCodigo.Text))
         ElseIf e.KeyCode = Keys.F3 Then
             PesquisaSimples()
         End If

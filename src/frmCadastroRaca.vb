@@ -112,7 +112,7 @@ Public Class frmCadastroRaca
 
     Private Sub txtCodigo_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtCodigo.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtCodigo.Text.Length > 0 Then
+            If IsNumeric(txtCodigo.Text) Then
                 Localizar(txtCodigo.Text)
             End If
         ElseIf e.KeyCode = Keys.F3 Then

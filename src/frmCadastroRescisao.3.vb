@@ -70,7 +70,7 @@ Partial Public Class FrmCadastroRescisao
             ' Enter on an empty code clears the FGTS fields instead of searching.
             If txtCodigoFGTS.Text.Trim = "" Then
                 btLimpaFGTS.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoFGTS.Text) Then
                 ' Suppressing the key press keeps Enter from reaching the text box after the
                 ' lookup.
                 e.SuppressKeyPress = True

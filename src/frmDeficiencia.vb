@@ -119,7 +119,7 @@ Public Class frmDeficiencia
 
     Private Sub txtCodigo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCodigo.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtCodigo.Text.Length > 0 Then
+            If IsNumeric(txtCodigo.Text) Then
                 Me.Localizar(CDbl(txtCodigo.Text))
             End If
             Exit Sub

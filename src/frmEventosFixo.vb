@@ -12,7 +12,7 @@ Public Class FrmEventosFixo
         If e.KeyCode = System.Windows.Forms.Keys.Enter Then
             If txtCodigoColaborador.Text.Trim() = "" Then
                 btLimparColaborador.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoColaborador.Text) Then
                 ' This stops the Enter key from going on to KeyPress once a lookup is run.
                 e.SuppressKeyPress = True
                 Localizar(txtCodigoColaborador.Text)
@@ -122,7 +122,7 @@ Public Class FrmEventosFixo
         If e.KeyCode = System.Windows.Forms.Keys.Enter Then
             If txtCodigoEvento.Text.Trim() = "" Then
                 btLimparEvento.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoEvento.Text) Then
                 ' This stops the Enter key from going on to KeyPress once a lookup is run.
                 e.SuppressKeyPress = True
                 LocalizarEvento(txtCodigoEvento.Text)

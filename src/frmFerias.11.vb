@@ -45,7 +45,7 @@ Partial Public Class frmFerias
         If e.KeyCode = Keys.Enter Then
             If txtCodigoColaborador.Text.Trim = "" Then
                 btLimparEvento.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoColaborador.Text) Then
                 e.SuppressKeyPress = True
                 Localizar(txtCodigoColaborador.Text)
             End If

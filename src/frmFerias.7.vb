@@ -409,7 +409,7 @@ Partial Public Class frmFerias
         If e.KeyCode = Keys.Enter Then
             If txtCodigoEvento.Text.Trim = "" Then
                 btLimparEvento.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoEvento.Text) Then
                 ' Stops the Enter key from also reaching the text box.
                 e.SuppressKeyPress = True
                 LocalizarEvento(Me.txtCodigoEvento.Text)

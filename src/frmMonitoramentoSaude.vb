@@ -15,7 +15,7 @@ Public Class frmMonitoramentoSaude
         If (e.KeyCode = Keys.Enter) Then
             If txtCodigoColaborador.Text.Trim = "" Then
                 btLimparColaborador.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoColaborador.Text) Then
                 ' SuppressKeyPress stops the Enter key from also reaching the text box. An empty
                 ' code clears the whole form instead of searching.
                 e.SuppressKeyPress = True
