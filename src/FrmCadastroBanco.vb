@@ -58,7 +58,7 @@ Public Class FrmCadastroBanco
 
             ' A duplicate id sets gravar to False, so nothing is written.
             codigo = "SELECT `id`, `descricao` FROM `banco` WHERE `id` = " & txtCodigo.Text
-            classMySQL.Consultar(codigo, Rst, True, True)
+            If Not classMySQL.Consultar(codigo, Rst, True, True) Then Exit Sub
 
             If Rst.RecordCount > 0 Then
 

@@ -124,7 +124,7 @@ Public Class FrmCadastroCentroCusto
         Else
             Dim rsVerif As New Recordset
             sql_verif = "SELECT `id`, `descricao` FROM `centrocusto` WHERE `id` = " & Val(txtCodigo.Text)
-            Consultar(sql_verif, rsVerif, True, True)
+            If Not Consultar(sql_verif, rsVerif, True, True) Then Exit Sub
             If rsVerif.RecordCount > 0 Then
                 rsVerif.Close()
                 bSalvar = False

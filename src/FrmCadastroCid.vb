@@ -98,7 +98,7 @@ Public Class FrmCadastroCid
             Dim rsPesq As New ADODB.Recordset
             ' Uniqueness of codigo_cid is checked here, only on the insert path.
             tmpSql = "SELECT `descricao` FROM `cid` WHERE `codigo_cid` = '" & TextoSql(txtCodigo.Text) & "'"
-            classMySQL.Consultar(tmpSql, rsPesq, True, True)
+            If Not classMySQL.Consultar(tmpSql, rsPesq, True, True) Then Exit Sub
             If rsPesq.RecordCount > 0 Then
                 podeSalvar = False
                 MsgBox("Código CID já existe na base de dados.", MsgBoxStyle.Critical, "Folha.Net")

@@ -190,7 +190,7 @@ Public Class FrmCadastroMotivo
             ' Val of txtCodigo is used both for the duplicate check and for the insert, so the two
             ' agree.
             sSql = "SELECT `id`, `descricao` FROM `motivo_afastamento` WHERE `id` = " & Val(txtCodigo.Text)
-            classMySQL.Consultar(sSql, Rst, True, True)
+            If Not classMySQL.Consultar(sSql, Rst, True, True) Then Exit Sub
             If Rst.RecordCount > 0 Then
                 bPermiteInserir = False
                 MsgBox("Código já existe na base de dados.", MsgBoxStyle.Critical, "Folha.Net")

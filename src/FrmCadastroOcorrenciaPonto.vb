@@ -158,7 +158,7 @@ Public Class FrmCadastroOcorrenciaPonto
             strQuery1 = "SELECT `id`, `descricao`" _
                     & " FROM `ocorrenciaPonto`" _
                     & " WHERE `id` = " & codigo.ToString(System.Globalization.CultureInfo.InvariantCulture)
-            Consultar(strQuery1, rsVerifica, True, True)
+            If Not Consultar(strQuery1, rsVerifica, True, True) Then Exit Sub
 
             If rsVerifica.RecordCount > 0 Then
                 podeSalvar = False

@@ -144,7 +144,7 @@ Public Class FrmCadastroPlanoSaude
             ' The id is typed by the user, so an existing row with that id is checked for before
             ' inserting.
             Dim sqlv As String = "SELECT `id`, `razao_social` FROM `plano_saude` WHERE `id` = " & txtCodigo.Text
-            Consultar(sqlv, rst, True, True)
+            If Not Consultar(sqlv, rst, True, True) Then Exit Sub
             If rst.RecordCount > 0 Then
                 MsgBox("Código já existe na base de dados.", MsgBoxStyle.Critical, "Folha.Net")
                 txtCodigo.Focus()

@@ -38,7 +38,7 @@ Public Class FrmCadastroSalarioMinimo
             ' "123456" becomes 345612, which sorts numerically by year, then month.
             nAnoMes = Mid(Me.txtMesAno.Text, 3, 4) & Mid(Me.txtMesAno.Text, 1, 2)
             sSQL = "SELECT * FROM `salario_minimo` WHERE `ano_mes` = " & nAnoMes
-            Modulos.classMySQL.Consultar(sSQL, rsSal, True, True)
+            If Not Modulos.classMySQL.Consultar(sSQL, rsSal, True, True) Then Exit Sub
 
             ' An existing month is never overwritten; to change a value, delete the month first,
             ' then save again.
