@@ -123,7 +123,7 @@ Public Class FrmCadastroRelogio
             '
             Dim rs As New Recordset
             Dim strCodigo As String = "SELECT * FROM `relogio_cadastro` WHERE `id` = " & Val(txtCodigo.Text)
-            Consultar(strCodigo, rs, True, True)
+            If Not Consultar(strCodigo, rs, True, True) Then Exit Sub
 
             ' A new code must not already exist in the table.
             If rs.RecordCount > 0 Then

@@ -122,7 +122,7 @@ Public Class FrmMotivoAfastamento
             Dim rsql As New Recordset
             strSqlTestarId = "SELECT id, descricao FROM motivo_afastamento WHERE id = " & Val(txtCodigo.Text)
 
-            Call classMySQL.Consultar(strSqlTestarId, rsql, True, True)
+            If Not classMySQL.Consultar(strSqlTestarId, rsql, True, True) Then Exit Sub
             ' An existing id blocks the insert, so duplicate codes are never saved.
             If rsql.RecordCount > 0 Then
                 flagSalvar = False

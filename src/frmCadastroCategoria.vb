@@ -208,7 +208,7 @@ Public Class frmCadastroCategoria
             stConsulta = "SELECT `id`, `descricao` FROM `categoria` WHERE `id` = " & Val(txtCodigo.Text)
             ' Checks for an existing row with this code before inserting, so a new category cannot
             ' reuse an id.
-            Call classMySQL.Consultar(stConsulta, rsConsulta, True, True)
+            If Not classMySQL.Consultar(stConsulta, rsConsulta, True, True) Then Exit Sub
 
             If rsConsulta.RecordCount > 0 Then
                 permitirGravar = False

@@ -196,7 +196,7 @@ Public Class frmCadastroContrato
 
             scac = "SELECT `id`, `descricao` FROM `contrato` WHERE `id` = " & txtCodigo.Text
 
-            Consultar(scac, rs, True, True)
+            If Not Consultar(scac, rs, True, True) Then Exit Sub
 
             'SE FOR INCLUSÃO E EXISTIR O REGISTRO, AVISA O USUÁRIO
             If rs.RecordCount > 0 Then

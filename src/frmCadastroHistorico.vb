@@ -58,7 +58,7 @@ Public Class FrmCadastroHistorico
             Dim rs As New ADODB.Recordset
 
             str_sql = "SELECT `id`, `descricao` FROM `historico_conta` WHERE `id` = " & txtCodigo.Text
-            classMySQL.Consultar(str_sql, rs, True, True)
+            If Not classMySQL.Consultar(str_sql, rs, True, True) Then Exit Sub
 
             If rs.RecordCount > 0 Then
                 MsgBox("Código já existe na base de dados.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")

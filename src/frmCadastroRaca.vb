@@ -149,7 +149,7 @@ Public Class frmCadastroRaca
             Else
                 Dim rs As New ADODB.Recordset
                 sAux = "SELECT `id`, `descricao` FROM `raca` WHERE `id` = " & Val(txtCodigo.Text)
-                classMySQL.Consultar(sAux, rs, True, True)
+                If Not classMySQL.Consultar(sAux, rs, True, True) Then Exit Sub
                 If rs.RecordCount > 0 Then
                     bOK = False
                     MsgBox("Código já existe na base de dados.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")

@@ -182,7 +182,7 @@ Public Class frmCadastroSecao
             Dim rsSecao As New Recordset
 
             tSecao = "SELECT `id`, `descricao` FROM `secao` WHERE `id` = " & codigo
-            Call classMySQL.Consultar(tSecao, rsSecao, True)
+            If Not classMySQL.Consultar(tSecao, rsSecao, True) Then Exit Sub
             With rsSecao
                 If .RecordCount > 0 Then
                     incluir = False

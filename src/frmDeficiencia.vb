@@ -167,7 +167,7 @@ Public Class frmDeficiencia
             End If
             Dim rs As New Recordset
             Sql2 = "SELECT id, descricao FROM deficiencia WHERE id = " & codigo
-            Consultar(Sql2, rs, True, True)
+            If Not Consultar(Sql2, rs, True, True) Then Exit Sub
             If rs.RecordCount > 0 Then
                 ok = False
                 MsgBox("Código já existe na base de dados.", MsgBoxStyle.Critical, "Folha.Net")

@@ -200,7 +200,7 @@ Public Class frmSefip
             ' Val reads the leading digits, so "00012" is looked up as id 12.
             selectSQL = "SELECT id, descricao FROM sefip WHERE id = " & Val(txtCodigo.Text)
 
-            Consultar(selectSQL, rs, True, True)
+            If Not Consultar(selectSQL, rs, True, True) Then Exit Sub
 
             If rs.RecordCount > 0 Then
                 flagSalvar = False
@@ -215,7 +215,7 @@ Public Class frmSefip
                 ' stored value match.
                 selectSQL = "SELECT id, descricao FROM sefip WHERE codigo = '" & Replace(txtCodigoSefip.Text.Trim, "'", "''") & "'"
 
-                Consultar(selectSQL, rs, True, True)
+                If Not Consultar(selectSQL, rs, True, True) Then Exit Sub
 
                 If rs.RecordCount > 0 Then
                     flagSalvar = False
