@@ -237,7 +237,7 @@ Public Class FrmCadastroPlanoSaudeReembolso
                 mensagem &= "O Campo CPF do prestador de serviço é obrigátorio" & vbCrLf
             End If
         ElseIf rbJuridica.Checked Then
-            If txtCNPJ.Text.Length = 0 Then
+            If txtCNPJ.Text.Length <> 14 Then
                 VerificarCampos = False
                 mensagem &= "O Campo CNPJ do prestador de serviço é obrigátorio" & vbCrLf
             End If
