@@ -155,6 +155,7 @@ Public Class TestesCadastros
     <InlineData("frmDeficiencia", "deficiencia", "0002   Auditiva")>
     <InlineData("frmCadastroDepto", "departamento", "0002 - Compras")>
     <InlineData("frmCadastroSecao", "secao", "0002   Costura")>
+    <InlineData("FrmCadastroMotivo", "motivo_afastamento", "0002000031Acidente de trabalho")>
     Public Sub ImportacaoPulaCabecalhoELinhaEmBrancoENaoReimportaAoCancelar(ByVal classe As String, ByVal tabela As String, ByVal linha As String)
         Limpar(tabela)
         Dim txt As String = ArquivoTexto("Código Descrição", linha, "")
