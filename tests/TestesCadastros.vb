@@ -175,6 +175,26 @@ Public Class TestesCadastros
         End Using
     End Sub
 
+    <Theory>
+    <InlineData("FrmCadastroBanco")>
+    <InlineData("FrmCadastroCentroCusto")>
+    <InlineData("FrmCadastroEnsino")>
+    <InlineData("FrmCadastroMotivo")>
+    <InlineData("FrmCadastroMotivoReajuste")>
+    <InlineData("FrmCadastroOcorrenciaPonto")>
+    <InlineData("FrmCadastroPlanoSaude")>
+    <InlineData("FrmCadastroRubrica")>
+    <InlineData("FrmCadastroTransporte")>
+    <InlineData("FrmCadastroUnidadeNegocio")>
+    Public Sub EnterNumCodigoColadoQueNaoENumeroNaoProcura(ByVal classe As String)
+        Using frm As Form = CType(Activator.CreateInstance(GetType(FrmCadastroBanco).Assembly.GetType("folha.NET." & classe)), Form), d As New Dialogos
+            frm.Show()
+            Campo(frm, "txtCodigo").Text = "001 - Geral"
+            frm.GetType().GetMethod("txtCodigo_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {Campo(frm, "txtCodigo"), New KeyEventArgs(Keys.Enter)})
+            Assert.Equal("", Campo(frm, "txtCodigoPrincipal").Text)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ExclusaoRecusadaEnquantoOutraTabelaUsaOCodigo()
         Limpar("motivo_reajuste", "reajuste_det", "tipo_autonomo", "terceiro", "relogio_cadastro", "relogioConfiguracao")
