@@ -519,6 +519,26 @@ Public Class TestesCadastros
     End Sub
 
     <Fact>
+    Public Sub SalarioMinimoRecusaMesIncompletoEAvisaAoExcluirMesSemRegistro()
+        Limpar("salario_minimo")
+        Using frm As New FrmCadastroSalarioMinimo, d As New Dialogos
+            frm.Show()
+            frm.txtMesAno.Text = "13/2025"
+            frm.txtValor.Text = "1518,00"
+            frm.btSalvar.PerformClick()
+            frm.txtMesAno.Text = "01/202"
+            frm.btSalvar.PerformClick()
+            Assert.Equal(2, d.Mensagens.Where(Function(m) m.Contains("Mês/Ano vigente é obrigatório.")).Count())
+            Assert.Equal(0L, Linhas("salario_minimo"))
+
+            frm.txtMesAno.Text = "02/2025"
+            frm.btExcluir.PerformClick()
+            Assert.Contains(d.Mensagens, Function(m) m.Contains("Não existe registro para esse mês/ano"))
+            Assert.DoesNotContain(d.Mensagens, Function(m) m.Contains("excluído com sucesso"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PlanoDeSaudeIncluiComCnpjFormatadoAlteraEExclui()
         Limpar("plano_saude")
         Using frm As New FrmCadastroPlanoSaude, d As New Dialogos
