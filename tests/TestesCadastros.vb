@@ -600,6 +600,56 @@ Public Class TestesCadastros
     End Sub
 
     <Fact>
+    Public Sub CnpjIncompletoNaoESalvo()
+        Limpar("plano_saude", "plano_saude_reembolso", "colaborador_convenio")
+        Exec("DELETE FROM colaborador WHERE id = 50", "INSERT INTO colaborador (id, nome) VALUES (50, 'Maria Reembolso')",
+             "INSERT INTO colaborador_convenio (id, id_colaborador, parentesco, nome) VALUES (8, 50, '01 - Titular', 'Maria')")
+        Using frm As New FrmCadastroPlanoSaude, d As New Dialogos
+            frm.Show()
+            frm.txtCodigo.Text = "3"
+            frm.txtRazaoSocial.Text = "Saúde Boa S.A."
+            frm.txtRegistroANS.Text = "123456"
+            frm.txtCNPJ.Text = "1234567"
+            frm.btSalvar.PerformClick()
+            Assert.Contains(d.Mensagens, Function(m) m.Contains("O Campo CNPJ é obrigátorio"))
+        End Using
+        Exec("INSERT INTO plano_saude (id, razao_social) VALUES (3, 'Saúde Boa S.A.')")
+        Using frm As New FrmCadastroPlanoSaudeReembolso, d As New Dialogos
+            frm.Show()
+            frm.Localizar(50)
+            frm.LocalizarPlanoSaude(3)
+            frm.rbJuridica.Checked = True
+            frm.txtCNPJ.Text = "1234567"
+            frm.txtNomeRazaoSocial.Text = "Clínica Sorriso"
+            frm.txtValor.Text = "150,50"
+            frm.btSalvar.PerformClick()
+            Assert.Contains(d.Mensagens, Function(m) m.Contains("O Campo CNPJ do prestador de serviço é obrigátorio"))
+        End Using
+        Assert.Equal(1L, Linhas("plano_saude"))
+        Assert.Equal(0L, Linhas("plano_saude_reembolso"))
+    End Sub
+
+    <Fact>
+    Public Sub ReembolsoGuardaODependenteDeCodigoComQuatroDigitos()
+        Limpar("plano_saude", "plano_saude_reembolso", "colaborador_convenio")
+        Exec("DELETE FROM colaborador WHERE id = 50", "INSERT INTO colaborador (id, nome) VALUES (50, 'Maria Reembolso')",
+             "INSERT INTO colaborador_convenio (id, id_colaborador, parentesco, nome) VALUES (1009, 50, '03 - Filho', 'João')",
+             "INSERT INTO plano_saude (id, razao_social) VALUES (3, 'Saúde Boa S.A.')")
+        Using frm As New FrmCadastroPlanoSaudeReembolso, d As New Dialogos
+            frm.Show()
+            frm.Localizar(50)
+            frm.rbDependente.Checked = True
+            Assert.Equal("1009 - João", frm.cboDependente.Text)
+            frm.LocalizarPlanoSaude(3)
+            frm.txtCPF.Text = "12345678909"
+            frm.txtNomeRazaoSocial.Text = "Clínica Sorriso"
+            frm.txtValor.Text = "150,50"
+            frm.btSalvar.PerformClick()
+        End Using
+        Assert.Equal(1009, CInt(Valor("SELECT id_colaborador_convenio FROM plano_saude_reembolso")))
+    End Sub
+
+    <Fact>
     Public Sub FeriadoIncluiPesquisaAlteraEExclui()
         Limpar("feriado")
         Using frm As New FrmCadastroFeriado, d As New Dialogos
