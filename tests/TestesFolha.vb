@@ -151,6 +151,27 @@ Public Class TestesFolha
     End Sub
 
     <Fact>
+    Public Sub FaltasSaemUmaVezDoAnuenioEDaPericulosidadeEAbonoFixoEPago()
+        TabelasDoMes()
+        ' Gil: 2.200,00 on 220 h, anuênio 10% = 220,00, periculosidade 30% = 660,00 and 22 h of absences (220,00):
+        ' both come to (220 − 22) / 220 = 90%, 198,00 and 594,00. Hugo: an abono of a fixed 150,00.
+        Exec("DELETE FROM evento WHERE id = 4", "INSERT INTO evento (id, descricao, tipo, base_calculo, tipo_calculo, valor, provento, base_inss, base_fgts, base_irpf) VALUES (4, 'Faltas', 'D', 'Horas', 'P', 0, 0, 1, 1, 1)")
+        Colaborador(107, "Gil", "2200", "2015-03-10")
+        EventoDoMes(107, 7, "1", "0", 1)
+        EventoDoMes(107, 12, "1", "30")
+        EventoDoMes(107, 4, "22", "0")
+        Colaborador(108, "Hugo", "1500", "2024-01-05")
+        EventoDoMes(108, 7, "1", "150")
+        Using d As New Dialogos(DialogResult.OK)
+            CalcularFolha("032025", 107, 108).Dispose()
+        End Using
+        Assert.Equal(220.0, Linha(107, 4))
+        Assert.Equal(198.0, Linha(107, 7))
+        Assert.Equal(594.0, Linha(107, 12))
+        Assert.Equal(150.0, Linha(108, 7))
+    End Sub
+
+    <Fact>
     Public Sub EstouroDoMesPassaParaOMesSeguinte()
         TabelasDoMes()
         ' Caio: 10.000,00, above the INSS ceiling, with a 12.000,00 discount in March.
