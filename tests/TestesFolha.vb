@@ -416,6 +416,27 @@ Public Class TestesFolha
     End Sub
 
     <Fact>
+    Public Sub CompetenciaFechadaNaoReabreESemEstadoFecha()
+        Limpar("fechamento_competencia")
+        Exec("INSERT INTO fechamento_competencia (ano, mes, fechado) VALUES (2024, '01', 1), (2024, '02', NULL)")
+        Using d As New Dialogos(DialogResult.Yes), frm As New FrmFechamento
+            frm.Show()
+            frm.txtAno.Text = "2024"
+            frm.btPesquisar.PerformClick()
+            ' January is closed and no period is open: it is not opened again.
+            frm.lvFechamentos.Items(0).Selected = True
+            frm.btNovo.PerformClick()
+            Assert.Contains("já está fechada", d.Mensagens.Last())
+            Assert.Equal(1, CInt(Valor("SELECT fechado FROM fechamento_competencia WHERE mes = '01'")))
+            ' February has no state, which the list shows as open: it closes.
+            frm.lvFechamentos.SelectedItems.Clear()
+            frm.lvFechamentos.Items(1).Selected = True
+            frm.btEfetivar.PerformClick()
+            Assert.Equal(1, CInt(Valor("SELECT fechado FROM fechamento_competencia WHERE mes = '02'")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EventoVariavelIncluidoERecusadoQuandoOCodigoProibe()
         TabelasDoMes()
         Limpar("fechamento_competencia")
