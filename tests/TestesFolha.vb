@@ -475,6 +475,28 @@ Public Class TestesFolha
     End Sub
 
     <Fact>
+    Public Sub EventoVariavelDeMilOuMaisSalvoSemAConfiguracaoDoAbonoAnterior()
+        TabelasDoMes()
+        Limpar("fechamento_competencia")
+        Exec("INSERT INTO fechamento_competencia (ano, mes, fechado) VALUES (2025, '03', 0)", "UPDATE evento SET valor = 1200 WHERE id = 500")
+        Colaborador(101, "Ana", "2200", "2015-03-10")
+        Using d As New Dialogos(DialogResult.Yes), frm As New FrmEventoVariavel
+            frm.Show()
+            frm.Localizar(101)
+            frm.LocalizarEvento(7)
+            frm.chkConfiguracaoAbono.Checked = True
+            frm.btSalvar.PerformClick()
+            ' The event's value shows as "1.200,00" and is saved as it is; the abono's box does not carry over.
+            frm.LocalizarEvento(500)
+            Assert.Equal("1.200,00", frm.txtValor.Text)
+            frm.btSalvar.PerformClick()
+            Assert.Equal("1|1200|0", CStr(Valor("SELECT CONCAT_WS('|', quantidade, valor, IFNULL(configuracaoAbono, 0)) FROM colaborador_evento WHERE id_colaborador = 101 AND id_evento = 500")))
+            Assert.Equal("1", CStr(Valor("SELECT configuracaoAbono FROM colaborador_evento WHERE id_colaborador = 101 AND id_evento = 7")))
+            Assert.Equal(2, frm.lv.Items.Count)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EventoFixoValeTodoMesAteSerExcluido()
         TabelasDoMes()
         Limpar("fechamento_competencia")
