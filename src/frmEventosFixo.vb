@@ -289,6 +289,8 @@ Public Class FrmEventosFixo
         Return result
     End Function
 
+    Private eventoSalvo As Boolean
+
     Private Sub AddEvento(ByVal id_colaborador As Integer)
         Dim sql As String
         Dim idEvento As Integer = CInt(txtCodigoEvento.Text)
@@ -317,7 +319,8 @@ Public Class FrmEventosFixo
         sql = sql & "tipo=(select `tipo` from `evento` where `id`=" & idEvento & "),"
         sql = sql & "base_calculo=(select `base_calculo` from `evento` where `id`=" & idEvento & "),"
         sql = sql & "tipo_calculo=(select `tipo_calculo` from `evento` where `id`=" & idEvento & ")"
-        If Not Modulos.classMySQL.Executar(sql, True, True, 0) Then
+        eventoSalvo = Modulos.classMySQL.Executar(sql, True, True, 0)
+        If Not eventoSalvo Then
             MsgBox("Problemas ao salvar o Evento.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Processo cancelado")
         End If
     End Sub
@@ -383,6 +386,7 @@ Public Class FrmEventosFixo
             MsgBox(mensagem, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Eventos")
         Else
             AddEvento(txtCodigoColaborador.Text)
+            If Not eventoSalvo Then Exit Sub
             MsgBox("Evento salvo com sucesso.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Folha.Net")
             limparEvento()
             LocalizarEventosAtuais()
