@@ -374,6 +374,8 @@ Public Class FrmEventosFixo
         txtValor.Visible = False
         txtValor.Text = "0,00"
         chkConfiguracaoAbono.Visible = False
+        chkConfiguracaoAbono.Checked = False
+        txtQuantEvento.Enabled = True
     End Sub
 
     Private Sub btFechar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btFechar.Click
