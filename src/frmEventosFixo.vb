@@ -111,6 +111,7 @@ Public Class FrmEventosFixo
                 End If
                 RsEventos.MoveNext()
             Loop
+            RsEventos.Close()
         End If
     End Sub
 
