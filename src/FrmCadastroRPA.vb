@@ -440,8 +440,8 @@ Public Class FrmCadastroRPA
             If Rs.RecordCount > 0 Then
                 valorTeto = Rs.Fields("faixa_final").Value
             End If
+            Rs.Close()
         End If
-        Rs.Close()
     End Sub
 
     Private Sub txtValorBruto_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtValorBruto.KeyPress

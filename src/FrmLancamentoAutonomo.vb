@@ -762,9 +762,8 @@ Public Class FrmLancamentoAutonomo
                 valorTeto = rs.Fields("faixa_final").Value
             End If
 
+            rs.Close()
         End If
-
-        rs.Close()
 
     End Sub
 

@@ -355,8 +355,8 @@ Public Class FrmMemoriaCalculo
             If rsInss.RecordCount > 0 Then
                 valorTeto = rsInss.Fields("faixa_final").Value
             End If
+            rsInss.Close()
         End If
-        rsInss.Close()
     End Sub
 
     Private Sub btLimparColaborador_Click(sender As Object, e As EventArgs) Handles btLimparColaborador.Click

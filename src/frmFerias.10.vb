@@ -80,9 +80,8 @@ Partial Public Class frmFerias
             If rsTeto.RecordCount > 0 Then
                 valorTeto = rsTeto.Fields("faixa_final").Value
             End If
+            rsTeto.Close()
         End If
-
-        rsTeto.Close()
 
     End Sub
 

@@ -24,8 +24,8 @@ Namespace Global.Modulos
                 If Rs.RecordCount > 0 Then
                     valorTeto = Rs.Fields("faixa_final").Value
                 End If
+                Rs.Close()
             End If
-            Rs.Close()
         End Sub
 
         ''' <summary>
