@@ -236,6 +236,8 @@ Public Class TestesESocial
         Assert.Contains("tpEvento_11=S-2206", tx2)
         Assert.Contains("nrRecEvt_12=" & recibo, tx2)
         Assert.Contains("cpfTrab_14=12345678907", tx2)
+        frm.btAtualizar.PerformClick()
+        Assert.Contains(frm.lvEventos.Items.Cast(Of ListViewItem), Function(i) i.SubItems(1).Text.StartsWith("S-3000"))
     End Sub
 
     <Fact>
