@@ -271,7 +271,7 @@ Public Class TestesESocial
     Public Sub MonitorFiltraPorTipoOrdenaEMostraOsMotivosDaRejeicao()
         Enfileirar(1, "S-1000 - Informações do Empregador", "1")
         Enfileirar(2, "S-2206 - Alteração de Contrato de Trabalho", "7")
-        Exec("INSERT INTO arquivo_esocial_s_2206 (id, matricula, codigo_geracao, codigo_retorno, descricao_retorno, id_lote) VALUES (40, '7', '201', '407', 'Rejeitado no processamento', 'L40')",
+        Exec("INSERT INTO arquivo_esocial_s_2206 (id, matricula, codigo_geracao, codigo_retorno, descricao_retorno, id_lote, data_geracao) VALUES (40, '7', '201', '407', 'Rejeitado no processamento', 'L40', '2024-03-05 15:30:00')",
              "INSERT INTO arquivo_esocial_s_2206_inconsistencias (ocorrencia_codigo, ocorrencia_descricao, id_lote) VALUES ('1234', 'CPF inválido.', 'L40')",
              "UPDATE eventosEsocial SET id_arquivo_esocial = 40, evento_arquivo_esocial = '2206' WHERE id = 2")
         Dim frm = Monitor()
@@ -287,6 +287,21 @@ Public Class TestesESocial
         frm.lvTipo.Items.Cast(Of ListViewItem).First(Function(i) i.Text.StartsWith("S-1000")).Checked = False
         frm.btAtualizar.PerformClick()
         Assert.Equal({"00002"}, frm.lvEventos.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        frm.lvTipo.Items.Cast(Of ListViewItem).First(Function(i) i.Text.StartsWith("S-2206")).Checked = False
+        frm.btAtualizar.PerformClick()
+        Assert.Empty(frm.lvEventos.Items)
+
+        frm.lvTipo.Items.Cast(Of ListViewItem).First(Function(i) i.Text.StartsWith("S-2206")).Checked = True
+        For Each i As ListViewItem In frm.lvTransmissao.Items
+            i.Checked = (i.Text = "Rejeitado no processamento")
+        Next
+        frm.btAtualizar.PerformClick()
+        Assert.Equal({"00002"}, frm.lvEventos.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        Assert.Equal("05/03/2024 15:30:00", Linha(frm, 2).SubItems(4).Text)
+
+        frm.cbMarcarTodosTipo.Checked = False
+        frm.btAtualizar.PerformClick()
+        Assert.Equal(2, frm.lvEventos.Items.Count)
     End Sub
 
     <Fact>
