@@ -61,7 +61,9 @@ Partial Public Class FrmEsocialSimplificado
                     vVrBcFgts = IIf(IsDBNull(vRs.Fields("vrBcFgts").Value), "", vRs.Fields("vrBcFgts").Value)
                     vVrDescCP = IIf(IsDBNull(vRs.Fields("vrDescCP").Value), "", vRs.Fields("vrDescCP").Value)
 
+                    vRs.Close()
                 Else
+                    vRs.Close()
                     Exit Function
                 End If
             Else
@@ -99,7 +101,9 @@ Partial Public Class FrmEsocialSimplificado
                     vApuracao = IIf(IsDBNull(vRs.Fields("apuracao").Value), "", vRs.Fields("apuracao").Value)
                     vCompetencia = IIf(IsDBNull(vRs.Fields("competencia").Value), "", vRs.Fields("competencia").Value)
 
+                    vRs.Close()
                 Else
+                    vRs.Close()
                     Exit Function
                 End If
             Else
@@ -131,7 +135,9 @@ Partial Public Class FrmEsocialSimplificado
                     vCompetencia = IIf(IsDBNull(vRs.Fields("competencia").Value), "", vRs.Fields("competencia").Value)
 
 
+                    vRs.Close()
                 Else
+                    vRs.Close()
                     Exit Function
                 End If
             Else
@@ -161,7 +167,9 @@ Partial Public Class FrmEsocialSimplificado
                 If vRs.RecordCount > 0 Then
                     vCompetencia = IIf(IsDBNull(vRs.Fields("competencia").Value), "", vRs.Fields("competencia").Value)
 
+                    vRs.Close()
                 Else
+                    vRs.Close()
                     Exit Function
                 End If
             Else
@@ -199,7 +207,9 @@ Partial Public Class FrmEsocialSimplificado
                     ' decimal separator.
                     vValorContribuicao = IIf(IsDBNull(vRs.Fields("valor_contribuicao").Value), "", vRs.Fields("valor_contribuicao").Value)
 
+                    vRs.Close()
                 Else
+                    vRs.Close()
                     Exit Function
                 End If
             Else
@@ -245,7 +255,9 @@ Partial Public Class FrmEsocialSimplificado
                     vDataNascimento = IIf(IsDBNull(vRs.Fields("data_nascimento").Value), "", vRs.Fields("data_nascimento").Value)
                     vDataAdmissao = IIf(IsDBNull(vRs.Fields("data_admissao").Value), "", vRs.Fields("data_admissao").Value)
 
+                    vRs.Close()
                 Else
+                    vRs.Close()
                     Exit Function
                 End If
             Else

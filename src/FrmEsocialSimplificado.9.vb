@@ -79,7 +79,9 @@ Partial Public Class FrmEsocialSimplificado
                     vNrCRM = IIf(IsDBNull(rsTemp.Fields("nrCRM").Value), "", rsTemp.Fields("nrCRM").Value)
                     vUfCRM = IIf(IsDBNull(rsTemp.Fields("ufCRM").Value), "", rsTemp.Fields("ufCRM").Value)
                     vEstabelecimento = IIf(IsDBNull(rsTemp.Fields("estabelecimento").Value), "", rsTemp.Fields("estabelecimento").Value)
+                    rsTemp.Close()
                 Else
+                    rsTemp.Close()
                     ' With no matching row, Exit Try leaves every value empty.
                     Exit Try
                 End If
@@ -132,7 +134,9 @@ Partial Public Class FrmEsocialSimplificado
                     vIniAfastamento = IIf(IsDBNull(rsTemp.Fields("data_afastamento_retorno").Value), "", rsTemp.Fields("data_afastamento_retorno").Value)
                     vCodMotivoAfast = IIf(IsDBNull(rsTemp.Fields("codMotAfast").Value), "", rsTemp.Fields("codMotAfast").Value)
                     vEstabelecimento = IIf(IsDBNull(rsTemp.Fields("estabelecimento").Value), "", rsTemp.Fields("estabelecimento").Value)
+                    rsTemp.Close()
                 Else
+                    rsTemp.Close()
                     Exit Try
                 End If
             Else
@@ -211,7 +215,9 @@ Partial Public Class FrmEsocialSimplificado
                     vNrOC = IIf(IsDBNull(rsTemp.Fields("nrOC").Value), "", rsTemp.Fields("nrOC").Value)
                     ufOC = IIf(IsDBNull(rsTemp.Fields("ufOC").Value), "", rsTemp.Fields("ufOC").Value)
                     vEstabelecimento = IIf(IsDBNull(rsTemp.Fields("estabelecimento").Value), "", rsTemp.Fields("estabelecimento").Value)
+                    rsTemp.Close()
                 Else
+                    rsTemp.Close()
                     Exit Try
                 End If
             Else
@@ -262,7 +268,9 @@ Partial Public Class FrmEsocialSimplificado
                     vNis = IIf(IsDBNull(rsTemp.Fields("pis_pasep").Value), "", rsTemp.Fields("pis_pasep").Value)
                     vMatricula = IIf(IsDBNull(rsTemp.Fields("matricula").Value), "", rsTemp.Fields("matricula").Value)
                     vEstabelecimento = IIf(IsDBNull(rsTemp.Fields("estabelecimento").Value), "", rsTemp.Fields("estabelecimento").Value)
+                    rsTemp.Close()
                 Else
+                    rsTemp.Close()
                     Exit Try
                 End If
             Else
