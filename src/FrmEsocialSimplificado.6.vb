@@ -62,6 +62,7 @@ Partial Public Class FrmEsocialSimplificado
                     vVrDescCP = IIf(IsDBNull(vRs.Fields("vrDescCP").Value), "", vRs.Fields("vrDescCP").Value)
 
                     vRs.Close()
+                    MostrarEvento1270 = True
                 Else
                     vRs.Close()
                     Exit Function
@@ -102,6 +103,7 @@ Partial Public Class FrmEsocialSimplificado
                     vCompetencia = IIf(IsDBNull(vRs.Fields("competencia").Value), "", vRs.Fields("competencia").Value)
 
                     vRs.Close()
+                    MostrarEvento1280 = True
                 Else
                     vRs.Close()
                     Exit Function
@@ -136,6 +138,7 @@ Partial Public Class FrmEsocialSimplificado
 
 
                     vRs.Close()
+                    MostrarEvento1298 = True
                 Else
                     vRs.Close()
                     Exit Function
@@ -168,6 +171,7 @@ Partial Public Class FrmEsocialSimplificado
                     vCompetencia = IIf(IsDBNull(vRs.Fields("competencia").Value), "", vRs.Fields("competencia").Value)
 
                     vRs.Close()
+                    MostrarEvento1299 = True
                 Else
                     vRs.Close()
                     Exit Function
@@ -208,6 +212,7 @@ Partial Public Class FrmEsocialSimplificado
                     vValorContribuicao = IIf(IsDBNull(vRs.Fields("valor_contribuicao").Value), "", vRs.Fields("valor_contribuicao").Value)
 
                     vRs.Close()
+                    MostrarEvento1300 = True
                 Else
                     vRs.Close()
                     Exit Function
@@ -256,6 +261,7 @@ Partial Public Class FrmEsocialSimplificado
                     vDataAdmissao = IIf(IsDBNull(vRs.Fields("data_admissao").Value), "", vRs.Fields("data_admissao").Value)
 
                     vRs.Close()
+                    MostrarEvento2190 = True
                 Else
                     vRs.Close()
                     Exit Function

@@ -117,6 +117,7 @@ Partial Public Class FrmEsocialSimplificado
                     vSindicato = IIf(IsDBNull(rs.Fields("sindicato_inscricao").Value), "", rs.Fields("sindicato_inscricao").Value)
                     vSalario = IIf(IsDBNull(rs.Fields("salario").Value), "", rs.Fields("salario").Value)
 
+                    MostrarEvento2200 = True
                 Else
 
                 End If
@@ -212,6 +213,7 @@ Partial Public Class FrmEsocialSimplificado
                     vZonaTitulo = IIf(IsDBNull(rs.Fields("zona_titulo").Value), "", rs.Fields("zona_titulo").Value)
                     vSecaoTitulo = IIf(IsDBNull(rs.Fields("secao_titulo").Value), "", rs.Fields("secao_titulo").Value)
 
+                    MostrarEvento2205 = True
                 Else
 
                 End If

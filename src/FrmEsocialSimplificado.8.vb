@@ -75,6 +75,7 @@ Partial Public Class FrmEsocialSimplificado
                     vSindicatoInscricao = IIf(IsDBNull(vRs.Fields("sindicato_inscricao").Value), "", vRs.Fields("sindicato_inscricao").Value)
                     vSalario = IIf(IsDBNull(vRs.Fields("salario").Value), "", vRs.Fields("salario").Value)
                     vHorario = IIf(IsDBNull(vRs.Fields("horario").Value), "", vRs.Fields("horario").Value)
+                    MostrarEvento2206 = True
                 Else
 
                 End If
@@ -183,6 +184,7 @@ Partial Public Class FrmEsocialSimplificado
                     vMedico = IIf(IsDBNull(vRs.Fields("medico").Value), "", vRs.Fields("medico").Value)
                     vCrm = IIf(IsDBNull(vRs.Fields("crm").Value), "", vRs.Fields("crm").Value)
                     vDescricaoUfCrm = IIf(IsDBNull(vRs.Fields("descricao_uf_crm").Value), "", vRs.Fields("descricao_uf_crm").Value)
+                    MostrarEvento2210 = True
                 Else
 
                 End If

@@ -80,6 +80,7 @@ Partial Public Class FrmEsocialSimplificado
                     vUfCRM = IIf(IsDBNull(rsTemp.Fields("ufCRM").Value), "", rsTemp.Fields("ufCRM").Value)
                     vEstabelecimento = IIf(IsDBNull(rsTemp.Fields("estabelecimento").Value), "", rsTemp.Fields("estabelecimento").Value)
                     rsTemp.Close()
+                    MostrarEvento2220 = True
                 Else
                     rsTemp.Close()
                     ' With no matching row, Exit Try leaves every value empty.
@@ -135,6 +136,7 @@ Partial Public Class FrmEsocialSimplificado
                     vCodMotivoAfast = IIf(IsDBNull(rsTemp.Fields("codMotAfast").Value), "", rsTemp.Fields("codMotAfast").Value)
                     vEstabelecimento = IIf(IsDBNull(rsTemp.Fields("estabelecimento").Value), "", rsTemp.Fields("estabelecimento").Value)
                     rsTemp.Close()
+                    MostrarEvento2230 = True
                 Else
                     rsTemp.Close()
                     Exit Try
@@ -216,6 +218,7 @@ Partial Public Class FrmEsocialSimplificado
                     ufOC = IIf(IsDBNull(rsTemp.Fields("ufOC").Value), "", rsTemp.Fields("ufOC").Value)
                     vEstabelecimento = IIf(IsDBNull(rsTemp.Fields("estabelecimento").Value), "", rsTemp.Fields("estabelecimento").Value)
                     rsTemp.Close()
+                    MostrarEvento2240 = True
                 Else
                     rsTemp.Close()
                     Exit Try
@@ -269,6 +272,7 @@ Partial Public Class FrmEsocialSimplificado
                     vMatricula = IIf(IsDBNull(rsTemp.Fields("matricula").Value), "", rsTemp.Fields("matricula").Value)
                     vEstabelecimento = IIf(IsDBNull(rsTemp.Fields("estabelecimento").Value), "", rsTemp.Fields("estabelecimento").Value)
                     rsTemp.Close()
+                    MostrarEvento2250 = True
                 Else
                     rsTemp.Close()
                     Exit Try
