@@ -82,6 +82,7 @@ Partial Public Class FrmEsocialSimplificado
                     vCampo11 = IIf(IsDBNull(vRegAux.Fields("valor").Value), "", vRegAux.Fields("valor").Value)
                     vCampo12 = IIf(IsDBNull(vRegAux.Fields("pis_pasep").Value), "", vRegAux.Fields("pis_pasep").Value)
                     vCampo13 = IIf(IsDBNull(vRegAux.Fields("estabelecimento").Value), "", vRegAux.Fields("estabelecimento").Value)
+                    MostrarEvento2299 = True
                 Else
                     Exit Function
                 End If
@@ -219,6 +220,7 @@ Partial Public Class FrmEsocialSimplificado
                     vCampo27 = IIf(IsDBNull(vRegAux.Fields("nome_pai").Value), "", vRegAux.Fields("nome_pai").Value)
                     vCampo28 = IIf(IsDBNull(vRegAux.Fields("tipo_lograd").Value), "", vRegAux.Fields("tipo_lograd").Value)
                     vCampo29 = IIf(IsDBNull(vRegAux.Fields("estabelecimento").Value), "", vRegAux.Fields("estabelecimento").Value)
+                    MostrarEvento2300 = True
                 Else
                     Exit Function
                 End If

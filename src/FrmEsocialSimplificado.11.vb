@@ -55,6 +55,7 @@ Partial Public Class FrmEsocialSimplificado
                     v_pis_pasep = IIf(IsDBNull(rst.Fields("pis_pasep").Value) = True, "", rst.Fields("pis_pasep").Value)
                     v_estabelecimento = IIf(IsDBNull(rst.Fields("estabelecimento").Value) = True, "", rst.Fields("estabelecimento").Value)
 
+                    MostrarEvento2306 = True
                 Else
                     ' No row means either no event with this id or no colaborador matching its
                     ' matricula, since the join is inner.
@@ -128,6 +129,7 @@ Partial Public Class FrmEsocialSimplificado
                     v_pis_pasep = IIf(IsDBNull(rst.Fields("pis_pasep").Value) = True, "", rst.Fields("pis_pasep").Value)
                     v_estabelecimento = IIf(IsDBNull(rst.Fields("estabelecimento").Value) = True, "", rst.Fields("estabelecimento").Value)
 
+                    MostrarEvento2399 = True
                 Else
                     Exit Function
                 End If
