@@ -82,8 +82,10 @@ Partial Public Class FrmEsocialSimplificado
                     vCampo11 = IIf(IsDBNull(vRegAux.Fields("valor").Value), "", vRegAux.Fields("valor").Value)
                     vCampo12 = IIf(IsDBNull(vRegAux.Fields("pis_pasep").Value), "", vRegAux.Fields("pis_pasep").Value)
                     vCampo13 = IIf(IsDBNull(vRegAux.Fields("estabelecimento").Value), "", vRegAux.Fields("estabelecimento").Value)
+                    vRegAux.Close()
                     MostrarEvento2299 = True
                 Else
+                    vRegAux.Close()
                     Exit Function
                 End If
             Else
@@ -220,8 +222,10 @@ Partial Public Class FrmEsocialSimplificado
                     vCampo27 = IIf(IsDBNull(vRegAux.Fields("nome_pai").Value), "", vRegAux.Fields("nome_pai").Value)
                     vCampo28 = IIf(IsDBNull(vRegAux.Fields("tipo_lograd").Value), "", vRegAux.Fields("tipo_lograd").Value)
                     vCampo29 = IIf(IsDBNull(vRegAux.Fields("estabelecimento").Value), "", vRegAux.Fields("estabelecimento").Value)
+                    vRegAux.Close()
                     MostrarEvento2300 = True
                 Else
+                    vRegAux.Close()
                     Exit Function
                 End If
             Else

@@ -55,8 +55,10 @@ Partial Public Class FrmEsocialSimplificado
                     v_pis_pasep = IIf(IsDBNull(rst.Fields("pis_pasep").Value) = True, "", rst.Fields("pis_pasep").Value)
                     v_estabelecimento = IIf(IsDBNull(rst.Fields("estabelecimento").Value) = True, "", rst.Fields("estabelecimento").Value)
 
+                    rst.Close()
                     MostrarEvento2306 = True
                 Else
+                    rst.Close()
                     ' No row means either no event with this id or no colaborador matching its
                     ' matricula, since the join is inner.
                     Exit Function
@@ -129,8 +131,10 @@ Partial Public Class FrmEsocialSimplificado
                     v_pis_pasep = IIf(IsDBNull(rst.Fields("pis_pasep").Value) = True, "", rst.Fields("pis_pasep").Value)
                     v_estabelecimento = IIf(IsDBNull(rst.Fields("estabelecimento").Value) = True, "", rst.Fields("estabelecimento").Value)
 
+                    rst.Close()
                     MostrarEvento2399 = True
                 Else
+                    rst.Close()
                     Exit Function
                 End If
 
