@@ -29,7 +29,7 @@ Public Class FrmCadastroCentroCusto
 
         Select Case e.KeyCode
             Case Keys.Enter
-                If txtCodigo.Text.Length > 0 Then Localizar(CDbl(txtCodigo.Text))
+                If IsNumeric(txtCodigo.Text) Then Localizar(CDbl(txtCodigo.Text))
             Case Keys.F3
                 PesquisaSimples()
         End Select
@@ -55,7 +55,7 @@ Public Class FrmCadastroCentroCusto
         End If
 
         sql = "DELETE FROM `centrocusto` WHERE `id`=" & txtCodigoPrincipal.Text
-        Executar(sql, True, True, 0)
+        If Not Executar(sql, True, True, 0) Then Exit Sub
         LimparForm(Me)
         MsgBox("Centro de custo excluído com sucesso.", vbInformation, "Confirmação")
 
@@ -124,13 +124,15 @@ Public Class FrmCadastroCentroCusto
         Else
             Dim rsVerif As New Recordset
             sql_verif = "SELECT `id`, `descricao` FROM `centrocusto` WHERE `id` = " & Val(txtCodigo.Text)
-            Consultar(sql_verif, rsVerif, True, True)
+            If Not Consultar(sql_verif, rsVerif, True, True) Then Exit Sub
             If rsVerif.RecordCount > 0 Then
+                rsVerif.Close()
                 bSalvar = False
                 MsgBox("Código já existe na base de dados.", vbCritical, "Folha.Net")
                 txtCodigo.Focus()
                 Exit Sub
             Else
+                rsVerif.Close()
                 bSalvar = True
                 sql = "INSERT INTO `centrocusto` SET "
                 sql += "`id`=" & Val(txtCodigo.Text) & ","

@@ -102,7 +102,7 @@ Public Class FrmCadastroEmpresa
             Exit Sub
         End If
 
-        classMySQL.ExecutarParametros("DELETE FROM `empresa` WHERE `id`=@p0", CInt(txtCodigoPrincipal.Text))
+        If Not classMySQL.ExecutarParametros("DELETE FROM `empresa` WHERE `id`=@p0", CInt(txtCodigoPrincipal.Text)) Then Exit Sub
 
         classPrincipal.LimparForm(Me)
 
@@ -138,7 +138,7 @@ Public Class FrmCadastroEmpresa
 
         If e.KeyCode = Keys.Enter Then
 
-            If txtCodigo.Text.Length > 0 Then
+            If IsNumeric(txtCodigo.Text) Then
                 Localizar(CDbl(txtCodigo.Text))
             End If
 

@@ -31,7 +31,7 @@ Public Class FrmCadastroMotivoReajuste
         End If
 
         SQL = "DELETE FROM `motivo_reajuste` WHERE `id`=" & txtCodigoPrincipal.Text
-        classMySQL.Executar(SQL, True, True, 0)
+        If Not classMySQL.Executar(SQL, True, True, 0) Then Exit Sub
         classPrincipal.LimparForm(Me)
         MsgBox("Motivo do reajuste excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
     End Sub
@@ -71,7 +71,7 @@ Public Class FrmCadastroMotivoReajuste
     End Sub
     Private Sub txtCodigo_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles txtCodigo.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtCodigo.Text.Length > 0 Then
+            If IsNumeric(txtCodigo.Text) Then
                 Call Localizar(txtCodigo.Text)
             End If
         ElseIf e.KeyCode = Keys.F3 Then
@@ -107,9 +107,10 @@ Public Class FrmCadastroMotivoReajuste
 
             Dim rs As New RecordsetClass
             Dim SQLRet As String = "SELECT `id`, `descricao` FROM `motivo_reajuste` WHERE `id` = " & txtCodigo.Text
-            classMySQL.Consultar(SQLRet, rs, True, True)
+            If Not classMySQL.Consultar(SQLRet, rs, True, True) Then Exit Sub
             If rs.RecordCount > 0 Then
                 MsgBox("Código já existe na base de dados.", MsgBoxStyle.Critical, "Folha.Net")
+                rs.Close()
                 txtCodigo.Focus()
                 Exit Sub
             End If

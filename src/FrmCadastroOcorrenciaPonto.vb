@@ -30,10 +30,11 @@ Public Class FrmCadastroOcorrenciaPonto
             End If
 
             strQuery = "DELETE FROM `ocorrenciaPonto` WHERE `id`=" & txtCodigoPrincipal.Text
-            Call Executar(strQuery, True, True, 0)
-            Call LimparForm(Me)
+            If Executar(strQuery, True, True, 0) Then
+                Call LimparForm(Me)
 
-            MsgBox("Ocorrência excluída com sucesso.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Confirmação")
+                MsgBox("Ocorrência excluída com sucesso.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Confirmação")
+            End If
         End If
 
     End Sub
@@ -95,7 +96,7 @@ Public Class FrmCadastroOcorrenciaPonto
 
         If e.KeyCode = Keys.Enter Then
 
-            If txtCodigo.Text.Length > 0 Then Call Localizar(txtCodigo.Text)
+            If IsNumeric(txtCodigo.Text) Then Call Localizar(txtCodigo.Text)
 
         Else
             If e.KeyCode = Keys.F3 Then
@@ -157,7 +158,7 @@ Public Class FrmCadastroOcorrenciaPonto
             strQuery1 = "SELECT `id`, `descricao`" _
                     & " FROM `ocorrenciaPonto`" _
                     & " WHERE `id` = " & codigo.ToString(System.Globalization.CultureInfo.InvariantCulture)
-            Consultar(strQuery1, rsVerifica, True, True)
+            If Not Consultar(strQuery1, rsVerifica, True, True) Then Exit Sub
 
             If rsVerifica.RecordCount > 0 Then
                 podeSalvar = False

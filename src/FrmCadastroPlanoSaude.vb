@@ -24,7 +24,7 @@ Public Class FrmCadastroPlanoSaude
 
     Private Sub txtCodigo_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtCodigo.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtCodigo.Text.Length > 0 Then Localizar(txtCodigo.Text)
+            If IsNumeric(txtCodigo.Text) Then Localizar(txtCodigo.Text)
         ElseIf e.KeyCode = Keys.F3 Then
             PesquisaSimples()
         End If
@@ -45,9 +45,10 @@ Public Class FrmCadastroPlanoSaude
         If MsgBox("Deseja realmente excluir esse plano de saúde?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Excluir plano de saúde") = MsgBoxResult.No Then
             Exit Sub
         Else
-            Executar("DELETE FROM `plano_saude` WHERE `id`=" & txtCodigoPrincipal.Text, True, True, 0)
-            LimparForm(Me)
-            MsgBox("Plano de saúde excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
+            If Executar("DELETE FROM `plano_saude` WHERE `id`=" & txtCodigoPrincipal.Text, True, True, 0) Then
+                LimparForm(Me)
+                MsgBox("Plano de saúde excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
+            End If
         End If
 
     End Sub
@@ -143,7 +144,7 @@ Public Class FrmCadastroPlanoSaude
             ' The id is typed by the user, so an existing row with that id is checked for before
             ' inserting.
             Dim sqlv As String = "SELECT `id`, `razao_social` FROM `plano_saude` WHERE `id` = " & txtCodigo.Text
-            Consultar(sqlv, rst, True, True)
+            If Not Consultar(sqlv, rst, True, True) Then Exit Sub
             If rst.RecordCount > 0 Then
                 MsgBox("Código já existe na base de dados.", MsgBoxStyle.Critical, "Folha.Net")
                 txtCodigo.Focus()
@@ -194,7 +195,7 @@ Public Class FrmCadastroPlanoSaude
         End If
 
         ' The mask drops its literals, so this is empty until at least one digit is typed.
-        If Not txtCNPJ.Text.Length > 0 Then
+        If Not txtCNPJ.Text.Length = 14 Then
             VerificarCampos = False
             mensagem = mensagem & "O Campo CNPJ é obrigátorio" & vbNewLine
         End If

@@ -40,7 +40,7 @@ Public Class FrmCadastroPlanoSaudeReembolso
         If (e.KeyCode = Keys.Enter) Then
             If (txtCodigoColaborador.Text.Trim = "") Then
                 btLimparColaborador.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoColaborador.Text) Then
                 ' Keeps Enter from going on to KeyPress once the lookup runs.
                 e.SuppressKeyPress = True
                 Call Localizar(txtCodigoColaborador.Text)
@@ -112,7 +112,7 @@ Public Class FrmCadastroPlanoSaudeReembolso
             If reg.RecordCount > 0 Then
                 While reg.EOF = False
                     ' Pads the id to three digits, so id 7 shows as "007 - name"; Salvar takes the
-                    ' first three characters as the id.
+                    ' characters before " - " as the id.
                     cboDependente.Items.Add(Format(reg.Fields("id").Value, "000") & " - " & reg.Fields("nome").Value)
                     reg.MoveNext()
                 End While
@@ -141,7 +141,7 @@ Public Class FrmCadastroPlanoSaudeReembolso
 
     Private Sub txtCodigoPlanoSaude_KeyDown(sender As Object, e As KeyEventArgs) Handles txtCodigoPlanoSaude.KeyDown
         If (e.KeyCode = Keys.Enter) Then
-            If txtCodigoPlanoSaude.Text.Length > 0 Then
+            If IsNumeric(txtCodigoPlanoSaude.Text) Then
                 Call LocalizarPlanoSaude(CDbl(txtCodigoPlanoSaude.Text))
             End If
         ElseIf (e.KeyCode = Keys.F3) Then
@@ -174,7 +174,7 @@ Public Class FrmCadastroPlanoSaudeReembolso
                 ' The code is shown padded to five digits; Val in Salvar reads it back as the
                 ' number.
                 txtCodigoPlanoSaude.Text = Format(id, "00000")
-                txtPlanoSaude.Text = Replace(reg.Fields("razao_social").Value, "'", "''") & ""
+                txtPlanoSaude.Text = reg.Fields("razao_social").Value & ""
             End If
             reg.Close()
         End If
@@ -237,7 +237,7 @@ Public Class FrmCadastroPlanoSaudeReembolso
                 mensagem &= "O Campo CPF do prestador de serviço é obrigátorio" & vbCrLf
             End If
         ElseIf rbJuridica.Checked Then
-            If txtCNPJ.Text.Length = 0 Then
+            If txtCNPJ.Text.Length <> 14 Then
                 VerificarCampos = False
                 mensagem &= "O Campo CNPJ do prestador de serviço é obrigátorio" & vbCrLf
             End If
@@ -274,9 +274,9 @@ Public Class FrmCadastroPlanoSaudeReembolso
             sql &= "ano_mes=" & anoMes & ","
             sql &= "id_colaborador=" & Val(txtCodigoColaborador.Text) & ","
             If cboDependente.Text.Length > 0 Then
-                ' Reads back the three-digit id prefix written by carregarDependente, so both
+                ' Reads back the id prefix written by carregarDependente, so both
                 ' formats must change together.
-                sql &= "id_colaborador_convenio=" & Strings.Left(cboDependente.SelectedItem, 3) & ","
+                sql &= "id_colaborador_convenio=" & Split(CStr(cboDependente.SelectedItem), " - ")(0) & ","
             End If
             ' Strips thousand dots, then turns the decimal comma into a dot before Val. Str always
             ' writes a dot, so "1.234,56" goes to "1234,56", then "1234.56", and is sent as "

@@ -24,7 +24,7 @@ Public Class FrmCadastroUnidadeNegocio
 
     Private Sub txtCodigo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCodigo.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtCodigo.Text.Length > 0 Then
+            If IsNumeric(txtCodigo.Text) Then
                 Localizar(CDbl(txtCodigo.Text))
             End If
         ElseIf e.KeyCode = Keys.F3 Then
@@ -51,9 +51,10 @@ Public Class FrmCadastroUnidadeNegocio
 
         sql = "DELETE FROM `unidade_negocio` WHERE `id`=" & txtCodigoPrincipal.Text
 
-        classMySQL.Executar(sql, True, True, 0)
-        classPrincipal.LimparForm(Me)
-        MsgBox("Unidade de Negócio excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
+        If classMySQL.Executar(sql, True, True, 0) Then
+            classPrincipal.LimparForm(Me)
+            MsgBox("Unidade de Negócio excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
+        End If
 
     End Sub
 
@@ -130,7 +131,9 @@ Public Class FrmCadastroUnidadeNegocio
             'insere
             tRs = New Recordset
             Sql1 = "SELECT `id`, `descricao` FROM `unidade_negocio` WHERE `id` = " & txtCodigo.Text
-            classMySQL.Consultar(Sql1, tRs, True, True)
+            If Not classMySQL.Consultar(Sql1, tRs, True, True) Then
+                Exit Sub
+            End If
 
             ' A code that already exists blocks the insert and leaves sOK False, so nothing is
             ' executed.

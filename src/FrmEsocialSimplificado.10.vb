@@ -55,7 +55,7 @@ Partial Public Class FrmEsocialSimplificado
             ' A termination row must match both the worker id and the termination date. When
             ' either differs, the join drops the event and the function leaves with every field
             ' empty.
-            vSql += "Inner Join " & classPrincipal.mySqlDataBase & ".`rescisao` r ON ev.matricula = r.id_colaborador and ev.dat_desligamento = r.data_demissao "
+            vSql += "Inner Join " & classPrincipal.mySqlDataBase & ".`rescisao` r ON ev.matricula = r.id_colaborador and ev.data_desligamento = r.data_demissao "
             ' This is an inner join, so a termination with no detail lines yields no row at all.
             vSql += "Inner Join " & classPrincipal.mySqlDataBase & ".`rescisao_det` rd ON r.id = rd.id_rescisao "
             vSql += "Where ev.id = '" & vIdEvento & "' "
@@ -82,7 +82,10 @@ Partial Public Class FrmEsocialSimplificado
                     vCampo11 = IIf(IsDBNull(vRegAux.Fields("valor").Value), "", vRegAux.Fields("valor").Value)
                     vCampo12 = IIf(IsDBNull(vRegAux.Fields("pis_pasep").Value), "", vRegAux.Fields("pis_pasep").Value)
                     vCampo13 = IIf(IsDBNull(vRegAux.Fields("estabelecimento").Value), "", vRegAux.Fields("estabelecimento").Value)
+                    vRegAux.Close()
+                    MostrarEvento2299 = True
                 Else
+                    vRegAux.Close()
                     Exit Function
                 End If
             Else
@@ -90,7 +93,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Function
@@ -219,7 +222,10 @@ Partial Public Class FrmEsocialSimplificado
                     vCampo27 = IIf(IsDBNull(vRegAux.Fields("nome_pai").Value), "", vRegAux.Fields("nome_pai").Value)
                     vCampo28 = IIf(IsDBNull(vRegAux.Fields("tipo_lograd").Value), "", vRegAux.Fields("tipo_lograd").Value)
                     vCampo29 = IIf(IsDBNull(vRegAux.Fields("estabelecimento").Value), "", vRegAux.Fields("estabelecimento").Value)
+                    vRegAux.Close()
+                    MostrarEvento2300 = True
                 Else
+                    vRegAux.Close()
                     Exit Function
                 End If
             Else
@@ -227,7 +233,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Function

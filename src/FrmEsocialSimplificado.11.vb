@@ -55,7 +55,10 @@ Partial Public Class FrmEsocialSimplificado
                     v_pis_pasep = IIf(IsDBNull(rst.Fields("pis_pasep").Value) = True, "", rst.Fields("pis_pasep").Value)
                     v_estabelecimento = IIf(IsDBNull(rst.Fields("estabelecimento").Value) = True, "", rst.Fields("estabelecimento").Value)
 
+                    rst.Close()
+                    MostrarEvento2306 = True
                 Else
+                    rst.Close()
                     ' No row means either no event with this id or no colaborador matching its
                     ' matricula, since the join is inner.
                     Exit Function
@@ -67,7 +70,7 @@ Partial Public Class FrmEsocialSimplificado
 
 
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
 
 
@@ -128,7 +131,10 @@ Partial Public Class FrmEsocialSimplificado
                     v_pis_pasep = IIf(IsDBNull(rst.Fields("pis_pasep").Value) = True, "", rst.Fields("pis_pasep").Value)
                     v_estabelecimento = IIf(IsDBNull(rst.Fields("estabelecimento").Value) = True, "", rst.Fields("estabelecimento").Value)
 
+                    rst.Close()
+                    MostrarEvento2399 = True
                 Else
+                    rst.Close()
                     Exit Function
                 End If
 
@@ -138,7 +144,7 @@ Partial Public Class FrmEsocialSimplificado
 
 
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
 
 

@@ -13,8 +13,7 @@ Partial Public Class FrmEsocialSimplificado
 
             Dim sSql As String = String.Empty
             Dim rsSelect As New ADODB.Recordset
-            ' Declared outside the loop, so an unlisted code in column 11 keeps the previous
-            ' selected item's value, or 0 on the first item.
+            ' Declared outside the loop; items with an unlisted code in column 11 are skipped.
             Dim codigoEvento As Integer = 0
             Dim pkey As String = String.Empty
             Dim reciboAtivo As String = String.Empty
@@ -88,6 +87,8 @@ Partial Public Class FrmEsocialSimplificado
                         codigoEvento = "5002"
                     ElseIf item.SubItems(11).Text.ToString.Trim = "5003" Then
                         codigoEvento = "5003"
+                    Else
+                        Continue For
                     End If
 
                     ' Columns used: 16 is the active receipt, 3 the batch status and 8 the
@@ -98,8 +99,8 @@ Partial Public Class FrmEsocialSimplificado
 
 
                     ' These codes are rejected here and must be excluded through S-3000. Only
-                    ' 1000, 1005, 1010, 1020, 1030, 1050 and 1300 continue.
-                    If codigoEvento = "1200" Or codigoEvento = "1210" Or codigoEvento = "1270" Or codigoEvento = "1298" Or codigoEvento = "1299" Or codigoEvento = "2190" Or codigoEvento = "2200" Or codigoEvento = "2205" Or codigoEvento = "2210" Or codigoEvento = "2220" Or codigoEvento = "2230" Or codigoEvento = "2240" Or codigoEvento = "2299" Or codigoEvento = "2300" Or codigoEvento = "2306" Or codigoEvento = "2399" Or codigoEvento = "1280" Or codigoEvento = "5002" Or codigoEvento = "5003" Then
+                    ' 1000, 1005, 1010 and 1020 continue.
+                    If codigoEvento = "1030" Or codigoEvento = "1050" Or codigoEvento = "1300" Or codigoEvento = "1200" Or codigoEvento = "1210" Or codigoEvento = "1270" Or codigoEvento = "1298" Or codigoEvento = "1299" Or codigoEvento = "2190" Or codigoEvento = "2200" Or codigoEvento = "2205" Or codigoEvento = "2210" Or codigoEvento = "2220" Or codigoEvento = "2230" Or codigoEvento = "2240" Or codigoEvento = "2299" Or codigoEvento = "2300" Or codigoEvento = "2306" Or codigoEvento = "2399" Or codigoEvento = "1280" Or codigoEvento = "5002" Or codigoEvento = "5003" Then
                         MsgBox("Evento não está autorizado a utilizar este layout, utilize o evento S-3000", MsgBoxStyle.Critical, "Folha.Net")
                         ' Exit Sub ends the whole handler, so any selected items after this one
                         ' are not processed either.
@@ -158,19 +159,22 @@ Partial Public Class FrmEsocialSimplificado
                         sSql = sSql & "'" & codigoEvento & "', "
                         sSql = sSql & "'" & reciboAtivo.Replace("\", "\\").Replace("'", "''") & "', "
                         sSql = sSql & "NULL) "
-                        ' If this insert fails, the error is dropped and the file generation below
-                        ' still runs with this pkey.
-                        Call classMySQL.Executar(sSql, True, True, 0)
+                        ' If this insert fails, the error is shown and this item is skipped.
+                        If Not classMySQL.Executar(sSql, True, True, 0) Then
+                            MsgBox(classMySQL.UltimoErro, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                            Continue For
+                        End If
 
 
                     Catch ex As Exception
-
+                        MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                        Continue For
                     End Try
 
                     ' Each generator receives the pkey of the row just inserted. Status becomes
                     ' 'Enviado' only when the generator returns True; otherwise the row stays at
                     ' eSocialPendenteEnvio.
-                    Dim enviaarquivo As New frmGeracaoArquivoESocial
+                    Using enviaarquivo As New frmGeracaoArquivoESocial
 
                     If codigoEvento = "1000" Then
                         If enviaarquivo.GerarS1000(1, pkey, 3) = True Then
@@ -204,12 +208,14 @@ Partial Public Class FrmEsocialSimplificado
 
                     End If
 
+                    End Using
+
                 End If
 
             Next
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
         End Try
 
     End Sub

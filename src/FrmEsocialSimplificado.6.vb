@@ -61,7 +61,10 @@ Partial Public Class FrmEsocialSimplificado
                     vVrBcFgts = IIf(IsDBNull(vRs.Fields("vrBcFgts").Value), "", vRs.Fields("vrBcFgts").Value)
                     vVrDescCP = IIf(IsDBNull(vRs.Fields("vrDescCP").Value), "", vRs.Fields("vrDescCP").Value)
 
+                    vRs.Close()
+                    MostrarEvento1270 = True
                 Else
+                    vRs.Close()
                     Exit Function
                 End If
             Else
@@ -70,6 +73,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, "arquivo_esocial_s_1270", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
 
         End Try
     End Function
@@ -98,7 +102,10 @@ Partial Public Class FrmEsocialSimplificado
                     vApuracao = IIf(IsDBNull(vRs.Fields("apuracao").Value), "", vRs.Fields("apuracao").Value)
                     vCompetencia = IIf(IsDBNull(vRs.Fields("competencia").Value), "", vRs.Fields("competencia").Value)
 
+                    vRs.Close()
+                    MostrarEvento1280 = True
                 Else
+                    vRs.Close()
                     Exit Function
                 End If
             Else
@@ -107,6 +114,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, "arquivo_esocial_s_1280", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
 
         End Try
     End Function
@@ -129,7 +137,10 @@ Partial Public Class FrmEsocialSimplificado
                     vCompetencia = IIf(IsDBNull(vRs.Fields("competencia").Value), "", vRs.Fields("competencia").Value)
 
 
+                    vRs.Close()
+                    MostrarEvento1298 = True
                 Else
+                    vRs.Close()
                     Exit Function
                 End If
             Else
@@ -137,6 +148,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, "arquivo_esocial_s_1298", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
 
         End Try
     End Function
@@ -158,7 +170,10 @@ Partial Public Class FrmEsocialSimplificado
                 If vRs.RecordCount > 0 Then
                     vCompetencia = IIf(IsDBNull(vRs.Fields("competencia").Value), "", vRs.Fields("competencia").Value)
 
+                    vRs.Close()
+                    MostrarEvento1299 = True
                 Else
+                    vRs.Close()
                     Exit Function
                 End If
             Else
@@ -166,6 +181,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, "arquivo_esocial_s_1299", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
 
         End Try
     End Function
@@ -195,7 +211,10 @@ Partial Public Class FrmEsocialSimplificado
                     ' decimal separator.
                     vValorContribuicao = IIf(IsDBNull(vRs.Fields("valor_contribuicao").Value), "", vRs.Fields("valor_contribuicao").Value)
 
+                    vRs.Close()
+                    MostrarEvento1300 = True
                 Else
+                    vRs.Close()
                     Exit Function
                 End If
             Else
@@ -203,6 +222,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, "arquivo_esocial_s_1300", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
 
         End Try
     End Function
@@ -240,7 +260,10 @@ Partial Public Class FrmEsocialSimplificado
                     vDataNascimento = IIf(IsDBNull(vRs.Fields("data_nascimento").Value), "", vRs.Fields("data_nascimento").Value)
                     vDataAdmissao = IIf(IsDBNull(vRs.Fields("data_admissao").Value), "", vRs.Fields("data_admissao").Value)
 
+                    vRs.Close()
+                    MostrarEvento2190 = True
                 Else
+                    vRs.Close()
                     Exit Function
                 End If
             Else
@@ -248,6 +271,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, "arquivo_esocial_s_2190", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
 
         End Try
     End Function

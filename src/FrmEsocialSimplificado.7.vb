@@ -10,9 +10,9 @@ Partial Public Class FrmEsocialSimplificado
     ''' stay empty.
     ''' </summary>
     Public Function MostrarEvento2200(vIdEvento As Long) As Boolean
+        Dim rs As New ADODB.Recordset
         Try
             Dim vSql As String = String.Empty
-            Dim rs As New ADODB.Recordset
             Dim vMatricula As String = String.Empty
             Dim vNome As String = String.Empty
             Dim vPisPasep As String = String.Empty
@@ -117,6 +117,7 @@ Partial Public Class FrmEsocialSimplificado
                     vSindicato = IIf(IsDBNull(rs.Fields("sindicato_inscricao").Value), "", rs.Fields("sindicato_inscricao").Value)
                     vSalario = IIf(IsDBNull(rs.Fields("salario").Value), "", rs.Fields("salario").Value)
 
+                    MostrarEvento2200 = True
                 Else
 
                 End If
@@ -124,7 +125,9 @@ Partial Public Class FrmEsocialSimplificado
 
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+        Finally
+            If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
         End Try
     End Function
 
@@ -133,9 +136,9 @@ Partial Public Class FrmEsocialSimplificado
     ''' while every other value comes from the colaborador's current data.
     ''' </summary>
     Public Function MostrarEvento2205(vIdEvento As Long) As Boolean
+        Dim rs As New ADODB.Recordset
         Try
             Dim vSql As String = String.Empty
-            Dim rs As New ADODB.Recordset
             Dim vDataAlteracao As String = String.Empty
             Dim vMatricula As String = String.Empty
             Dim vNome As String = String.Empty
@@ -210,6 +213,7 @@ Partial Public Class FrmEsocialSimplificado
                     vZonaTitulo = IIf(IsDBNull(rs.Fields("zona_titulo").Value), "", rs.Fields("zona_titulo").Value)
                     vSecaoTitulo = IIf(IsDBNull(rs.Fields("secao_titulo").Value), "", rs.Fields("secao_titulo").Value)
 
+                    MostrarEvento2205 = True
                 Else
 
                 End If
@@ -217,7 +221,9 @@ Partial Public Class FrmEsocialSimplificado
 
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+        Finally
+            If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
         End Try
     End Function
 

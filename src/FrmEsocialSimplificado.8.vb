@@ -11,9 +11,9 @@ Partial Public Class FrmEsocialSimplificado
     ''' strings.
     ''' </summary>
     Public Function MostrarEvento2206(vIdEvento As Long) As Boolean
+        Dim vRs As New ADODB.Recordset
         Try
             Dim vSql As String = ""
-            Dim vRs As New ADODB.Recordset
             Dim vDataAlteracao As String = ""
             Dim vMatricula As String = ""
             Dim vNome As String = ""
@@ -75,6 +75,7 @@ Partial Public Class FrmEsocialSimplificado
                     vSindicatoInscricao = IIf(IsDBNull(vRs.Fields("sindicato_inscricao").Value), "", vRs.Fields("sindicato_inscricao").Value)
                     vSalario = IIf(IsDBNull(vRs.Fields("salario").Value), "", vRs.Fields("salario").Value)
                     vHorario = IIf(IsDBNull(vRs.Fields("horario").Value), "", vRs.Fields("horario").Value)
+                    MostrarEvento2206 = True
                 Else
 
                 End If
@@ -83,7 +84,9 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+        Finally
+            If vRs.State = ADODB.ObjectStateEnum.adStateOpen Then vRs.Close()
         End Try
     End Function
 
@@ -96,9 +99,9 @@ Partial Public Class FrmEsocialSimplificado
     ''' strings.
     ''' </summary>
     Public Function MostrarEvento2210(vIdEvento As Long) As Boolean
+        Dim vRs As New ADODB.Recordset
         Try
             Dim vSql As String = ""
-            Dim vRs As New ADODB.Recordset
             Dim vCpf As String = ""
             Dim vMatricula As String = ""
             Dim vDataAfastamento As String = ""
@@ -181,6 +184,7 @@ Partial Public Class FrmEsocialSimplificado
                     vMedico = IIf(IsDBNull(vRs.Fields("medico").Value), "", vRs.Fields("medico").Value)
                     vCrm = IIf(IsDBNull(vRs.Fields("crm").Value), "", vRs.Fields("crm").Value)
                     vDescricaoUfCrm = IIf(IsDBNull(vRs.Fields("descricao_uf_crm").Value), "", vRs.Fields("descricao_uf_crm").Value)
+                    MostrarEvento2210 = True
                 Else
 
                 End If
@@ -189,7 +193,9 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+        Finally
+            If vRs.State = ADODB.ObjectStateEnum.adStateOpen Then vRs.Close()
         End Try
     End Function
 

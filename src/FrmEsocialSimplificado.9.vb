@@ -79,7 +79,10 @@ Partial Public Class FrmEsocialSimplificado
                     vNrCRM = IIf(IsDBNull(rsTemp.Fields("nrCRM").Value), "", rsTemp.Fields("nrCRM").Value)
                     vUfCRM = IIf(IsDBNull(rsTemp.Fields("ufCRM").Value), "", rsTemp.Fields("ufCRM").Value)
                     vEstabelecimento = IIf(IsDBNull(rsTemp.Fields("estabelecimento").Value), "", rsTemp.Fields("estabelecimento").Value)
+                    rsTemp.Close()
+                    MostrarEvento2220 = True
                 Else
+                    rsTemp.Close()
                     ' With no matching row, Exit Try leaves every value empty.
                     Exit Try
                 End If
@@ -88,6 +91,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Folha.Net")
         End Try
     End Function
 
@@ -131,7 +135,10 @@ Partial Public Class FrmEsocialSimplificado
                     vIniAfastamento = IIf(IsDBNull(rsTemp.Fields("data_afastamento_retorno").Value), "", rsTemp.Fields("data_afastamento_retorno").Value)
                     vCodMotivoAfast = IIf(IsDBNull(rsTemp.Fields("codMotAfast").Value), "", rsTemp.Fields("codMotAfast").Value)
                     vEstabelecimento = IIf(IsDBNull(rsTemp.Fields("estabelecimento").Value), "", rsTemp.Fields("estabelecimento").Value)
+                    rsTemp.Close()
+                    MostrarEvento2230 = True
                 Else
+                    rsTemp.Close()
                     Exit Try
                 End If
             Else
@@ -139,6 +146,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Folha.Net")
         End Try
     End Function
 
@@ -209,7 +217,10 @@ Partial Public Class FrmEsocialSimplificado
                     vNrOC = IIf(IsDBNull(rsTemp.Fields("nrOC").Value), "", rsTemp.Fields("nrOC").Value)
                     ufOC = IIf(IsDBNull(rsTemp.Fields("ufOC").Value), "", rsTemp.Fields("ufOC").Value)
                     vEstabelecimento = IIf(IsDBNull(rsTemp.Fields("estabelecimento").Value), "", rsTemp.Fields("estabelecimento").Value)
+                    rsTemp.Close()
+                    MostrarEvento2240 = True
                 Else
+                    rsTemp.Close()
                     Exit Try
                 End If
             Else
@@ -217,6 +228,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Folha.Net")
         End Try
     End Function
 
@@ -247,9 +259,9 @@ Partial Public Class FrmEsocialSimplificado
             cSQL &= "(Select cnpj From " & classPrincipal.mySqlDataBase & ".`empresa` Limit 1) As estabelecimento "
             cSQL &= "From " & classPrincipal.mySqlDataBase & ".`arquivo_esocial_s_2250` ev "
             cSQL &= "Inner Join " & classPrincipal.mySqlDataBase & ".`colaborador` c ON ev.matricula = c.id "
-            ' The termination is matched on the worker and on ev.dat_desligamento equal to
-            ' r.data_demissao. The data_demissao selected above is the event's own column.
-            cSQL &= "Inner Join " & classPrincipal.mySqlDataBase & ".`rescisao` r ON ev.matricula = r.id_colaborador and ev.dat_desligamento = r.data_demissao "
+            ' The termination is matched on the worker and on ev.data_demissao equal to
+            ' r.data_demissao.
+            cSQL &= "Inner Join " & classPrincipal.mySqlDataBase & ".`rescisao` r ON ev.matricula = r.id_colaborador and ev.data_demissao = r.data_demissao "
             cSQL &= "Where ev.id = '" & vIdEvento & "' "
             If classMySQL.Consultar(cSQL, rsTemp, True, True) Then
                 If rsTemp.RecordCount > 0 Then
@@ -259,7 +271,10 @@ Partial Public Class FrmEsocialSimplificado
                     vNis = IIf(IsDBNull(rsTemp.Fields("pis_pasep").Value), "", rsTemp.Fields("pis_pasep").Value)
                     vMatricula = IIf(IsDBNull(rsTemp.Fields("matricula").Value), "", rsTemp.Fields("matricula").Value)
                     vEstabelecimento = IIf(IsDBNull(rsTemp.Fields("estabelecimento").Value), "", rsTemp.Fields("estabelecimento").Value)
+                    rsTemp.Close()
+                    MostrarEvento2250 = True
                 Else
+                    rsTemp.Close()
                     Exit Try
                 End If
             Else
@@ -267,6 +282,7 @@ Partial Public Class FrmEsocialSimplificado
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Folha.Net")
         End Try
     End Function
 

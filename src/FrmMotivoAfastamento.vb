@@ -26,7 +26,7 @@ Public Class FrmMotivoAfastamento
 
     Private Sub txtCodigo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCodigo.KeyDown
         Select Case e.KeyCode
-            Case Keys.Enter : If txtCodigo.Text.Length > 0 Then Call Localizar(txtCodigo.Text)
+            Case Keys.Enter : If IsNumeric(txtCodigo.Text) Then Call Localizar(txtCodigo.Text)
             Case Keys.F3 : Call PesquisaSimplesMotivo()
         End Select
     End Sub
@@ -47,7 +47,7 @@ Public Class FrmMotivoAfastamento
             Exit Sub
         End If
 
-        Call classMySQL.Executar("delete from motivo_afastamento where id=" & Val(txtCodigoPrincipal.Text), True, True, 0)
+        If Not classMySQL.Executar("delete from motivo_afastamento where id=" & Val(txtCodigoPrincipal.Text), True, True, 0) Then Exit Sub
         Call classPrincipal.LimparForm(Me)
         MsgBox("Motivo excluído com sucesso.", vbInformation + vbOKOnly, "Confirmação")
     End Sub
@@ -122,7 +122,7 @@ Public Class FrmMotivoAfastamento
             Dim rsql As New Recordset
             strSqlTestarId = "SELECT id, descricao FROM motivo_afastamento WHERE id = " & Val(txtCodigo.Text)
 
-            Call classMySQL.Consultar(strSqlTestarId, rsql, True, True)
+            If Not classMySQL.Consultar(strSqlTestarId, rsql, True, True) Then Exit Sub
             ' An existing id blocks the insert, so duplicate codes are never saved.
             If rsql.RecordCount > 0 Then
                 flagSalvar = False

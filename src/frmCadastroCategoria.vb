@@ -31,7 +31,7 @@ Public Class frmCadastroCategoria
         ' txtCodigo, so editing the code box after a lookup never changes which row is removed.
         sSQL = "DELETE FROM `categoria` WHERE `id`=" & Val(txtCodigoPrincipal.Text)
 
-        Call classMySQL.Executar(sSQL, True, True, 0)
+        If Not classMySQL.Executar(sSQL, True, True, 0) Then Exit Sub
 
         'Limpa o form
         Call classPrincipal.LimparForm(Me)
@@ -85,10 +85,10 @@ Public Class frmCadastroCategoria
         With Me.ofd
             .Title = "Abir arquivo texto das categorias"
             .Filter = "Arquivos Textos (*.txt)|*.txt"
-            Call .ShowDialog(Me)
+            If .ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
 
-        ' The dialog result is not checked; only File.Exists below decides whether anything is
+        ' A cancelled dialog returns above; File.Exists below still decides whether anything is
         ' deleted and imported.
         Dim arquivoTexto As String = Me.ofd.FileName
 
@@ -120,8 +120,8 @@ Public Class frmCadastroCategoria
                 stLinha = objArquivo.ReadLine()
                 ' Columns 1 to 4 hold the code and text from column 8 on is the description;
                 ' columns 5 to 7 are skipped. A line "0012   Example" gives id 12 and description
-                ' "Example". A line whose first four characters are not numeric makes the
-                ' conversion to Double throw.
+                ' "Example". A line whose first four characters are not numeric is skipped.
+                If Not IsNumeric(Mid(stLinha, 1, 4)) Then Continue While
                 inCodigo = Mid(stLinha, 1, 4)
                 ' Mid returns an empty string when the line is shorter than 8 characters, so such
                 ' a line is inserted with an empty description.
@@ -132,6 +132,7 @@ Public Class frmCadastroCategoria
                 stSQL = stSQL & "`descricao`='" & EscaparTexto(stNome) & "'"
                 Call classMySQL.Executar(stSQL, True, True, 0)
             End While
+            objArquivo.Close()
         End If
 
         Me.Enabled = True
@@ -160,7 +161,7 @@ Public Class frmCadastroCategoria
 
     Private Sub txtCodigo_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCodigo.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtCodigo.Text.Length > 0 Then
+            If IsNumeric(txtCodigo.Text) Then
                 Call Localizar(txtCodigo.Text)
             End If
         ElseIf e.KeyCode = Keys.F3 Then
@@ -207,7 +208,7 @@ Public Class frmCadastroCategoria
             stConsulta = "SELECT `id`, `descricao` FROM `categoria` WHERE `id` = " & Val(txtCodigo.Text)
             ' Checks for an existing row with this code before inserting, so a new category cannot
             ' reuse an id.
-            Call classMySQL.Consultar(stConsulta, rsConsulta, True, True)
+            If Not classMySQL.Consultar(stConsulta, rsConsulta, True, True) Then Exit Sub
 
             If rsConsulta.RecordCount > 0 Then
                 permitirGravar = False
@@ -359,7 +360,7 @@ Public Class frmCadastroCategoria
             ' the clear button.
             If txtIdSefip.Text.Trim = "" Then
                 btLimpaSefip.PerformClick()
-            Else
+            ElseIf IsNumeric(txtIdSefip.Text) Then
                 ' Stops the Enter key from also raising KeyPress.
                 e.SuppressKeyPress = True
                 Call LocalizarSefip(txtIdSefip.Text)
@@ -382,7 +383,7 @@ Public Class frmCadastroCategoria
         If e.KeyCode = Keys.Enter Then
             If txtIdEsocial.Text.Trim = "" Then
                 btLimpaEsocial.PerformClick()
-            Else
+            ElseIf IsNumeric(txtIdEsocial.Text) Then
                 e.SuppressKeyPress = True
                 Call LocalizarEsocial(txtIdEsocial.Text)
             End If

@@ -51,7 +51,7 @@ Public Class frmCadastroContrato
     ''' </summary>
     Private Sub txtCodigo_KeyDown(sender As Object, e As KeyEventArgs) Handles txtCodigo.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtCodigo.Text.Length > 0 Then
+            If IsNumeric(txtCodigo.Text) Then
                 Localizar(txtCodigo.Text)
             End If
         ElseIf e.KeyCode = Keys.F3 Then
@@ -89,7 +89,7 @@ Public Class frmCadastroContrato
         Dim c As String = "DELETE FROM `contrato` WHERE `id`=" & txtCodigoPrincipal.Text
 
         'executa a exclusão
-        Call classMySQL.Executar(c, True, True, 0)
+        If Not classMySQL.Executar(c, True, True, 0) Then Exit Sub
         ' Clearing the form empties txtCodigoPrincipal, so the next save is an insert.
         Call classPrincipal.LimparForm(Me)
         MsgBox("Contrato excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
@@ -196,7 +196,7 @@ Public Class frmCadastroContrato
 
             scac = "SELECT `id`, `descricao` FROM `contrato` WHERE `id` = " & txtCodigo.Text
 
-            Consultar(scac, rs, True, True)
+            If Not Consultar(scac, rs, True, True) Then Exit Sub
 
             'SE FOR INCLUSÃO E EXISTIR O REGISTRO, AVISA O USUÁRIO
             If rs.RecordCount > 0 Then
@@ -213,6 +213,7 @@ Public Class frmCadastroContrato
                 c += "`descricao`='" & Replace(Replace(txtDescricao.Text, "\", "\\"), "'", "''") & "' "
 
             End If
+            rs.Close()
 
         End If
 

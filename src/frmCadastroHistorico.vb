@@ -58,11 +58,12 @@ Public Class FrmCadastroHistorico
             Dim rs As New ADODB.Recordset
 
             str_sql = "SELECT `id`, `descricao` FROM `historico_conta` WHERE `id` = " & txtCodigo.Text
-            classMySQL.Consultar(str_sql, rs, True, True)
+            If Not classMySQL.Consultar(str_sql, rs, True, True) Then Exit Sub
 
             If rs.RecordCount > 0 Then
                 MsgBox("Código já existe na base de dados.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
                 txtCodigo.Focus()
+                rs.Close()
                 Exit Sub
             End If
 
@@ -104,9 +105,10 @@ Public Class FrmCadastroHistorico
 
         str_sql = "DELETE FROM `historico_conta` WHERE `id`=" & txtCodigoPrincipal.Text
 
-        classMySQL.Executar(str_sql, True, True)
-        LimparForm(Me)
-        MsgBox("histórico excluído com sucesso.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Confirmação")
+        If classMySQL.Executar(str_sql, True, True) Then
+            LimparForm(Me)
+            MsgBox("histórico excluído com sucesso.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Confirmação")
+        End If
 
     End Sub
 
@@ -128,7 +130,7 @@ Public Class FrmCadastroHistorico
 
     Private Sub txtCodigo_KeyDown(sender As Object, e As KeyEventArgs) Handles txtCodigo.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtCodigo.Text.Length > 0 Then Localizar(CDbl(txtCodigo.Text))
+            If IsNumeric(txtCodigo.Text) Then Localizar(CDbl(txtCodigo.Text))
         ElseIf e.KeyCode = Keys.F3 Then
             PesquisaSimples()
         End If
@@ -158,6 +160,7 @@ Public Class FrmCadastroHistorico
                 txtDescricao.Text = rs.Fields("descricao").Value & ""
             End If
 
+            rs.Close()
         End If
     End Sub
 

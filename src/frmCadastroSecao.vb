@@ -25,7 +25,7 @@ Public Class frmCadastroSecao
         If MsgBox("Deseja realmente excluir esse seção?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Excluir seção") = MsgBoxResult.No Then Exit Sub
 
         Dim strSQL As String = "DELETE FROM `secao` WHERE `id`=" & CLng(txtCodigoPrincipal.Text)
-        Call classMySQL.Executar(strSQL, True, True)
+        If Not classMySQL.Executar(strSQL, True, True) Then Exit Sub
         LimparForm(Me)
         MsgBox("Seção excluída com sucesso.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Confirmação")
 
@@ -55,7 +55,7 @@ Public Class frmCadastroSecao
 
         ofd.Title = "Abrir arquivo texto de seções"
         ofd.Filter = "Arquivos Textos (*.txt)|*.txt"
-        ofd.ShowDialog(Me)
+        If ofd.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
         Dim arquivo As String = ofd.FileName
         Dim frm As New frmAguarde
@@ -73,7 +73,7 @@ Public Class frmCadastroSecao
             Call classMySQL.Executar(strSQL, True, True)
             strSQL = "ANALYZE TABLE secao"
             Call classMySQL.Executar(strSQL, True, True)
-            Dim lerArquivo = New System.IO.StreamReader(arquivo, Encoding.UTF8)
+            Using lerArquivo As New System.IO.StreamReader(arquivo, Encoding.UTF8)
 
             While Not lerArquivo.EndOfStream
 
@@ -81,7 +81,8 @@ Public Class frmCadastroSecao
                 ' Each line holds the code in columns 1-4 and the description from column 8 on;
                 ' columns 5-7 are skipped. For example, "0012   VENDAS" gives id 12 and
                 ' description "VENDAS".
-                Dim cod As Double = Mid(linha, 1, 4)
+                Dim cod As Double
+                If Not Double.TryParse(Mid(linha, 1, 4), cod) Then Continue While
                 Dim desc = Mid(linha, 8)
 
                 strSQL = "insert into secao set "
@@ -91,11 +92,12 @@ Public Class frmCadastroSecao
                 Call classMySQL.Executar(strSQL, True, True)
 
             End While
+            End Using
         End If
 
         Me.Enabled = True
         frm.Close()
-        MsgBox("Importação realizada com sucesso.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Importação")
+        If System.IO.File.Exists(arquivo) Then MsgBox("Importação realizada com sucesso.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Importação")
 
     End Sub
 
@@ -133,7 +135,7 @@ Public Class frmCadastroSecao
     Private Sub txtCodigo_KeyDown(sender As Object, e As KeyEventArgs) Handles txtCodigo.KeyDown
 
         If e.KeyCode = Keys.Enter Then
-            If txtCodigo.Text.Length > 0 Then
+            If IsNumeric(txtCodigo.Text) Then
                 Localizar(CDbl(txtCodigo.Text))
             End If
         ElseIf e.KeyCode = Keys.F3 Then
@@ -180,7 +182,7 @@ Public Class frmCadastroSecao
             Dim rsSecao As New Recordset
 
             tSecao = "SELECT `id`, `descricao` FROM `secao` WHERE `id` = " & codigo
-            Call classMySQL.Consultar(tSecao, rsSecao, True)
+            If Not classMySQL.Consultar(tSecao, rsSecao, True) Then Exit Sub
             With rsSecao
                 If .RecordCount > 0 Then
                     incluir = False

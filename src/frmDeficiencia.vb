@@ -45,7 +45,7 @@ Public Class frmDeficiencia
 
         Dim strSQL As String = "delete from deficiencia where id=" & txtCodigoPrincipal.Text
 
-        Executar(strSQL, True, True, 0)
+        If Not Executar(strSQL, True, True, 0) Then Exit Sub
 
         LimparForm(Me)
 
@@ -74,9 +74,10 @@ Public Class frmDeficiencia
 
         ofd.Title = "Abir arquivo texto de Deficiência"
         ofd.Filter = "Arquivos Textos (*.txt)|*.txt"
-        ofd.ShowDialog(Me)
+        If ofd.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
 
         Dim arquivo As String = ofd.FileName
+        If Not File.Exists(arquivo) Then Exit Sub
 
         Dim frm As New Apoio.UI.frmAguarde
         frm.Show(Me)
@@ -87,7 +88,7 @@ Public Class frmDeficiencia
             Executar(strSQL, True, True, 0)
             strSQL = "analyze table deficiencia"
             Executar(strSQL, True, True, 0)
-            Dim ler As StreamReader = New StreamReader(arquivo, System.Text.Encoding.UTF8)
+            Using ler As StreamReader = New StreamReader(arquivo, System.Text.Encoding.UTF8)
             Dim cont As Double = 0
             Dim descricao As String = ""
 
@@ -96,7 +97,7 @@ Public Class frmDeficiencia
             While Not ler.EndOfStream
 
                 Dim linha As String = ler.ReadLine()
-                cont = Mid(linha, 1, 4)
+                If Not Double.TryParse(Mid(linha, 1, 4), cont) Then Continue While
                 descricao = Mid(linha, 8)
 
                 insert = "insert into deficiencia set "
@@ -106,6 +107,7 @@ Public Class frmDeficiencia
                 Executar(insert, True, True, 0)
 
             End While
+            End Using
         End If
 
         Me.Enabled = True
@@ -117,7 +119,7 @@ Public Class frmDeficiencia
 
     Private Sub txtCodigo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCodigo.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtCodigo.Text.Length > 0 Then
+            If IsNumeric(txtCodigo.Text) Then
                 Me.Localizar(CDbl(txtCodigo.Text))
             End If
             Exit Sub
@@ -165,7 +167,7 @@ Public Class frmDeficiencia
             End If
             Dim rs As New Recordset
             Sql2 = "SELECT id, descricao FROM deficiencia WHERE id = " & codigo
-            Consultar(Sql2, rs, True, True)
+            If Not Consultar(Sql2, rs, True, True) Then Exit Sub
             If rs.RecordCount > 0 Then
                 ok = False
                 MsgBox("Código já existe na base de dados.", MsgBoxStyle.Critical, "Folha.Net")

@@ -12,7 +12,7 @@ Public Class FrmEventosFixo
         If e.KeyCode = System.Windows.Forms.Keys.Enter Then
             If txtCodigoColaborador.Text.Trim() = "" Then
                 btLimparColaborador.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoColaborador.Text) Then
                 ' This stops the Enter key from going on to KeyPress once a lookup is run.
                 e.SuppressKeyPress = True
                 Localizar(txtCodigoColaborador.Text)
@@ -111,6 +111,7 @@ Public Class FrmEventosFixo
                 End If
                 RsEventos.MoveNext()
             Loop
+            RsEventos.Close()
         End If
     End Sub
 
@@ -122,7 +123,7 @@ Public Class FrmEventosFixo
         If e.KeyCode = System.Windows.Forms.Keys.Enter Then
             If txtCodigoEvento.Text.Trim() = "" Then
                 btLimparEvento.PerformClick()
-            Else
+            ElseIf IsNumeric(txtCodigoEvento.Text) Then
                 ' This stops the Enter key from going on to KeyPress once a lookup is run.
                 e.SuppressKeyPress = True
                 LocalizarEvento(txtCodigoEvento.Text)
@@ -289,6 +290,8 @@ Public Class FrmEventosFixo
         Return result
     End Function
 
+    Private eventoSalvo As Boolean
+
     Private Sub AddEvento(ByVal id_colaborador As Integer)
         Dim sql As String
         Dim idEvento As Integer = CInt(txtCodigoEvento.Text)
@@ -317,7 +320,8 @@ Public Class FrmEventosFixo
         sql = sql & "tipo=(select `tipo` from `evento` where `id`=" & idEvento & "),"
         sql = sql & "base_calculo=(select `base_calculo` from `evento` where `id`=" & idEvento & "),"
         sql = sql & "tipo_calculo=(select `tipo_calculo` from `evento` where `id`=" & idEvento & ")"
-        If Not Modulos.classMySQL.Executar(sql, True, True, 0) Then
+        eventoSalvo = Modulos.classMySQL.Executar(sql, True, True, 0)
+        If Not eventoSalvo Then
             MsgBox("Problemas ao salvar o Evento.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Processo cancelado")
         End If
     End Sub
@@ -371,6 +375,8 @@ Public Class FrmEventosFixo
         txtValor.Visible = False
         txtValor.Text = "0,00"
         chkConfiguracaoAbono.Visible = False
+        chkConfiguracaoAbono.Checked = False
+        txtQuantEvento.Enabled = True
     End Sub
 
     Private Sub btFechar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btFechar.Click
@@ -383,6 +389,7 @@ Public Class FrmEventosFixo
             MsgBox(mensagem, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Eventos")
         Else
             AddEvento(txtCodigoColaborador.Text)
+            If Not eventoSalvo Then Exit Sub
             MsgBox("Evento salvo com sucesso.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Folha.Net")
             limparEvento()
             LocalizarEventosAtuais()

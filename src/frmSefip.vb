@@ -52,8 +52,8 @@ Public Class frmSefip
             If rs.RecordCount > 0 Then
                 txtCodigo.Text = Format(id, "00000")
                 txtCodigoPrincipal.Text = txtCodigo.Text
-                txtCodigoSefip.Text = Replace(rs.Fields("codigo").Value, "'", "''") & ""
-                txtDescricao.Text = Replace(rs.Fields("descricao").Value, "'", "''") & ""
+                txtCodigoSefip.Text = rs.Fields("codigo").Value & ""
+                txtDescricao.Text = rs.Fields("descricao").Value & ""
             End If
         End If
     End Sub
@@ -65,6 +65,7 @@ Public Class frmSefip
     Private Sub Importar()
         ofd.Title = "Abir arquivo texto de SEFIPs"
         ofd.Filter = "Arquivos Textos (*.txt)|*.txt"
+        ofd.FileName = ""
         ofd.ShowDialog(Me)
         Dim arquivoNome As String = ofd.FileName
 
@@ -101,7 +102,8 @@ Public Class frmSefip
 
                 If linha <> "" Then
                     ' Mid is 1-based. The id text is converted implicitly, so "0012" becomes 12;
-                    ' the code is text, such as "I1" or "Z5".
+                    ' the code is text, such as "I1" or "Z5". A line with a non-numeric id is skipped.
+                    If Not IsNumeric(Mid(linha, 1, 4)) Then Continue While
                     id = Mid(linha, 1, 4)
                     codigo = Trim(Mid(linha, 5, 6))
                     descricao = Mid(linha, 11)
@@ -117,6 +119,7 @@ Public Class frmSefip
                     Exit While
                 End If
             End While
+            StrReader.Close()
         End If
 
         Me.Enabled = True
@@ -151,7 +154,7 @@ Public Class frmSefip
 
     Private Sub txtCodigo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCodigo.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If txtCodigo.Text.Length > 0 Then
+            If IsNumeric(txtCodigo.Text) Then
                 Localizar(txtCodigo.Text)
             End If
         ElseIf e.KeyCode = Keys.F3 Then
@@ -197,7 +200,7 @@ Public Class frmSefip
             ' Val reads the leading digits, so "00012" is looked up as id 12.
             selectSQL = "SELECT id, descricao FROM sefip WHERE id = " & Val(txtCodigo.Text)
 
-            Consultar(selectSQL, rs, True, True)
+            If Not Consultar(selectSQL, rs, True, True) Then Exit Sub
 
             If rs.RecordCount > 0 Then
                 flagSalvar = False
@@ -212,7 +215,7 @@ Public Class frmSefip
                 ' stored value match.
                 selectSQL = "SELECT id, descricao FROM sefip WHERE codigo = '" & Replace(txtCodigoSefip.Text.Trim, "'", "''") & "'"
 
-                Consultar(selectSQL, rs, True, True)
+                If Not Consultar(selectSQL, rs, True, True) Then Exit Sub
 
                 If rs.RecordCount > 0 Then
                     flagSalvar = False

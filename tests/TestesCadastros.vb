@@ -6,21 +6,32 @@ Public Class TestesCadastros
 
     ''' <summary>
     ''' Answers the program's open-file dialog while a test runs: the test puts the file in the dialog's FileName
-    ''' beforehand, and a timer presses OK on the dialog Mono draws as a form of its own.
+    ''' beforehand, and a timer types it into the dialog Mono draws as a form of its own and presses its Open button
+    ''' (given Nothing, its Cancel button).
     ''' </summary>
     Private Class ArquivoEscolhido
         Implements IDisposable
 
         Private WithEvents relogio As New Timer With {.Interval = 50}
+        Private ReadOnly arquivo As String
 
         Public Sub New(ByVal dialogo As FileDialog, ByVal arquivo As String)
-            dialogo.FileName = arquivo
+            If arquivo IsNot Nothing Then dialogo.FileName = arquivo
+            Me.arquivo = arquivo
             relogio.Start()
         End Sub
 
         Private Sub relogio_Tick(sender As Object, e As EventArgs) Handles relogio.Tick
+            Const campos As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                If f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then f.DialogResult = DialogResult.OK
+                If f.GetType().FullName <> "System.Windows.Forms.CommonDialog+DialogForm" Then Continue For
+                Dim dialogo = CType(f.GetType().GetField("owner", campos).GetValue(f), FileDialog)
+                If arquivo Is Nothing Then
+                    GetType(FileDialog).GetMethod("OnClickCancelButton", campos).Invoke(dialogo, {Nothing, EventArgs.Empty})
+                    Continue For
+                End If
+                CType(GetType(FileDialog).GetField("fileNameComboBox", campos).GetValue(dialogo), ComboBox).Text = arquivo
+                GetType(FileDialog).GetMethod("OnClickOpenSaveButton", campos).Invoke(dialogo, {Nothing, EventArgs.Empty})
             Next
         End Sub
 
@@ -134,6 +145,53 @@ Public Class TestesCadastros
             Assert.Equal(0L, Linhas(tabela, "id = 99"))
             CallByName(frm, "Localizar", CallType.Method, 2.0)
             Assert.Equal(descricao, Campo(frm, "txtDescricao").Text)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData("frmCadastroCBO", "cbo", "0002252210Contador")>
+    <InlineData("frmCadastroCategoria", "categoria", "0002   Avulso")>
+    <InlineData("frmCadastroRaca", "raca", "0002   Preta")>
+    <InlineData("frmDeficiencia", "deficiencia", "0002   Auditiva")>
+    <InlineData("frmCadastroDepto", "departamento", "0002 - Compras")>
+    <InlineData("frmCadastroSecao", "secao", "0002   Costura")>
+    <InlineData("FrmCadastroMotivo", "motivo_afastamento", "0002000031Acidente de trabalho")>
+    Public Sub ImportacaoPulaCabecalhoELinhaEmBrancoENaoReimportaAoCancelar(ByVal classe As String, ByVal tabela As String, ByVal linha As String)
+        Limpar(tabela)
+        Dim txt As String = ArquivoTexto("Código Descrição", linha, "")
+        Using frm As Form = CType(Activator.CreateInstance(GetType(FrmCadastroBanco).Assembly.GetType("folha.NET." & classe)), Form), d As New Dialogos
+            frm.Show()
+            Dim ofd = CType(frm.GetType().GetProperty("ofd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), FileDialog)
+            Using New ArquivoEscolhido(ofd, txt)
+                Clicar(frm, "btImportar")
+            End Using
+            Assert.Equal(1L, Linhas(tabela, "id = 2"))
+            Exec("INSERT INTO " & tabela & " (id, descricao) VALUES (99, 'nova')")
+            Using New ArquivoEscolhido(ofd, Nothing)
+                Clicar(frm, "btImportar")
+            End Using
+            Assert.Equal(2L, Linhas(tabela))
+            Assert.Single(d.Mensagens, Function(m) m.Contains("Importação realizada com sucesso."))
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData("FrmCadastroBanco")>
+    <InlineData("FrmCadastroCentroCusto")>
+    <InlineData("FrmCadastroEnsino")>
+    <InlineData("FrmCadastroMotivo")>
+    <InlineData("FrmCadastroMotivoReajuste")>
+    <InlineData("FrmCadastroOcorrenciaPonto")>
+    <InlineData("FrmCadastroPlanoSaude")>
+    <InlineData("FrmCadastroRubrica")>
+    <InlineData("FrmCadastroTransporte")>
+    <InlineData("FrmCadastroUnidadeNegocio")>
+    Public Sub EnterNumCodigoColadoQueNaoENumeroNaoProcura(ByVal classe As String)
+        Using frm As Form = CType(Activator.CreateInstance(GetType(FrmCadastroBanco).Assembly.GetType("folha.NET." & classe)), Form), d As New Dialogos
+            frm.Show()
+            Campo(frm, "txtCodigo").Text = "001 - Geral"
+            frm.GetType().GetMethod("txtCodigo_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {Campo(frm, "txtCodigo"), New KeyEventArgs(Keys.Enter)})
+            Assert.Equal("", Campo(frm, "txtCodigoPrincipal").Text)
         End Using
     End Sub
 
@@ -367,6 +425,37 @@ Public Class TestesCadastros
         Assert.Equal(0L, Linhas(tabela))
     End Sub
 
+    <Theory>
+    <InlineData("frmCadastroINSS", "inss", "lvINSS", "btAddInss", "(id, id_inss, descricao_legislacao, data_publicacao) VALUES (1, 1, 'Portaria d''Agosto', '2024-01-01')")>
+    <InlineData("frmCadastroIRPF", "irpf", "lvIRPF", "btAddIrpf", "(id, id_irpf, descricao) VALUES (1, 1, 'Portaria d''Agosto')")>
+    Public Sub FaixaMostraOApostrofoENaoEApagadaPorUmaInclusaoRecusada(ByVal classe As String, ByVal tabela As String, ByVal lista As String, ByVal adicionar As String, ByVal faixa As String)
+        Limpar(tabela, tabela & "_detalhe")
+        Exec("INSERT INTO " & tabela & " (id, descricao) VALUES (1, '012024')", "INSERT INTO " & tabela & "_detalhe " & faixa)
+        Using frm As Form = CType(Activator.CreateInstance(GetType(FrmCadastroBanco).Assembly.GetType("folha.NET." & classe)), Form), d As New Dialogos
+            frm.Show()
+            CallByName(frm, "Localizar", CallType.Method, 1.0)
+            Dim lv As ListView = CType(Campo(frm, lista), ListView)
+            Assert.Equal("Portaria d'Agosto", lv.Items(0).SubItems(1).Text)
+            Campo(frm, "txtCodigo").Text = "1"
+            CType(Campo(frm, adicionar), Button).PerformClick()
+            Assert.Contains(d.Mensagens, Function(m) m.Contains("É necessário informar a descrição"))
+            Assert.Equal(1, lv.Items.Count)
+        End Using
+        Assert.Equal(1L, Linhas(tabela & "_detalhe"))
+    End Sub
+
+    <Fact>
+    Public Sub RacaComApostrofoCarregadaESalvaNaoDobra()
+        Limpar("raca")
+        Exec("INSERT INTO raca (id, descricao) VALUES (3, 'Parda d''Oeste')")
+        Using frm As New frmCadastroRaca, d As New Dialogos
+            frm.Show()
+            frm.Localizar(3)
+            Clicar(frm, "btSalvar")
+        End Using
+        Assert.Equal("Parda d'Oeste", Valor("SELECT descricao FROM raca WHERE id = 3"))
+    End Sub
+
     <Fact>
     Public Sub PprIncluiCarregaEAltera()
         Limpar("ppr")
@@ -430,6 +519,26 @@ Public Class TestesCadastros
     End Sub
 
     <Fact>
+    Public Sub SalarioMinimoRecusaMesIncompletoEAvisaAoExcluirMesSemRegistro()
+        Limpar("salario_minimo")
+        Using frm As New FrmCadastroSalarioMinimo, d As New Dialogos
+            frm.Show()
+            frm.txtMesAno.Text = "13/2025"
+            frm.txtValor.Text = "1518,00"
+            frm.btSalvar.PerformClick()
+            frm.txtMesAno.Text = "01/202"
+            frm.btSalvar.PerformClick()
+            Assert.Equal(2, d.Mensagens.Where(Function(m) m.Contains("Mês/Ano vigente é obrigatório.")).Count())
+            Assert.Equal(0L, Linhas("salario_minimo"))
+
+            frm.txtMesAno.Text = "02/2025"
+            frm.btExcluir.PerformClick()
+            Assert.Contains(d.Mensagens, Function(m) m.Contains("Não existe registro para esse mês/ano"))
+            Assert.DoesNotContain(d.Mensagens, Function(m) m.Contains("excluído com sucesso"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PlanoDeSaudeIncluiComCnpjFormatadoAlteraEExclui()
         Limpar("plano_saude")
         Using frm As New FrmCadastroPlanoSaude, d As New Dialogos
@@ -488,6 +597,56 @@ Public Class TestesCadastros
         Assert.Equal(150.5D, CDec(rs.Fields("valor_reembolso").Value))
         Assert.Equal("12345678909", rs.Fields("cpf").Value)
         Assert.Equal(3, CInt(rs.Fields("id_plano_saude").Value))
+    End Sub
+
+    <Fact>
+    Public Sub CnpjIncompletoNaoESalvo()
+        Limpar("plano_saude", "plano_saude_reembolso", "colaborador_convenio")
+        Exec("DELETE FROM colaborador WHERE id = 50", "INSERT INTO colaborador (id, nome) VALUES (50, 'Maria Reembolso')",
+             "INSERT INTO colaborador_convenio (id, id_colaborador, parentesco, nome) VALUES (8, 50, '01 - Titular', 'Maria')")
+        Using frm As New FrmCadastroPlanoSaude, d As New Dialogos
+            frm.Show()
+            frm.txtCodigo.Text = "3"
+            frm.txtRazaoSocial.Text = "Saúde Boa S.A."
+            frm.txtRegistroANS.Text = "123456"
+            frm.txtCNPJ.Text = "1234567"
+            frm.btSalvar.PerformClick()
+            Assert.Contains(d.Mensagens, Function(m) m.Contains("O Campo CNPJ é obrigátorio"))
+        End Using
+        Exec("INSERT INTO plano_saude (id, razao_social) VALUES (3, 'Saúde Boa S.A.')")
+        Using frm As New FrmCadastroPlanoSaudeReembolso, d As New Dialogos
+            frm.Show()
+            frm.Localizar(50)
+            frm.LocalizarPlanoSaude(3)
+            frm.rbJuridica.Checked = True
+            frm.txtCNPJ.Text = "1234567"
+            frm.txtNomeRazaoSocial.Text = "Clínica Sorriso"
+            frm.txtValor.Text = "150,50"
+            frm.btSalvar.PerformClick()
+            Assert.Contains(d.Mensagens, Function(m) m.Contains("O Campo CNPJ do prestador de serviço é obrigátorio"))
+        End Using
+        Assert.Equal(1L, Linhas("plano_saude"))
+        Assert.Equal(0L, Linhas("plano_saude_reembolso"))
+    End Sub
+
+    <Fact>
+    Public Sub ReembolsoGuardaODependenteDeCodigoComQuatroDigitos()
+        Limpar("plano_saude", "plano_saude_reembolso", "colaborador_convenio")
+        Exec("DELETE FROM colaborador WHERE id = 50", "INSERT INTO colaborador (id, nome) VALUES (50, 'Maria Reembolso')",
+             "INSERT INTO colaborador_convenio (id, id_colaborador, parentesco, nome) VALUES (1009, 50, '03 - Filho', 'João')",
+             "INSERT INTO plano_saude (id, razao_social) VALUES (3, 'Saúde Boa S.A.')")
+        Using frm As New FrmCadastroPlanoSaudeReembolso, d As New Dialogos
+            frm.Show()
+            frm.Localizar(50)
+            frm.rbDependente.Checked = True
+            Assert.Equal("1009 - João", frm.cboDependente.Text)
+            frm.LocalizarPlanoSaude(3)
+            frm.txtCPF.Text = "12345678909"
+            frm.txtNomeRazaoSocial.Text = "Clínica Sorriso"
+            frm.txtValor.Text = "150,50"
+            frm.btSalvar.PerformClick()
+        End Using
+        Assert.Equal(1009, CInt(Valor("SELECT id_colaborador_convenio FROM plano_saude_reembolso")))
     End Sub
 
     <Fact>

@@ -236,6 +236,24 @@ Public Class TestesESocial
         Assert.Contains("tpEvento_11=S-2206", tx2)
         Assert.Contains("nrRecEvt_12=" & recibo, tx2)
         Assert.Contains("cpfTrab_14=12345678907", tx2)
+        frm.btAtualizar.PerformClick()
+        Assert.Contains(frm.lvEventos.Items.Cast(Of ListViewItem), Function(i) i.SubItems(1).Text.StartsWith("S-3000"))
+    End Sub
+
+    <Fact>
+    Public Sub ExcluiPeloS3000UmEventoDeTabelaSemExclusaoPropria()
+        Enfileirar(1, "S-1030 - Tabela de Cargos/Empregos Públicos.", "10")
+        Dim frm = Monitor()
+        Escolher(frm, 1, frm.mnEnviar)
+        Assert.Equal("Enviado - Aguardando processamento", Linha(frm, 1).SubItems(3).Text)
+        Autorizar(frm, 1)
+
+        Assert.Contains("não está autorizado a utilizar este layout", Escolher(frm, 1, frm.mnRetificacao).Single())
+        Assert.Contains("utilize o evento S-3000", Escolher(frm, 1, frm.mnEnviarExclusaoEvento).Single())
+        Escolher(frm, 1, frm.mnEnviarExclusao)
+        Assert.Equal("Enviado", Valor("SELECT status FROM eventosEsocial WHERE evento_exclusao = '1030'"))
+        Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM eventosEsocial")))
+        Assert.Contains("tpEvento_11=S-1030", ArquivoGerado("3000"))
     End Sub
 
     <Fact>
@@ -253,7 +271,7 @@ Public Class TestesESocial
     Public Sub MonitorFiltraPorTipoOrdenaEMostraOsMotivosDaRejeicao()
         Enfileirar(1, "S-1000 - Informações do Empregador", "1")
         Enfileirar(2, "S-2206 - Alteração de Contrato de Trabalho", "7")
-        Exec("INSERT INTO arquivo_esocial_s_2206 (id, matricula, codigo_geracao, codigo_retorno, descricao_retorno, id_lote) VALUES (40, '7', '201', '407', 'Rejeitado no processamento', 'L40')",
+        Exec("INSERT INTO arquivo_esocial_s_2206 (id, matricula, codigo_geracao, codigo_retorno, descricao_retorno, id_lote, data_geracao) VALUES (40, '7', '201', '407', 'Rejeitado no processamento', 'L40', '2024-03-05 15:30:00')",
              "INSERT INTO arquivo_esocial_s_2206_inconsistencias (ocorrencia_codigo, ocorrencia_descricao, id_lote) VALUES ('1234', 'CPF inválido.', 'L40')",
              "UPDATE eventosEsocial SET id_arquivo_esocial = 40, evento_arquivo_esocial = '2206' WHERE id = 2")
         Dim frm = Monitor()
@@ -269,6 +287,21 @@ Public Class TestesESocial
         frm.lvTipo.Items.Cast(Of ListViewItem).First(Function(i) i.Text.StartsWith("S-1000")).Checked = False
         frm.btAtualizar.PerformClick()
         Assert.Equal({"00002"}, frm.lvEventos.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        frm.lvTipo.Items.Cast(Of ListViewItem).First(Function(i) i.Text.StartsWith("S-2206")).Checked = False
+        frm.btAtualizar.PerformClick()
+        Assert.Empty(frm.lvEventos.Items)
+
+        frm.lvTipo.Items.Cast(Of ListViewItem).First(Function(i) i.Text.StartsWith("S-2206")).Checked = True
+        For Each i As ListViewItem In frm.lvTransmissao.Items
+            i.Checked = (i.Text = "Rejeitado no processamento")
+        Next
+        frm.btAtualizar.PerformClick()
+        Assert.Equal({"00002"}, frm.lvEventos.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        Assert.Equal("05/03/2024 15:30:00", Linha(frm, 2).SubItems(4).Text)
+
+        frm.cbMarcarTodosTipo.Checked = False
+        frm.btAtualizar.PerformClick()
+        Assert.Equal(2, frm.lvEventos.Items.Count)
     End Sub
 
     <Fact>

@@ -151,6 +151,27 @@ Public Class TestesFolha
     End Sub
 
     <Fact>
+    Public Sub FaltasSaemUmaVezDoAnuenioEDaPericulosidadeEAbonoFixoEPago()
+        TabelasDoMes()
+        ' Gil: 2.200,00 on 220 h, anuênio 10% = 220,00, periculosidade 30% = 660,00 and 22 h of absences (220,00):
+        ' both come to (220 − 22) / 220 = 90%, 198,00 and 594,00. Hugo: an abono of a fixed 150,00.
+        Exec("DELETE FROM evento WHERE id = 4", "INSERT INTO evento (id, descricao, tipo, base_calculo, tipo_calculo, valor, provento, base_inss, base_fgts, base_irpf) VALUES (4, 'Faltas', 'D', 'Horas', 'P', 0, 0, 1, 1, 1)")
+        Colaborador(107, "Gil", "2200", "2015-03-10")
+        EventoDoMes(107, 7, "1", "0", 1)
+        EventoDoMes(107, 12, "1", "30")
+        EventoDoMes(107, 4, "22", "0")
+        Colaborador(108, "Hugo", "1500", "2024-01-05")
+        EventoDoMes(108, 7, "1", "150")
+        Using d As New Dialogos(DialogResult.OK)
+            CalcularFolha("032025", 107, 108).Dispose()
+        End Using
+        Assert.Equal(220.0, Linha(107, 4))
+        Assert.Equal(198.0, Linha(107, 7))
+        Assert.Equal(594.0, Linha(107, 12))
+        Assert.Equal(150.0, Linha(108, 7))
+    End Sub
+
+    <Fact>
     Public Sub EstouroDoMesPassaParaOMesSeguinte()
         TabelasDoMes()
         ' Caio: 10.000,00, above the INSS ceiling, with a 12.000,00 discount in March.
@@ -254,6 +275,26 @@ Public Class TestesFolha
     End Sub
 
     <Fact>
+    Public Sub TerceiroComPericulosidadeEAbonoFixo()
+        TabelasDoMes()
+        ' Lia: pró-labore of 3.000,00 on 220 hours, with periculosidade of 30% and an abono of a fixed 100,00.
+        Exec("INSERT INTO tipo_autonomo (id, descricao, nome_rubrica) VALUES (1, 'Diretor', 'Pró-Labore Diretoria')",
+             "INSERT INTO terceiro (id, nome, cpf, salario_base, horas_mes, calculo_mes_dia, data_admissao, tipo_terceiro) VALUES (204, 'Lia', '444', 3000, 220, 0, '2020-01-02', 1)")
+        EventoDoMes(204, 12, "30", "30")
+        EventoDoMes(204, 7, "1", "100")
+        Using d As New Dialogos(DialogResult.OK), frm As New FrmCalculoTerceiro
+            frm.Show()
+            frm.txtMesAno.Text = "032025"
+            frm.txtDataPagamento.Value = New Date(2025, 4, 5)
+            frm.cbMarcarTodos.Checked = True
+            frm.btCalcular.PerformClick()
+            Assert.Empty(d.Mensagens)
+        End Using
+        Assert.Equal(900.0, Linha(204, 12))
+        Assert.Equal(100.0, Linha(204, 7))
+    End Sub
+
+    <Fact>
     Public Sub MemoriaDeCalculoExplicaAsBases()
         TabelasDoMes()
         Colaborador(104, "Davi", "3000", "2020-01-02")
@@ -309,6 +350,17 @@ Public Class TestesFolha
             frm.btSalvar.PerformClick()
             Assert.Equal(2, frm.dgvBloco1.Rows.Count)
             Assert.Empty(d.Mensagens)
+            ' A third counts each earlier payment once: (890,00 + 2.670,00 + 890,00) × 22,5% − 662,77 − 152,56 = 185,92.
+            frm.Localizar(202)
+            frm.txtValorBruto.Text = "1000"
+            Chamar(frm, "txtValorBruto_KeyDown", New KeyEventArgs(Keys.Enter))
+            Assert.Equal("185,92", frm.txtValorIRRF.Text)
+
+            ' Deleting a payment takes its line of the IRRF report with it.
+            frm.dgvBloco1.CurrentCell = frm.dgvBloco1.Rows(1).Cells(0)
+            Chamar(frm, "dgvBloco1_DoubleClick")
+            frm.btExcluir.PerformClick()
+            Assert.Equal("1|1", CStr(Valor("SELECT CONCAT_WS('|', (SELECT COUNT(*) FROM rpa), COUNT(*)) FROM rel_irrf WHERE tipo = 'RPA'")))
 
             ' The receipt goes to the report viewer with the terceiro's documents as parameters.
             frm.dgvBloco1.CurrentCell = frm.dgvBloco1.Rows(0).Cells(0)
@@ -364,6 +416,27 @@ Public Class TestesFolha
     End Sub
 
     <Fact>
+    Public Sub CompetenciaFechadaNaoReabreESemEstadoFecha()
+        Limpar("fechamento_competencia")
+        Exec("INSERT INTO fechamento_competencia (ano, mes, fechado) VALUES (2024, '01', 1), (2024, '02', NULL)")
+        Using d As New Dialogos(DialogResult.Yes), frm As New FrmFechamento
+            frm.Show()
+            frm.txtAno.Text = "2024"
+            frm.btPesquisar.PerformClick()
+            ' January is closed and no period is open: it is not opened again.
+            frm.lvFechamentos.Items(0).Selected = True
+            frm.btNovo.PerformClick()
+            Assert.Contains("já está fechada", d.Mensagens.Last())
+            Assert.Equal(1, CInt(Valor("SELECT fechado FROM fechamento_competencia WHERE mes = '01'")))
+            ' February has no state, which the list shows as open: it closes.
+            frm.lvFechamentos.SelectedItems.Clear()
+            frm.lvFechamentos.Items(1).Selected = True
+            frm.btEfetivar.PerformClick()
+            Assert.Equal(1, CInt(Valor("SELECT fechado FROM fechamento_competencia WHERE mes = '02'")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EventoVariavelIncluidoERecusadoQuandoOCodigoProibe()
         TabelasDoMes()
         Limpar("fechamento_competencia")
@@ -398,6 +471,28 @@ Public Class TestesFolha
             Next
             Assert.Contains(d.Mensagens, Function(m) m.Contains("não pode excluir evento de férias"))
             Assert.Equal("812", CStr(Valor("SELECT GROUP_CONCAT(id_evento) FROM colaborador_evento WHERE id_colaborador = 101")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EventoVariavelDeMilOuMaisSalvoSemAConfiguracaoDoAbonoAnterior()
+        TabelasDoMes()
+        Limpar("fechamento_competencia")
+        Exec("INSERT INTO fechamento_competencia (ano, mes, fechado) VALUES (2025, '03', 0)", "UPDATE evento SET valor = 1200 WHERE id = 500")
+        Colaborador(101, "Ana", "2200", "2015-03-10")
+        Using d As New Dialogos(DialogResult.Yes), frm As New FrmEventoVariavel
+            frm.Show()
+            frm.Localizar(101)
+            frm.LocalizarEvento(7)
+            frm.chkConfiguracaoAbono.Checked = True
+            frm.btSalvar.PerformClick()
+            ' The event's value shows as "1.200,00" and is saved as it is; the abono's box does not carry over.
+            frm.LocalizarEvento(500)
+            Assert.Equal("1.200,00", frm.txtValor.Text)
+            frm.btSalvar.PerformClick()
+            Assert.Equal("1|1200|0", CStr(Valor("SELECT CONCAT_WS('|', quantidade, valor, IFNULL(configuracaoAbono, 0)) FROM colaborador_evento WHERE id_colaborador = 101 AND id_evento = 500")))
+            Assert.Equal("1", CStr(Valor("SELECT configuracaoAbono FROM colaborador_evento WHERE id_colaborador = 101 AND id_evento = 7")))
+            Assert.Equal(2, frm.lv.Items.Count)
         End Using
     End Sub
 
@@ -460,9 +555,9 @@ Public Class TestesFolha
                 frm.btSalvar.PerformClick()
                 Assert.Equal(1, frm.lvAutonomo.CheckedItems.Count)
                 frm.btCalcular.PerformClick()
-                ' INSS 11% of 3.500,00 = 385,00; IRPF (3.500,00 − 385,00) × 15% − 381,44 = 85,81; the net is the payment less the INSS.
+                ' INSS 11% of 3.500,00 = 385,00; IRPF (3.500,00 − 385,00) × 15% − 381,44 = 85,81; the net is the payment less the INSS and the IRPF.
                 Assert.Equal("999:3000.00|600:500.00|2:385.00|3:85.81", CStr(Valor("SELECT GROUP_CONCAT(CONCAT(id_evento, ':', valor) ORDER BY id_Lancamento SEPARATOR '|') FROM lancamento_Autonomo_det WHERE id_autonomo = 301")))
-                Assert.Equal("2615.00|dois mil, seiscentos e quinze reais", CStr(Valor("SELECT CONCAT_WS('|', valorReceber, valorExtenso) FROM lancamento_Autonomo WHERE id_autonomo = 301")))
+                Assert.Equal("2529.19|dois mil, quinhentos e vinte e nove reais e dezenove centavos", CStr(Valor("SELECT CONCAT_WS('|', valorReceber, valorExtenso) FROM lancamento_Autonomo WHERE id_autonomo = 301")))
                 Assert.StartsWith("Niterói, " & Date.Now.Day & " de ", CStr(Valor("SELECT dataExtenso FROM lancamento_Autonomo WHERE id_autonomo = 301")))
                 Assert.Equal("AUTONOMO", Valor("SELECT modulo FROM rastreamento"))
 
@@ -477,6 +572,16 @@ Public Class TestesFolha
                 Assert.Equal(4, relatorio.Dados().Rows.Count)
                 relatorio.Close()
             End Using
+
+            ' Removing the month's event leaves the same event of another month.
+            Exec("INSERT INTO autonomo_evento (ano_mes, id_autonomo, id_evento, valor, tipo) VALUES (202001, 301, 600, 200, 'P')")
+            Using frm As New FrmEventosAutonomo
+                frm.Show()
+                frm.Localizar(301)
+                frm.lv.Items(0).Selected = True
+                frm.btnRemover.PerformClick()
+            End Using
+            Assert.Equal("202001", CStr(Valor("SELECT GROUP_CONCAT(ano_mes) FROM autonomo_evento WHERE id_autonomo = 301")))
         End Using
     End Sub
 
