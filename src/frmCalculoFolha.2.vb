@@ -197,6 +197,8 @@ Partial Public Class frmCalculoFolha
         ' finishes, so all rows written by the helpers for the whole run go through the single
         ' COMMIT further down.
         Modulos.classMySQL.Executar("START TRANSACTION;", True, True, 0)
+        Dim blnConcluido As Boolean = False
+        Try
 
         arredonda = CStr(Modulos.classPrincipal.GetConfig("calcular.arredondamento", Nothing, "", ""))
 
@@ -230,7 +232,6 @@ Partial Public Class frmCalculoFolha
             ' not processed.
             SalvaDadosPrincipaisFolha(periodoAtual, colaborador, dataCalculo, regSalario, inconsistencia)
             If inconsistencia = False Then
-                DesfazerProcessamento(rsLeitura)
                 Exit Sub
             End If
 
@@ -251,7 +252,6 @@ Partial Public Class frmCalculoFolha
                     AddEvento(contaEvento, "Salário Base Mensalista", quantidadeHorasTrabalhadasMes, regSalario, 1, 1, 1, 1, 0, "Salário Base", "V", "EI", "P", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
                     '[TRATAMENTO EVENTO SALARIO BASE MENSALISTA - V/D]
                     If inconsistencia = False Then
-                        DesfazerProcessamento(rsLeitura)
                         Exit Sub
                     End If
 
@@ -275,7 +275,6 @@ Partial Public Class frmCalculoFolha
 
                     '[TRATAMENTO EVENTO SALARIO BASE MENSALISTA - V/D]
                     If inconsistencia = False Then
-                        DesfazerProcessamento(rsLeitura)
                         Exit Sub
                     End If
 
@@ -298,7 +297,6 @@ Partial Public Class frmCalculoFolha
                     End If
                     '[TRATAMENTO EVENTO SALARIO BASE MENSALISTA - H/D]
                     If inconsistencia = False Then
-                        DesfazerProcessamento(rsLeitura)
                         Exit Sub
                     End If
 
@@ -320,7 +318,6 @@ Partial Public Class frmCalculoFolha
 
                     '[TRATAMENTO EVENTO SALARIO BASE MENSALISTA - H/D]
                     If inconsistencia = False Then
-                        DesfazerProcessamento(rsLeitura)
                         Exit Sub
                     End If
 
@@ -348,7 +345,6 @@ Partial Public Class frmCalculoFolha
                     AddEvento(5, "Salário Família", qtdeFilho, valorSalarioFamilia, 0, 0, 0, 0, 0, "Salário Base", "V", "EI", "P", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
                     '[TRATAMENTO EVENTO SALARIO FAMILIA - V/D]
                     If inconsistencia = False Then
-                        DesfazerProcessamento(rsLeitura)
                         Exit Sub
                     End If
                     vltBruto = vltBruto + valorSalarioFamilia
@@ -505,7 +501,6 @@ Partial Public Class frmCalculoFolha
                             AddEvento(rsLeitura!id_evento, rsLeitura!descricao, rsLeitura!quantidade, AdicionalNoturnoObtidoPorHoraNoturna, inBaseINSS, inBaseFgts, inBaseIRPF, inBasePer, inBaseIns, rsLeitura!base_calculo, rsLeitura!tipo_calculo, "EF", rsLeitura!tipo, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
                             '[TRATAMENTO DO EVENTO ADICIONAL NOTURNO]
                             If inconsistencia = False Then
-                                DesfazerProcessamento(rsLeitura)
                                 Exit Sub
                             End If
 
@@ -557,7 +552,6 @@ Partial Public Class frmCalculoFolha
                             AddEvento(rsLeitura!id_evento, rsLeitura!descricao, 6, VT_Final, inBaseINSS, inBaseFgts, inBaseIRPF, inBasePer, inBaseIns, rsLeitura!base_calculo, rsLeitura!tipo_calculo, "EF", rsLeitura!tipo, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
                             '[TRATAMENTO DO EVENTO VALE TRANSPORTE]
                             If inconsistencia = False Then
-                                DesfazerProcessamento(rsLeitura)
                                 Exit Sub
                             End If
 
@@ -611,7 +605,6 @@ Partial Public Class frmCalculoFolha
                                 AddEvento(rsLeitura!id_evento, rsLeitura!descricao, baseCalcAbono, valorAbonoProcessado, inBaseINSS, inBaseFgts, inBaseIRPF, inBasePer, inBaseIns, rsLeitura!base_calculo, rsLeitura!tipo_calculo, "EF", rsLeitura!tipo, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
                                 '[TRATAMENTO DO EVENTO ABONO]
                                 If inconsistencia = False Then
-                                    DesfazerProcessamento(rsLeitura)
                                     Exit Sub
                                 End If
 
@@ -621,7 +614,6 @@ Partial Public Class frmCalculoFolha
                                 AddEvento(rsLeitura!id_evento, rsLeitura!descricao, rsLeitura!quantidade, rsLeitura!valor, inBaseINSS, inBaseFgts, inBaseIRPF, inBasePer, inBaseIns, rsLeitura!base_calculo, rsLeitura!tipo_calculo, "EF", rsLeitura!tipo, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
                                 '[TRATAMENTO DO EVENTO ABONO]
                                 If inconsistencia = False Then
-                                    DesfazerProcessamento(rsLeitura)
                                     Exit Sub
                                 End If
 
@@ -700,7 +692,6 @@ Partial Public Class frmCalculoFolha
                             AddEvento(rsLeitura!id_evento, rsLeitura!descricao, rsLeitura!quantidade, valorSM_perc, inBaseINSS, inBaseFgts, inBaseIRPF, inBasePer, inBaseIns, rsLeitura!base_calculo, rsLeitura!tipo_calculo, "EF", rsLeitura!tipo, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
                             '[TRATAMENTO EVENTO ADICIONAL DE INSALUBRIDADE]
                             If inconsistencia = False Then
-                                DesfazerProcessamento(rsLeitura)
                                 Exit Sub
                             End If
 
@@ -727,7 +718,6 @@ Partial Public Class frmCalculoFolha
                             AddEvento(rsLeitura!id_evento, rsLeitura!descricao, rsLeitura!quantidade, baseHorasEvento, inBaseINSS, inBaseFgts, inBaseIRPF, inBasePer, inBaseIns, rsLeitura!base_calculo, rsLeitura!tipo_calculo, "EF", rsLeitura!tipo, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
                             '[TRATAMENTO DO EVENTO SALARIO MENSALISTA AFASTADO PAGO]
                             If inconsistencia = False Then
-                                DesfazerProcessamento(rsLeitura)
                                 Exit Sub
                             End If
 
@@ -831,7 +821,6 @@ Partial Public Class frmCalculoFolha
                                     AddEvento(rsLeitura!id_evento, rsLeitura!descricao, rsLeitura!quantidade, baseHorasEvento, inBaseINSS, inBaseFgts, inBaseIRPF, inBasePer, inBaseIns, rsLeitura!base_calculo, rsLeitura!tipo_calculo, "EF", rsLeitura!tipo, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
                                     '[TRATAMENTO EVENTO ADIANTAMENTO DE SALÁRIO]
                                     If inconsistencia = False Then
-                                        DesfazerProcessamento(rsLeitura)
                                         Exit Sub
                                     End If
 
@@ -867,7 +856,6 @@ Partial Public Class frmCalculoFolha
                                 AddEvento(rsLeitura!id_evento, rsLeitura!descricao, rsLeitura!quantidade, baseHorasEvento, inBaseINSS, inBaseFgts, inBaseIRPF, inBasePer, inBaseIns, rsLeitura!base_calculo, rsLeitura!tipo_calculo, "EF", rsLeitura!tipo, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
 
                                 If inconsistencia = False Then
-                                    DesfazerProcessamento(rsLeitura)
                                     Exit Sub
                                 End If
 
@@ -958,7 +946,6 @@ Partial Public Class frmCalculoFolha
                         AddEvento(modEventos.DSR_S_VARIAVEIS, "D.S.R. S/Variáveis", txtDiasUteis.Text & "," & dsrAuxiliar, DsrVariavelCalculo, rsLeitura!base_inss, rsLeitura!base_fgts, rsLeitura!base_irpf, 0, 0, "Horas", "P", "EF", "P", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, Cp15, Cp20, Cp25, dataCalculo, inconsistencia)
 
                         If inconsistencia = False Then
-                            DesfazerProcessamento(rsLeitura)
                             Exit Sub
                         End If
 
@@ -988,7 +975,6 @@ Partial Public Class frmCalculoFolha
 
                 '[TRATAMENTO DO EVENTO PERICULOSIDADE]
                 If inconsistencia = False Then
-                    DesfazerProcessamento(rsLeitura)
                     Exit Sub
                 End If
 
@@ -1021,7 +1007,6 @@ Partial Public Class frmCalculoFolha
                 AddEvento(codigoEvento, descricaoEvento, quantidadeEvento, AtrasoLiquido, atrasoBase, atrasoInss, atrasoFgts, 0, 0, baseCalculoEvento, simboloCalculoEvento, "EF", tipoEvMovimentado, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
 
                 If inconsistencia = False Then
-                    DesfazerProcessamento(rsLeitura)
                     Exit Sub
                 End If
 
@@ -1048,7 +1033,6 @@ Partial Public Class frmCalculoFolha
                 AddEvento(codigoFalta, descricaoFalta, quantidadeFalta, FaltaBruto, pFaltaBaseINSS, pFaltaBaseFGTS, pFaltaBaseIRRF, 0, 0, baseCalculoFalta, simboloCalculoFalta, "EF", tipoFalta, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
 
                 If inconsistencia = False Then
-                    DesfazerProcessamento(rsLeitura)
                     Exit Sub
                 End If
             End If
@@ -1066,7 +1050,6 @@ Partial Public Class frmCalculoFolha
                 AddEvento(codigo_repouso, descricao_repouso, quantidade_repouso, valorRepouso, aplicaDsrRepouso, aplicaDsrRepousoHoras, aplicaDsrRepousoIrpfMomento, 0, 0, base_calculo, simbolo_calculo, "EF", tipo_repouso, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
 
                 If inconsistencia = False Then
-                    DesfazerProcessamento(rsLeitura)
                     Exit Sub
                 End If
 
@@ -1105,7 +1088,6 @@ Partial Public Class frmCalculoFolha
                     AddEvento(2, "INSS", perc_inss, valor_inss, 0, 0, 1, 0, 0, "Pró-Labore", "P", "EI", "D", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
                     '[TRATAMENTO DO EVENTO INSS]
                     If inconsistencia = False Then
-                        DesfazerProcessamento(rsLeitura)
                         Exit Sub
                     End If
                 End If
@@ -1116,7 +1098,6 @@ Partial Public Class frmCalculoFolha
 
                 valor_inss = BuscaINSS(baseInss, periodoAtual, colaborador, inconsistencia)
                 If inconsistencia = False Then
-                    DesfazerProcessamento(rsLeitura)
                     Exit Sub
                 End If
 
@@ -1132,7 +1113,6 @@ Partial Public Class frmCalculoFolha
                     '[TRATAMENTO EVENTO INSS]
                     AddEvento(2, "INSS", perc_inss, valor_inss, 0, 0, 1, 0, 0, "Salário Base", "P", "EI", "D", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
                     If inconsistencia = False Then
-                        DesfazerProcessamento(rsLeitura)
                         Exit Sub
                     End If
                 End If
@@ -1182,7 +1162,6 @@ Partial Public Class frmCalculoFolha
                     AddEvento(3, "IRPF", percIrrf, irrfFinal, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "D", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
 
                     If inconsistencia = False Then
-                        DesfazerProcessamento(rsLeitura)
                         Exit Sub
                     End If
 
@@ -1207,7 +1186,6 @@ Partial Public Class frmCalculoFolha
                 AddEvento(codigo_pensao, descricao_pensao, quantidade_pensao, valorPensao, 0, 0, 0, 0, 0, base_calculo_pensao, simbolo_calculo_pensao, "EF", tipo_pensao, colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, outBaseFGTS, outBaseIRPF, outBaseINSS, dataCalculo, inconsistencia)
 
                 If inconsistencia = False Then
-                    DesfazerProcessamento(rsLeitura)
                     Exit Sub
                 End If
 
@@ -1225,14 +1203,12 @@ Partial Public Class frmCalculoFolha
                 AddEvento(6, "FGTS", percFgts, regFGTS, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "N", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
 
                 If inconsistencia = False Then
-                    DesfazerProcessamento(rsLeitura)
                     Exit Sub
                 End If
 
                 AddRelFGTS(percFgts, baseFgtsAnt, regFGTS, colaborador, periodoAtual, mesAno, inconsistencia)
 
                 If inconsistencia = False Then
-                    DesfazerProcessamento(rsLeitura)
                     Exit Sub
                 End If
             End If
@@ -1245,7 +1221,6 @@ Partial Public Class frmCalculoFolha
             addFolhaTotal(colaborador, periodoAtual, vltBruto, valorAdiantamentoSalarial, valor_inss, irrfFinal, baseIRRF, baseInss, regFGTS, baseFgtsAnt, AtrasoLiquido, inconsistencia, qtdHorasGastasMes)
 
             If inconsistencia = False Then
-                DesfazerProcessamento(rsLeitura)
                 Exit Sub
             End If
 
@@ -1330,6 +1305,14 @@ Partial Public Class frmCalculoFolha
             Catch ex As Exception
             End Try
         Next
+            blnConcluido = True
+        Finally
+            ' Any way out before this point, an Exit Sub or an exception, undoes the run.
+            If blnConcluido = False Then
+                If Not rsLeitura Is Nothing AndAlso rsLeitura.State = ADODB.ObjectStateEnum.adStateOpen Then rsLeitura.Close()
+                Modulos.classMySQL.Executar("ROLLBACK;", True, True, 0)
+            End If
+        End Try
 
         ' A single commit covers every employee processed in the loop.
         Modulos.classMySQL.Executar("COMMIT;", True, True, 0)
@@ -1341,11 +1324,6 @@ Partial Public Class frmCalculoFolha
 
         modLocal.GravaRastreamentoFolha("Calculo Folha - Geração dos Recibos referente ao mês :  " & mesAno, periodoAtual, mesAno)
 
-    End Sub
-
-    Private Sub DesfazerProcessamento(ByVal rs As ADODB.Recordset)
-        If Not rs Is Nothing AndAlso rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
-        Modulos.classMySQL.Executar("ROLLBACK;", True, True, 0)
     End Sub
 
 End Class
