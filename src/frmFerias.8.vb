@@ -8,7 +8,7 @@ Partial Public Class frmFerias
 
 #Region "Funções Auxiliares"
 
-    Private Sub updateMedias(ByVal id_ferias As Double, ByVal valor As Double)
+    Private Function updateMedias(ByVal id_ferias As Double, ByVal valor As Double) As Boolean
 
         Dim sSQL As String = "update ferias set "
         ' The Double is turned into text in the current culture and then rewritten for SQL. This
@@ -20,11 +20,12 @@ Partial Public Class frmFerias
         If Not Modulos.classMySQL.Executar(sSQL, True, True, 0) Then
             MsgBox("Problemas ao processar médias das férias.", MsgBoxStyle.Exclamation, "Processo cancelado")
             ' A failed update rolls back the whole open transaction, not just this statement. The
-            ' Sub reports nothing back to the caller.
+            ' caller is told by the False it returns, and stops the calculation.
             classMySQL.Executar("ROLLBACK", True, True, 0)
-            Exit Sub
+            Return False
         End If
-    End Sub
+        Return True
+    End Function
 
     ''' <summary>
     ''' anoMes is expected as yyyyMM. For example, "202403" gives "MARÇO/2024".
