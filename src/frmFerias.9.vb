@@ -307,7 +307,7 @@ Partial Public Class frmFerias
             valor_parcela13 = Truncate(valor_parcela13, 2)
             formula = "       - Fórmula Cálculo : ( salário base / 2 ) = 50% 13º Salário " & vbCrLf
             formula_montada = "       - Fórmula Cálculo : ( " & Format(salario, "Standard") & " / 2 ) = " & Format(valor_parcela13, "Standard") & vbCrLf
-            salvaMemoriaFormula(periodo_inicial_ferias, Me.txtCodigoColaborador.Text, TERCO_FERIAS, formula, formula_montada)
+            salvaMemoriaFormula(periodo_inicial_ferias, Me.txtCodigoColaborador.Text, PARCELA13_FERIAS, formula, formula_montada)
 
             AddEvento(medias, PARCELA13_FERIAS, "1 Parcela  13º", 1, valor_parcela13, 0, 0, "P", CDbl(Me.txtCodigoColaborador.Text), periodo_inicial_ferias)
             valor_bruto += valor_parcela13
@@ -434,7 +434,6 @@ Partial Public Class frmFerias
             End If
 
             If valor_outra_media > 0 Then
-                valor_outra_media = valor_outra_media / 12
                 valor_outra_media = Truncate(valor_outra_media, 2)
                 AddRubricaFerias(medias, MEDIA_OUTRAS_VARIAVEIS_ABONO, "Abono Média Outras Variáveis", valor_ferias, base_irrf, periodo_inicial_ferias, valor_bruto, valor_outra_media, 10, valor_terco, True, valor_base_ferias, valor_abono)
 
@@ -490,11 +489,12 @@ Partial Public Class frmFerias
                         valor_desconto += formula_ferias
                     End If
 
+                    Dim tipo_evento As String = If(lv.Items(i).SubItems(cProvDesc).Text = "Provento", "P", "D")
                     If data_bate = True Then
-                        AddEventoFolhaFerias(CInt(lv.Items(i).SubItems(cTitulo).Text), periodo_inicial_ferias, lv.Items(i).SubItems(cReferencia).Text, int_dias, Me.txtCodigoColaborador.Text, formula_ferias, False, "D", "V", "Salário Base", int_dias)
+                        AddEventoFolhaFerias(CInt(lv.Items(i).SubItems(cTitulo).Text), periodo_inicial_ferias, lv.Items(i).SubItems(cReferencia).Text, int_dias, Me.txtCodigoColaborador.Text, formula_ferias, False, tipo_evento, "V", "Salário Base", int_dias)
                     Else
-                        AddEventoFolhaFerias(CInt(lv.Items(i).SubItems(cTitulo).Text), periodo_inicial_ferias, lv.Items(i).SubItems(cReferencia).Text, dia_antes, Me.txtCodigoColaborador.Text, formula_ferias, False, "D", "V", "Salário Base", int_dias)
-                        AddEventoFolhaFerias(CInt(lv.Items(i).SubItems(cTitulo).Text), periodo_folha, lv.Items(i).SubItems(cReferencia).Text, dia_posterior, Me.txtCodigoColaborador.Text, formula_ferias, False, "D", "V", "Salário Base", int_dias)
+                        AddEventoFolhaFerias(CInt(lv.Items(i).SubItems(cTitulo).Text), periodo_inicial_ferias, lv.Items(i).SubItems(cReferencia).Text, dia_antes, Me.txtCodigoColaborador.Text, formula_ferias, False, tipo_evento, "V", "Salário Base", int_dias)
+                        AddEventoFolhaFerias(CInt(lv.Items(i).SubItems(cTitulo).Text), periodo_folha, lv.Items(i).SubItems(cReferencia).Text, dia_posterior, Me.txtCodigoColaborador.Text, formula_ferias, False, tipo_evento, "V", "Salário Base", int_dias)
                     End If
 
                 End If
@@ -679,7 +679,7 @@ Partial Public Class frmFerias
         Dim valor_fgts As Double = base_inss * 8 / 100
         valor_fgts = Truncate(valor_fgts, 2)
         formula = "   - Fórmula Cálculo :  Base * (% Percentual / 100) "
-        formula_montada = "   - Fórmula Cálculo : " & Format(valor_ferias, "Standard") & " * ( " & Format(8, "Standard") & " / 100)  = " & Format(valor_fgts, "Standard")
+        formula_montada = "   - Fórmula Cálculo : " & Format(base_inss, "Standard") & " * ( " & Format(8, "Standard") & " / 100)  = " & Format(valor_fgts, "Standard")
 
         salvaMemoriaFormula(periodo_inicial_ferias, Me.txtCodigoColaborador.Text, FGTS, formula, formula_montada)
 
