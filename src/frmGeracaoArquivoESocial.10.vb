@@ -33,8 +33,8 @@ Partial Public Class frmGeracaoArquivoESocial
             Dim rst1 As New Recordset
 
 
-            ' Legal-nature codes held without hyphens, compared against the company's code at the
-            ' start of the list.
+            ' Legal-nature codes held without hyphens, compared against the company's code
+            ' anywhere in the list.
             Dim iNaturezaJuridica As String = "1015, 1040, 1074, 1104, 1139, 1163, 1198, 1252, 1287, 1317, 1341"
             Dim sNaturezaJuridica As String = String.Empty
             Dim iCpfTrabalhador As String = String.Empty
@@ -43,6 +43,7 @@ Partial Public Class frmGeracaoArquivoESocial
             Dim iPercRef As String = String.Empty
             Dim iPgtAnt As String = String.Empty
             Dim iPerApurP As String = String.Empty
+            Dim iPerFerias As String = String.Empty
             Dim iQtdePeriodoAquisitivo As String = String.Empty
             Dim ProcJudicial As String = "0"
             Dim iideEstab = "1"
@@ -87,7 +88,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     sNaturezaJuridica = Replace(rst.Fields("nat_juridica").Value, "-", "")
                     ' On a match the eight-digit CNPJ root is used as nrInsc_13; otherwise the
                     ' full trimmed CNPJ is used.
-                    If InStr(iNaturezaJuridica, sNaturezaJuridica) = 1 Then
+                    If InStr(iNaturezaJuridica, sNaturezaJuridica) > 0 Then
                         iInscricaoEmpresa = Mid(rst.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         iInscricaoEmpresa = rst.Fields("cnpj").Value.ToString.Trim
@@ -144,15 +145,15 @@ Partial Public Class frmGeracaoArquivoESocial
                         Return False
                     End If
                 End If
-                ' From here iPerApurP holds the yyyy-MM form instead of yyyyMM. The later ano_mes
-                ' filters and the competencia column all receive this form.
+                ' iPerFerias holds the yyyy-MM form used by the vacation filters; iPerApurP keeps
+                ' the form used by the ano_mes filters and the competencia column.
                 If vInfoComplementar = "FERIAS" Then
-                    iPerApurP = Mid(vperApur, 1, 4) & "-" & Mid(vperApur, 1 + 4, 2)
+                    iPerFerias = Mid(vperApur, 1, 4) & "-" & Mid(vperApur, 1 + 4, 2)
                     sSQL = "Select * "
                     sSQL = sSQL & "From " & classPrincipal.mySqlDataBase & ".`ferias` "
                     sSQL = sSQL & "Where id_colaborador = " & vIdColaborador & " "
                     sSQL = sSQL & "And Ifnull(valorSalarioReceber, 0) > 0 "
-                    sSQL = sSQL & "And substring(periodo_ferias_inicial,1,7) = '" & iPerApurP & "' "
+                    sSQL = sSQL & "And substring(periodo_ferias_inicial,1,7) = '" & iPerFerias & "' "
                     If classMySQL.Consultar(sSQL, rst1, True, True) Then
                         If rst1.EOF Then
                             MsgBox("Registros não localizados. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
@@ -226,7 +227,7 @@ Partial Public Class frmGeracaoArquivoESocial
                             sSQL = sSQL & "From " & classPrincipal.mySqlDataBase & ".`ferias` f "
                             sSQL = sSQL & "Inner Join " & classPrincipal.mySqlDataBase & ".`colaborador` c ON f.id_colaborador = c.id "
                             sSQL = sSQL & "Where f.id_colaborador = " & vIdColaborador & " "
-                            sSQL = sSQL & "And substring(periodo_ferias_inicial,1,7) = '" & iPerApurP & "' "
+                            sSQL = sSQL & "And substring(periodo_ferias_inicial,1,7) = '" & iPerFerias & "' "
                             If classMySQL.Consultar(sSQL, rst1, True, True) Then
                                 If Not rst1.EOF Then
                                     iCpfTrabalhador = DesFormatar(rst1.Fields("cpfBenef").Value.ToString.Trim)
@@ -431,6 +432,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     sSQL = sSQL & "And Ifnull(valor, 0) > 0 "
                     sSQL = sSQL & "And ano_mes = '" & iPerApurP & "' "
                     sSQL = sSQL & "And Tipo='P' "
+                    sSQL = sSQL & "And Ifnull(descricao, '') not like '%ADIANTAMENTO%' "
                     sSQL = sSQL & "group by id_folha, dtPagto "
                     If classMySQL.Consultar(sSQL, rst, True, True) Then
                         ' Only the first grouped row is written, even when the month has rows with
@@ -467,7 +469,7 @@ Partial Public Class frmGeracaoArquivoESocial
                                 sSQL = sSQL & "From ferias "
                                 sSQL = sSQL & "Where id_colaborador = " & vIdColaborador & " "
                                 sSQL = sSQL & "And Ifnull(valorSalarioReceber, 0) > 0 "
-                                sSQL = sSQL & "And substring(periodo_ferias_inicial,1,7) = '" & iPerApurP & "' "
+                                sSQL = sSQL & "And substring(periodo_ferias_inicial,1,7) = '" & iPerFerias & "' "
                                 If classMySQL.Consultar(sSQL, rst1, True, True) Then
                                     If rst1.RecordCount > 0 Then
                                         sAcao = "INCLUIRINFOPGTO_50"
