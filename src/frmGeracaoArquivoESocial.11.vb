@@ -102,20 +102,21 @@ Partial Public Class frmGeracaoArquivoESocial
             '----------------------------------------------------------------------------------------------------------------------
 
             Dim perApurSql As String = Replace(Replace(vperApur, "\", "\\"), "'", "''")
-            ' The seven sums are subqueries over the whole period, so the join and the id_contrato
-            ' = 7 filter do not narrow them. The filter only decides whether a row comes back at
+            ' The seven sums are subqueries over the period, each limited to collaborators with
+            ' id_contrato 7. The outer join and filter decide whether a row comes back at
             ' all. A row returns only when some folha_det row in the period belongs to a
             ' collaborator with id_contrato 7. Several rows may come back with identical sums, and
             ' only the first is read. With no such row, every value stays empty and the check
             ' below stops the run.
+            Dim filtroContrato As String = " And id_colaborador In (Select id From " & classPrincipal.mySqlDataBase & ".`colaborador` Where id_contrato = 7)"
             lstSQL = "Select "
-            lstSQL &= "(Select Sum(IFNULL(valor,0)) From " & classPrincipal.mySqlDataBase & ".`folha_det` Where ano_mes = '" & perApurSql & "' And tipo = 'P' And Coalesce(base_inss,0) = 1) as vrBcCp00, "
-            lstSQL &= "(Select Sum(IFNULL(valor,0)) From " & classPrincipal.mySqlDataBase & ".`folha_det` Where ano_mes = '" & perApurSql & "' And tipo = 'P' And Coalesce(vrBcCp15 ,0) = 1) as vrBcCp15, "
-            lstSQL &= "(Select Sum(IFNULL(valor,0)) From " & classPrincipal.mySqlDataBase & ".`folha_det` Where ano_mes = '" & perApurSql & "' And tipo = 'P' And Coalesce(vrBcCp20 ,0) = 1) as vrBcCp20, "
-            lstSQL &= "(Select Sum(IFNULL(valor,0)) From " & classPrincipal.mySqlDataBase & ".`folha_det` Where ano_mes = '" & perApurSql & "' And tipo = 'P' And Coalesce(vrBcCp25 ,0) = 1) as vrBcCp25, "
-            lstSQL &= "(Select Sum(IFNULL(valor,0)) From " & classPrincipal.mySqlDataBase & ".`folha_det` Where ano_mes = '" & perApurSql & "' And tipo = 'P' And Coalesce(base_inss,0) = 1) as vrBcCp13, "
-            lstSQL &= "(Select Sum(IFNULL(valor,0)) From " & classPrincipal.mySqlDataBase & ".`folha_det` Where ano_mes = '" & perApurSql & "' And tipo = 'P' And Coalesce(base_inss,0) = 1) as vrBcFgts, "
-            lstSQL &= "(Select Sum(IFNULL(valor,0)) From " & classPrincipal.mySqlDataBase & ".`folha_det` Where ano_mes = '" & perApurSql & "' And tipo = 'D') as vrDescCP "
+            lstSQL &= "(Select Sum(IFNULL(valor,0)) From " & classPrincipal.mySqlDataBase & ".`folha_det` Where ano_mes = '" & perApurSql & "' And tipo = 'P' And Coalesce(base_inss,0) = 1" & filtroContrato & ") as vrBcCp00, "
+            lstSQL &= "(Select Sum(IFNULL(valor,0)) From " & classPrincipal.mySqlDataBase & ".`folha_det` Where ano_mes = '" & perApurSql & "' And tipo = 'P' And Coalesce(vrBcCp15 ,0) = 1" & filtroContrato & ") as vrBcCp15, "
+            lstSQL &= "(Select Sum(IFNULL(valor,0)) From " & classPrincipal.mySqlDataBase & ".`folha_det` Where ano_mes = '" & perApurSql & "' And tipo = 'P' And Coalesce(vrBcCp20 ,0) = 1" & filtroContrato & ") as vrBcCp20, "
+            lstSQL &= "(Select Sum(IFNULL(valor,0)) From " & classPrincipal.mySqlDataBase & ".`folha_det` Where ano_mes = '" & perApurSql & "' And tipo = 'P' And Coalesce(vrBcCp25 ,0) = 1" & filtroContrato & ") as vrBcCp25, "
+            lstSQL &= "(Select Sum(IFNULL(valor,0)) From " & classPrincipal.mySqlDataBase & ".`folha_det` Where ano_mes = '" & perApurSql & "' And tipo = 'P' And Coalesce(base_inss,0) = 1" & filtroContrato & ") as vrBcCp13, "
+            lstSQL &= "(Select Sum(IFNULL(valor,0)) From " & classPrincipal.mySqlDataBase & ".`folha_det` Where ano_mes = '" & perApurSql & "' And tipo = 'P' And Coalesce(base_inss,0) = 1" & filtroContrato & ") as vrBcFgts, "
+            lstSQL &= "(Select Sum(IFNULL(valor,0)) From " & classPrincipal.mySqlDataBase & ".`folha_det` Where ano_mes = '" & perApurSql & "' And tipo = 'D'" & filtroContrato & ") as vrDescCP "
             lstSQL &= "From " & classPrincipal.mySqlDataBase & ".`folha_det` fd "
             lstSQL &= "Inner Join " & classPrincipal.mySqlDataBase & ".`colaborador` c ON fd.id_colaborador = c.id "
             lstSQL &= "Where fd.ano_mes = '" & perApurSql & "' "
@@ -456,6 +457,7 @@ Partial Public Class frmGeracaoArquivoESocial
             MsgBox("Arquivo " & NomeArquivo.Trim & " gerado com sucesso !", MsgBoxStyle.Information, "Folha.Net")
             Return True
         Catch ex As Exception
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
