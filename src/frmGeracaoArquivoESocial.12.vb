@@ -55,6 +55,7 @@ Partial Public Class frmGeracaoArquivoESocial
             ' Type 2 is a rectification, and it writes vRecibo as nrRecibo_5, so it cannot go
             ' ahead without a receipt.
             If vTipoDeEvento = "2" Then
+                VindRetificacao = "2"
                 If vRecibo = String.Empty Then
                     MsgBox("Recibo não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
                     Return False
@@ -78,7 +79,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vNatJuridica = Replace(rst.Fields("nat_juridica").Value, "-", "")
                     ' When this check holds, nrInsc is only the first 8 characters of cnpj and
                     ' cnpj_formatado stays empty. Otherwise the full cnpj is used.
-                    If InStr(vconsNotasPJ03, vNatJuridica) = 1 Then
+                    If vNatJuridica <> String.Empty AndAlso InStr(vconsNotasPJ03, vNatJuridica) > 0 Then
                         NrInsc = Mid(rst.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         NrInsc = rst.Fields("cnpj").Value.ToString.Trim
@@ -343,6 +344,10 @@ Partial Public Class frmGeracaoArquivoESocial
 
             Return True
         Catch ex As Exception
+            Try
+                FileClose(1)
+            Catch
+            End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
