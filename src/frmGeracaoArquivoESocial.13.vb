@@ -77,9 +77,9 @@ Partial Public Class frmGeracaoArquivoESocial
             If classMySQL.Consultar(strNatJuridica, tabela_geracao_rs, True, True) Then
                 If Not (tabela_geracao_rs.EOF) Then
                     strNatJuridicaConcat = Replace(CStr(tabela_geracao_rs.Fields("nat_juridica").Value), "-", "")
-                    ' The inscription is cut to its first 8 characters only when InStr returns 1.
-                    ' Any other result, including 0 for no match, keeps the full trimmed value.
-                    If InStr(tabelas_natureza_juridica, strNatJuridicaConcat) = 1 Then
+                    ' The inscription is cut to its first 8 characters when the code is found in the list.
+                    ' An empty code or no match keeps the full trimmed value.
+                    If strNatJuridicaConcat <> String.Empty AndAlso InStr(tabelas_natureza_juridica, strNatJuridicaConcat) > 0 Then
                         NrInsc = Mid(tabela_geracao_rs.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         NrInsc = tabela_geracao_rs.Fields("cnpj").Value.ToString.Trim
@@ -145,6 +145,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     verProc = IIf(IsDBNull(tabela_geracao_rs.Fields("prefixo").Value), "", tabela_geracao_rs.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    tabela_geracao_rs.Close()
                     Return False
                 End If
             End If
@@ -178,7 +179,7 @@ Partial Public Class frmGeracaoArquivoESocial
             PrintLine(1, TAB(0), tabela_geracao_strPkey)
 
             '2 indApuracao_4=
-            tabela_geracao_strPkey = "indApuracao_4=1"
+            tabela_geracao_strPkey = "indApuracao_4=" & indApuracao
             PrintLine(1, TAB(0), tabela_geracao_strPkey)
 
             '3 perApur_5=
@@ -345,6 +346,11 @@ Partial Public Class frmGeracaoArquivoESocial
             End If
             Return True
         Catch ex As Exception
+            Try
+                FileClose(1)
+            Catch exClose As Exception
+
+            End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
