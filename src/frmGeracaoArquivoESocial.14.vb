@@ -65,10 +65,10 @@ Partial Public Class frmGeracaoArquivoESocial
             If classMySQL.Consultar(sql1, rsTemp1, True, True) Then
                 If Not rsTemp1.EOF Then
                     vNaturezaJuridica = Replace(CStr(rsTemp1.Fields("nat_juridica").Value), "-", "")
-                    ' When the nature code is found at position 1 of vCNPJ, only the first 8
+                    ' When the nature code is one of the codes listed in vCNPJ, only the first 8
                     ' digits of the CNPJ (the root) are used as the inscription number. Otherwise
                     ' the full trimmed CNPJ is used.
-                    If (InStr(vCNPJ, vNaturezaJuridica)) = 1 Then
+                    If (InStr(", " & vCNPJ & ",", ", " & vNaturezaJuridica & ",")) > 0 Then
                         vCnpjEstabelecimento = Mid(rsTemp1.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         vCnpjEstabelecimento = rsTemp1.Fields("cnpj").Value.ToString.Trim
@@ -86,9 +86,9 @@ Partial Public Class frmGeracaoArquivoESocial
             sql1 = sql1 & "Where data_admissao "
             sql1 = sql1 & "Between '" & Mid(vperApurSql, 1, 4) & "-" & Mid(vperApurSql, 5, 2) & "-01" & "' "
             ' The upper bound is the day before the first of the next month, so the range covers
-            ' the whole month. For example, 202003 gives '2020-03-01' to date_sub('2020-04-01',
-            ' Interval 1 day), which is 2020-03-31.
-            sql1 = sql1 & "And date_sub('" & Mid(vperApurSql, 1, 4) & "-" & (CDbl(Mid(vperApurSql, 5, 2)) + 1).ToString.PadLeft(2, "0") & "-01" & "', Interval 1 day) "
+            ' the whole month. For example, 202003 gives '2020-03-01' to the day before
+            ' '2020-03-01' plus one month, which is 2020-03-31.
+            sql1 = sql1 & "And date_sub(date_add('" & Mid(vperApurSql, 1, 4) & "-" & Mid(vperApurSql, 5, 2) & "-01" & "', Interval 1 month), Interval 1 day) "
             sql1 = sql1 & "And id_categoria = 202 "
             If classMySQL.Consultar(sql1, rsTemp1, True, True) Then
                 If Not rsTemp1.EOF Then
@@ -145,6 +145,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vVersao = IIf(IsDBNull(rsTemp1.Fields("prefixo").Value), "", rsTemp1.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    rsTemp1.Close()
                     Return False
                 End If
             End If
