@@ -76,9 +76,9 @@ Partial Public Class frmGeracaoArquivoESocial
                     'Validar se prepara o cnpj
                     mNatureza = Replace(rsConsulta.Fields("nat_juridica").Value, "-", "")
 
-                    ' When InStr reports position 1, only the first eight characters of the
+                    ' When InStr finds the code anywhere in the list, only the first eight characters of the
                     ' trimmed cnpj are kept. Otherwise the full trimmed value is used.
-                    If InStr(mClassificacaoJuridica, mNatureza) = 1 Then
+                    If InStr(mClassificacaoJuridica, mNatureza) > 0 Then
                         mCnpj = Mid(rsConsulta.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         mCnpj = rsConsulta.Fields("cnpj").Value.ToString.Trim
@@ -103,6 +103,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' here.
                     If Not mCpf.Trim.Length = 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", vbCritical + vbOKOnly, "Folha.Net")
+                        rsConsulta.Close()
                         Return False
                     End If
 
@@ -114,6 +115,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     mNomeColaborador = rsConsulta.Fields("nome").Value.ToString.Trim
                 Else
                     MsgBox("Colaborador não localizado. Não é possível prosseguir.", vbCritical + vbOKOnly, "Folha.Net")
+                    rsConsulta.Close()
                     Return False
                 End If
             End If
@@ -392,7 +394,7 @@ Partial Public Class frmGeracaoArquivoESocial
             mSql = mSql & "'" & Replace(Replace(classPrincipal.usuario.login, "\", "\\"), "'", "''") & "', "
             mSql = mSql & "'" & Format(DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "', "
             ' This stores the full path of the signed file, with backslashes doubled.
-            mSql = mSql & "'" & Replace(mArquivoRetorno, "\", "\\") & "', "
+            mSql = mSql & "'" & Replace(Replace(mArquivoRetorno, "\", "\\"), "'", "''") & "', "
             mSql = mSql & "'" & NomeArquivo & "', "
             mSql = mSql & "'" & mStatus & "', "
             mSql = mSql & "'" & Replace(Replace(mReciboLote, "\", "\\"), "'", "''") & "', "
