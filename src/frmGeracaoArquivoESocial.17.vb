@@ -121,7 +121,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' The legal nature is compared with its hyphens removed. When this check
                     ' matches, the inscription is the 8-digit root of the CNPJ; otherwise it is
                     ' the full trimmed value.
-                    If InStr(vListaNaturezaJuridicaComCNPJGeral, varNaturezaJuridica) = 1 Then
+                    If InStr(vListaNaturezaJuridicaComCNPJGeral, varNaturezaJuridica) > 0 Then
 
                         'Resgata os 8 primeiros digitos do cnpj.
                         varNrInsc = Mid(rs.Fields("cnpj").Value.ToString.Trim, 1, 8)
@@ -175,6 +175,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' counts toward the 11 characters.
                     If varCpf.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                        rs.Close()
                         Return False
                     End If
 
@@ -228,6 +229,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     If varCodMunic <> String.Empty Then
                         If varCodMunic.Trim.Length <> 7 Then
                             MsgBox("Código do município em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                            rs.Close()
                             Return False
                         End If
                     End If
@@ -237,6 +239,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     If varUf <> String.Empty Then
                         If varUf.Trim.Length <> 2 Then
                             MsgBox("UF em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                            rs.Close()
                             Return False
                         End If
                     End If
@@ -254,20 +257,23 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' here.
                     If varCnpjSind.Trim.Length <> 14 Then
                         MsgBox("Cnpj do sindicato em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                        rs.Close()
                         Return False
                     End If
-                    ' The FGTS option date is the first 10 characters of the admission date, not
-                    ' reformatted.
+                    ' The FGTS option date is the first 10 characters of the admission date,
+                    ' written as yyyy-MM-dd like dtAdm_114.
                     varDtOpcFGTS = Mid(rs.Fields("data_admissao").Value.ToString.Trim, 1, 10)
                     varNmCargo = Mid(rs.Fields("descricao_cbo").Value.ToString.Trim, 1, 100)
                     varCbOCargo = rs.Fields("cbo").Value.ToString.Trim
                     ' The CBO must be exactly 6 characters and numeric.
                     If varCbOCargo.Trim.Length <> 6 Then
                         MsgBox("Cbo em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                        rs.Close()
                         Return False
                     Else
                         If Not IsNumeric(varCbOCargo) Then
                             MsgBox("Cbo em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                            rs.Close()
                             Return False
                         End If
                     End If
@@ -275,6 +281,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     varQtdHrSem = rs.Fields("horas_mes").Value.ToString.Trim
                     If IsNumeric(varQtdHrSem) = False Then
                         MsgBox("Quantidade de horas mensais em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                        rs.Close()
                         Return False
                     Else
                         ' The weekly hours are the stored monthly hours divided by 5. For example,
@@ -318,6 +325,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' This message appears only when the query succeeds with no row. A failed
                     ' query leaves the fields empty and is caught by the CPF check below.
                     MsgBox("Colaborador não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    rs.Close()
                     Return False
                 End If
             End If
@@ -708,7 +716,8 @@ Partial Public Class frmGeracaoArquivoESocial
                 varDados = "cnpjSindCategProf_120=" & varCnpjSind
                 PrintLine(1, TAB(0), varDados)
 
-                varDados = "dtOpcFGTS_123=" & varDtOpcFGTS
+                varDados = "dtOpcFGTS_123=" & Format(CDate(varDtOpcFGTS), "yyyy-MM-dd")
+                PrintLine(1, TAB(0), varDados)
             End If
 
             varDados = "nmCargo_225=" & varNmCargo
@@ -748,10 +757,10 @@ Partial Public Class frmGeracaoArquivoESocial
             varDados = "tpJornada_177=" & varTpJornada
             PrintLine(1, TAB(0), varDados)
 
-            varDados = "tmpParc_179=0"
+            varDados = "tmpParc_179=" & varTmpParc
             PrintLine(1, TAB(0), varDados)
 
-            varDados = "horNoturno_241=" & "N"
+            varDados = "horNoturno_241=" & varDescHorario
             PrintLine(1, TAB(0), varDados)
 
             varDados = "dscJorn_242=" & varDscJorn
