@@ -116,17 +116,17 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' becomes "1015".
                     vNatJuridica = Replace(rsC.Fields("nat_juridica").Value, "-", "")
 
-                    ' When InStr reports position 1, only the first 8 characters of the CNPJ are
+                    ' When InStr finds the code in the list, only the first 8 characters of the CNPJ are
                     ' kept as the employer number, and the header pads them with six zeros.
                     ' Otherwise the full value is used as stored.
-                    If InStr(vListaNjURP, vNatJuridica) = 1 Then
+                    If InStr(vListaNjURP, vNatJuridica) > 0 Then
                         vNumeroIdentificacao1 = Mid(rsC.Fields("cnpj").Value.ToString.Trim(), 1, 8)
                     Else
                         vNumeroIdentificacao1 = rsC.Fields("cnpj").Value.ToString.Trim()
                     End If
+                    vNumeroInscricaoEmpresa = DesFormatar(rsC.Fields("cnpj").Value.ToString.Trim())
                 End If
                 'Fim If 2
-                vNumeroInscricaoEmpresa = DesFormatar(rsC.Fields("cnpj").Value.ToString.Trim())
             End If
             'Fim If 1
 
@@ -168,6 +168,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' After DesFormatar the CPF must be exactly 11 characters.
                     If vCpfColaborador.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                        If Not rsC Is Nothing Then rsC.Close()
                         Return False
                     End If
 
@@ -182,6 +183,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     '35
                     If vNumeroInscricao = String.Empty Then
                         MsgBox("Cnpj do sindicato não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                        If Not rsC Is Nothing Then rsC.Close()
                         Return False
                     End If
 
@@ -189,6 +191,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' exactly 14 characters.
                     If vNumeroInscricao.Trim.Length <> 14 Then
                         MsgBox("Cnpj do sindicato em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                        If Not rsC Is Nothing Then rsC.Close()
                         Return False
                     End If
 
@@ -196,6 +199,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vQtdHrsSem = rsC.Fields("horas_mes").Value.ToString.Trim()
                     If (IsNumeric(vQtdHrsSem) = False) Then
                         MsgBox("Quantidade de horas mensais em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                        If Not rsC Is Nothing Then rsC.Close()
                         Return False
                     End If
                     ' horas_mes is turned into weekly hours by dividing by 5, and CInt rounds the
@@ -204,6 +208,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vQtdHrsSem = CInt(vQtdHrsSem / 5)
                 Else
                     MsgBox("Colaborador não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                    If Not rsC Is Nothing Then rsC.Close()
                     Return False
                 End If
 
@@ -253,7 +258,7 @@ Partial Public Class frmGeracaoArquivoESocial
                 '56
                 vCodCargoPublico = rsC.Fields("codCargo").Value.ToString.Trim()
                 '57
-                vIdHorContrat = rsC.Fields("codCargo").Value.ToString.Trim()
+                vIdHorContrat = rsC.Fields("codHorContrat").Value.ToString.Trim()
 
             End If
 
@@ -417,8 +422,8 @@ Partial Public Class frmGeracaoArquivoESocial
                 vVersao = "1"
             End If
 
-            ' File number 1 may still be open if an earlier call stopped midway, because the outer
-            ' Catch never closes it. Closing it first keeps FileOpen(1) from failing with a
+            ' File number 1 may still be open if an earlier call stopped midway.
+            ' Closing it first keeps FileOpen(1) from failing with a
             ' file-already-open error, and any error from the close is ignored.
             Try
                 FileClose(1)
@@ -860,6 +865,11 @@ Partial Public Class frmGeracaoArquivoESocial
         Catch ex As Exception
             ' Any unexpected error, such as a failed CDate or CInt, ends here with its message and
             ' returns False.
+            Try
+                FileClose(1)
+            Catch
+
+            End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
