@@ -248,6 +248,7 @@ Partial Public Class frmGeracaoArquivoESocial
                 mLogradouro = mRs("descricao_logradouro").Value.ToString.Trim
                 mNumeroEmpresa = mRs("numero").Value.ToString.Trim
                 mCepEmpresa = DesFormatar(mRs("cep").Value.ToString.Trim)
+                mIdMunicipio = mRs("id_municipio").Value.ToString.Trim
                 mDescricaoEstado = DesFormatar(mRs("descricao_estado").Value.ToString.Trim)
                 mCnpjEmpresa = DesFormatar(mRs("cnpj").Value.ToString.Trim)
                 ' A CNPJ has 14 digits once punctuation is removed.
@@ -693,12 +694,12 @@ Partial Public Class frmGeracaoArquivoESocial
                     mRs.Close()
                 End If
 
-                ' The found protocol only decides whether this line is written; the value written
-                ' after "=" is empty.
+                ' The found protocol decides whether this line is written and is the value written
+                ' after "=".
                 If mNumeroAcidente <> String.Empty Then
                     'CatOriginal
                     '* Número normal de registro do acidente original
-                    mComando = "nrRecCatOrig_65="
+                    mComando = "nrRecCatOrig_65=" & mNumeroAcidente
                     PrintLine(1, TAB(0), mComando)
                 End If
 
@@ -795,10 +796,10 @@ Partial Public Class frmGeracaoArquivoESocial
             mSql = mSql & ") Values ( "
             mSql = mSql & "'" & CStr(vIdColaborador) & "', "
             mSql = mSql & "'" & mEscaparSql(mIdVaucher) & "', "
-            ' dataAfastamento is not among the checked fields. An empty or unparsable value throws
-            ' here, after the event was already sent, so no row is inserted and the outer handler
-            ' shows the error.
-            mSql = mSql & "'" & Format(CDate(mDataAfastamento), "yyyy-MM-dd") & "', "
+            ' dataAfastamento is not among the checked fields. An empty value is stored as NULL; an
+            ' unparsable value throws here, after the event was already sent, so no row is inserted
+            ' and the outer handler shows the error.
+            mSql = mSql & If(mDataAfastamento = String.Empty, "NULL, ", "'" & Format(CDate(mDataAfastamento), "yyyy-MM-dd") & "', ")
             mSql = mSql & "'" & mEscaparSql(usuario.login) & "', "
             mSql = mSql & "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
             mSql = mSql & "'" & mEscaparSql(mArquivoXmlGerado) & "', "
