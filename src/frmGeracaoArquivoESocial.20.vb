@@ -105,11 +105,13 @@ Partial Public Class frmGeracaoArquivoESocial
                     zNrCpfTrab = DesFormatar(zRs.Fields("cpfTrab").Value.ToString.Trim)
                     If Not zNrCpfTrab.Trim.Length = 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", vbCritical + vbOKOnly, "Folha.Net")
+                        zRs.Close()
                         Return False
                     End If
                     zNisTrab = zRs.Fields("nisTrab").Value.ToString.Trim
                     If Not zNisTrab.Trim.Length = 11 Then
                         MsgBox("Pis-Pasep do colaborador em formato incorreto. Não é possível prosseguir.", vbCritical + vbOKOnly, "Folha.Net")
+                        zRs.Close()
                         Return False
                     End If
                     zMatricula = zRs.Fields("matricula").Value.ToString.Trim
@@ -217,6 +219,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     zVersaoDoProcessador = IIf(IsDBNull(zRs.Fields("prefixo").Value), "", zRs.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", vbCritical + vbOKOnly, "Folha.Net")
+                    zRs.Close()
                     Return False
                 End If
             End If
