@@ -76,7 +76,7 @@ Partial Public Class frmGeracaoArquivoESocial
                 ' empty and generation stops.
                 If Not rst.EOF Then
                     Nat = Replace(rst.Fields("nat_juridica").Value, "-", "")
-                    If InStr(nat_jurid, Nat) = 1 Then
+                    If InStr(nat_jurid, Nat) > 0 Then
                         ' Only the first 8 characters of the CNPJ are kept here. The ID built
                         ' below pads an 8-character nrInsc with six zeros.
                         nrInsc = Mid(rst.Fields("cnpj").Value.ToString.Trim, 1, 8)
@@ -92,16 +92,13 @@ Partial Public Class frmGeracaoArquivoESocial
             End If
             Complemento = "Select c.cpf As cpfTrab, c.id As matricula, c.pis_pasep as nisTrab, "
             ' For vacations the motive is fixed at '15' and the acquisition period is selected.
-            ' The leave-table branch selects the start and return dates only when vTipoArquivo is
-            ' 1.
+            ' The leave-table branch selects the start and return dates.
             If vInfoComplementar = "FERIAS" Then
                 Complemento = Complemento & "a.periodo_ferias_inicial As dtIniAfast, "
                 Complemento = Complemento & "'15' as codMotAfast, 'FERIAS' as observacao, "
             Else
-                If vTipoArquivo = 1 Then
-                    Complemento = Complemento & "a.dataAfastamento As dtIniAfast, "
-                    Complemento = Complemento & "a.dataRetorno As dtTermAfast, "
-                End If
+                Complemento = Complemento & "a.dataAfastamento As dtIniAfast, "
+                Complemento = Complemento & "a.dataRetorno As dtTermAfast, "
                 Complemento = Complemento & "a.id_motivo As codMotAfast, observacao, "
             End If
             If vInfoComplementar = "FERIAS" Then
@@ -431,6 +428,10 @@ Partial Public Class frmGeracaoArquivoESocial
         Catch ex As Exception
             ' Any unexpected error, including the numeric conversions above, ends here. The TX2
             ' may already be on disk by then.
+            Try
+                FileClose(1)
+            Catch w As Exception
+            End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
