@@ -177,6 +177,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' here, before any other field is checked.
                     If voCpf.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", vbCritical + vbOKOnly, "Folha.Net")
+                        RsEmpresa.Close()
                         Return False
                     End If
                     voMatricula = (RsEmpresa.Fields("matricula").Value).ToString.Trim
@@ -343,6 +344,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vVersaoDoProcesso = IIf(IsDBNull(RsEmpresa.Fields("prefixo").Value), "", RsEmpresa.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", vbCritical + vbOKOnly, "Folha.Net")
+                    RsEmpresa.Close()
                     Return False
                 End If
             End If
@@ -848,8 +850,13 @@ Partial Public Class frmGeracaoArquivoESocial
                 End If
             End If
         Catch ex As Exception
-            ' Any unexpected exception is shown and returns False. If it happens while file 1 is
-            ' open, the file stays open until the close at the start of the next call.
+            ' Any unexpected exception is shown and returns False. File 1 is closed first in case
+            ' the exception happened while it was open.
+            Try
+                FileClose(1)
+            Catch exClose As Exception
+
+            End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
