@@ -122,6 +122,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' After DesFormatar the CPF must be exactly 11 characters.
                     If vInfoDeslig_cpfTrab.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", vbCritical, "Folha.Net")
+                        rs.Close()
                         Return False
                     End If
 
@@ -155,7 +156,7 @@ Partial Public Class frmGeracaoArquivoESocial
                 Return False
             End If
 
-            If vInfoDeslig_dtAvPrv = String.Empty Then
+            If vInfoDeslig_dtAvPrv = String.Empty Or vInfoDeslig_dtAvPrv = "--" Then
                 MsgBox("Data de demissão não localizada. Não é possível prosseguir.", vbCritical, "Folha.Net")
                 Return False
             End If
@@ -227,6 +228,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vIdePerVerProc = IIf(IsDBNull(rs("prefixo").Value), "", rs("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", vbCritical, "Folha.Net")
+                    rs.Close()
                     Return False
                 End If
             End If
