@@ -81,10 +81,10 @@ Partial Public Class frmGeracaoArquivoESocial
             If Modulos.classMySQL.Consultar(strSql, rst) = True Then
                 If Not rst.EOF Then
                     ' Dashes are removed so the legal-nature code matches the list's form. When
-                    ' InStr finds it at position 1, nrInsc becomes the first 8 characters of the
+                    ' InStr finds it anywhere in the list, nrInsc becomes the first 8 characters of the
                     ' trimmed cnpj; otherwise it is the whole value.
                     vNatJurEmpresa = Replace(rst.Fields("nat_juridica").Value, "-", "")
-                    If InStr(vListaEstadoBrasilNatJurEmpresa, vNatJurEmpresa) = 1 Then
+                    If InStr(vListaEstadoBrasilNatJurEmpresa, vNatJurEmpresa) > 0 Then
                         vNrInsc = Mid(rst.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         vNrInsc = rst.Fields("cnpj").Value.ToString.Trim
@@ -151,7 +151,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' rearranged by position into yyyy-MM-dd. perRef, the CDate on insert, and the
                     ' file all depend on this layout.
                     vDataDeslig = Mid(rst.Fields("dtDeslig").Value.ToString.Trim, 1, 10)
-                    vDataDeslig = Mid(vDataDeslig, 7, 4) + "-" + Mid(vDataDeslig, 4, 2) + "-" + Mid(vDataDeslig, 1, 2)
+                    If vDataDeslig <> String.Empty Then vDataDeslig = Mid(vDataDeslig, 7, 4) + "-" + Mid(vDataDeslig, 4, 2) + "-" + Mid(vDataDeslig, 1, 2)
                     vIndPagtoAvPrv = rst.Fields("indPagtoAPI").Value.ToString.Trim
                     vDtProjFimAvPrv = Mid(rst.Fields("dtProjFimAPI").Value.ToString.Trim, 1, 10)
                     vDtProjFimAvPrv = Mid(vDtProjFimAvPrv, 7, 4) + "-" + Mid(vDtProjFimAvPrv, 4, 2) + "-" + Mid(vDtProjFimAvPrv, 1, 2)
