@@ -95,11 +95,11 @@ Partial Public Class frmGeracaoArquivoESocial
             If Consultar(vSQL, rst, True, True) Then
                 If Not rst.EOF Then
                     ' The legal-nature code has its dashes removed before the lookup. When it is
-                    ' found at the start of vOperacao, only the first 8 characters of the CNPJ are
+                    ' found anywhere in vOperacao, only the first 8 characters of the CNPJ are
                     ' used; otherwise the whole trimmed CNPJ is kept.
                     vTipoInscricaoEmpresa = Replace(rst.Fields("nat_juridica").Value, "-", "")
 
-                    If InStr(vOperacao, vTipoInscricaoEmpresa) = 1 Then
+                    If InStr(vOperacao, vTipoInscricaoEmpresa) > 0 Then
                         vCnpjEmpresa = Mid(rst.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         vCnpjEmpresa = rst.Fields("cnpj").Value.ToString.Trim
@@ -125,6 +125,7 @@ Partial Public Class frmGeracaoArquivoESocial
             If Consultar(vSQL, rst, True, True) Then
                 If Not rst.EOF Then
                     MsgBox("Colaborador tem vínculo empregatício. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    rst.Close()
                     Return False
                 End If
             End If
@@ -161,6 +162,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' stops.
                     If vCpfTrabalhador.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                        rst.Close()
                         Return False
                     End If
                     ' Texts are cut to the lengths written to the file: name 70, street 100,
@@ -211,6 +213,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     If vCodigoMunicipio <> String.Empty Then
                         If vCodigoMunicipio.Trim.Length <> 7 Then
                             MsgBox("Código do município em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                            rst.Close()
                             Return False
                         End If
                     End If
@@ -220,6 +223,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     If vUfTrabalhador <> String.Empty Then
                         If vUfTrabalhador.Trim.Length <> 2 Then
                             MsgBox("UF em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                            rst.Close()
                             Return False
                         End If
                     End If
@@ -385,6 +389,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vNomeSistema = IIf(IsDBNull(rst.Fields("prefixo").Value), "", rst.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    rst.Close()
                     Return False
                 End If
             End If
@@ -554,6 +559,7 @@ Partial Public Class frmGeracaoArquivoESocial
                         rst.MoveNext()
                     End While
                     PrintLine(1, TAB(0), "SALVARDEPENDENTE_50")
+                    rst.Close()
                 End If
             End If
 
