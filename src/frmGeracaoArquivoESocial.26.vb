@@ -152,9 +152,9 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' Hyphens are removed so the stored value compares against the unhyphenated
                     ' codes in the list.
                     vNaturezaDaEmpresa = Replace(rsEmpregador.Fields("nat_juridica").Value, "-", "")
-                    ' When InStr returns 1, nrInsc is cut to the first 8 characters of the CNPJ.
-                    ' Otherwise the whole trimmed CNPJ is sent.
-                    If InStr(vNaturezaJuridicaEntidadesEmpregadora, vNaturezaDaEmpresa) = 1 Then
+                    ' When the nature is one of the listed codes, nrInsc is cut to the first 8
+                    ' characters of the CNPJ. Otherwise the whole trimmed CNPJ is sent.
+                    If vNaturezaDaEmpresa <> String.Empty AndAlso ("," & vNaturezaJuridicaEntidadesEmpregadora & ",").Contains("," & vNaturezaDaEmpresa & ",") Then
                         vNumeroDeInscricao = Mid(rsEmpregador.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         vNumeroDeInscricao = rsEmpregador.Fields("cnpj").Value.ToString.Trim
@@ -201,6 +201,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' After DesFormatar the CPF must be exactly 11 characters.
                     If Not vCpfColaborador.Trim.Length = 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", vbCritical, "Folha.Net")
+                        rsEmpregador.Close()
                         Return False
                     End If
 
@@ -210,7 +211,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' dd/MM/yyyy. Characters 7-10, 4-5 and 1-2 are then rearranged into the
                     ' yyyy-MM-dd form used in the file.
                     vDataAlteracaoDadosCadastrais = Mid(rsEmpregador.Fields("dtAlteracao").Value.ToString.Trim, 1, 10)
-                    vDataAlteracaoDadosCadastrais = Mid(vDataAlteracaoDadosCadastrais, 7, 4) & "-" & Mid(vDataAlteracaoDadosCadastrais, 4, 2) & "-" & Mid(vDataAlteracaoDadosCadastrais, 1, 2)
+                    If vDataAlteracaoDadosCadastrais <> String.Empty Then vDataAlteracaoDadosCadastrais = Mid(vDataAlteracaoDadosCadastrais, 7, 4) & "-" & Mid(vDataAlteracaoDadosCadastrais, 4, 2) & "-" & Mid(vDataAlteracaoDadosCadastrais, 1, 2)
 
                     vNomeCargo = rsEmpregador.Fields("nmCargo").Value.ToString.Trim
 
@@ -309,6 +310,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' If the query itself fails, this branch is skipped and vAmbiente stays empty.
                     ' The Integer conversion for tpAmb_6 then throws into the outer Catch.
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", vbCritical, "Folha.Net")
+                    rsEmpregador.Close()
                     Return False
                 End If
             End If
