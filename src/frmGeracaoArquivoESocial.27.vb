@@ -44,7 +44,7 @@ Partial Public Class frmGeracaoArquivoESocial
 
             Dim vRs As New ADODB.Recordset
             ' For these legal natures the employer is reported by the 8-digit CNPJ root instead of
-            ' the full CNPJ. The test is a substring search in this comma list.
+            ' the full CNPJ. The test looks for a whole entry of this comma list.
             Dim vNaturezasJuridicasDeOrgaoPublico As String = "1015,1040,1074,1104,1139,1163,1198,1252,1287,1317,1341"
             Dim vCabNaturezaJuridica As String = String.Empty
             Dim vCabTipoDeEntidade As String = "1"
@@ -97,7 +97,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' becomes "1015".
                     vCabNaturezaJuridica = Replace(vRs.Fields("nat_juridica").Value, "-", "")
 
-                    If InStr(vNaturezasJuridicasDeOrgaoPublico, vCabNaturezaJuridica) > 0 Then
+                    If InStr("," & vNaturezasJuridicasDeOrgaoPublico & ",", "," & vCabNaturezaJuridica & ",") > 0 Then
                         vCabNumeroInscricao = Mid(vRs.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         vCabNumeroInscricao = vRs.Fields("cnpj").Value.ToString.Trim
