@@ -108,12 +108,12 @@ Partial Public Class frmGeracaoArquivoESocial
             strSQL = "Select * From " & mySqlDataBase & ".`Empresa`"
             If Consultar(strSQL, dt_Sql, True, True) Then
                 If Not dt_Sql.EOF Then
-                    vNaturezaJuridica = IIf(String.IsNullOrEmpty(dt_Sql("nat_juridica").Value), "", dt_Sql("nat_juridica").Value)
+                    vNaturezaJuridica = IIf(IsDBNull(dt_Sql("nat_juridica").Value), "", dt_Sql("nat_juridica").Value)
                     If vNaturezaJuridica <> String.Empty Then
-                        ' The CNPJ is cut to its first 8 characters only when InStr returns 1.
+                        ' The CNPJ is cut to its first 8 characters only when the code is in the list.
                         ' Otherwise the full trimmed CNPJ is used. When nat_juridica is empty,
                         ' nrInsc is written blank.
-                        If InStr(strListaNaturezaJuridica, vNaturezaJuridica) = 1 Then
+                        If InStr("," & strListaNaturezaJuridica & ",", "," & vNaturezaJuridica & ",") > 0 Then
                             sCNPJ_Empresa = Mid(dt_Sql("cnpj").Value.ToString.Trim, 1, 8)
                         Else
                             sCNPJ_Empresa = dt_Sql("cnpj").Value.ToString.Trim
@@ -258,9 +258,10 @@ Partial Public Class frmGeracaoArquivoESocial
             End If
 
             If vEvento = "S-1200" Or vEvento = "S-1202" Or vEvento = "S-1207" Or vEvento = "S-1280" Or vEvento = "S-1300" Then
-                ' The period is written as "yyyy-MM". A shorter value such as "yyyyMM" becomes
-                ' "yyyy-" plus its last two characters.
+                ' The monthly period is written as "yyyy-MM", the annual period as "yyyy". A shorter
+                ' value such as "yyyyMM" becomes "yyyy-" plus its last two characters.
                 If Len(vCompetencia) < 7 Then vCompetencia = Microsoft.VisualBasic.Left(vCompetencia, 4) & "-" & Microsoft.VisualBasic.Right(vCompetencia, 2)
+                If vind_apuracao = "2" Then vCompetencia = vano_mes_periodo_referencia
 
                 vmatricula_trabalhador = "indApuracao_17=" & vind_apuracao
                 PrintLine(1, TAB(0), vmatricula_trabalhador)
