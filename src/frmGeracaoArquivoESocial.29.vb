@@ -94,7 +94,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' as the inscription.
                     empresa_natureza = Replace(Rst.Fields("nat_juridica").Value, "-", "", , , CompareMethod.Binary)
                     'Verifica natureza jurídica
-                    If InStr(Natureza, empresa_natureza) = 1 Then
+                    If InStr("," & Natureza & ",", "," & empresa_natureza & ",") > 0 Then
                         NroIdEmpregador = Mid(Rst.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         NroIdEmpregador = Rst.Fields("cnpj").Value.ToString.Trim
