@@ -61,14 +61,15 @@ Partial Public Class frmGeracaoArquivoESocial
             var_resultado_mensagem = eSocial.ConsultarLoteEventos(var_id_lote).Mensagem.ToString
             var_resultado_status = eSocial.ConsultarLoteEventos(var_id_lote).Status.ToString
 
-            ' A batch already marked 201 is treated as saved, so the return fields are not
+            ' A batch already marked 201 or 407 is treated as saved, so the return fields are not
             ' overwritten and no rejections are inserted again.
-            var_tabela = "Select * From arquivo_esocial_s_" & var_evento & " Where id_lote = '" & sql_texto(var_id_lote) & "' And Ifnull(codigo_retorno,0) = '201' "
+            var_tabela = "Select * From arquivo_esocial_s_" & var_evento & " Where id_lote = '" & sql_texto(var_id_lote) & "' And Ifnull(codigo_retorno,0) In ('201','407') "
             If classMySQL.Consultar(var_tabela, var_rs) Then
                 If var_rs.RecordCount > 0 Then
                     var_ja_salvo_arquivo_esocial_evento = 1
                 End If
             End If
+            If var_rs.State = ADODB.ObjectStateEnum.adStateOpen Then var_rs.Close()
 
             If var_origem_chamada = 1 And var_ja_salvo_arquivo_esocial_evento = 0 Then
 
