@@ -9,11 +9,14 @@ Partial Public Class frmGeracaoArquivoESocial
     ''' <summary>
     ''' Picks the branch by event code. Every branch takes its period from the system clock at run
     ''' time, so all output targets the current month or year. A code with no matching branch does
-    ''' nothing. An exception from any query or generator stops the remaining rows and is absorbed
-    ''' by the Catch below, so the caller sees no error and output already produced stays.
+    ''' nothing. An exception from any query or generator stops the remaining rows and is reported
+    ''' by the Catch below, and output already produced stays.
     ''' </summary>
     Private Sub GeradorArquivo(ByVal arquivo As String)
 
+        ' One recordset serves whichever branch runs, and that branch closes it once its loop
+        ' ends.
+        Dim myRS As New ADODB.Recordset
 
         Try
 
@@ -23,9 +26,6 @@ Partial Public Class frmGeracaoArquivoESocial
             Dim xId, xData, xData2
 
             Dim xSQL As String = String.Empty
-            ' One recordset serves whichever branch runs, and that branch closes it once its loop
-            ' ends.
-            Dim myRS As New ADODB.Recordset
 
 
             If arquivo = "S1000" Then
@@ -419,9 +419,9 @@ Partial Public Class frmGeracaoArquivoESocial
 
                 ' Only one branch runs per call and xSQL starts empty, so appending here still
                 ' builds the statement from the start.
-                xSQL &= "Select Distinct a.id As Id "
+                xSQL &= "Select Distinct a.id As Id, a.id_colaborador "
                 xSQL &= "From " & classPrincipal.mySqlDataBase & ".`colaborador` c "
-                xSQL &= "Inner Join " & classPrincipal.mySqlDataBase & ".`afastamento` a "
+                xSQL &= "Inner Join " & classPrincipal.mySqlDataBase & ".`afastamento` a ON c.id = a.id_colaborador "
                 ' The radio choice decides whether the leave start or the return date must fall in
                 ' the month. The matching mode, 1 or 2, is passed to GerarS2230 below.
                 If rbAfastamento2230.Checked Then
@@ -731,7 +731,7 @@ Partial Public Class frmGeracaoArquivoESocial
                 If rbMensal5003.Checked Then
                     xSQL &= "Where fo.ano_mes = '" & xAnoMes & "' "
                 Else
-                    xSQL &= "Where fo.ano_mes = '" & Mid(xAnoMes, 1, 4) & "' "
+                    xSQL &= "Where Left(fo.ano_mes, 4) = '" & Mid(xAnoMes, 1, 4) & "' "
                 End If
 
                 xSQL &= "And fo.descricao = 'FGTS' "
@@ -755,7 +755,8 @@ Partial Public Class frmGeracaoArquivoESocial
             End If
 
         Catch ex As Exception
-
+            If Not myRS Is Nothing AndAlso (myRS.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then myRS.Close()
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
