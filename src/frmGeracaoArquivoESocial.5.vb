@@ -67,13 +67,12 @@ Partial Public Class frmGeracaoArquivoESocial
             sql = "Select * From " & mySqlDataBase & ".`Empresa`"
             If Consultar(sql, rs, True, True) Then
                 If Not rs.EOF Then
-                    vNaturez = IIf(String.IsNullOrEmpty(rs("nat_juridica").Value), "", rs("nat_juridica").Value)
+                    vNaturez = IIf(IsDBNull(rs("nat_juridica").Value), "", rs("nat_juridica").Value)
                     If vNaturez <> String.Empty Then
-                        ' InStr returns 1 only when vNaturez matches the start of the list string.
-                        ' Only then are the first eight CNPJ characters used, both as the
-                        ' inscription and as the stored value. Any other position, or no match,
-                        ' uses the full CNPJ and the formatted CNPJ.
-                        If InStr(vJuditicas, vNaturez) = 1 Then
+                        ' Only when vNaturez is one of the listed codes are the first eight
+                        ' CNPJ characters used, both as the inscription and as the stored value.
+                        ' Any other code uses the full CNPJ and the formatted CNPJ.
+                        If Array.IndexOf(vJuditicas.Split(","c), vNaturez.Trim) >= 0 Then
                             strCodigoUnico = Mid(rs("cnpj").Value.ToString.Trim, 1, 8)
                             vCNPJFMT = Mid(rs("cnpj").Value.ToString.Trim, 1, 8)
                         Else
@@ -237,9 +236,6 @@ Partial Public Class frmGeracaoArquivoESocial
                 PrintLine(1, TAB(0), vCodigo_Evento)
 
                 vCodigo_Evento = "indConstr_19=" & vConstrutora
-                PrintLine(1, TAB(0), vCodigo_Evento)
-
-                vCodigo_Evento = "indDesFolha_20=" & vDesonerada
                 PrintLine(1, TAB(0), vCodigo_Evento)
 
                 vCodigo_Evento = "indDesFolha_20=" & vDesonerada
