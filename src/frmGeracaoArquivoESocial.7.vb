@@ -72,7 +72,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' When the code matches, nrInsc is only the 8-digit CNPJ root and vNomeEmpresa
                     ' stays empty. Otherwise the full CNPJ is sent and the formatted CNPJ is what
                     ' the log row stores as inscricao.
-                    If InStr(vNatJuridicaDestaEmpresa, vNatJuridicaCodigo) = 1 Then
+                    If InStr(vNatJuridicaDestaEmpresa, vNatJuridicaCodigo) > 0 Then
                         vCnpjSede = Mid(vRs.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         vCnpjSede = vRs.Fields("cnpj").Value.ToString.Trim
