@@ -60,7 +60,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' Hyphens are removed so a code such as "101-5" compares as "1015" against the
                     ' list.
                     StrNaturezaJuridica = Replace(Rst.Fields("nat_juridica").Value, "-", "", 1, -1, CompareMethod.Binary)
-                    If InStr(IndRaizes, StrNaturezaJuridica) = 1 Then
+                    If InStr(IndRaizes, StrNaturezaJuridica) > 0 Then
                         ' Only the 8-character CNPJ root is sent, e.g. 12345678 out of a 14-digit
                         ' number.
                         StrNumeroInscricao = Mid(Rst.Fields("cnpj").Value.ToString.Trim, 1, 8)
@@ -96,6 +96,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     StrNatRubr = Rst.Fields("codigo_tabela03").Value.ToString.Trim
                 Else
                     MsgBox("Rubrica não localizada. Não é possível prosseguir.", vbCritical + vbOKOnly, "Folha.Net")
+                    Rst.Close()
                     Return False
                 End If
             End If
@@ -181,6 +182,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     StrVersaoTpSage = IIf(IsDBNull(Rst.Fields("prefixo").Value) = True, "", Rst.Fields("prefixo").Value())
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", vbCritical + vbOKOnly, "Folha.Net")
+                    Rst.Close()
                     Return False
                 End If
             End If
