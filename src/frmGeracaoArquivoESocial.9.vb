@@ -88,10 +88,10 @@ Partial Public Class frmGeracaoArquivoESocial
             If Consultar(vSQL, vRs, True, True) = True Then
                 If vRs.EOF = False Then
                     vNaturezaJuridica = Replace(vRs.Fields("nat_juridica").Value, "-", "")
-                    ' Only a match at position 1 of the list counts. In that case nrInsc becomes
+                    ' A match with any entry of the list counts. In that case nrInsc becomes
                     ' the first 8 characters of the CNPJ; otherwise the full trimmed CNPJ is
                     ' written.
-                    If InStr(vNaturezasJuridicas, vNaturezaJuridica) = 1 Then
+                    If InStr("," & vNaturezasJuridicas & ",", "," & vNaturezaJuridica & ",") > 0 Then
                         vCnpjRazaoEstab = Mid(vRs.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         vCnpjRazaoEstab = vRs.Fields("cnpj").Value.ToString.Trim
