@@ -597,7 +597,7 @@ Partial Public Class frmGfipGeracao
 
                         If CDec(varCentralizaFGTS) = 1 Then
                             varCodigoCentralizacao_10 = 0
-                        ElseIf CDec(varCentralizaFGTS) = 1 Then
+                        ElseIf CDec(varCentralizaFGTS) = 2 Then
                             varCodigoCentralizacao_10 = 1
                         ElseIf CDec(varCentralizaFGTS) = 0 Then
                             varCodigoCentralizacao_10 = 0
@@ -669,8 +669,8 @@ Partial Public Class frmGfipGeracao
 
             vSql = "Select "
             ' Record 12 comes from maternity leaves joined with that year's type P 13th-salary
-            ' detail and summed per leave. Only the first returned row is read; there is no loop
-            ' over the rest.
+            ' detail and summed per leave. The other fields come from the first returned row, and
+            ' the deduction is summed over all returned rows.
             vSql = vSql & "'12' vTipoRegistro_12, "
             vSql = vSql & "'1' vTipoInscricaoEmpresa_12, "
             vSql = vSql & "(Select cnpj From " & classPrincipal.mySqlDataBase & ".Empresa Where id = " & Val(varCodigoRazao) & " Limit 1) As vInscricaoEmpresa_12, "
@@ -745,6 +745,13 @@ Partial Public Class frmGfipGeracao
                         varParcelaFGTSValorRecolhido_12 = IIf(IsDBNull(rsGeracaoSefip.Fields("vParcFGTSValorRecolhido_12").Value), "", rsGeracaoSefip.Fields("vParcFGTSValorRecolhido_12").Value)
                         varValoresPagosCooperativas_12 = IIf(IsDBNull(rsGeracaoSefip.Fields("vValoresPagosCooperativasTrabalho_12").Value), "", rsGeracaoSefip.Fields("vValoresPagosCooperativasTrabalho_12").Value)
 
+                        Dim varSomaMaternidade_12 As Decimal = 0
+                        Do While rsGeracaoSefip.EOF = False
+                            varSomaMaternidade_12 = varSomaMaternidade_12 + CDec(IIf(IsDBNull(rsGeracaoSefip.Fields("vDeduçãoSalarioLicMaternidade_12").Value), 0, rsGeracaoSefip.Fields("vDeduçãoSalarioLicMaternidade_12").Value))
+                            rsGeracaoSefip.MoveNext()
+                        Loop
+                        varDeducSalMaternidade_12 = varSomaMaternidade_12
+
                         ' The caller's values replace the empty query columns, but only when a
                         ' leave row was found.
                         varComecializacaoPecaFisica_12 = varValorProdRuralFisica
@@ -753,7 +760,7 @@ Partial Public Class frmGfipGeracao
                         varCompensacaoPeriodoInicio_12 = varPeriodoDe
                         varCompensacaoPeriodoFim_12 = varPeriodoAte
 
-                        If varReceitaEventoDesportivo_12 <> String.Empty Then
+                        If varValorReceita <> "0" Then
                             varReceitaEventoDesportivo_12 = varValorReceita
 
                             If CDec(varOrigem) = 1 Then
@@ -765,7 +772,7 @@ Partial Public Class frmGfipGeracao
                             End If
                         End If
 
-                        If varValoresPagosCooperativas_12 <> String.Empty Then
+                        If varValorCooperativaTotalPago <> String.Empty Then
                             varValoresPagosCooperativas_12 = varValorCooperativaTotalPago
                             varParcelaFGTSValorRecolhido_12 = varValorCooperativaValorRec
 
@@ -977,9 +984,8 @@ Partial Public Class frmGfipGeracao
             vSql = vSql & "vOcorrencia_30 "
             vSql = vSql & "FROM temp_sefip "
             vSql = vSql & "ORDER BY vPISPASEPCI_30 "
-            ' This presets the occurrence code. Inside the loop the code is only set again when a
-            ' row's own occurrence text matches. A row that does not match keeps this preset, or
-            ' whatever the previous row left.
+            ' This presets the occurrence code. Inside the loop each row starts at 01 and the code
+            ' is set again only when the row's own occurrence text matches.
             If varValorCooperativaAposent15 <> "0" Then
                 varOcorrencia_30 = "02"  'ocorrencia
             End If
@@ -1123,6 +1129,7 @@ Partial Public Class frmGfipGeracao
                         ' A row gets 02, 03 or 04 only when its vOcorrencia_30 text names the same
                         ' retirement value that survived the selection above. With all three
                         ' values at zero, every row gets 01.
+                        varOcorrencia_30 = "01"
                         If Not varValorCooperativaAposent15 = "0" Then
                             If IIf(IsDBNull(rsGeracaoSefip.Fields("vOcorrencia_30").Value), "", rsGeracaoSefip.Fields("vOcorrencia_30").Value) = "Aposentadoria15" Then
                                 varOcorrencia_30 = "02"
@@ -1264,6 +1271,8 @@ Partial Public Class frmGfipGeracao
 
                         ' Motive 1 maps to movement code H, and any other non-empty motive maps to
                         ' I1.
+                        varCodigoMovimento_32 = String.Empty
+                        varIndenizacaoFGTS_32 = String.Empty
                         If Not varMovimentacaoAviso_32 = String.Empty Then
                             If varMovimentacaoAviso_32 = "1" Then 'sem justa causa
                                 varCodigoMovimento_32 = "H"
@@ -1387,6 +1396,7 @@ Partial Public Class frmGfipGeracao
             End If
 
             MsgBox("O arquivo Sefip, com o nome " & varArquivoGerar & " foi salvo com sucesso.", MsgBoxStyle.Information, "Ok")
+            Return True
 
 
         Catch eX As Exception
