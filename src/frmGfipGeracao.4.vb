@@ -106,9 +106,9 @@ Partial Public Class frmGfipGeracao
                     ' record's occurrence date.
                     vRetorno = IIf(IsDBNull(rstRecordset.Fields("vDataRetorno_32").Value), "", rstRecordset.Fields("vDataRetorno_32").Value)
 
-                    ' buscarSefip leaves this value untouched when no sefip row matches, so such a
-                    ' leave reuses the code of the previous leave, or an empty code on the first
-                    ' one.
+                    ' buscarSefip leaves this value untouched when no sefip row matches, so it is
+                    ' cleared first and such a leave gets an empty code.
+                    vCodMovimentacao_10 = ""
                     buscarSefip(vCodigoMovimentacao_32, vCodMovimentacao_10)
 
                     '------------------------
@@ -230,6 +230,7 @@ Partial Public Class frmGfipGeracao
                     vNomeTrabalhador_32 = classPrincipal.Retira_Acentuacao(IIf(IsDBNull(rstRecordset.Fields("vNomeTrabalhador_32").Value), "", rstRecordset.Fields("vNomeTrabalhador_32").Value).ToString.Trim)
                     vCodigoMovimentacao_32 = IIf(IsDBNull(rstRecordset.Fields("vCodigoMovimentacao_32").Value), "", rstRecordset.Fields("vCodigoMovimentacao_32").Value)
                     vDataMovimentacao_32 = IIf(IsDBNull(rstRecordset.Fields("vDataMovimentacao_32").Value), "", rstRecordset.Fields("vDataMovimentacao_32").Value)
+                    vCodMovimentacao_10 = ""
                     buscarSefip(vCodigoMovimentacao_32, vCodMovimentacao_10)
 
                     '------------------------
