@@ -641,7 +641,7 @@ Partial Public Class frmPrincipal
             SQL = "SELECT `id`,`nome`,`cnh`,`categoria`,`dataEmissao`,`dataVencimento` FROM `colaborador` "
             ' The comparison is strict, so a licence expiring exactly on the cutoff day is left
             ' out. NULL expiry dates never satisfy the comparison and are excluded by it.
-            SQL = SQL + "WHERE (`dataVencimento` is not null OR `dataVencimento` <> '') AND `dataVencimento` < '" & dataFormatada & "'"
+            SQL = SQL + "WHERE (`dataVencimento` is not null AND `dataVencimento` <> '') AND `dataVencimento` < '" & dataFormatada & "'"
 
             Call Modulos.classMySQL.Consultar(SQL, _Recordset, True, True)
 
