@@ -177,7 +177,7 @@ Module modPesquisa
 
     'PESQUISA DIÀRIO COMPLETO
     Public p6_diario_completo(,) As String = {{"Código", "E"}, {"P", "E"}, {"Lote", "E"},
-                                              {"Data", "C"}, {"Conta", "E"}, {"D/C", "E"}, {"Cód HP", "Descrição HP"},
+                                              {"Data", "C"}, {"Conta", "E"}, {"D/C", "E"}, {"Cód HP", "E"}, {"Descrição HP", "E"},
                                               {"Origem", "E"}, {"R", "E"}, {"S", "E"}, {"F", "E"}}
     ''' <summary>
     ''' The id is written as `diario`.`id` because the three joined tables each have an id column,
