@@ -126,7 +126,9 @@ Public Class frmSefip
 
         aguarde.Close()
 
-        MsgBox("Importação realizada com sucesso.", MsgBoxStyle.Information, "Importação")
+        If File.Exists(arquivoNome) Then
+            MsgBox("Importação realizada com sucesso.", MsgBoxStyle.Information, "Importação")
+        End If
     End Sub
 
     Private Sub btExcluir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btExcluir.Click
