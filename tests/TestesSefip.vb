@@ -140,6 +140,55 @@ Public Class TestesSefip
     End Sub
 
     <Fact>
+    Public Sub GeraArquivoSefipCentralizadoraComMaternidadeAposentadoriaEMovimentos()
+        EmpresaExemplo()
+        Limpar("colaborador", "cbo", "folha", "folha_det", "decimoterceiro", "decimoterceiro_det", "afastamento", "rescisao", "sefip", "rpa", "terceiro", "temp_sefip", "geracao_sefip", "geracao_sefip_parametros")
+        Exec("INSERT INTO cbo (id, cbo, descricao) VALUES (1, '411005', 'Auxiliar de escritorio')",
+             "INSERT INTO colaborador (id, nome, pis_pasep, data_admissao, data_nascimento, id_cbo, id_categoria) VALUES " &
+             "(1, 'Ana Souza', '10987654321', '2018-05-02', '1985-01-20', 1, 1), (2, 'Bruno Lima', '12345678901', '2020-03-15', '1990-07-01', 1, 1), " &
+             "(3, 'Carla Dias', '11122233344', '2019-01-10', '1992-02-02', 1, 1), (4, 'Daniela Reis', '11133355577', '2017-06-01', '1991-03-03', 1, 1)",
+             "INSERT INTO folha (ano_mes, id_colaborador, valorBaseFgts) VALUES ('202403', 1, 1800.00), ('202403', 2, 2500.50)",
+             "INSERT INTO folha_det (ano_mes, id_colaborador, id_evento, descricao, quantidade, valor, tipo, vrBcCp15) VALUES (202403, 1, 1, 'Salário', 30, 1800.00, 'P', 1)",
+             "INSERT INTO decimoterceiro_det (id_colaborador, ano, tipo, valor) VALUES (1, 2024, 'P', 1000.00), (4, 2024, 'P', 500.25)",
+             "INSERT INTO sefip (id, codigo, descricao) VALUES (5, 'P1', 'Doença')",
+             "INSERT INTO afastamento (id_colaborador, descricao_motivo, data_inicial, data_fim) VALUES " &
+             "(1, 'Licença Maternidade', '2024-02-01', '2024-05-31'), (4, 'Licença Maternidade', '2024-01-15', '2024-04-30')",
+             "INSERT INTO afastamento (id_colaborador, dataAfastamento, data_fim_afastamento, encerrar, id_sefip) VALUES (2, '2024-03-05', '2024-04-10', 0, 5), (2, '2024-03-20', '2024-04-20', 0, 9)",
+             "INSERT INTO rescisao (id_colaborador, data_demissao, mtvDeslig) VALUES (2, '2024-03-28', '2'), (3, '2024-03-25', NULL)")
+        Dim arquivo As String = Path.Combine(PastaTemporaria(), "sefip.re")
+
+        Using d As New Dialogos(DialogResult.OK)
+            Using outros As New AoAbrir(Of frmGfipOutrosDados)(Sub(f)
+                                                                   f.lvRazao.Items(0).Selected = True
+                                                                   f.cmbCentralizaFGTS.SelectedIndex = 1
+                                                                   f.txtAposent15Anos.Text = "100,00"
+                                                                   f.btSalvar.PerformClick()
+                                                               End Sub)
+                Dim frm As New frmGfipGeracao
+                frm.Show()
+                frm.txtMesAno.Text = "032024"
+                frm.txtDiretorio.Text = arquivo
+                frm.btOutrosDados.PerformClick()
+                frm.btGerar.PerformClick()
+                frm.Close()
+            End Using
+        End Using
+
+        Dim linhas() As String = File.ReadAllLines(arquivo, System.Text.Encoding.GetEncoding(1252))
+        Assert.Equal({"00", "10", "12", "30", "30", "32", "32", "32", "32", "90"}, linhas.Select(Function(l) l.Substring(0, 2)).ToArray())
+        ' "02 - Centralizadora" is centralization code 1.
+        Assert.Equal("1", linhas(1).Substring(216, 1))
+        ' Record 12: the deduction of both maternity leaves; no sports receipt, so no origin.
+        Assert.Equal("000000000150025" & "000000000000000" & " ", linhas(2).Substring(53, 31))
+        ' Occurrence 02 only for the worker whose payroll has the 15-year special base.
+        Assert.Equal({"02", "01"}, {linhas(3).Substring(199, 2), linhas(4).Substring(199, 2)})
+        ' Bruno's second leave has no sefip row, so no movement code; then the dismissals:
+        ' Bruno's motive 2 is I1 with indemnity, Carla's missing motive gives neither.
+        Assert.Equal({"P1", "  ", "I1", "  "}, linhas.Skip(5).Take(4).Select(Function(l) l.Substring(123, 2)).ToArray())
+        Assert.Equal({"S", " "}, {linhas(7).Substring(133, 1), linhas(8).Substring(133, 1)})
+    End Sub
+
+    <Fact>
     Public Sub GeraArquivoDirfDoAno()
         EmpresaExemplo()
         Limpar("colaborador", "terceiro", "rel_irrf")
