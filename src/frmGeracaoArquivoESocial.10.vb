@@ -360,6 +360,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     cVersaoProcesso = (IIf(IsDBNull(rst.Fields("prefixo").Value), "", rst.Fields("prefixo").Value))
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    rst.Close()
                     Return False
                 End If
             End If

@@ -178,6 +178,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     strInscricao = IIf(IsDBNull(rs("prefixo").Value), "", rs("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    rs.Close()
                     Return False
                 End If
             End If

@@ -171,6 +171,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vVersaoDoAplicativoDeGeracaoDll = IIf(IsDBNull(vRs.Fields("prefixo").Value), "", vRs.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", vbCritical, "Folha.Net")
+                    vRs.Close()
                     Return False
                 End If
             End If

@@ -195,6 +195,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vVersaoSistema = IIf(IsDBNull(vRs.Fields("prefixo").Value), "", vRs.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", vbCritical, "Folha.Net")
+                    vRs.Close()
                     GerarS1020 = False
                     Exit Function
                 End If
