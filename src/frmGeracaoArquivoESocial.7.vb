@@ -68,7 +68,7 @@ Partial Public Class frmGeracaoArquivoESocial
 
                     ' Hyphens are removed so a stored code such as "101-5" compares in the same
                     ' form as the list entries.
-                    vNatJuridicaCodigo = Replace(vRs.Fields("nat_juridica").Value, "-", "")
+                    vNatJuridicaCodigo = Replace(vRs.Fields("nat_juridica").Value & "", "-", "")
                     ' When the code matches, nrInsc is only the 8-digit CNPJ root and vNomeEmpresa
                     ' stays empty. Otherwise the full CNPJ is sent and the formatted CNPJ is what
                     ' the log row stores as inscricao.

@@ -87,7 +87,7 @@ Partial Public Class frmGeracaoArquivoESocial
             vSQL = "Select * From " & mySqlDataBase & ".`Empresa`"
             If Consultar(vSQL, vRs, True, True) = True Then
                 If vRs.EOF = False Then
-                    vNaturezaJuridica = Replace(vRs.Fields("nat_juridica").Value, "-", "")
+                    vNaturezaJuridica = Replace(vRs.Fields("nat_juridica").Value & "", "-", "")
                     ' A match with any entry of the list counts. In that case nrInsc becomes
                     ' the first 8 characters of the CNPJ; otherwise the full trimmed CNPJ is
                     ' written.
