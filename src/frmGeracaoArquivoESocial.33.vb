@@ -220,7 +220,7 @@ Partial Public Class frmGeracaoArquivoESocial
         Dim rs As New ADODB.Recordset
         If classMySQL.Consultar("Select * From empresa Order By id", rs, True, True) AndAlso Not rs.EOF Then
             vInscricao = rs.Fields("cnpj").Value.ToString.Trim
-            If InStr("1015,1040,1074,1104,1139,1163,1198,1252,1287,1317,1341", Replace(rs.Fields("nat_juridica").Value.ToString, "-", "")) = 1 Then vInscricao = Mid(vInscricao, 1, 8)
+            If InStr("1015,1040,1074,1104,1139,1163,1198,1252,1287,1317,1341", Replace(rs.Fields("nat_juridica").Value.ToString, "-", "")) > 0 Then vInscricao = Mid(vInscricao, 1, 8)
         End If
         If vInscricao = String.Empty Then
             MsgBox("Cnpj da empresa não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
