@@ -151,6 +151,45 @@ Public Class TestesESocial
         Assert.Contains(campo, tx2)
     End Sub
 
+    ''' <summary>The lines of the TX2 of the event's first generated file.</summary>
+    Private Function LinhasTX2(ByVal codigo As String) As String()
+        Return File.ReadAllLines(Replace(Valor("SELECT diretorio_geracao FROM arquivo_esocial_s_" & codigo & " ORDER BY id"), "_as.XML", ".TX2"))
+    End Function
+
+    ''' <summary>
+    ''' An employer whose legal nature is in the list of the natures that send the CNPJ root, but not first in it,
+    ''' sends the eight-digit root as nrInsc.
+    ''' </summary>
+    <Theory>
+    <InlineData(1, "1000", "nrInsc_9=12345678")>
+    <InlineData(2, "1005", "nrInsc_9=12345678")>
+    <InlineData(3, "1010", "nrInsc_9=12345678")>
+    <InlineData(4, "1020", "nrInsc_9=12345678")>
+    <InlineData(5, "1030", "nrInsc_9=12345678")>
+    <InlineData(8, "1210", "nrInsc_13=12345678")>
+    Public Sub NaturezaDaListaEnviaARaizDoCnpj(ByVal item As Integer, ByVal codigo As String, ByVal campo As String)
+        Exec("UPDATE empresa SET nat_juridica = '1040'")
+        Gerar(item)
+        Assert.Contains(campo, LinhasTX2(codigo))
+    End Sub
+
+    <Fact>
+    Public Sub S1000TrazIndDesFolhaUmaSoVez()
+        Gerar(1)
+        Assert.Single(LinhasTX2("1000"), Function(l) l.StartsWith("indDesFolha_20="))
+    End Sub
+
+    ''' <summary>The payroll's advance goes out in its own payment only, not also in the payroll's.</summary>
+    <Fact>
+    Public Sub S1210PagaOAdiantamentoUmaSoVez()
+        Exec("INSERT INTO folha_det (id_colaborador, ano_mes, id_evento, descricao, quantidade, valor, tipo, dtPagto, base_inss) VALUES " &
+             "(7, '" & mes & "', 2, 'ADIANTAMENTO SALARIAL', 1, 1000, 'P', '" & diaDoMes & "', 0)")
+        Gerar(8)
+        Dim linhas = LinhasTX2("1210")
+        Assert.Contains("vrLiq_24=3000,00", linhas)
+        Assert.Contains("vrLiq_24=1000,00", linhas)
+    End Sub
+
     ''' <summary>Queues an event as the other parts do: PendenteEnvio, the record's id as identificador.</summary>
     Private Sub Enfileirar(ByVal id As Integer, ByVal evento As String, ByVal identificador As String)
         Exec("INSERT INTO eventosEsocial (id, evento, status, data, id_empresa, pkey, identificador) VALUES (" & id & ", '" & evento & "', '" &
