@@ -72,9 +72,9 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' Dashes are stripped from the legal nature, e.g. "101-5" becomes "1015",
                     ' before it is searched in the list.
                     natJuridica = Replace(Rst.Fields("nat_juridica").Value, "-", "")
-                    ' When the match lands at position 1 of the list, only the first 8 digits of
-                    ' the CNPJ are kept. Otherwise the full CNPJ is used.
-                    If InStr(lstNaturezaJuridica, natJuridica) = 1 Then
+                    ' When the code is one of the list, only the first 8 digits of the CNPJ are
+                    ' kept. Otherwise, an empty code too, the full CNPJ is used.
+                    If natJuridica <> String.Empty AndAlso InStr(lstNaturezaJuridica, natJuridica) > 0 Then
                         ideEmpregador = Mid(Rst.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         ideEmpregador = Rst.Fields("cnpj").Value.ToString.Trim

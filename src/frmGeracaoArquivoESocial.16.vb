@@ -77,8 +77,8 @@ Partial Public Class frmGeracaoArquivoESocial
                     mNatureza = Replace(rsConsulta.Fields("nat_juridica").Value, "-", "")
 
                     ' When InStr finds the code anywhere in the list, only the first eight characters of the
-                    ' trimmed cnpj are kept. Otherwise the full trimmed value is used.
-                    If InStr(mClassificacaoJuridica, mNatureza) > 0 Then
+                    ' trimmed cnpj are kept. Otherwise, an empty code too, the full trimmed value is used.
+                    If mNatureza <> String.Empty AndAlso InStr(mClassificacaoJuridica, mNatureza) > 0 Then
                         mCnpj = Mid(rsConsulta.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         mCnpj = rsConsulta.Fields("cnpj").Value.ToString.Trim

@@ -119,9 +119,9 @@ Partial Public Class frmGeracaoArquivoESocial
                     'Resgata a naturezareza juridica para saber se a o processo deve ser feito na matriz ou na filial.
                     varNaturezaJuridica = Replace(rs.Fields("nat_juridica").Value, "-", "")
                     ' The legal nature is compared with its hyphens removed. When this check
-                    ' matches, the inscription is the 8-digit root of the CNPJ; otherwise it is
-                    ' the full trimmed value.
-                    If InStr(vListaNaturezaJuridicaComCNPJGeral, varNaturezaJuridica) > 0 Then
+                    ' matches, the inscription is the 8-digit root of the CNPJ; otherwise, an
+                    ' empty code too, it is the full trimmed value.
+                    If varNaturezaJuridica <> String.Empty AndAlso InStr(vListaNaturezaJuridicaComCNPJGeral, varNaturezaJuridica) > 0 Then
 
                         'Resgata os 8 primeiros digitos do cnpj.
                         varNrInsc = Mid(rs.Fields("cnpj").Value.ToString.Trim, 1, 8)

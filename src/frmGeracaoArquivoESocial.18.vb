@@ -118,8 +118,8 @@ Partial Public Class frmGeracaoArquivoESocial
 
                     ' When InStr finds the code in the list, only the first 8 characters of the CNPJ are
                     ' kept as the employer number, and the header pads them with six zeros.
-                    ' Otherwise the full value is used as stored.
-                    If InStr(vListaNjURP, vNatJuridica) > 0 Then
+                    ' Otherwise, an empty code too, the full value is used as stored.
+                    If vNatJuridica <> String.Empty AndAlso InStr(vListaNjURP, vNatJuridica) > 0 Then
                         vNumeroIdentificacao1 = Mid(rsC.Fields("cnpj").Value.ToString.Trim(), 1, 8)
                     Else
                         vNumeroIdentificacao1 = rsC.Fields("cnpj").Value.ToString.Trim()

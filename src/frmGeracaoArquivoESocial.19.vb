@@ -162,10 +162,10 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' Dashes are removed so the code can be compared against the list of plain
                     ' digit codes.
                     mCodigoNaturezaJuridica = Replace(mRs("nat_juridica").Value, "-", "")
-                    ' mCnpj keeps only the first 8 characters when InStr returns 1, meaning the
-                    ' code starts the list string; otherwise the whole value is kept. That length
-                    ' decides the layout of the ID at 403.
-                    If InStr(mNaturezasJuridicas, mCodigoNaturezaJuridica) = 1 Then
+                    ' mCnpj keeps only the first 8 characters when the code is one of the list;
+                    ' otherwise, an empty code too, the whole value is kept. That length decides
+                    ' the layout of the ID at 403.
+                    If mCodigoNaturezaJuridica <> String.Empty AndAlso InStr(mNaturezasJuridicas, mCodigoNaturezaJuridica) > 0 Then
                         mCnpj = Mid(mRs("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         mCnpj = mRs("cnpj").Value.ToString.Trim
