@@ -807,8 +807,8 @@ Partial Public Class frmGeracaoArquivoESocial
             ' doubled and single quotes doubled before the value is quoted.
             sSql = sSql & "'" & Replace(Replace(classPrincipal.usuario.login, "\", "\\"), "'", "''") & "', "
             sSql = sSql & "'" & Format(DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-            ' The path's backslashes are doubled so MySQL stores the folder names as written.
-            sSql = sSql & "'" & Replace(vCaminhoXML, "\", "\\") & "', "
+            ' The path's backslashes and single quotes are doubled so MySQL stores the folder names as written.
+            sSql = sSql & "'" & Replace(Replace(vCaminhoXML, "\", "\\"), "'", "''") & "', "
             sSql = sSql & "'" & NomeArquivo & "', "
             sSql = sSql & "'" & vStatus & "', "
             sSql = sSql & "'" & Replace(Replace(vDescStatus, "\", "\\"), "'", "''") & "', "
