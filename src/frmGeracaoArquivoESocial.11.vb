@@ -235,6 +235,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     verProc = IIf(IsDBNull(Rst.Fields("prefixo").Value), "", Rst.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    Rst.Close()
                     Return False
                 End If
             End If

@@ -142,6 +142,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vVersaoArquivo = IIf(IsDBNull(rst.Fields("prefixo").Value) = True, "", rst.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                    rst.Close()
                     Return False
                 End If
             End If

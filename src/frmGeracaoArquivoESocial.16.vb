@@ -202,6 +202,7 @@ Partial Public Class frmGeracaoArquivoESocial
 
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", vbCritical + vbOKOnly, "Folha.Net")
+                    rsConsulta.Close()
                     Return False
                 End If
             End If

@@ -511,6 +511,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     varVersaoEsocial = IIf(IsDBNull(rs.Fields("prefixo").Value), "", rs.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    rs.Close()
                     Return False
                 End If
             End If

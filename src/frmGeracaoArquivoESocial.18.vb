@@ -409,6 +409,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vVersao = IIf(IsDBNull(rsC.Fields("prefixo").Value), "", rsC.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folha.Net")
+                    rsC.Close()
                     Return False
                 End If
             End If

@@ -221,10 +221,12 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' A CPF has 11 digits once punctuation is removed.
                     If mCpfEmpregado.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                        mRs.Close()
                         Return False
                     End If
                 Else
                     MsgBox("Colaborador não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    mRs.Close()
                     Return False
                 End If
                 ' Matricula is the collaborator id, the same value as vIdColaborador.
@@ -254,6 +256,7 @@ Partial Public Class frmGeracaoArquivoESocial
                 ' A CNPJ has 14 digits once punctuation is removed.
                 If mCnpjEmpresa.Trim.Length <> 14 Then
                     MsgBox("Cnpj do local do acidente em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    mRs.Close()
                     Return False
                 End If
                 mCodigoParteAtingida = DesFormatar(mRs("codigo_parteAtingida").Value.ToString.Trim)
@@ -477,6 +480,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     mPrefixoArq = IIf(IsDBNull(mRs("prefixo").Value), "", mRs("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    mRs.Close()
                     Return False
                 End If
             End If
