@@ -382,6 +382,7 @@ Partial Public Class frmGeracaoArquivoESocial
         Catch ex As Exception
             ' Any exception ends the run with False. Files already written to the Envio folder are
             ' left where they are.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

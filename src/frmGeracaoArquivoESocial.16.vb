@@ -446,7 +446,8 @@ Partial Public Class frmGeracaoArquivoESocial
 
         Catch ex As Exception
             ' Any unhandled error ends up here and is shown to the user, including CDate or CInt
-            ' conversion failures. File number 1 may stay open until the next run closes it.
+            ' conversion failures. File number 1 is closed if it is still open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

@@ -917,8 +917,8 @@ Partial Public Class frmGeracaoArquivoESocial
 
         Catch ex As Exception
             ' Any exception ends here, including bad dates, failed CInt conversions and file I/O
-            ' errors. File number 1 may be left open; the FileClose at the start of the next call
-            ' handles that.
+            ' errors. File number 1 is closed if it is still open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

@@ -496,7 +496,7 @@ Partial Public Class frmGeracaoArquivoESocial
                 mPrefixoArq = "1"
             End If
 
-            ' File number 1 may still be open from an earlier run that ended in an exception;
+            ' File number 1 may still be open if an earlier call stopped midway;
             ' FileOpen below fails if that number is in use, and errors from the close are
             ' ignored.
             Try
@@ -850,8 +850,9 @@ Partial Public Class frmGeracaoArquivoESocial
             Return True
             '
         Catch ex As Exception
-            ' Any exception from parsing, conversion or file access ends here. File number 1 may
-            ' stay open until the next FileClose(1).
+            ' Any exception from parsing, conversion or file access ends here. File number 1 is
+            ' closed if it is still open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message,
                             "Erro",
                             MessageBoxButtons.OK,
