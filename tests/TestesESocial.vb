@@ -119,6 +119,7 @@ Public Class TestesESocial
     <InlineData(16, "2205", "dscLograd_31=Rua das Flores")>
     <InlineData(17, "2206", "cnpjSindCategProf_26=11222333000181")>
     <InlineData(18, "2210", "<hrAcid>1030</hrAcid>")>
+    <InlineData(18, "2210", "<codMunic>3550308</codMunic>")>
     <InlineData(19, "2220", "<nmMed>Dr. House</nmMed>")>
     <InlineData(20, "2230", "codMotAfast_19=01")>
     <InlineData(21, "2240", "docAval_110=CA 123")>
@@ -452,6 +453,39 @@ Public Class TestesESocial
         Dim tx2 = File.ReadAllText(Replace(Valor("SELECT diretorio_geracao FROM arquivo_esocial_s_1210 WHERE matricula_colaborador = '7'"), "_as.XML", ".TX2"))
         Assert.Contains("perApur_7=" & Format(Today, "yyyy-MM"), tx2)
         Assert.Contains(campo, tx2)
+    End Sub
+
+    <Theory>
+    <InlineData(10, "1280", "nrInsc_13=12345678" & vbCrLf)>
+    <InlineData(11, "1298", "nrInsc_11=12345678" & vbCrLf)>
+    <InlineData(12, "1299", "nrInsc_11=12345678" & vbCrLf)>
+    <InlineData(14, "2190", "nrInsc_9=12345678" & vbCrLf)>
+    <InlineData(15, "2200", "nrInsc_11=12345678" & vbCrLf)>
+    <InlineData(17, "2206", "nrInsc_11=12345678" & vbCrLf)>
+    Public Sub EmpregadorDeNaturezaDaListaInformaARaizDoCnpj(ByVal item As Integer, ByVal codigo As String, ByVal campo As String)
+        Exec("UPDATE empresa SET nat_juridica = '104-0'")
+        Gerar(item)
+        Assert.Contains(campo, ArquivoGerado(codigo))
+    End Sub
+
+    <Fact>
+    Public Sub S2200InformaADataDeOpcaoPeloFgts()
+        Gerar(15)
+        Assert.Contains("dtOpcFGTS_123=" & diaDoMes, ArquivoGerado("2200"))
+    End Sub
+
+    <Fact>
+    Public Sub S1270SomaSoAsBasesDosAvulsos()
+        Exec("UPDATE colaborador SET id_contrato = 1 WHERE id = 8",
+             "INSERT INTO folha_det (id_colaborador, ano_mes, id_evento, descricao, quantidade, valor, tipo, dtPagto, base_inss) VALUES (8, '" & mes & "', 1, 'SALARIO', 30, 2000, 'P', '" & diaDoMes & "', 1)")
+        Gerar(9)
+        Assert.Contains("vrBcCp00_18=3000.00", ArquivoGerado("1270"))
+    End Sub
+
+    <Fact>
+    Public Sub PastaComApostrofoGuardaOEventoGerado()
+        Gerar(14, Sub(frm) frm.Diretorio = Path.Combine(pasta, "Arquivos d'Ávila"))
+        Assert.Contains("INCLUIRS2190", ArquivoGerado("2190"))
     End Sub
 
 End Class
