@@ -152,11 +152,6 @@ Public Class TestesESocial
         Assert.Contains(campo, tx2)
     End Sub
 
-    ''' <summary>The lines of the TX2 of the event's first generated file.</summary>
-    Private Function LinhasTX2(ByVal codigo As String) As String()
-        Return File.ReadAllLines(Replace(Valor("SELECT diretorio_geracao FROM arquivo_esocial_s_" & codigo & " ORDER BY id"), "_as.XML", ".TX2"))
-    End Function
-
     ''' <summary>
     ''' An employer whose legal nature is in the list of the natures that send the CNPJ root, but not first in it,
     ''' sends the eight-digit root as nrInsc.
@@ -168,16 +163,22 @@ Public Class TestesESocial
     <InlineData(4, "1020", "nrInsc_9=12345678")>
     <InlineData(5, "1030", "nrInsc_9=12345678")>
     <InlineData(8, "1210", "nrInsc_13=12345678")>
+    <InlineData(10, "1280", "nrInsc_13=12345678")>
+    <InlineData(11, "1298", "nrInsc_11=12345678")>
+    <InlineData(12, "1299", "nrInsc_11=12345678")>
+    <InlineData(14, "2190", "nrInsc_9=12345678")>
+    <InlineData(15, "2200", "nrInsc_11=12345678")>
+    <InlineData(17, "2206", "nrInsc_11=12345678")>
     Public Sub NaturezaDaListaEnviaARaizDoCnpj(ByVal item As Integer, ByVal codigo As String, ByVal campo As String)
         Exec("UPDATE empresa SET nat_juridica = '1040'")
         Gerar(item)
-        Assert.Contains(campo, LinhasTX2(codigo))
+        Assert.Contains(campo, ArquivoGerado(codigo).Split(vbCrLf.ToCharArray))
     End Sub
 
     <Fact>
     Public Sub S1000TrazIndDesFolhaUmaSoVez()
         Gerar(1)
-        Assert.Single(LinhasTX2("1000"), Function(l) l.StartsWith("indDesFolha_20="))
+        Assert.Single(ArquivoGerado("1000").Split(vbCrLf.ToCharArray), Function(l) l.StartsWith("indDesFolha_20="))
     End Sub
 
     ''' <summary>The payroll's advance goes out in its own payment only, not also in the payroll's.</summary>
@@ -186,9 +187,9 @@ Public Class TestesESocial
         Exec("INSERT INTO folha_det (id_colaborador, ano_mes, id_evento, descricao, quantidade, valor, tipo, dtPagto, base_inss) VALUES " &
              "(7, '" & mes & "', 2, 'ADIANTAMENTO SALARIAL', 1, 1000, 'P', '" & diaDoMes & "', 0)")
         Gerar(8)
-        Dim linhas = LinhasTX2("1210")
-        Assert.Contains("vrLiq_24=3000,00", linhas)
-        Assert.Contains("vrLiq_24=1000,00", linhas)
+        Dim tx2 = ArquivoGerado("1210")
+        Assert.Contains("vrLiq_24=3000,00" & vbCrLf, tx2)
+        Assert.Contains("vrLiq_24=1000,00" & vbCrLf, tx2)
     End Sub
 
     ''' <summary>Queues an event as the other parts do: PendenteEnvio, the record's id as identificador.</summary>
@@ -453,19 +454,6 @@ Public Class TestesESocial
         Dim tx2 = File.ReadAllText(Replace(Valor("SELECT diretorio_geracao FROM arquivo_esocial_s_1210 WHERE matricula_colaborador = '7'"), "_as.XML", ".TX2"))
         Assert.Contains("perApur_7=" & Format(Today, "yyyy-MM"), tx2)
         Assert.Contains(campo, tx2)
-    End Sub
-
-    <Theory>
-    <InlineData(10, "1280", "nrInsc_13=12345678" & vbCrLf)>
-    <InlineData(11, "1298", "nrInsc_11=12345678" & vbCrLf)>
-    <InlineData(12, "1299", "nrInsc_11=12345678" & vbCrLf)>
-    <InlineData(14, "2190", "nrInsc_9=12345678" & vbCrLf)>
-    <InlineData(15, "2200", "nrInsc_11=12345678" & vbCrLf)>
-    <InlineData(17, "2206", "nrInsc_11=12345678" & vbCrLf)>
-    Public Sub EmpregadorDeNaturezaDaListaInformaARaizDoCnpj(ByVal item As Integer, ByVal codigo As String, ByVal campo As String)
-        Exec("UPDATE empresa SET nat_juridica = '104-0'")
-        Gerar(item)
-        Assert.Contains(campo, ArquivoGerado(codigo))
     End Sub
 
     <Fact>
