@@ -483,7 +483,11 @@ Partial Public Class frmFerias
         ' These are monthly averages before scaling to the vacation days, stored on the ferias
         ' row.
         total_nova_base = media_horas_base + media_repouso_remunerado_base + media_adicional_noturno_base + media_sobre_aviso_base + media_outras_variaveis_base
-        updateMedias(id_ferias, total_nova_base)
+        If Not updateMedias(id_ferias, total_nova_base) Then
+            Me.Enabled = True
+            frmWait.Close()
+            Exit Sub
+        End If
         'base de médias para indenizar
         total_valor_ferias = media_50_dias_ferias + media_repouso_remunerado_dias_ferias + media_adicional_noturno_dias_ferias + media_sobre_aviso_dias_ferias + media_outras_variaveis_dias_ferias
         ' The one-third is taken on the period salary plus the day-scaled averages. Example: 2000

@@ -294,7 +294,11 @@ Partial Public Class frmFerias
         ' Periculosidade and anuidade are not part of this total.
         Dim tot_medias As Double = valor_media_hora_extra + media_adicional_noturno + media_sobre_aviso + valor_outra_media
         tot_medias = Truncate(tot_medias, 2)
-        updateMedias(medias, tot_medias)
+        If Not updateMedias(medias, tot_medias) Then
+            frm.Close()
+            Me.Enabled = True
+            Exit Sub
+        End If
 
 
         ' caso o recebimento do final de ano seja em parcelas
