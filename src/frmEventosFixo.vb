@@ -341,6 +341,7 @@ Public Class FrmEventosFixo
     Private Sub rbColaborador_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbColaborador.Click
         If rbColaborador.Checked Then
             txtCodigoColaborador.Text = ""
+            lv.Items.Clear()
             txtNome.Text = ""
             txtCodigoColaborador.Enabled = True
             txtNome.Enabled = True
@@ -355,6 +356,7 @@ Public Class FrmEventosFixo
     Private Sub rbAutonomo_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbAutonomo.CheckedChanged
         If rbAutonomo.Checked Then
             txtCodigoColaborador.Text = ""
+            lv.Items.Clear()
             txtNome.Text = ""
             txtCodigoColaborador.Enabled = True
             txtNome.Enabled = True
