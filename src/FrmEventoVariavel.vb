@@ -422,6 +422,7 @@ Public Class FrmEventoVariavel
 
         If rbColaborador.Checked Then
             txtCodigoColaborador.Text = ""
+            lv.Items.Clear()
             txtNome.Text = ""
             txtCodigoColaborador.Enabled = True
             txtNome.Enabled = True
@@ -435,6 +436,7 @@ Public Class FrmEventoVariavel
 
         If rbAutonomo.Checked Then
             txtCodigoColaborador.Text = ""
+            lv.Items.Clear()
             txtNome.Text = ""
             txtCodigoColaborador.Enabled = True
             txtNome.Enabled = True
