@@ -322,8 +322,13 @@ Public Class frmMonitoramentoSaude
             ' CLng drops the padding, so "00042" is stored in the event as '42'.
             sqlEvento += "'" & CLng(txtCodigoPrincipal.Text) & "', "
             sqlEvento += "'MONITORAMENTO_SAUDE') "
-            Modulos.classMySQL.Executar(sqlEvento, True, True, 0)
+            If Modulos.classMySQL.Executar(sqlEvento, True, True, 0) = False Then
+                MsgBox("Monitoramento salvo, mas não foi possível gravar o evento eSocial.", MsgBoxStyle.Exclamation, "eSocial")
+                Exit Sub
+            End If
         Catch ex As Exception
+            MsgBox("Monitoramento salvo, mas não foi possível gravar o evento eSocial: " & ex.Message, MsgBoxStyle.Exclamation, "eSocial")
+            Exit Sub
         End Try
 
         MsgBox("Monitoramento salvo com sucesso.", MsgBoxStyle.Information, "Sucesso ao salvar")
@@ -455,6 +460,8 @@ Public Class frmMonitoramentoSaude
                     Else
                         lw.SubItems.Add("02 - Inapto")
                     End If
+                Else
+                    lw.SubItems.Add("")
                 End If
 
                 lw.SubItems.Add(Format(rs.Fields("dtExame").Value, "dd/MM/yyyy"))
