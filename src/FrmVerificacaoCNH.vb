@@ -15,7 +15,7 @@ Public Class FrmVerificacaoCNH
 
         ' The same cutoff as VerificarValidadeCNH: the day one month from now, left out.
         If classMySQL.ConsultarParametros("SELECT `id`, `nome`, `cnh`, `categoria`, `dataEmissao`, `dataVencimento` FROM `colaborador` " & _
-                                          "WHERE `dataVencimento` IS NOT NULL AND `dataVencimento` < @p0 ORDER BY `dataVencimento`, `nome`", _
+                                          "WHERE `dataVencimento` IS NOT NULL AND `dataVencimento` <> '' AND `dataVencimento` < @p0 ORDER BY `dataVencimento`, `nome`", _
                                           rs, Format(DateTime.Now.AddMonths(1), "yyyy-MM-dd")) Then
 
             While rs.EOF = False
