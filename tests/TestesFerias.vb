@@ -224,6 +224,36 @@ Public Class TestesFerias
     End Sub
 
     <Fact>
+    Public Sub FeriasCeresComAbonoOutrasMediasEProventoLancado()
+        Preparar("CERES")
+        Exec("DELETE FROM evento WHERE id = 98", "INSERT INTO evento (id, descricao, tipo_calculo, provento, valor) VALUES (98, 'Gratificação', 'V', 1, 200)")
+        Colaborador(7008, "Fabio Ceres", "3000", "2023-01-01", 0)
+        Exec("INSERT INTO folha_det (ano_mes, id_colaborador, id_evento, descricao, quantidade, valor, mes_ano_formatado, base_adicional_ferias) VALUES (202305, 7008, 50, 'Ajuda de Custo', 1, 1200, '05/2023', 1)")
+        Dim f = AbrirFerias(7008, #7/1/2024#, 20)
+        Try
+            f.chkAbono.Checked = True
+            f.TabControl1.SelectedTab = f.TabPage1
+            f.txtCodigoEvento.Text = "98"
+            Disparar(f.txtCodigoEvento, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            Assert.Equal("Provento", f.lblTipoOperacao.Text)
+            f.rbValorEvento.Checked = True
+            f.btnAdicionar.PerformClick()
+
+            Using d As New Dialogos(DialogResult.Yes)
+                f.btnCalcular.PerformClick()
+            End Using
+
+            ' other variable averages: 1.200,00 / 12 = 100,00 a month, 20 vacation days and 10 abono days of it
+            Assert.Equal(66.66D, Linha(844, 202407))
+            Assert.Equal(33.33D, Linha(843, 202407))
+            ' the earning typed in goes to the month's payroll as an earning
+            Assert.Equal("P", Valor("SELECT tipo FROM folha_det WHERE id_evento = 98 AND tipo_processamento = 'Férias'"))
+        Finally
+            f.btFechar.PerformClick()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub HistoricoEMediasDasFerias()
         Preparar("")
         Colaborador(7005, "Davi Historico", "2000", "2022-01-10", 0)

@@ -84,4 +84,28 @@ Public Class TestesJanelaPrincipal
         Assert.Equal({"ANA"}, listados.ToArray())
     End Sub
 
+    <Fact>
+    Public Sub ValidadeCNHEmBrancoNaoAvisa()
+        Limpar("colaborador")
+        Exec("INSERT INTO colaborador (id, nome, cnh, categoria, dataVencimento) VALUES (4, 'DIEGO', '444', 'B', '0000-00-00')")
+        Dim listados As New List(Of String)
+        Using relogio As New Timer With {.Interval = 50}
+            AddHandler relogio.Tick, Sub()
+                                         For Each f In Application.OpenForms.OfType(Of FrmVerificacaoCNH).ToList()
+                                             listados.Add("aviso")
+                                             listados.AddRange(f.lv.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
+                                             f.Close()
+                                         Next
+                                     End Sub
+            relogio.Start()
+            Using frm As New frmPrincipal
+                frm.VerificarValidadeCNH()
+                ' with a licence that does expire, the window lists only that one
+                Exec("INSERT INTO colaborador (id, nome, cnh, categoria, dataVencimento) VALUES (1, 'ANA', '111', 'B', '" & Format(Today.AddDays(10), "yyyy-MM-dd") & "')")
+                frm.VerificarValidadeCNH()
+            End Using
+        End Using
+        Assert.Equal({"aviso", "ANA"}, listados.ToArray())
+    End Sub
+
 End Class
