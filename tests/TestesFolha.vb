@@ -525,6 +525,23 @@ Public Class TestesFolha
     End Sub
 
     <Fact>
+    Public Sub EventoFixoTrocarParaAutonomoEsvaziaALista()
+        TabelasDoMes()
+        Limpar("fechamento_competencia")
+        Exec("INSERT INTO fechamento_competencia (ano, mes, fechado) VALUES (2025, '03', 0)",
+             "INSERT INTO colaborador_evento (id_colaborador, id_evento, descricao, quantidade, valor, tipo, tipo_calculo, fixo, ano_mes) VALUES (104, 13, 'Hora Extra 50%', 2, 0, 'P', 'P', 1, '202503')")
+        Colaborador(104, "Davi", "2530", "2020-01-02")
+        Using d As New Dialogos(DialogResult.Yes), frm As New FrmEventosFixo
+            frm.Show()
+            frm.Localizar(104)
+            Assert.Equal(1, frm.lv.Items.Count)
+            ' the code is cleared, and the employee's list with it: no row is left to delete with an empty code
+            frm.rbAutonomo.Checked = True
+            Assert.Equal(0, frm.lv.Items.Count)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AutonomoComEventoDoMesCalculaReciboELiquido()
         TabelasDoMes()
         Limpar("autonomo", "autonomo_evento", "lancamento_Autonomo", "lancamento_Autonomo_det", "empresa")
