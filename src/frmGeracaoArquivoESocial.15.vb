@@ -69,9 +69,9 @@ Partial Public Class frmGeracaoArquivoESocial
             If Consultar(cmd, rsLocal, True, True) Then
                 If (Not rsLocal.EOF) Then
                     nat_juridica = Replace(rsLocal.Fields("nat_juridica").Value, "-", "")
-                    ' When this check holds, the employer is identified by the 8-digit CNPJ root
-                    ' (first 8 characters); otherwise the full trimmed CNPJ is used.
-                    If InStr(tpAmbS_1015, nat_juridica) = 1 Then
+                    ' When the code is one of the list, the employer is identified by the 8-digit CNPJ root
+                    ' (first 8 characters); otherwise, an empty code too, the full trimmed CNPJ is used.
+                    If nat_juridica <> String.Empty AndAlso InStr(tpAmbS_1015, nat_juridica) > 0 Then
                         nrInsc = Strings.Mid(rsLocal.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         nrInsc = rsLocal.Fields("cnpj").Value.ToString.Trim

@@ -115,10 +115,9 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' Dashes are removed so the code can be compared with the digit-only list.
                     nat_juridica = Replace(campo.Fields("nat_juridica").Value, "-", "")
 
-                    ' InStr returns 1 only when nat_juridica matches at the very start of
-                    ' lista_nat_juridica. In that case only the first 8 characters of the CNPJ are
-                    ' kept.
-                    If InStr(lista_nat_juridica, nat_juridica) = 1 Then
+                    ' When nat_juridica is one of lista_nat_juridica, only the first 8 characters of
+                    ' the CNPJ are kept; otherwise, an empty code too, the full CNPJ.
+                    If nat_juridica <> String.Empty AndAlso InStr(lista_nat_juridica, nat_juridica) > 0 Then
                         cnpj_empregador = Mid(campo.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         cnpj_empregador = (campo.Fields("cnpj").Value).ToString.Trim
@@ -158,11 +157,11 @@ Partial Public Class frmGeracaoArquivoESocial
             sql &= "Where f.id_colaborador = " & vIdColaborador & " "
 
             If vindApuracao = 0 Then
-                ' Monthly runs match ano_mes against the whole period. Other runs match only its
-                ' first 4 characters.
+                ' Monthly runs match ano_mes against the whole period. Other runs match the year,
+                ' its first 4 characters.
                 sql &= "And fo.ano_mes = '" & EscaparSql(vperApur) & "' "
             Else
-                sql &= "And fo.ano_mes = '" & EscaparSql(Mid(vperApur, 1, 4)) & "' "
+                sql &= "And Left(fo.ano_mes, 4) = '" & EscaparSql(Mid(vperApur, 1, 4)) & "' "
             End If
 
             sql &= "And descricao = 'FGTS' "
