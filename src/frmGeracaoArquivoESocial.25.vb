@@ -197,7 +197,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' Assumes the first 10 characters are dd/MM/yyyy and rearranges them to
                     ' yyyy-MM-dd, so 25/03/1990 becomes 1990-03-25. The same rearrangement is
                     ' applied to the start date below.
-                    vDataDeNascimento = Mid(vDataDeNascimento, 7, 4) & "-" & Mid(vDataDeNascimento, 4, 2) & "-" & Mid(vDataDeNascimento, 1, 2)
+                    If vDataDeNascimento <> String.Empty Then vDataDeNascimento = Mid(vDataDeNascimento, 7, 4) & "-" & Mid(vDataDeNascimento, 4, 2) & "-" & Mid(vDataDeNascimento, 1, 2)
 
                     vPaisDeNascimento = rst.Fields("paisNascto").Value.ToString.Trim
                     vNacionalidadeCodigo = rst.Fields("paisNac").Value.ToString.Trim
@@ -239,7 +239,7 @@ Partial Public Class frmGeracaoArquivoESocial
                         vTemDependente = 1
                     End If
                     vDataInicio = Mid(rst.Fields("dtInicio").Value.ToString.Trim, 1, 10)
-                    vDataInicio = Mid(vDataInicio, 7, 4) & "-" & Mid(vDataInicio, 4, 2) & "-" & Mid(vDataInicio, 1, 2)
+                    If vDataInicio <> String.Empty Then vDataInicio = Mid(vDataInicio, 7, 4) & "-" & Mid(vDataInicio, 4, 2) & "-" & Mid(vDataInicio, 1, 2)
                     vNomeCargo = rst.Fields("nmCargo").Value.ToString.Trim
                     ' CBO is padded to six digits.
                     vCboCargo = rst.Fields("CBOCargo").Value.ToString.Trim.PadLeft(6, "0")

@@ -194,7 +194,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' are rearranged to yyyy-MM-dd, e.g. "dd/MM/yyyy hh:mm:ss" becomes
                     ' "yyyy-MM-dd".
                     vDataDemissao = Mid(vRs.Fields("dtTerm").Value.ToString.Trim, 1, 10)
-                    vDataDemissao = Mid(vDataDemissao, 7, 4) & "-" & Mid(vDataDemissao, 4, 2) & "-" & Mid(vDataDemissao, 1, 2)
+                    If vDataDemissao <> String.Empty Then vDataDemissao = Mid(vDataDemissao, 7, 4) & "-" & Mid(vDataDemissao, 4, 2) & "-" & Mid(vDataDemissao, 1, 2)
                     vIdeDmDev = vRs.Fields("ideDmDev").Value.ToString.Trim
                     vCodRubr = vRs.Fields("codRubr").Value.ToString.Trim
                     vVrRubr = vRs.Fields("vrRubr").Value.ToString.Trim
