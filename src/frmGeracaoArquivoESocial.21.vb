@@ -123,6 +123,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     cpfTrab = DesFormatar(rst.Fields("cpfTrab").Value.ToString.Trim)
                     If cpfTrab.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                        rst.Close()
                         Return False
                     End If
                     matricula = rst.Fields("matricula").Value.ToString.Trim
@@ -224,6 +225,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     VersaoAplicativo = IIf(IsDBNull(rst.Fields("prefixo").Value), "", rst.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    rst.Close()
                     Return False
                 End If
             End If

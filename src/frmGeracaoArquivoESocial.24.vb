@@ -142,6 +142,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vCpfTrab = DesFormatar(rst.Fields("cpfTrab").Value.ToString.Trim)
                     If vCpfTrab.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                        rst.Close()
                         Return False
                     End If
                     vMatricula = rst.Fields("matricula").Value.ToString.Trim
@@ -288,6 +289,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vVerProc = IIf(IsDBNull(rst.Fields("prefixo").Value), "", rst.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    rst.Close()
                     Return False
                 End If
             End If

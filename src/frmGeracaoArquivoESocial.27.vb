@@ -186,6 +186,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' The CPF must be exactly 11 characters after formatting is stripped.
                     If vCpfColaborador.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Folha.Net")
+                        vRs.Close()
                         Return False
                     End If
 
@@ -317,6 +318,7 @@ Partial Public Class frmGeracaoArquivoESocial
 
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Folha.Net")
+                    vRs.Close()
                     Return False
                 End If
 

@@ -145,6 +145,7 @@ Partial Public Class frmGeracaoArquivoESocial
                         ' characters.
                         If sCPF_trabalhador.Trim.Length <> 11 Then
                             MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                            dt_Sql.Close()
                             Return False
                         End If
                         sNIS_Trabalhador = dt_Sql("nisTrab").Value.ToString.Trim
@@ -206,6 +207,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vverproc = IIf(IsDBNull(dt_Sql("prefixo").Value), "", dt_Sql("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    dt_Sql.Close()
                     Return False
                 End If
             End If

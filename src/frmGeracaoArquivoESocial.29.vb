@@ -140,6 +140,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' file is written.
                     If cpfBeneficiario.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                        Rst.Close()
                         Return False
                     End If
                     idFolha = Rst.Fields("ideDmDev").Value.ToString.Trim
@@ -213,6 +214,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' A missing configuration row stops the run. A failed query goes on with an
                     ' empty environment.
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    Rst.Close()
                     Return False
                 End If
             End If
