@@ -154,23 +154,29 @@ Public Class TestesESocial
 
     ''' <summary>
     ''' An employer whose legal nature is in the list of the natures that send the CNPJ root, but not first in it,
-    ''' sends the eight-digit root as nrInsc.
+    ''' sends the eight-digit root as nrInsc; one with no legal nature sends the whole CNPJ.
     ''' </summary>
     <Theory>
-    <InlineData(1, "1000", "nrInsc_9=12345678")>
-    <InlineData(2, "1005", "nrInsc_9=12345678")>
-    <InlineData(3, "1010", "nrInsc_9=12345678")>
-    <InlineData(4, "1020", "nrInsc_9=12345678")>
-    <InlineData(5, "1030", "nrInsc_9=12345678")>
-    <InlineData(8, "1210", "nrInsc_13=12345678")>
-    <InlineData(10, "1280", "nrInsc_13=12345678")>
-    <InlineData(11, "1298", "nrInsc_11=12345678")>
-    <InlineData(12, "1299", "nrInsc_11=12345678")>
-    <InlineData(14, "2190", "nrInsc_9=12345678")>
-    <InlineData(15, "2200", "nrInsc_11=12345678")>
-    <InlineData(17, "2206", "nrInsc_11=12345678")>
-    Public Sub NaturezaDaListaEnviaARaizDoCnpj(ByVal item As Integer, ByVal codigo As String, ByVal campo As String)
-        Exec("UPDATE empresa SET nat_juridica = '1040'")
+    <InlineData(1, "1000", "1040", "nrInsc_9=12345678")>
+    <InlineData(2, "1005", "1040", "nrInsc_9=12345678")>
+    <InlineData(3, "1010", "1040", "nrInsc_9=12345678")>
+    <InlineData(4, "1020", "1040", "nrInsc_9=12345678")>
+    <InlineData(5, "1030", "1040", "nrInsc_9=12345678")>
+    <InlineData(8, "1210", "1040", "nrInsc_13=12345678")>
+    <InlineData(10, "1280", "1040", "nrInsc_13=12345678")>
+    <InlineData(11, "1298", "1040", "nrInsc_11=12345678")>
+    <InlineData(12, "1299", "1040", "nrInsc_11=12345678")>
+    <InlineData(14, "2190", "1040", "nrInsc_9=12345678")>
+    <InlineData(15, "2200", "1040", "nrInsc_11=12345678")>
+    <InlineData(17, "2206", "1040", "nrInsc_11=12345678")>
+    <InlineData(20, "2230", "104-0", "nrInsc_11=12345678")>
+    <InlineData(23, "2299", "104-0", "nrInsc_11=12345678")>
+    <InlineData(24, "2300", "104-0", "nrInsc_11=12345678")>
+    <InlineData(25, "2306", "104-0", "nrInsc_11=12345678")>
+    <InlineData(26, "2399", "", "nrInsc_11=12345678000195")>
+    <InlineData(28, "5002", "104-0", "nrInsc=12345678")>
+    Public Sub NaturezaDaListaEnviaARaizDoCnpj(ByVal item As Integer, ByVal codigo As String, ByVal natureza As String, ByVal campo As String)
+        Exec("UPDATE empresa SET nat_juridica = '" & natureza & "'")
         Gerar(item)
         Assert.Contains(campo, ArquivoGerado(codigo).Split(vbCrLf.ToCharArray))
     End Sub
@@ -474,6 +480,29 @@ Public Class TestesESocial
     Public Sub PastaComApostrofoGuardaOEventoGerado()
         Gerar(14, Sub(frm) frm.Diretorio = Path.Combine(pasta, "Arquivos d'Ávila"))
         Assert.Contains("INCLUIRS2190", ArquivoGerado("2190"))
+    End Sub
+
+    <Fact>
+    Public Sub GeraORetornoDoAfastamento()
+        Gerar(20, Sub(frm) frm.rbRetorno2230.Checked = True)
+        Assert.Contains("dtTermAfast_53=" & diaDoMes, ArquivoGerado("2230"))
+    End Sub
+
+    <Fact>
+    Public Sub AvisoPrevioSemDataNaoEEnviado()
+        Exec("INSERT INTO eventosEsocial (id, evento, status, identificador, evento_arquivo_esocial, Observacao) VALUES (90, 'S-2250 - Aviso Prévio', 'Enviado', '7', '2250', '')")
+        Assert.Contains(Gerar(22), Function(m) m.Contains("Data de demissão não localizada"))
+    End Sub
+
+    <Fact>
+    Public Sub ExcluiPeloS3000OPeriodoAnual()
+        Using d As New Dialogos(DialogResult.OK), frm As New frmGeracaoArquivoESocial
+            frm.Diretorio = Path.Combine(pasta, "ArquivosGerados")
+            frm.GerarS3000("S-1200", "1.2.0000000000000000001", "", "7", Year(Today) & "13")
+        End Using
+        Dim tx2 = ArquivoGerado("3000")
+        Assert.Contains("indApuracao_17=2", tx2)
+        Assert.Contains("perApur_18=" & Year(Today) & vbCrLf, tx2)
     End Sub
 
 End Class
