@@ -113,7 +113,7 @@ Partial Public Class frmGeracaoArquivoESocial
                         ' The CNPJ is cut to its first 8 characters only when the code is in the list.
                         ' Otherwise the full trimmed CNPJ is used. When nat_juridica is empty,
                         ' nrInsc is written blank.
-                        If InStr("," & strListaNaturezaJuridica & ",", "," & vNaturezaJuridica & ",") > 0 Then
+                        If InStr("," & strListaNaturezaJuridica & ",", "," & Replace(vNaturezaJuridica, "-", "") & ",") > 0 Then
                             sCNPJ_Empresa = Mid(dt_Sql("cnpj").Value.ToString.Trim, 1, 8)
                         Else
                             sCNPJ_Empresa = dt_Sql("cnpj").Value.ToString.Trim

@@ -72,7 +72,7 @@ Partial Public Class frmGeracaoArquivoESocial
                         ' Only when vNaturez is one of the listed codes are the first eight
                         ' CNPJ characters used, both as the inscription and as the stored value.
                         ' Any other code uses the full CNPJ and the formatted CNPJ.
-                        If Array.IndexOf(vJuditicas.Split(","c), vNaturez.Trim) >= 0 Then
+                        If Array.IndexOf(vJuditicas.Split(","c), Replace(vNaturez, "-", "").Trim) >= 0 Then
                             strCodigoUnico = Mid(rs("cnpj").Value.ToString.Trim, 1, 8)
                             vCNPJFMT = Mid(rs("cnpj").Value.ToString.Trim, 1, 8)
                         Else

@@ -157,7 +157,7 @@ Public Class TestesESocial
     ''' sends the eight-digit root as nrInsc; one with no legal nature sends the whole CNPJ.
     ''' </summary>
     <Theory>
-    <InlineData(1, "1000", "1040", "nrInsc_9=12345678")>
+    <InlineData(1, "1000", "104-0", "nrInsc_9=12345678")>
     <InlineData(2, "1005", "1040", "nrInsc_9=12345678")>
     <InlineData(3, "1010", "1040", "nrInsc_9=12345678")>
     <InlineData(4, "1020", "1040", "nrInsc_9=12345678")>
