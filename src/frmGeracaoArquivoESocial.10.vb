@@ -761,6 +761,7 @@ Partial Public Class frmGeracaoArquivoESocial
         Catch ex As Exception
             ' Any exception, including those from CInt and Mid on malformed data, ends here with
             ' False.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

@@ -489,7 +489,8 @@ Partial Public Class frmGeracaoArquivoESocial
 
         Catch ex As Exception
             ' Parse failures from CInt or CDate end up here. If the exception came during writing,
-            ' file 1 stays open until the next call closes it.
+            ' file 1 is closed here.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

@@ -725,7 +725,8 @@ Partial Public Class frmGeracaoArquivoESocial
 
         Catch ex As Exception
             ' Any unexpected error, including errors from file writes or conversions, ends up
-            ' here. File number 1 may stay open, and the next call closes it before writing.
+            ' here. File number 1 is closed if it is still open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

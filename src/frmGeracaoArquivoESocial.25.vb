@@ -686,7 +686,8 @@ Partial Public Class frmGeracaoArquivoESocial
             Return True
         Catch ex As Exception
             ' Any exception not handled above, such as a CDate or CInt on bad data, ends here.
-            ' File number 1 may still be open and is closed at the start of the next call.
+            ' File number 1 is closed if it is still open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

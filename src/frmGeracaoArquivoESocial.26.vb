@@ -552,6 +552,7 @@ Partial Public Class frmGeracaoArquivoESocial
         Catch ex As Exception
             ' Any exception, including the conversion errors noted above, ends here, and the
             ' method returns False without a database record.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

@@ -571,7 +571,8 @@ Partial Public Class frmGeracaoArquivoESocial
 
         Catch ex As Exception
             ' Unexpected errors, such as bad CInt or CDate input or IO failures, end here. File
-            ' number 1 may stay open, and the next call closes it at the start.
+            ' number 1 is closed if it is still open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message(), "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

@@ -421,6 +421,7 @@ Partial Public Class frmGeracaoArquivoESocial
             End If
 
         Catch ex As Exception
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

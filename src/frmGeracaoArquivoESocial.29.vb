@@ -425,6 +425,7 @@ Partial Public Class frmGeracaoArquivoESocial
         Catch ex As Exception
 
             ' Any other exception is only shown to the user, and the function returns False.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
 

@@ -594,8 +594,9 @@ Partial Public Class frmGeracaoArquivoESocial
             GerarS5003 = True
 
         Catch ex As Exception
-            ' Any exception still unhandled ends here. File number 1 may be left open; the
-            ' FileClose before FileOpen covers that on the next call.
+            ' Any exception still unhandled ends here. File number 1 is closed if it is still
+            ' open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             GerarS5003 = False
         End Try

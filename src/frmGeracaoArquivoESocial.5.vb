@@ -542,6 +542,7 @@ Partial Public Class frmGeracaoArquivoESocial
         Catch ex As Exception
             ' Any exception not handled above ends here, including the CBool and CInt conversion
             ' failures, and the function returns False.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

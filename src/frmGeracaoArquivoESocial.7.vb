@@ -531,7 +531,8 @@ Partial Public Class frmGeracaoArquivoESocial
 
         Catch ex As Exception
             ' Any exception, including a failed Integer conversion above, ends here with False.
-            ' Handle 1 may stay open until the next call closes it.
+            ' Handle 1 is closed if it is still open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

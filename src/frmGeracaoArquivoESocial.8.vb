@@ -513,8 +513,9 @@ Partial Public Class frmGeracaoArquivoESocial
 
             Return True
         Catch ex As Exception
-            ' Any exception, including failed conversions, ends here. File number 1 may stay open
-            ' until the next call closes it.
+            ' Any exception, including failed conversions, ends here. File number 1 is closed if
+            ' it is still open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

@@ -519,7 +519,8 @@ Partial Public Class frmGeracaoArquivoESocial
             GerarS1020 = True
         Catch ex As Exception
             ' Any exception, including CInt and Mid failures above, ends here with False and no
-            ' log row. Handle 1 may remain open until the next call clears it.
+            ' log row. Handle 1 is closed if it is still open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             GerarS1020 = False
         End Try
