@@ -99,6 +99,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' The union CNPJ must be exactly 14 characters after trimming.
                     If cnpjSindic.Trim.Length <> 14 Then
                         MsgBox("Cnpj do sindicato em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                        rsLocal.Close()
                         Exit Function
                     End If
                     vlrContribSind = rsLocal.Fields("vlrContribSind").Value.ToString.Trim

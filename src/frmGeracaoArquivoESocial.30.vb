@@ -172,6 +172,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     cpf_trabaldor = DesFormatar((campo.Fields("cpfTrab").Value).ToString.Trim)
                     If cpf_trabaldor.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                        campo.Close()
                         GerarS5003 = False
                         Exit Function
                     End If
@@ -255,6 +256,7 @@ Partial Public Class frmGeracaoArquivoESocial
                 Else
 
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    campo.Close()
                     GerarS5003 = False
                     Exit Function
 
