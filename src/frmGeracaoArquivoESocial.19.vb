@@ -162,10 +162,10 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' Dashes are removed so the code can be compared against the list of plain
                     ' digit codes.
                     mCodigoNaturezaJuridica = Replace(mRs("nat_juridica").Value, "-", "")
-                    ' mCnpj keeps only the first 8 characters when InStr returns 1, meaning the
-                    ' code starts the list string; otherwise the whole value is kept. That length
-                    ' decides the layout of the ID at 403.
-                    If InStr(mNaturezasJuridicas, mCodigoNaturezaJuridica) = 1 Then
+                    ' mCnpj keeps only the first 8 characters when the code is one of the list;
+                    ' otherwise, an empty code too, the whole value is kept. That length decides
+                    ' the layout of the ID at 403.
+                    If mCodigoNaturezaJuridica <> String.Empty AndAlso InStr(mNaturezasJuridicas, mCodigoNaturezaJuridica) > 0 Then
                         mCnpj = Mid(mRs("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         mCnpj = mRs("cnpj").Value.ToString.Trim
@@ -221,10 +221,12 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' A CPF has 11 digits once punctuation is removed.
                     If mCpfEmpregado.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                        mRs.Close()
                         Return False
                     End If
                 Else
                     MsgBox("Colaborador não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    mRs.Close()
                     Return False
                 End If
                 ' Matricula is the collaborator id, the same value as vIdColaborador.
@@ -248,11 +250,13 @@ Partial Public Class frmGeracaoArquivoESocial
                 mLogradouro = mRs("descricao_logradouro").Value.ToString.Trim
                 mNumeroEmpresa = mRs("numero").Value.ToString.Trim
                 mCepEmpresa = DesFormatar(mRs("cep").Value.ToString.Trim)
+                mIdMunicipio = mRs("id_municipio").Value.ToString.Trim
                 mDescricaoEstado = DesFormatar(mRs("descricao_estado").Value.ToString.Trim)
                 mCnpjEmpresa = DesFormatar(mRs("cnpj").Value.ToString.Trim)
                 ' A CNPJ has 14 digits once punctuation is removed.
                 If mCnpjEmpresa.Trim.Length <> 14 Then
                     MsgBox("Cnpj do local do acidente em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    mRs.Close()
                     Return False
                 End If
                 mCodigoParteAtingida = DesFormatar(mRs("codigo_parteAtingida").Value.ToString.Trim)
@@ -476,6 +480,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     mPrefixoArq = IIf(IsDBNull(mRs("prefixo").Value), "", mRs("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    mRs.Close()
                     Return False
                 End If
             End If
@@ -491,7 +496,7 @@ Partial Public Class frmGeracaoArquivoESocial
                 mPrefixoArq = "1"
             End If
 
-            ' File number 1 may still be open from an earlier run that ended in an exception;
+            ' File number 1 may still be open if an earlier call stopped midway;
             ' FileOpen below fails if that number is in use, and errors from the close are
             ' ignored.
             Try
@@ -693,12 +698,12 @@ Partial Public Class frmGeracaoArquivoESocial
                     mRs.Close()
                 End If
 
-                ' The found protocol only decides whether this line is written; the value written
-                ' after "=" is empty.
+                ' The found protocol decides whether this line is written and is the value written
+                ' after "=".
                 If mNumeroAcidente <> String.Empty Then
                     'CatOriginal
                     '* Número normal de registro do acidente original
-                    mComando = "nrRecCatOrig_65="
+                    mComando = "nrRecCatOrig_65=" & mNumeroAcidente
                     PrintLine(1, TAB(0), mComando)
                 End If
 
@@ -795,10 +800,10 @@ Partial Public Class frmGeracaoArquivoESocial
             mSql = mSql & ") Values ( "
             mSql = mSql & "'" & CStr(vIdColaborador) & "', "
             mSql = mSql & "'" & mEscaparSql(mIdVaucher) & "', "
-            ' dataAfastamento is not among the checked fields. An empty or unparsable value throws
-            ' here, after the event was already sent, so no row is inserted and the outer handler
-            ' shows the error.
-            mSql = mSql & "'" & Format(CDate(mDataAfastamento), "yyyy-MM-dd") & "', "
+            ' dataAfastamento is not among the checked fields. An empty value is stored as NULL; an
+            ' unparsable value throws here, after the event was already sent, so no row is inserted
+            ' and the outer handler shows the error.
+            mSql = mSql & If(mDataAfastamento = String.Empty, "NULL, ", "'" & Format(CDate(mDataAfastamento), "yyyy-MM-dd") & "', ")
             mSql = mSql & "'" & mEscaparSql(usuario.login) & "', "
             mSql = mSql & "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
             mSql = mSql & "'" & mEscaparSql(mArquivoXmlGerado) & "', "
@@ -845,8 +850,9 @@ Partial Public Class frmGeracaoArquivoESocial
             Return True
             '
         Catch ex As Exception
-            ' Any exception from parsing, conversion or file access ends here. File number 1 may
-            ' stay open until the next FileClose(1).
+            ' Any exception from parsing, conversion or file access ends here. File number 1 is
+            ' closed if it is still open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message,
                             "Erro",
                             MessageBoxButtons.OK,

@@ -177,6 +177,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' here, before any other field is checked.
                     If voCpf.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", vbCritical + vbOKOnly, "Folha.Net")
+                        RsEmpresa.Close()
                         Return False
                     End If
                     voMatricula = (RsEmpresa.Fields("matricula").Value).ToString.Trim
@@ -343,6 +344,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vVersaoDoProcesso = IIf(IsDBNull(RsEmpresa.Fields("prefixo").Value), "", RsEmpresa.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", vbCritical + vbOKOnly, "Folha.Net")
+                    RsEmpresa.Close()
                     Return False
                 End If
             End If
@@ -803,7 +805,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' backslash inside a quoted literal as an escape by default.
                     vSQL = vSQL & "'" & Replace(Replace(usuario.login, "\", "\\"), "'", "''") & "', "
                     vSQL = vSQL & "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-                    vSQL = vSQL & "'" & Replace(vDiretorio, "\", "\\") & "', "
+                    vSQL = vSQL & "'" & Replace(Replace(vDiretorio, "\", "\\"), "'", "''") & "', "
                     vSQL = vSQL & "'" & NomeArquivo & "', "
                     vSQL = vSQL & "'" & vCodigoRetorno & "', "
                     vSQL = vSQL & "'" & Replace(Replace(vDescricaoRetorno, "\", "\\"), "'", "''") & "', "
@@ -848,8 +850,13 @@ Partial Public Class frmGeracaoArquivoESocial
                 End If
             End If
         Catch ex As Exception
-            ' Any unexpected exception is shown and returns False. If it happens while file 1 is
-            ' open, the file stays open until the close at the start of the next call.
+            ' Any unexpected exception is shown and returns False. File 1 is closed first in case
+            ' the exception happened while it was open.
+            Try
+                FileClose(1)
+            Catch exClose As Exception
+
+            End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

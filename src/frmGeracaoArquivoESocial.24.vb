@@ -81,10 +81,10 @@ Partial Public Class frmGeracaoArquivoESocial
             If Modulos.classMySQL.Consultar(strSql, rst) = True Then
                 If Not rst.EOF Then
                     ' Dashes are removed so the legal-nature code matches the list's form. When
-                    ' InStr finds it at position 1, nrInsc becomes the first 8 characters of the
+                    ' InStr finds it anywhere in the list, nrInsc becomes the first 8 characters of the
                     ' trimmed cnpj; otherwise it is the whole value.
                     vNatJurEmpresa = Replace(rst.Fields("nat_juridica").Value, "-", "")
-                    If InStr(vListaEstadoBrasilNatJurEmpresa, vNatJurEmpresa) = 1 Then
+                    If InStr(vListaEstadoBrasilNatJurEmpresa, vNatJurEmpresa) > 0 Then
                         vNrInsc = Mid(rst.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         vNrInsc = rst.Fields("cnpj").Value.ToString.Trim
@@ -142,6 +142,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vCpfTrab = DesFormatar(rst.Fields("cpfTrab").Value.ToString.Trim)
                     If vCpfTrab.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                        rst.Close()
                         Return False
                     End If
                     vMatricula = rst.Fields("matricula").Value.ToString.Trim
@@ -151,7 +152,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' rearranged by position into yyyy-MM-dd. perRef, the CDate on insert, and the
                     ' file all depend on this layout.
                     vDataDeslig = Mid(rst.Fields("dtDeslig").Value.ToString.Trim, 1, 10)
-                    vDataDeslig = Mid(vDataDeslig, 7, 4) + "-" + Mid(vDataDeslig, 4, 2) + "-" + Mid(vDataDeslig, 1, 2)
+                    If vDataDeslig <> String.Empty Then vDataDeslig = Mid(vDataDeslig, 7, 4) + "-" + Mid(vDataDeslig, 4, 2) + "-" + Mid(vDataDeslig, 1, 2)
                     vIndPagtoAvPrv = rst.Fields("indPagtoAPI").Value.ToString.Trim
                     vDtProjFimAvPrv = Mid(rst.Fields("dtProjFimAPI").Value.ToString.Trim, 1, 10)
                     vDtProjFimAvPrv = Mid(vDtProjFimAvPrv, 7, 4) + "-" + Mid(vDtProjFimAvPrv, 4, 2) + "-" + Mid(vDtProjFimAvPrv, 1, 2)
@@ -288,6 +289,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vVerProc = IIf(IsDBNull(rst.Fields("prefixo").Value), "", rst.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    rst.Close()
                     Return False
                 End If
             End If
@@ -675,7 +677,7 @@ Partial Public Class frmGeracaoArquivoESocial
             strSql += "'" & Format(CDate(vDataDeslig), "yyyy-MM-dd") & "', "
             strSql += "'" & Replace(Replace(classPrincipal.usuario.login, "\", "\\"), "'", "''") & "', "
             strSql += "'" & Format(DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-            strSql += "'" & Replace(vDiretorioGeracao, "\", "\\") & "', "
+            strSql += "'" & Replace(Replace(vDiretorioGeracao, "\", "\\"), "'", "''") & "', "
             strSql += "'" & NomeArquivo & "', "
             strSql += "'" & vcodigo_geracao & "', "
             strSql += "'" & Replace(Replace(vdescricao_geracao, "\", "\\"), "'", "''") & "', "
@@ -723,7 +725,8 @@ Partial Public Class frmGeracaoArquivoESocial
 
         Catch ex As Exception
             ' Any unexpected error, including errors from file writes or conversions, ends up
-            ' here. File number 1 may stay open, and the next call closes it before writing.
+            ' here. File number 1 is closed if it is still open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

@@ -95,11 +95,11 @@ Partial Public Class frmGeracaoArquivoESocial
             If Consultar(vSQL, rst, True, True) Then
                 If Not rst.EOF Then
                     ' The legal-nature code has its dashes removed before the lookup. When it is
-                    ' found at the start of vOperacao, only the first 8 characters of the CNPJ are
+                    ' found anywhere in vOperacao, only the first 8 characters of the CNPJ are
                     ' used; otherwise the whole trimmed CNPJ is kept.
                     vTipoInscricaoEmpresa = Replace(rst.Fields("nat_juridica").Value, "-", "")
 
-                    If InStr(vOperacao, vTipoInscricaoEmpresa) = 1 Then
+                    If InStr(vOperacao, vTipoInscricaoEmpresa) > 0 Then
                         vCnpjEmpresa = Mid(rst.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         vCnpjEmpresa = rst.Fields("cnpj").Value.ToString.Trim
@@ -125,6 +125,7 @@ Partial Public Class frmGeracaoArquivoESocial
             If Consultar(vSQL, rst, True, True) Then
                 If Not rst.EOF Then
                     MsgBox("Colaborador tem vínculo empregatício. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    rst.Close()
                     Return False
                 End If
             End If
@@ -161,6 +162,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' stops.
                     If vCpfTrabalhador.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                        rst.Close()
                         Return False
                     End If
                     ' Texts are cut to the lengths written to the file: name 70, street 100,
@@ -195,7 +197,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' Assumes the first 10 characters are dd/MM/yyyy and rearranges them to
                     ' yyyy-MM-dd, so 25/03/1990 becomes 1990-03-25. The same rearrangement is
                     ' applied to the start date below.
-                    vDataDeNascimento = Mid(vDataDeNascimento, 7, 4) & "-" & Mid(vDataDeNascimento, 4, 2) & "-" & Mid(vDataDeNascimento, 1, 2)
+                    If vDataDeNascimento <> String.Empty Then vDataDeNascimento = Mid(vDataDeNascimento, 7, 4) & "-" & Mid(vDataDeNascimento, 4, 2) & "-" & Mid(vDataDeNascimento, 1, 2)
 
                     vPaisDeNascimento = rst.Fields("paisNascto").Value.ToString.Trim
                     vNacionalidadeCodigo = rst.Fields("paisNac").Value.ToString.Trim
@@ -211,6 +213,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     If vCodigoMunicipio <> String.Empty Then
                         If vCodigoMunicipio.Trim.Length <> 7 Then
                             MsgBox("Código do município em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                            rst.Close()
                             Return False
                         End If
                     End If
@@ -220,6 +223,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     If vUfTrabalhador <> String.Empty Then
                         If vUfTrabalhador.Trim.Length <> 2 Then
                             MsgBox("UF em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                            rst.Close()
                             Return False
                         End If
                     End If
@@ -235,7 +239,7 @@ Partial Public Class frmGeracaoArquivoESocial
                         vTemDependente = 1
                     End If
                     vDataInicio = Mid(rst.Fields("dtInicio").Value.ToString.Trim, 1, 10)
-                    vDataInicio = Mid(vDataInicio, 7, 4) & "-" & Mid(vDataInicio, 4, 2) & "-" & Mid(vDataInicio, 1, 2)
+                    If vDataInicio <> String.Empty Then vDataInicio = Mid(vDataInicio, 7, 4) & "-" & Mid(vDataInicio, 4, 2) & "-" & Mid(vDataInicio, 1, 2)
                     vNomeCargo = rst.Fields("nmCargo").Value.ToString.Trim
                     ' CBO is padded to six digits.
                     vCboCargo = rst.Fields("CBOCargo").Value.ToString.Trim.PadLeft(6, "0")
@@ -385,6 +389,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vNomeSistema = IIf(IsDBNull(rst.Fields("prefixo").Value), "", rst.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    rst.Close()
                     Return False
                 End If
             End If
@@ -554,6 +559,7 @@ Partial Public Class frmGeracaoArquivoESocial
                         rst.MoveNext()
                     End While
                     PrintLine(1, TAB(0), "SALVARDEPENDENTE_50")
+                    rst.Close()
                 End If
             End If
 
@@ -635,7 +641,7 @@ Partial Public Class frmGeracaoArquivoESocial
             vSQL &= "'" & Format(CDate(vDataInicio), "yyyy-MM-dd") & "', "
             vSQL &= "'" & usuario.login & "', "
             vSQL &= "'" & Format(DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-            vSQL &= "'" & Replace(vDiretorio, "\", "\\") & "', "
+            vSQL &= "'" & Replace(Replace(vDiretorio, "\", "\\"), "'", "''") & "', "
             vSQL &= "'" & NomeArquivo & "', "
             vSQL &= "'" & vCodigoRetorno & "', "
             vSQL &= "'" & Replace(Replace(vDescricaoRetorno, "\", "\\"), "'", "''") & "', "
@@ -680,7 +686,8 @@ Partial Public Class frmGeracaoArquivoESocial
             Return True
         Catch ex As Exception
             ' Any exception not handled above, such as a CDate or CInt on bad data, ends here.
-            ' File number 1 may still be open and is closed at the start of the next call.
+            ' File number 1 is closed if it is still open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

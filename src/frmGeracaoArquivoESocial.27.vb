@@ -44,7 +44,7 @@ Partial Public Class frmGeracaoArquivoESocial
 
             Dim vRs As New ADODB.Recordset
             ' For these legal natures the employer is reported by the 8-digit CNPJ root instead of
-            ' the full CNPJ. The test is a substring search in this comma list.
+            ' the full CNPJ. The test looks for a whole entry of this comma list.
             Dim vNaturezasJuridicasDeOrgaoPublico As String = "1015,1040,1074,1104,1139,1163,1198,1252,1287,1317,1341"
             Dim vCabNaturezaJuridica As String = String.Empty
             Dim vCabTipoDeEntidade As String = "1"
@@ -97,7 +97,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' becomes "1015".
                     vCabNaturezaJuridica = Replace(vRs.Fields("nat_juridica").Value, "-", "")
 
-                    If InStr(vNaturezasJuridicasDeOrgaoPublico, vCabNaturezaJuridica) > 0 Then
+                    If InStr("," & vNaturezasJuridicasDeOrgaoPublico & ",", "," & vCabNaturezaJuridica & ",") > 0 Then
                         vCabNumeroInscricao = Mid(vRs.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         vCabNumeroInscricao = vRs.Fields("cnpj").Value.ToString.Trim
@@ -186,6 +186,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' The CPF must be exactly 11 characters after formatting is stripped.
                     If vCpfColaborador.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Folha.Net")
+                        vRs.Close()
                         Return False
                     End If
 
@@ -194,7 +195,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' are rearranged to yyyy-MM-dd, e.g. "dd/MM/yyyy hh:mm:ss" becomes
                     ' "yyyy-MM-dd".
                     vDataDemissao = Mid(vRs.Fields("dtTerm").Value.ToString.Trim, 1, 10)
-                    vDataDemissao = Mid(vDataDemissao, 7, 4) & "-" & Mid(vDataDemissao, 4, 2) & "-" & Mid(vDataDemissao, 1, 2)
+                    If vDataDemissao <> String.Empty Then vDataDemissao = Mid(vDataDemissao, 7, 4) & "-" & Mid(vDataDemissao, 4, 2) & "-" & Mid(vDataDemissao, 1, 2)
                     vIdeDmDev = vRs.Fields("ideDmDev").Value.ToString.Trim
                     vCodRubr = vRs.Fields("codRubr").Value.ToString.Trim
                     vVrRubr = vRs.Fields("vrRubr").Value.ToString.Trim
@@ -317,6 +318,7 @@ Partial Public Class frmGeracaoArquivoESocial
 
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Folha.Net")
+                    vRs.Close()
                     Return False
                 End If
 
@@ -514,7 +516,7 @@ Partial Public Class frmGeracaoArquivoESocial
             vSql = vSql & "'" & Format(CDate(vDataDemissao), "yyyy-MM-dd") & "', "
             vSql = vSql & "'" & usuario.login & "', "
             vSql = vSql & "'" & Format(DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-            vSql = vSql & "'" & Replace(vDiretorioGeracao, "\", "\\") & "', "
+            vSql = vSql & "'" & Replace(Replace(vDiretorioGeracao, "\", "\\"), "'", "''") & "', "
             vSql = vSql & "'" & NomeArquivo & "', "
             vSql = vSql & "'" & vCodigoArquivo & "', "
             ' Backslashes are doubled and single quotes are doubled so the text stays inside the
@@ -569,7 +571,8 @@ Partial Public Class frmGeracaoArquivoESocial
 
         Catch ex As Exception
             ' Unexpected errors, such as bad CInt or CDate input or IO failures, end here. File
-            ' number 1 may stay open, and the next call closes it at the start.
+            ' number 1 is closed if it is still open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message(), "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

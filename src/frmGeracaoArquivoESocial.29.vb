@@ -94,7 +94,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' as the inscription.
                     empresa_natureza = Replace(Rst.Fields("nat_juridica").Value, "-", "", , , CompareMethod.Binary)
                     'Verifica natureza jurídica
-                    If InStr(Natureza, empresa_natureza) = 1 Then
+                    If InStr("," & Natureza & ",", "," & empresa_natureza & ",") > 0 Then
                         NroIdEmpregador = Mid(Rst.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         NroIdEmpregador = Rst.Fields("cnpj").Value.ToString.Trim
@@ -140,6 +140,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' file is written.
                     If cpfBeneficiario.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                        Rst.Close()
                         Return False
                     End If
                     idFolha = Rst.Fields("ideDmDev").Value.ToString.Trim
@@ -213,6 +214,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' A missing configuration row stops the run. A failed query goes on with an
                     ' empty environment.
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    Rst.Close()
                     Return False
                 End If
             End If
@@ -373,7 +375,7 @@ Partial Public Class frmGeracaoArquivoESocial
             Consulta = Consulta & "'" & vEventoOrigem & "', "
             Consulta = Consulta & "'" & Replace(Replace(classPrincipal.usuario.login, "\", "\\"), "'", "''") & "', "
             Consulta = Consulta & "'" & Format(System.DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-            Consulta = Consulta & "'" & Replace(pDirArquivoEnvio, "\", "\\") & "', "
+            Consulta = Consulta & "'" & Replace(Replace(pDirArquivoEnvio, "\", "\\"), "'", "''") & "', "
             Consulta = Consulta & "'" & NomeArquivo & "', "
             Consulta = Consulta & "'" & pCodRet & "', "
             Consulta = Consulta & "'" & Replace(Replace(pDescRet, "\", "\\"), "'", "''") & "', "
@@ -423,6 +425,7 @@ Partial Public Class frmGeracaoArquivoESocial
         Catch ex As Exception
 
             ' Any other exception is only shown to the user, and the function returns False.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
 

@@ -115,10 +115,9 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' Dashes are removed so the code can be compared with the digit-only list.
                     nat_juridica = Replace(campo.Fields("nat_juridica").Value, "-", "")
 
-                    ' InStr returns 1 only when nat_juridica matches at the very start of
-                    ' lista_nat_juridica. In that case only the first 8 characters of the CNPJ are
-                    ' kept.
-                    If InStr(lista_nat_juridica, nat_juridica) = 1 Then
+                    ' When nat_juridica is one of lista_nat_juridica, only the first 8 characters of
+                    ' the CNPJ are kept; otherwise, an empty code too, the full CNPJ.
+                    If nat_juridica <> String.Empty AndAlso InStr(lista_nat_juridica, nat_juridica) > 0 Then
                         cnpj_empregador = Mid(campo.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         cnpj_empregador = (campo.Fields("cnpj").Value).ToString.Trim
@@ -158,11 +157,11 @@ Partial Public Class frmGeracaoArquivoESocial
             sql &= "Where f.id_colaborador = " & vIdColaborador & " "
 
             If vindApuracao = 0 Then
-                ' Monthly runs match ano_mes against the whole period. Other runs match only its
-                ' first 4 characters.
+                ' Monthly runs match ano_mes against the whole period. Other runs match the year,
+                ' its first 4 characters.
                 sql &= "And fo.ano_mes = '" & EscaparSql(vperApur) & "' "
             Else
-                sql &= "And fo.ano_mes = '" & EscaparSql(Mid(vperApur, 1, 4)) & "' "
+                sql &= "And Left(fo.ano_mes, 4) = '" & EscaparSql(Mid(vperApur, 1, 4)) & "' "
             End If
 
             sql &= "And descricao = 'FGTS' "
@@ -173,6 +172,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     cpf_trabaldor = DesFormatar((campo.Fields("cpfTrab").Value).ToString.Trim)
                     If cpf_trabaldor.Trim.Length <> 11 Then
                         MsgBox("Cpf do colaborador em formato incorreto. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                        campo.Close()
                         GerarS5003 = False
                         Exit Function
                     End If
@@ -256,6 +256,7 @@ Partial Public Class frmGeracaoArquivoESocial
                 Else
 
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    campo.Close()
                     GerarS5003 = False
                     Exit Function
 
@@ -540,7 +541,7 @@ Partial Public Class frmGeracaoArquivoESocial
             sql &= "'" & EscaparSql(usuario.login) & "', "
             sql &= "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
             ' Backslashes are doubled because MySQL reads \ as an escape inside string literals.
-            sql &= "'" & Replace(dataFechamento, "\", "\\") & "', "
+            sql &= "'" & Replace(Replace(dataFechamento, "\", "\\"), "'", "''") & "', "
             sql &= "'" & NomeArquivo & "', "
             sql &= "'" & codigo_envio & "', "
             sql &= "'" & EscaparSql(descricao_envio) & "', "
@@ -595,8 +596,9 @@ Partial Public Class frmGeracaoArquivoESocial
             GerarS5003 = True
 
         Catch ex As Exception
-            ' Any exception still unhandled ends here. File number 1 may be left open; the
-            ' FileClose before FileOpen covers that on the next call.
+            ' Any exception still unhandled ends here. File number 1 is closed if it is still
+            ' open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             GerarS5003 = False
         End Try

@@ -67,13 +67,12 @@ Partial Public Class frmGeracaoArquivoESocial
             sql = "Select * From " & mySqlDataBase & ".`Empresa`"
             If Consultar(sql, rs, True, True) Then
                 If Not rs.EOF Then
-                    vNaturez = IIf(String.IsNullOrEmpty(rs("nat_juridica").Value), "", rs("nat_juridica").Value)
+                    vNaturez = IIf(IsDBNull(rs("nat_juridica").Value), "", rs("nat_juridica").Value)
                     If vNaturez <> String.Empty Then
-                        ' InStr returns 1 only when vNaturez matches the start of the list string.
-                        ' Only then are the first eight CNPJ characters used, both as the
-                        ' inscription and as the stored value. Any other position, or no match,
-                        ' uses the full CNPJ and the formatted CNPJ.
-                        If InStr(vJuditicas, vNaturez) = 1 Then
+                        ' Only when vNaturez is one of the listed codes are the first eight
+                        ' CNPJ characters used, both as the inscription and as the stored value.
+                        ' Any other code uses the full CNPJ and the formatted CNPJ.
+                        If Array.IndexOf(vJuditicas.Split(","c), Replace(vNaturez, "-", "").Trim) >= 0 Then
                             strCodigoUnico = Mid(rs("cnpj").Value.ToString.Trim, 1, 8)
                             vCNPJFMT = Mid(rs("cnpj").Value.ToString.Trim, 1, 8)
                         Else
@@ -179,6 +178,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     strInscricao = IIf(IsDBNull(rs("prefixo").Value), "", rs("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
+                    rs.Close()
                     Return False
                 End If
             End If
@@ -237,9 +237,6 @@ Partial Public Class frmGeracaoArquivoESocial
                 PrintLine(1, TAB(0), vCodigo_Evento)
 
                 vCodigo_Evento = "indConstr_19=" & vConstrutora
-                PrintLine(1, TAB(0), vCodigo_Evento)
-
-                vCodigo_Evento = "indDesFolha_20=" & vDesonerada
                 PrintLine(1, TAB(0), vCodigo_Evento)
 
                 vCodigo_Evento = "indDesFolha_20=" & vDesonerada
@@ -496,7 +493,7 @@ Partial Public Class frmGeracaoArquivoESocial
             sql = sql & "'" & Replace(Replace(usuario.login, "\", "\\"), "'", "''") & "', "
             sql = sql & "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
             ' The path's backslashes are doubled for the same reason.
-            sql = sql & "'" & Replace(vEnderecoArquivo, "\", "\\") & "', "
+            sql = sql & "'" & Replace(Replace(vEnderecoArquivo, "\", "\\"), "'", "''") & "', "
             sql = sql & "'" & NomeArquivo & "', "
             sql = sql & "'" & vCodigoRetorno & "', "
             sql = sql & "'" & Replace(Replace(vDescricaoRetorno, "\", "\\"), "'", "''") & "', "
@@ -545,6 +542,7 @@ Partial Public Class frmGeracaoArquivoESocial
         Catch ex As Exception
             ' Any exception not handled above ends here, including the CBool and CInt conversion
             ' failures, and the function returns False.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

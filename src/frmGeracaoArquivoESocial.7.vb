@@ -68,11 +68,11 @@ Partial Public Class frmGeracaoArquivoESocial
 
                     ' Hyphens are removed so a stored code such as "101-5" compares in the same
                     ' form as the list entries.
-                    vNatJuridicaCodigo = Replace(vRs.Fields("nat_juridica").Value, "-", "")
+                    vNatJuridicaCodigo = Replace(vRs.Fields("nat_juridica").Value & "", "-", "")
                     ' When the code matches, nrInsc is only the 8-digit CNPJ root and vNomeEmpresa
                     ' stays empty. Otherwise the full CNPJ is sent and the formatted CNPJ is what
                     ' the log row stores as inscricao.
-                    If InStr(vNatJuridicaDestaEmpresa, vNatJuridicaCodigo) = 1 Then
+                    If InStr(vNatJuridicaDestaEmpresa, vNatJuridicaCodigo) > 0 Then
                         vCnpjSede = Mid(vRs.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         vCnpjSede = vRs.Fields("cnpj").Value.ToString.Trim
@@ -171,6 +171,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vVersaoDoAplicativoDeGeracaoDll = IIf(IsDBNull(vRs.Fields("prefixo").Value), "", vRs.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", vbCritical, "Folha.Net")
+                    vRs.Close()
                     Return False
                 End If
             End If
@@ -480,7 +481,7 @@ Partial Public Class frmGeracaoArquivoESocial
             vSQL = vSQL & "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
             ' MySQL treats a backslash inside a string literal as an escape, so each backslash is
             ' doubled; C:\a is written as 'C:\\a'.
-            vSQL = vSQL & "'" & Replace(vLocalDoArquivoXml, "\", "\\") & "', "
+            vSQL = vSQL & "'" & Replace(Replace(vLocalDoArquivoXml, "\", "\\"), "'", "''") & "', "
             vSQL = vSQL & "'" & NomeArquivo & "', "
             vSQL = vSQL & "'" & vCodigoRetornoEsocial & "', "
             ' Quotes are doubled as well, because the reply text goes inside a quoted literal.
@@ -530,7 +531,8 @@ Partial Public Class frmGeracaoArquivoESocial
 
         Catch ex As Exception
             ' Any exception, including a failed Integer conversion above, ends here with False.
-            ' Handle 1 may stay open until the next call closes it.
+            ' Handle 1 is closed if it is still open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

@@ -60,7 +60,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' Hyphens are removed so a code such as "101-5" compares as "1015" against the
                     ' list.
                     StrNaturezaJuridica = Replace(Rst.Fields("nat_juridica").Value, "-", "", 1, -1, CompareMethod.Binary)
-                    If InStr(IndRaizes, StrNaturezaJuridica) = 1 Then
+                    If InStr(IndRaizes, StrNaturezaJuridica) > 0 Then
                         ' Only the 8-character CNPJ root is sent, e.g. 12345678 out of a 14-digit
                         ' number.
                         StrNumeroInscricao = Mid(Rst.Fields("cnpj").Value.ToString.Trim, 1, 8)
@@ -96,6 +96,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     StrNatRubr = Rst.Fields("codigo_tabela03").Value.ToString.Trim
                 Else
                     MsgBox("Rubrica não localizada. Não é possível prosseguir.", vbCritical + vbOKOnly, "Folha.Net")
+                    Rst.Close()
                     Return False
                 End If
             End If
@@ -181,6 +182,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     StrVersaoTpSage = IIf(IsDBNull(Rst.Fields("prefixo").Value) = True, "", Rst.Fields("prefixo").Value())
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", vbCritical + vbOKOnly, "Folha.Net")
+                    Rst.Close()
                     Return False
                 End If
             End If
@@ -466,7 +468,7 @@ Partial Public Class frmGeracaoArquivoESocial
             StrSql = StrSql & "'" & Format(DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "', "
             ' MySQL reads a backslash in a string literal as an escape, so each one in the Windows
             ' path is doubled to store the path unchanged.
-            StrSql = StrSql & "'" & Replace(StrNomeArquivoEnvio, "\", "\\") & "', "
+            StrSql = StrSql & "'" & Replace(Replace(StrNomeArquivoEnvio, "\", "\\"), "'", "''") & "', "
             StrSql = StrSql & "'" & NomeArquivo & "', "
             StrSql = StrSql & "'" & StrCodigoRetorno & "', "
             StrSql = StrSql & "'" & Replace(StrDescricaoRetorno, "'", "''") & "', "
@@ -511,8 +513,9 @@ Partial Public Class frmGeracaoArquivoESocial
 
             Return True
         Catch ex As Exception
-            ' Any exception, including failed conversions, ends here. File number 1 may stay open
-            ' until the next call closes it.
+            ' Any exception, including failed conversions, ends here. File number 1 is closed if
+            ' it is still open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try

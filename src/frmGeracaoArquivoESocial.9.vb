@@ -87,11 +87,11 @@ Partial Public Class frmGeracaoArquivoESocial
             vSQL = "Select * From " & mySqlDataBase & ".`Empresa`"
             If Consultar(vSQL, vRs, True, True) = True Then
                 If vRs.EOF = False Then
-                    vNaturezaJuridica = Replace(vRs.Fields("nat_juridica").Value, "-", "")
-                    ' Only a match at position 1 of the list counts. In that case nrInsc becomes
+                    vNaturezaJuridica = Replace(vRs.Fields("nat_juridica").Value & "", "-", "")
+                    ' A match with any entry of the list counts. In that case nrInsc becomes
                     ' the first 8 characters of the CNPJ; otherwise the full trimmed CNPJ is
                     ' written.
-                    If InStr(vNaturezasJuridicas, vNaturezaJuridica) = 1 Then
+                    If InStr("," & vNaturezasJuridicas & ",", "," & vNaturezaJuridica & ",") > 0 Then
                         vCnpjRazaoEstab = Mid(vRs.Fields("cnpj").Value.ToString.Trim, 1, 8)
                     Else
                         vCnpjRazaoEstab = vRs.Fields("cnpj").Value.ToString.Trim
@@ -195,6 +195,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     vVersaoSistema = IIf(IsDBNull(vRs.Fields("prefixo").Value), "", vRs.Fields("prefixo").Value)
                 Else
                     MsgBox("Ambiente não localizado. Não é possível prosseguir.", vbCritical, "Folha.Net")
+                    vRs.Close()
                     GerarS1020 = False
                     Exit Function
                 End If
@@ -473,7 +474,7 @@ Partial Public Class frmGeracaoArquivoESocial
             vSQL = vSQL & "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
             ' MySQL string literals treat the backslash as an escape, so Windows paths must have
             ' every backslash doubled. For example, C:\x becomes C:\\x.
-            vSQL = vSQL & "'" & Replace(vCaminhoArquivoGerado, "\", "\\") & "', "
+            vSQL = vSQL & "'" & Replace(Replace(vCaminhoArquivoGerado, "\", "\\"), "'", "''") & "', "
             vSQL = vSQL & "'" & NomeArquivo & "', "
             vSQL = vSQL & "'" & vRetornoCodigo & "', "
             ' Free text from the service can hold backslashes and quotes. Both are escaped so the
@@ -518,7 +519,8 @@ Partial Public Class frmGeracaoArquivoESocial
             GerarS1020 = True
         Catch ex As Exception
             ' Any exception, including CInt and Mid failures above, ends here with False and no
-            ' log row. Handle 1 may remain open until the next call clears it.
+            ' log row. Handle 1 is closed if it is still open.
+            Try : FileClose(1) : Catch : End Try
             MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
             GerarS1020 = False
         End Try

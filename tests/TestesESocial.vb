@@ -119,6 +119,7 @@ Public Class TestesESocial
     <InlineData(16, "2205", "dscLograd_31=Rua das Flores")>
     <InlineData(17, "2206", "cnpjSindCategProf_26=11222333000181")>
     <InlineData(18, "2210", "<hrAcid>1030</hrAcid>")>
+    <InlineData(18, "2210", "<codMunic>3550308</codMunic>")>
     <InlineData(19, "2220", "<nmMed>Dr. House</nmMed>")>
     <InlineData(20, "2230", "codMotAfast_19=01")>
     <InlineData(21, "2240", "docAval_110=CA 123")>
@@ -149,6 +150,52 @@ Public Class TestesESocial
         Assert.True(File.Exists(arquivo))
         Dim tx2 As String = File.ReadAllText(Replace(arquivo, "_as.XML", ".TX2"))
         Assert.Contains(campo, tx2)
+    End Sub
+
+    ''' <summary>
+    ''' An employer whose legal nature is in the list of the natures that send the CNPJ root, but not first in it,
+    ''' sends the eight-digit root as nrInsc; one with no legal nature sends the whole CNPJ.
+    ''' </summary>
+    <Theory>
+    <InlineData(1, "1000", "104-0", "nrInsc_9=12345678")>
+    <InlineData(2, "1005", "1040", "nrInsc_9=12345678")>
+    <InlineData(3, "1010", "1040", "nrInsc_9=12345678")>
+    <InlineData(4, "1020", "1040", "nrInsc_9=12345678")>
+    <InlineData(5, "1030", "1040", "nrInsc_9=12345678")>
+    <InlineData(8, "1210", "1040", "nrInsc_13=12345678")>
+    <InlineData(10, "1280", "1040", "nrInsc_13=12345678")>
+    <InlineData(11, "1298", "1040", "nrInsc_11=12345678")>
+    <InlineData(12, "1299", "1040", "nrInsc_11=12345678")>
+    <InlineData(14, "2190", "1040", "nrInsc_9=12345678")>
+    <InlineData(15, "2200", "1040", "nrInsc_11=12345678")>
+    <InlineData(17, "2206", "1040", "nrInsc_11=12345678")>
+    <InlineData(20, "2230", "104-0", "nrInsc_11=12345678")>
+    <InlineData(23, "2299", "104-0", "nrInsc_11=12345678")>
+    <InlineData(24, "2300", "104-0", "nrInsc_11=12345678")>
+    <InlineData(25, "2306", "104-0", "nrInsc_11=12345678")>
+    <InlineData(26, "2399", "", "nrInsc_11=12345678000195")>
+    <InlineData(28, "5002", "104-0", "nrInsc=12345678")>
+    Public Sub NaturezaDaListaEnviaARaizDoCnpj(ByVal item As Integer, ByVal codigo As String, ByVal natureza As String, ByVal campo As String)
+        Exec("UPDATE empresa SET nat_juridica = '" & natureza & "'")
+        Gerar(item)
+        Assert.Contains(campo, ArquivoGerado(codigo).Split(vbCrLf.ToCharArray))
+    End Sub
+
+    <Fact>
+    Public Sub S1000TrazIndDesFolhaUmaSoVez()
+        Gerar(1)
+        Assert.Single(ArquivoGerado("1000").Split(vbCrLf.ToCharArray), Function(l) l.StartsWith("indDesFolha_20="))
+    End Sub
+
+    ''' <summary>The payroll's advance goes out in its own payment only, not also in the payroll's.</summary>
+    <Fact>
+    Public Sub S1210PagaOAdiantamentoUmaSoVez()
+        Exec("INSERT INTO folha_det (id_colaborador, ano_mes, id_evento, descricao, quantidade, valor, tipo, dtPagto, base_inss) VALUES " &
+             "(7, '" & mes & "', 2, 'ADIANTAMENTO SALARIAL', 1, 1000, 'P', '" & diaDoMes & "', 0)")
+        Gerar(8)
+        Dim tx2 = ArquivoGerado("1210")
+        Assert.Contains("vrLiq_24=3000,00" & vbCrLf, tx2)
+        Assert.Contains("vrLiq_24=1000,00" & vbCrLf, tx2)
     End Sub
 
     ''' <summary>Queues an event as the other parts do: PendenteEnvio, the record's id as identificador.</summary>
@@ -413,6 +460,49 @@ Public Class TestesESocial
         Dim tx2 = File.ReadAllText(Replace(Valor("SELECT diretorio_geracao FROM arquivo_esocial_s_1210 WHERE matricula_colaborador = '7'"), "_as.XML", ".TX2"))
         Assert.Contains("perApur_7=" & Format(Today, "yyyy-MM"), tx2)
         Assert.Contains(campo, tx2)
+    End Sub
+
+    <Fact>
+    Public Sub S2200InformaADataDeOpcaoPeloFgts()
+        Gerar(15)
+        Assert.Contains("dtOpcFGTS_123=" & diaDoMes, ArquivoGerado("2200"))
+    End Sub
+
+    <Fact>
+    Public Sub S1270SomaSoAsBasesDosAvulsos()
+        Exec("UPDATE colaborador SET id_contrato = 1 WHERE id = 8",
+             "INSERT INTO folha_det (id_colaborador, ano_mes, id_evento, descricao, quantidade, valor, tipo, dtPagto, base_inss) VALUES (8, '" & mes & "', 1, 'SALARIO', 30, 2000, 'P', '" & diaDoMes & "', 1)")
+        Gerar(9)
+        Assert.Contains("vrBcCp00_18=3000.00", ArquivoGerado("1270"))
+    End Sub
+
+    <Fact>
+    Public Sub PastaComApostrofoGuardaOEventoGerado()
+        Gerar(14, Sub(frm) frm.Diretorio = Path.Combine(pasta, "Arquivos d'Ávila"))
+        Assert.Contains("INCLUIRS2190", ArquivoGerado("2190"))
+    End Sub
+
+    <Fact>
+    Public Sub GeraORetornoDoAfastamento()
+        Gerar(20, Sub(frm) frm.rbRetorno2230.Checked = True)
+        Assert.Contains("dtTermAfast_53=" & diaDoMes, ArquivoGerado("2230"))
+    End Sub
+
+    <Fact>
+    Public Sub AvisoPrevioSemDataNaoEEnviado()
+        Exec("INSERT INTO eventosEsocial (id, evento, status, identificador, evento_arquivo_esocial, Observacao) VALUES (90, 'S-2250 - Aviso Prévio', 'Enviado', '7', '2250', '')")
+        Assert.Contains(Gerar(22), Function(m) m.Contains("Data de demissão não localizada"))
+    End Sub
+
+    <Fact>
+    Public Sub ExcluiPeloS3000OPeriodoAnual()
+        Using d As New Dialogos(DialogResult.OK), frm As New frmGeracaoArquivoESocial
+            frm.Diretorio = Path.Combine(pasta, "ArquivosGerados")
+            frm.GerarS3000("S-1200", "1.2.0000000000000000001", "", "7", Year(Today) & "13")
+        End Using
+        Dim tx2 = ArquivoGerado("3000")
+        Assert.Contains("indApuracao_17=2", tx2)
+        Assert.Contains("perApur_18=" & Year(Today) & vbCrLf, tx2)
     End Sub
 
 End Class
