@@ -719,7 +719,7 @@ Partial Public Class frmGeracaoArquivoESocial
             ' Single quotes are doubled so the literal is not closed early.
             sSQL = sSQL & "'" & Replace(Replace(classPrincipal.usuario.login, "\", "\\"), "'", "''") & "', "
             sSQL = sSQL & "'" & Format(DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-            sSQL = sSQL & "'" & Replace(Replace(sArquivoRetorno, "\", "\\"), "'", "''") & "', "
+            sSQL = sSQL & "'" & EscaparSql(sArquivoRetorno) & "', "
             sSQL = sSQL & "'" & NomeArquivo & "', "
             sSQL = sSQL & "'" & sCodigoRetorno & "', "
             sSQL = sSQL & "'" & Replace(Replace(sDescricaoRetorno, "\", "\\"), "'", "''") & "', "

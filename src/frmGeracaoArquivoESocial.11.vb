@@ -417,7 +417,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     lstSQL &= "'" & Replace(Replace(vrDescCP, ".", ""), ",", ".") & "', "
                     lstSQL &= "'" & classPrincipal.usuario.login & "', "
                     lstSQL &= "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-                    lstSQL &= "'" & Replace(Replace(RetornoURL, "\", "\\"), "'", "''") & "', "
+                    lstSQL &= "'" & EscaparSql(RetornoURL) & "', "
                     lstSQL &= "'" & NomeArquivo & "', "
                     lstSQL &= "'" & RetornoServicoCodigo & "', "
                     lstSQL &= "'" & Replace(Replace(RetornoServicoDescricao, "\", "\\"), "'", "''") & "', "

@@ -306,7 +306,7 @@ Partial Public Class frmGeracaoArquivoESocial
             ' Single quotes are doubled so they stay inside the literal.
             SQL += "'" & Replace(Replace(usuario.login, "\", "\\"), "'", "''") & "', "
             SQL += "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-            SQL += "'" & Replace(Replace(strDiretorioGeracao, "\", "\\"), "'", "''") & "', "
+            SQL += "'" & EscaparSql(strDiretorioGeracao) & "', "
             SQL += "'" & NomeArquivo & "', "
             SQL += "'" & cod_retorno & "', "
             SQL += "'" & Replace(Replace(desc_retorno, "\", "\\"), "'", "''") & "', "

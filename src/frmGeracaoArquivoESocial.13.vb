@@ -302,7 +302,7 @@ Partial Public Class frmGeracaoArquivoESocial
             tabela_geracao_strInsert = tabela_geracao_strInsert & "'" & Replace(Replace(strPerApur, "\", "\\"), "'", "''") & "', "
             tabela_geracao_strInsert = tabela_geracao_strInsert & "'" & Replace(Replace(classPrincipal.usuario.login, "\", "\\"), "'", "''") & "', "
             tabela_geracao_strInsert = tabela_geracao_strInsert & "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-            tabela_geracao_strInsert = tabela_geracao_strInsert & "'" & Replace(Replace(tabela_geracao_nomeArquivo, "\", "\\"), "'", "''") & "', "
+            tabela_geracao_strInsert = tabela_geracao_strInsert & "'" & EscaparSql(tabela_geracao_nomeArquivo) & "', "
             ' The file name is made only of digits and fixed text, so it is inserted without
             ' escaping.
             tabela_geracao_strInsert = tabela_geracao_strInsert & "'" & NomeArquivo & "', "

@@ -341,7 +341,7 @@ Partial Public Class frmGeracaoArquivoESocial
             cmd = cmd & "'" & Format(DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "', "
             ' Backslashes are doubled because MySQL treats "\" as an escape character inside
             ' string literals.
-            cmd = cmd & "'" & Replace(Replace(arqXml_Enviar, "\", "\\"), "'", "''") & "', "
+            cmd = cmd & "'" & EscaparSql(arqXml_Enviar) & "', "
             cmd = cmd & "'" & Me.NomeArquivo & "', "
             cmd = cmd & "'" & Replace(cod_retorno, "'", "''") & "', "
             cmd = cmd & "'" & Replace(desc_retorno, "'", "''") & "', "

@@ -395,7 +395,7 @@ Partial Public Class frmGeracaoArquivoESocial
             mSql = mSql & "'" & Replace(Replace(classPrincipal.usuario.login, "\", "\\"), "'", "''") & "', "
             mSql = mSql & "'" & Format(DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "', "
             ' This stores the full path of the signed file, with backslashes doubled.
-            mSql = mSql & "'" & Replace(Replace(mArquivoRetorno, "\", "\\"), "'", "''") & "', "
+            mSql = mSql & "'" & EscaparSql(mArquivoRetorno) & "', "
             mSql = mSql & "'" & NomeArquivo & "', "
             mSql = mSql & "'" & mStatus & "', "
             mSql = mSql & "'" & Replace(Replace(mReciboLote, "\", "\\"), "'", "''") & "', "

@@ -809,7 +809,7 @@ Partial Public Class frmGeracaoArquivoESocial
             sSql = sSql & "'" & Replace(Replace(classPrincipal.usuario.login, "\", "\\"), "'", "''") & "', "
             sSql = sSql & "'" & Format(DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "', "
             ' The path's backslashes and single quotes are doubled so MySQL stores the folder names as written.
-            sSql = sSql & "'" & Replace(Replace(vCaminhoXML, "\", "\\"), "'", "''") & "', "
+            sSql = sSql & "'" & EscaparSql(vCaminhoXML) & "', "
             sSql = sSql & "'" & NomeArquivo & "', "
             sSql = sSql & "'" & vStatus & "', "
             sSql = sSql & "'" & Replace(Replace(vDescStatus, "\", "\\"), "'", "''") & "', "

@@ -384,7 +384,7 @@ Partial Public Class frmGeracaoArquivoESocial
             End If
             Complemento = Complemento & "'" & classPrincipal.usuario.login & "', "
             Complemento = Complemento & "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-            Complemento = Complemento & "'" & Replace(Replace(diretorioGeracao, "\", "\\"), "'", "''") & "', "
+            Complemento = Complemento & "'" & EscaparSql(diretorioGeracao) & "', "
             Complemento = Complemento & "'" & Me.NomeArquivo & "', "
             Complemento = Complemento & "'" & codigoRetornoTS & "', "
             ' Backslashes and single quotes are escaped so the returned text fits inside a MySQL

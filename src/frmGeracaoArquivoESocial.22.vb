@@ -805,7 +805,7 @@ Partial Public Class frmGeracaoArquivoESocial
                     ' backslash inside a quoted literal as an escape by default.
                     vSQL = vSQL & "'" & Replace(Replace(usuario.login, "\", "\\"), "'", "''") & "', "
                     vSQL = vSQL & "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-                    vSQL = vSQL & "'" & Replace(Replace(vDiretorio, "\", "\\"), "'", "''") & "', "
+                    vSQL = vSQL & "'" & EscaparSql(vDiretorio) & "', "
                     vSQL = vSQL & "'" & NomeArquivo & "', "
                     vSQL = vSQL & "'" & vCodigoRetorno & "', "
                     vSQL = vSQL & "'" & Replace(Replace(vDescricaoRetorno, "\", "\\"), "'", "''") & "', "

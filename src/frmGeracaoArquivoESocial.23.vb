@@ -385,7 +385,7 @@ Partial Public Class frmGeracaoArquivoESocial
             ' literal.
             vSql = vSql & "'" & Replace(Replace(usuario.login, "\", "\\"), "'", "''") & "', "
             vSql = vSql & "'" & Format(System.DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-            vSql = vSql & "'" & Replace(Replace(vRetorno_DescricaoRetorno, "\", "\\"), "'", "''") & "', "
+            vSql = vSql & "'" & EscaparSql(vRetorno_DescricaoRetorno) & "', "
             vSql = vSql & "'" & NomeArquivo & "', "
             vSql = vSql & "'" & vRetorno_CodigoStatus & "', "
             vSql = vSql & "'" & Replace(Replace(vRetorno_DescricaoStatus, "\", "\\"), "'", "''") & "', "

@@ -677,7 +677,7 @@ Partial Public Class frmGeracaoArquivoESocial
             strSql += "'" & Format(CDate(vDataDeslig), "yyyy-MM-dd") & "', "
             strSql += "'" & Replace(Replace(classPrincipal.usuario.login, "\", "\\"), "'", "''") & "', "
             strSql += "'" & Format(DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-            strSql += "'" & Replace(Replace(vDiretorioGeracao, "\", "\\"), "'", "''") & "', "
+            strSql += "'" & EscaparSql(vDiretorioGeracao) & "', "
             strSql += "'" & NomeArquivo & "', "
             strSql += "'" & vcodigo_geracao & "', "
             strSql += "'" & Replace(Replace(vdescricao_geracao, "\", "\\"), "'", "''") & "', "

@@ -641,7 +641,7 @@ Partial Public Class frmGeracaoArquivoESocial
             vSQL &= "'" & Format(CDate(vDataInicio), "yyyy-MM-dd") & "', "
             vSQL &= "'" & usuario.login & "', "
             vSQL &= "'" & Format(DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-            vSQL &= "'" & Replace(Replace(vDiretorio, "\", "\\"), "'", "''") & "', "
+            vSQL &= "'" & EscaparSql(vDiretorio) & "', "
             vSQL &= "'" & NomeArquivo & "', "
             vSQL &= "'" & vCodigoRetorno & "', "
             vSQL &= "'" & Replace(Replace(vDescricaoRetorno, "\", "\\"), "'", "''") & "', "

@@ -503,7 +503,7 @@ Partial Public Class frmGeracaoArquivoESocial
             ' literal. The same escaping is applied to the other free-text values.
             vSqlEmpregador &= "'" & Replace(Replace(classPrincipal.usuario.login, "\", "\\"), "'", "''") & "', "
             vSqlEmpregador &= "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-            vSqlEmpregador &= "'" & Replace(Replace(vDiretorioGeracao, "\", "\\"), "'", "''") & "', "
+            vSqlEmpregador &= "'" & EscaparSql(vDiretorioGeracao) & "', "
             vSqlEmpregador &= "'" & NomeArquivo & "', "
             vSqlEmpregador &= "'" & vCodigoGeracao & "', "
             vSqlEmpregador &= "'" & Replace(Replace(vDescricaoGeracao, "\", "\\"), "'", "''") & "', "

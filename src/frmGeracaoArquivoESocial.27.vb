@@ -516,7 +516,7 @@ Partial Public Class frmGeracaoArquivoESocial
             vSql = vSql & "'" & Format(CDate(vDataDemissao), "yyyy-MM-dd") & "', "
             vSql = vSql & "'" & usuario.login & "', "
             vSql = vSql & "'" & Format(DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-            vSql = vSql & "'" & Replace(Replace(vDiretorioGeracao, "\", "\\"), "'", "''") & "', "
+            vSql = vSql & "'" & EscaparSql(vDiretorioGeracao) & "', "
             vSql = vSql & "'" & NomeArquivo & "', "
             vSql = vSql & "'" & vCodigoArquivo & "', "
             ' Backslashes are doubled and single quotes are doubled so the text stays inside the

@@ -378,7 +378,7 @@ Partial Public Class frmGeracaoArquivoESocial
             strSQL = strSQL & "'" & Replace(Replace(vRecibo, "\", "\\"), "'", "''") & "', "
             strSQL = strSQL & "'" & usuario.login & "', "
             strSQL = strSQL & "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-            strSQL = strSQL & "'" & Replace(Replace(vdiretorio_geracao, "\", "\\"), "'", "''") & "', "
+            strSQL = strSQL & "'" & EscaparSql(vdiretorio_geracao) & "', "
             strSQL = strSQL & "'" & NomeArquivo & "', "
             strSQL = strSQL & "'" & vcodigo_retorno_lote & "', "
             strSQL = strSQL & "'" & Replace(Replace(vdescricao_retorno_lote, "\", "\\"), "'", "''") & "', "

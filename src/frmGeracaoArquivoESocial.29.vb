@@ -375,7 +375,7 @@ Partial Public Class frmGeracaoArquivoESocial
             Consulta = Consulta & "'" & vEventoOrigem & "', "
             Consulta = Consulta & "'" & Replace(Replace(classPrincipal.usuario.login, "\", "\\"), "'", "''") & "', "
             Consulta = Consulta & "'" & Format(System.DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "', "
-            Consulta = Consulta & "'" & Replace(Replace(pDirArquivoEnvio, "\", "\\"), "'", "''") & "', "
+            Consulta = Consulta & "'" & EscaparSql(pDirArquivoEnvio) & "', "
             Consulta = Consulta & "'" & NomeArquivo & "', "
             Consulta = Consulta & "'" & pCodRet & "', "
             Consulta = Consulta & "'" & Replace(Replace(pDescRet, "\", "\\"), "'", "''") & "', "

@@ -541,7 +541,7 @@ Partial Public Class frmGeracaoArquivoESocial
             sql &= "'" & EscaparSql(usuario.login) & "', "
             sql &= "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
             ' Backslashes are doubled because MySQL reads \ as an escape inside string literals.
-            sql &= "'" & Replace(Replace(dataFechamento, "\", "\\"), "'", "''") & "', "
+            sql &= "'" & EscaparSql(dataFechamento) & "', "
             sql &= "'" & NomeArquivo & "', "
             sql &= "'" & codigo_envio & "', "
             sql &= "'" & EscaparSql(descricao_envio) & "', "

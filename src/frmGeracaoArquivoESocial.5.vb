@@ -493,7 +493,7 @@ Partial Public Class frmGeracaoArquivoESocial
             sql = sql & "'" & Replace(Replace(usuario.login, "\", "\\"), "'", "''") & "', "
             sql = sql & "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
             ' The path's backslashes are doubled for the same reason.
-            sql = sql & "'" & Replace(Replace(vEnderecoArquivo, "\", "\\"), "'", "''") & "', "
+            sql = sql & "'" & EscaparSql(vEnderecoArquivo) & "', "
             sql = sql & "'" & NomeArquivo & "', "
             sql = sql & "'" & vCodigoRetorno & "', "
             sql = sql & "'" & Replace(Replace(vDescricaoRetorno, "\", "\\"), "'", "''") & "', "

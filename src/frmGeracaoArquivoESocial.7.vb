@@ -481,7 +481,7 @@ Partial Public Class frmGeracaoArquivoESocial
             vSQL = vSQL & "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
             ' MySQL treats a backslash inside a string literal as an escape, so each backslash is
             ' doubled; C:\a is written as 'C:\\a'.
-            vSQL = vSQL & "'" & Replace(Replace(vLocalDoArquivoXml, "\", "\\"), "'", "''") & "', "
+            vSQL = vSQL & "'" & EscaparSql(vLocalDoArquivoXml) & "', "
             vSQL = vSQL & "'" & NomeArquivo & "', "
             vSQL = vSQL & "'" & vCodigoRetornoEsocial & "', "
             ' Quotes are doubled as well, because the reply text goes inside a quoted literal.

@@ -468,7 +468,7 @@ Partial Public Class frmGeracaoArquivoESocial
             StrSql = StrSql & "'" & Format(DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "', "
             ' MySQL reads a backslash in a string literal as an escape, so each one in the Windows
             ' path is doubled to store the path unchanged.
-            StrSql = StrSql & "'" & Replace(Replace(StrNomeArquivoEnvio, "\", "\\"), "'", "''") & "', "
+            StrSql = StrSql & "'" & EscaparSql(StrNomeArquivoEnvio) & "', "
             StrSql = StrSql & "'" & NomeArquivo & "', "
             StrSql = StrSql & "'" & StrCodigoRetorno & "', "
             StrSql = StrSql & "'" & Replace(StrDescricaoRetorno, "'", "''") & "', "

@@ -474,7 +474,7 @@ Partial Public Class frmGeracaoArquivoESocial
             vSQL = vSQL & "'" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "', "
             ' MySQL string literals treat the backslash as an escape, so Windows paths must have
             ' every backslash doubled. For example, C:\x becomes C:\\x.
-            vSQL = vSQL & "'" & Replace(Replace(vCaminhoArquivoGerado, "\", "\\"), "'", "''") & "', "
+            vSQL = vSQL & "'" & EscaparSql(vCaminhoArquivoGerado) & "', "
             vSQL = vSQL & "'" & NomeArquivo & "', "
             vSQL = vSQL & "'" & vRetornoCodigo & "', "
             ' Free text from the service can hold backslashes and quotes. Both are escaped so the
