@@ -66,33 +66,14 @@ Public Class TestesJanelaPrincipal
     <Fact>
     Public Sub ValidadeCNHListaQuemVenceEmUmMes()
         Limpar("colaborador")
-        Exec("INSERT INTO colaborador (id, nome, cnh, categoria, dataVencimento) VALUES " &
-             "(1, 'ANA', '111', 'B', '" & Format(Today.AddDays(10), "yyyy-MM-dd") & "'), (2, 'BRUNO', '222', 'D', '" & Format(Today.AddMonths(3), "yyyy-MM-dd") & "'), (3, 'CARLA', NULL, NULL, NULL)")
-        Dim listados As New List(Of String)
-        Using relogio As New Timer With {.Interval = 50}
-            AddHandler relogio.Tick, Sub()
-                                         For Each f In Application.OpenForms.OfType(Of FrmVerificacaoCNH).ToList()
-                                             listados.AddRange(f.lv.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
-                                             f.Close()
-                                         Next
-                                     End Sub
-            relogio.Start()
-            Using frm As New frmPrincipal
-                frm.VerificarValidadeCNH()
-            End Using
-        End Using
-        Assert.Equal({"ANA"}, listados.ToArray())
-    End Sub
-
-    <Fact>
-    Public Sub ValidadeCNHEmBrancoNaoAvisa()
-        Limpar("colaborador")
+        ' a blank (zero) expiry date alone raises no alert
         Exec("INSERT INTO colaborador (id, nome, cnh, categoria, dataVencimento) VALUES (4, 'DIEGO', '444', 'B', '0000-00-00')")
         Dim listados As New List(Of String)
+        Dim avisos As Integer = 0
         Using relogio As New Timer With {.Interval = 50}
             AddHandler relogio.Tick, Sub()
                                          For Each f In Application.OpenForms.OfType(Of FrmVerificacaoCNH).ToList()
-                                             listados.Add("aviso")
+                                             avisos += 1
                                              listados.AddRange(f.lv.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
                                              f.Close()
                                          Next
@@ -100,12 +81,13 @@ Public Class TestesJanelaPrincipal
             relogio.Start()
             Using frm As New frmPrincipal
                 frm.VerificarValidadeCNH()
-                ' with a licence that does expire, the window lists only that one
-                Exec("INSERT INTO colaborador (id, nome, cnh, categoria, dataVencimento) VALUES (1, 'ANA', '111', 'B', '" & Format(Today.AddDays(10), "yyyy-MM-dd") & "')")
+                Exec("INSERT INTO colaborador (id, nome, cnh, categoria, dataVencimento) VALUES " &
+                     "(1, 'ANA', '111', 'B', '" & Format(Today.AddDays(10), "yyyy-MM-dd") & "'), (2, 'BRUNO', '222', 'D', '" & Format(Today.AddMonths(3), "yyyy-MM-dd") & "'), (3, 'CARLA', NULL, NULL, NULL)")
                 frm.VerificarValidadeCNH()
             End Using
         End Using
-        Assert.Equal({"aviso", "ANA"}, listados.ToArray())
+        Assert.Equal(1, avisos)
+        Assert.Equal({"ANA"}, listados.ToArray())
     End Sub
 
 End Class
