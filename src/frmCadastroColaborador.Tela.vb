@@ -7,7 +7,7 @@ Partial Public Class frmCadastroColaborador
 
     Private Sub frmCadastroColaborador_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CarregarCombos(Me)
-        ' depto, seção and setor open the searches of frmCadastroColaborador.2.vb
+        ' depto, seção and setor open the searches of frmCadastroColaborador.Pesquisas.vb
         LigarCampos(Me, "btPesDepto", "btPesqSecao", "btPesqSetor")
         Novo()
     End Sub
