@@ -1,4 +1,4 @@
-' The pieces of the dsFolha typed dataset that dsFolha.Designer.VB and dsFolha.2.Designer.vb use and do not
+' The pieces of the dsFolha typed dataset that dsFolha.Designer.VB and dsFolha.FeriasRescisao.Designer.vb use and do not
 ' hold: the table fields and the constructor, the tables of Ferias and Rescisao with their rows and events,
 ' and the other tables, whose columns no code in the program names, as empty tables.
 Partial Public Class dsFolha
