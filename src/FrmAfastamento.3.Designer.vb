@@ -1,4 +1,0 @@
-Partial Class FrmAfastamento
-    Inherits System.Windows.Forms.Form
-
-End Class
