@@ -1,6 +1,6 @@
 Namespace My.Resources
 
-    ''' <summary>The images the screens show. The first commit holds no art: each is a blank placeholder.</summary>
+    ''' <summary>The images the screens show. The project holds no art: each is a blank 16×16 bitmap.</summary>
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()>
     Friend Module Resources
 
