@@ -564,7 +564,7 @@ Public Module modFolha
         Next
     End Sub
 
-    ''' <summary>The month's totals of one person; basePIS is the PIS base (the older routine hands the hours worked).</summary>
+    ''' <summary>The month's totals of one person; basePIS is the PIS base (frmCalculoFolha's Processar hands the hours worked).</summary>
     Public Sub addFolhaTotal(ByVal idColaborador As Double, ByVal anoMes As Integer, ByVal totalFolha As Double, ByVal valorAdiantamento As Double,
                              ByVal valorINSS As Double, ByVal valorIRPF As Double, ByVal baseIRPF As Double, ByVal baseINSS As Double, ByVal valorFGTS As Double,
                              ByVal baseFGTS As Double, ByVal valorAtrasos As Double, ByRef sucesso As Boolean, Optional ByVal basePIS As Double = 0)
