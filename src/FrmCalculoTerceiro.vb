@@ -1567,7 +1567,7 @@ Partial Public Class FrmCalculoTerceiro
 
                 FormulaLetra = "       - Fórmula Cálculo : ( " & Format(vRefVencimento, "Standard") & " * 11 ) / 100  = " & Format(valorDeducaoBase, "Standard") & vbCrLf
 
-                salvaMemoriaFormula(aMes, CInt(vIdColaborador), 2, LinhaFormula, FormulaLetra, blnOk)
+                salvaMemoriaFormula(aMes, CInt(vIdColaborador), INSS, LinhaFormula, FormulaLetra, blnOk)
                 If blnOk = False Then
                     Exit Sub
                 End If
