@@ -393,9 +393,7 @@ Public Class FrmRelogioManual
             contReg = contReg + 1
         Next
         Catch ex As Exception
-            Dim sql5 As String
-            sql5 = "ROLLBACK;"
-            classMySQL.Executar(sql5, True, True, 0)
+            classMySQL.Executar("ROLLBACK;", True, True, 0)
             Me.Enabled = True
             frm.Close()
             MsgBox(ex.Message, vbExclamation, "Atenção")
@@ -567,9 +565,7 @@ Public Class FrmRelogioManual
             rs.Close()
         Else
             registroSalvoOK = False
-            Dim sql8 As String
-            sql8 = "ROLLBACK;"
-            classMySQL.Executar(sql8, True, True, 0)
+            classMySQL.Executar("ROLLBACK;", True, True, 0)
             Exit Sub
         End If
 
