@@ -407,15 +407,15 @@ Partial Public Class FrmAfastamento
     End Sub
 
     ''' <summary>Opens the search of a lookup table; the pick comes back to the named Localizar method.</summary>
-    Private Sub PesquisaSimplesTabela(ByVal metodo As String, ByVal tabela As String, ByVal p6(,) As String, ByVal p7() As String, ByVal p8() As String)
+    Private Sub PesquisaSimplesTabela(ByVal metodo As String, ByVal tabela As String, ByVal colunas(,) As String, ByVal colunasLista() As String, ByVal colunasFiltro() As String)
         Dim frmPesquisa As New Apoio.UI.frmPesquisaSimples
         frmPesquisa.p1FormOrigem = Me
         frmPesquisa.p2MetodoOrigem = metodo
         frmPesquisa.p3Tabela = tabela
         frmPesquisa.p5OrdemListagem = "`id`"
-        frmPesquisa.p6Colunas = p6
-        frmPesquisa.p7ColunasLista = p7
-        frmPesquisa.p8ColunasFiltro = p8
+        frmPesquisa.p6Colunas = colunas
+        frmPesquisa.p7ColunasLista = colunasLista
+        frmPesquisa.p8ColunasFiltro = colunasFiltro
         frmPesquisa.Show(Me)
     End Sub
 
