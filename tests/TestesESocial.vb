@@ -198,7 +198,7 @@ Public Class TestesESocial
         Assert.Contains("vrLiq_24=1000,00" & vbCrLf, tx2)
     End Sub
 
-    ''' <summary>Queues an event as the other parts do: PendenteEnvio, the record's id as identificador.</summary>
+    ''' <summary>Queues an event as the program does: PendenteEnvio, the record's id as identificador.</summary>
     Private Sub Enfileirar(ByVal id As Integer, ByVal evento As String, ByVal identificador As String)
         Exec("INSERT INTO eventosEsocial (id, evento, status, data, id_empresa, pkey, identificador) VALUES (" & id & ", '" & evento & "', '" &
              ModPrincipal.eSocialPendenteEnvio & "', NOW(), 1, 'P" & id & "', '" & identificador & "')")

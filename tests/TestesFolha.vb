@@ -1,5 +1,5 @@
 ''' <summary>
-''' The payroll part: the month's payroll of made-up employees checked against amounts worked out by hand, the
+''' The payroll: the month's payroll of made-up employees checked against amounts worked out by hand, the
 ''' third parties, RPA, autônomos, periods and the event screens. Tables: INSS 7,5/9/12/14% (ceiling 7.786,02,
 ''' the band's rate on the whole base), IRRF 2025 (dependant 189,59), salário-família 65,00 up to 1.906,04.
 ''' </summary>

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports ClosedXML.Excel
 
-''' <summary>SEFIP and DIRF files, SEFIP codes and the spreadsheet imports (part H).</summary>
+''' <summary>SEFIP and DIRF files, SEFIP codes and the spreadsheet imports.</summary>
 Public Class TestesSefip
 
     Private Shared Function PastaTemporaria() As String
