@@ -413,7 +413,7 @@ Public Class TestesSefip
                      Valor("SELECT CONCAT_WS('|', id_colaborador, ano_mes, id_adiantamento, id_evento, quantidade, valor, mes_ano_formatado) FROM folha_adiantamento_det"))
     End Sub
 
-    Private Shared Function ImportarEventos(ByVal arquivo As String, ByVal d As Dialogos) As FrmImportacaoEventos
+    Private Shared Function ImportarEventos(ByVal arquivo As String) As FrmImportacaoEventos
         Dim frm As New FrmImportacaoEventos
         frm.Show()
         Using a = ArquivoDialogo(arquivo)
@@ -431,7 +431,7 @@ Public Class TestesSefip
              "INSERT INTO colaborador_evento (id_colaborador, id_evento, quantidade, valor, ano_mes) VALUES (601, 40, 99, 99, '202403'), (601, 40, 7, 70, '202402')")
         Dim arquivo As String = Planilha("EVENTOS", {601, "Fulano", 5, Nothing, 3.5, 250.75})
         Using d As New Dialogos(DialogResult.OK)
-            Dim frm = ImportarEventos(arquivo, d)
+            Dim frm = ImportarEventos(arquivo)
             Assert.Equal("032024", frm.txtMesAno.Text)
             Assert.Equal(3, frm.lvEventos.Items.Count)
         End Using
@@ -449,7 +449,7 @@ Public Class TestesSefip
              "INSERT INTO colaborador_evento (id_colaborador, id_evento, quantidade, valor, ano_mes) VALUES (601, 40, 99, 99, '202403')")
         Dim arquivo As String = Planilha("EVENTOS", {601, "Fulano", 5}, {"X12", "Código errado", 2})
         Using d As New Dialogos(DialogResult.OK)
-            ImportarEventos(arquivo, d)
+            ImportarEventos(arquivo)
             Assert.Contains(d.Mensagens, Function(m) m.Contains("Problemas ao processar os eventos."))
         End Using
 
