@@ -251,7 +251,7 @@ Namespace ESocialSClientX
 
         ''' <summary>19 digits, growing with each call.</summary>
         Private Shared Function Numero() As String
-            sequencia = Math.Max(sequencia + 1, CLng(Now.Ticks \ 1000))
+            sequencia = Math.Max(sequencia + 1, Now.Ticks \ 1000)
             Return sequencia.ToString("0000000000000000000")
         End Function
 
