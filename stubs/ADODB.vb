@@ -35,7 +35,7 @@ Namespace ADODB
         End Property
 
         Public Overrides Function ToString() As String
-            Return CStr(Value & "")
+            Return Value & ""
         End Function
 
         Private Shared Function V(o As Object) As Object
