@@ -38,75 +38,75 @@ Namespace ADODB
             Return Value & ""
         End Function
 
-        Private Shared Function V(o As Object) As Object
+        Private Shared Function ValorDe(o As Object) As Object
             Return If(TypeOf o Is Field, CType(o, Field).Value, o)
         End Function
 
         Public Shared Operator +(a As Field, b As Object) As Object
-            Return Operators.AddObject(a.Value, V(b))
+            Return Operators.AddObject(a.Value, ValorDe(b))
         End Operator
         Public Shared Operator +(a As Object, b As Field) As Object
-            Return Operators.AddObject(V(a), b.Value)
+            Return Operators.AddObject(ValorDe(a), b.Value)
         End Operator
         Public Shared Operator -(a As Field, b As Object) As Object
-            Return Operators.SubtractObject(a.Value, V(b))
+            Return Operators.SubtractObject(a.Value, ValorDe(b))
         End Operator
         Public Shared Operator -(a As Object, b As Field) As Object
-            Return Operators.SubtractObject(V(a), b.Value)
+            Return Operators.SubtractObject(ValorDe(a), b.Value)
         End Operator
         Public Shared Operator *(a As Field, b As Object) As Object
-            Return Operators.MultiplyObject(a.Value, V(b))
+            Return Operators.MultiplyObject(a.Value, ValorDe(b))
         End Operator
         Public Shared Operator *(a As Object, b As Field) As Object
-            Return Operators.MultiplyObject(V(a), b.Value)
+            Return Operators.MultiplyObject(ValorDe(a), b.Value)
         End Operator
         Public Shared Operator /(a As Field, b As Object) As Object
-            Return Operators.DivideObject(a.Value, V(b))
+            Return Operators.DivideObject(a.Value, ValorDe(b))
         End Operator
         Public Shared Operator /(a As Object, b As Field) As Object
-            Return Operators.DivideObject(V(a), b.Value)
+            Return Operators.DivideObject(ValorDe(a), b.Value)
         End Operator
         Public Shared Operator &(a As Field, b As Object) As Object
-            Return Operators.ConcatenateObject(a.Value, V(b))
+            Return Operators.ConcatenateObject(a.Value, ValorDe(b))
         End Operator
         Public Shared Operator &(a As Object, b As Field) As Object
-            Return Operators.ConcatenateObject(V(a), b.Value)
+            Return Operators.ConcatenateObject(ValorDe(a), b.Value)
         End Operator
         Public Shared Operator =(a As Field, b As Object) As Object
-            Return Operators.CompareObjectEqual(a.Value, V(b), False)
+            Return Operators.CompareObjectEqual(a.Value, ValorDe(b), False)
         End Operator
         Public Shared Operator =(a As Object, b As Field) As Object
-            Return Operators.CompareObjectEqual(V(a), b.Value, False)
+            Return Operators.CompareObjectEqual(ValorDe(a), b.Value, False)
         End Operator
         Public Shared Operator <>(a As Field, b As Object) As Object
-            Return Operators.CompareObjectNotEqual(a.Value, V(b), False)
+            Return Operators.CompareObjectNotEqual(a.Value, ValorDe(b), False)
         End Operator
         Public Shared Operator <>(a As Object, b As Field) As Object
-            Return Operators.CompareObjectNotEqual(V(a), b.Value, False)
+            Return Operators.CompareObjectNotEqual(ValorDe(a), b.Value, False)
         End Operator
         Public Shared Operator <(a As Field, b As Object) As Object
-            Return Operators.CompareObjectLess(a.Value, V(b), False)
+            Return Operators.CompareObjectLess(a.Value, ValorDe(b), False)
         End Operator
         Public Shared Operator <(a As Object, b As Field) As Object
-            Return Operators.CompareObjectLess(V(a), b.Value, False)
+            Return Operators.CompareObjectLess(ValorDe(a), b.Value, False)
         End Operator
         Public Shared Operator >(a As Field, b As Object) As Object
-            Return Operators.CompareObjectGreater(a.Value, V(b), False)
+            Return Operators.CompareObjectGreater(a.Value, ValorDe(b), False)
         End Operator
         Public Shared Operator >(a As Object, b As Field) As Object
-            Return Operators.CompareObjectGreater(V(a), b.Value, False)
+            Return Operators.CompareObjectGreater(ValorDe(a), b.Value, False)
         End Operator
         Public Shared Operator <=(a As Field, b As Object) As Object
-            Return Operators.CompareObjectLessEqual(a.Value, V(b), False)
+            Return Operators.CompareObjectLessEqual(a.Value, ValorDe(b), False)
         End Operator
         Public Shared Operator <=(a As Object, b As Field) As Object
-            Return Operators.CompareObjectLessEqual(V(a), b.Value, False)
+            Return Operators.CompareObjectLessEqual(ValorDe(a), b.Value, False)
         End Operator
         Public Shared Operator >=(a As Field, b As Object) As Object
-            Return Operators.CompareObjectGreaterEqual(a.Value, V(b), False)
+            Return Operators.CompareObjectGreaterEqual(a.Value, ValorDe(b), False)
         End Operator
         Public Shared Operator >=(a As Object, b As Field) As Object
-            Return Operators.CompareObjectGreaterEqual(V(a), b.Value, False)
+            Return Operators.CompareObjectGreaterEqual(ValorDe(a), b.Value, False)
         End Operator
 
         Public Shared Narrowing Operator CType(f As Field) As Double
