@@ -1,4 +1,4 @@
-' Stand-in for Crystal Reports' ReportDocument: a plain stand-in for a report renderer, which can't be had here.
+' Stand-in for Crystal Reports' ReportDocument, a report renderer which can't be had here.
 ' It keeps what the program hands it (the template path, the data sources, the parameters) so that the
 ' viewer Apoio.UI.frmRelatorio can show the report's data.
 Namespace CrystalDecisions.CrystalReports.Engine
