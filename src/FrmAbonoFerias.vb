@@ -1,4 +1,4 @@
-''' <summary>The window of Movimentação > Férias > Abono: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Movimentação > Férias > Abono: it has no controls yet, so it opens empty.</summary>
 Public Class FrmAbonoFerias
     Inherits System.Windows.Forms.Form
 

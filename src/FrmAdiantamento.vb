@@ -1,4 +1,4 @@
-''' <summary>The window of Movimentação > Pagamentos > Cálculo Adiantamento: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Movimentação > Pagamentos > Cálculo Adiantamento: it has no controls yet, so it opens empty.</summary>
 Public Class FrmAdiantamento
     Inherits System.Windows.Forms.Form
 

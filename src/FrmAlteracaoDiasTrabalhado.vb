@@ -1,4 +1,4 @@
-''' <summary>The window of Cadastro > Auxiliares > Cadastros > Alteração Dias Trabalhados(Mês): the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Cadastro > Auxiliares > Cadastros > Alteração Dias Trabalhados(Mês): it has no controls yet, so it opens empty.</summary>
 Public Class FrmAlteracaoDiasTrabalhado
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-''' <summary>The window of Movimentação > Reajustes > Reajuste Salário: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Movimentação > Reajustes > Reajuste Salário: it has no controls yet, so it opens empty.</summary>
 Public Class FrmAlteracaoSalario
     Inherits System.Windows.Forms.Form
 

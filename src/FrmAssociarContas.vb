@@ -1,4 +1,4 @@
-''' <summary>The window of Conta Contábil > Associação Conta Contábil x Histórico: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Conta Contábil > Associação Conta Contábil x Histórico: it has no controls yet, so it opens empty.</summary>
 Public Class FrmAssociarContas
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-''' <summary>The window of Movimentação > Rescisão > Aviso: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Movimentação > Rescisão > Aviso: it has no controls yet, so it opens empty.</summary>
 Public Class FrmAvisoRescisao
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-''' <summary>The window of Cadastro > Auxiliares > Cadastros > Cipa: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Cadastro > Auxiliares > Cadastros > Cipa: it has no controls yet, so it opens empty.</summary>
 Public Class FrmCadastroCipa
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-''' <summary>The window of Conta Contábil > Cadastro Conta Contábil: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Conta Contábil > Cadastro Conta Contábil: it has no controls yet, so it opens empty.</summary>
 Public Class FrmCadastroContaContabil
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-''' <summary>The window of Cadastro > Pessoal > Contador: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Cadastro > Pessoal > Contador: it has no controls yet, so it opens empty.</summary>
 Public Class FrmCadastroContador
     Inherits System.Windows.Forms.Form
 

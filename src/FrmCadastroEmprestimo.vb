@@ -1,4 +1,4 @@
-''' <summary>The window of Cadastro > Auxiliares > Emprestimo: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Cadastro > Auxiliares > Emprestimo: it has no controls yet, so it opens empty.</summary>
 Public Class FrmCadastroEmprestimo
     Inherits System.Windows.Forms.Form
 

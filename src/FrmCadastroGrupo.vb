@@ -1,4 +1,4 @@
-''' <summary>The window of Cadastro > Auxiliares > Relógio Ponto > Grupos: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Cadastro > Auxiliares > Relógio Ponto > Grupos: it has no controls yet, so it opens empty.</summary>
 Public Class FrmCadastroGrupo
     Inherits System.Windows.Forms.Form
 

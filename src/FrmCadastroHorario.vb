@@ -1,4 +1,4 @@
-''' <summary>The window of Cadastro > Auxiliares > Cadastros > Faixa Horários: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Cadastro > Auxiliares > Cadastros > Faixa Horários: it has no controls yet, so it opens empty.</summary>
 Public Class FrmCadastroHorario
     Inherits System.Windows.Forms.Form
 

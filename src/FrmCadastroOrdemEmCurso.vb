@@ -1,4 +1,4 @@
-''' <summary>The window of Eventos > Eventos (ordem em Curso): the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Eventos > Eventos (ordem em Curso): it has no controls yet, so it opens empty.</summary>
 Public Class FrmCadastroOrdemEmCurso
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-''' <summary>The window of Cadastro > Auxiliares > Configuração Abono/Anuenio: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Cadastro > Auxiliares > Configuração Abono/Anuenio: it has no controls yet, so it opens empty.</summary>
 Public Class FrmConfiguracaoAbono
     Inherits System.Windows.Forms.Form
 

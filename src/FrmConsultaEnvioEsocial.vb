@@ -1,4 +1,4 @@
-''' <summary>The window of Arquivos > Consulta: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Arquivos > Consulta: it has no controls yet, so it opens empty.</summary>
 Public Class FrmConsultaEnvioEsocial
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-''' <summary>The window of Movimentação > Férias > Médias: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Movimentação > Férias > Médias: it has no controls yet, so it opens empty.</summary>
 Public Class FrmConsultaMedias
     Inherits System.Windows.Forms.Form
 

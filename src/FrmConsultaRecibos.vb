@@ -1,4 +1,4 @@
-''' <summary>The window of Movimentação > Consulta Pagamentos: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Movimentação > Consulta Pagamentos: it has no controls yet, so it opens empty.</summary>
 Public Class FrmConsultaRecibos
     Inherits System.Windows.Forms.Form
 

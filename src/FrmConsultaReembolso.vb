@@ -1,4 +1,4 @@
-''' <summary>The window of Cadastro > Auxiliares > Plano de Saúde > Consulta Reembolso: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Cadastro > Auxiliares > Plano de Saúde > Consulta Reembolso: it has no controls yet, so it opens empty.</summary>
 Public Class FrmConsultaReembolso
     Inherits System.Windows.Forms.Form
 

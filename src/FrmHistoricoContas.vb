@@ -1,4 +1,4 @@
-''' <summary>The window of Conta Contábil > Histórico Conta: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Conta Contábil > Histórico Conta: it has no controls yet, so it opens empty.</summary>
 Public Class FrmHistoricoContas
     Inherits System.Windows.Forms.Form
 

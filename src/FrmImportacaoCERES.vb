@@ -1,4 +1,4 @@
-''' <summary>The window of Importação > Importação CERES: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Importação > Importação CERES: it has no controls yet, so it opens empty.</summary>
 Public Class FrmImportacaoCERES
     Inherits System.Windows.Forms.Form
 

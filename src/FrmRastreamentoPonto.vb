@@ -1,4 +1,4 @@
-''' <summary>The window of Relógio > Rastreamento das Operações: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Relógio > Rastreamento das Operações: it has no controls yet, so it opens empty.</summary>
 Public Class FrmRastreamentoPonto
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-''' <summary>The window of Movimentação > Reajustes > Reajuste Assistência Médica: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Movimentação > Reajustes > Reajuste Assistência Médica: it has no controls yet, so it opens empty.</summary>
 Public Class FrmReajustePlanoSaude
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-''' <summary>The window of Relógio > Banco de Horas: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Relógio > Banco de Horas: it has no controls yet, so it opens empty.</summary>
 Public Class FrmRelogioBancoHoras
     Inherits System.Windows.Forms.Form
 

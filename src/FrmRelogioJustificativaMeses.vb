@@ -1,4 +1,4 @@
-''' <summary>The window of Relógio > Ocorrências Relógio: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Relógio > Ocorrências Relógio: it has no controls yet, so it opens empty.</summary>
 Public Class FrmRelogioJustificativaMeses
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-''' <summary>The window of Relógio > Conferência de Horários: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Relógio > Conferência de Horários: it has no controls yet, so it opens empty.</summary>
 Public Class FrmRelogioPreValidacao
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-''' <summary>The window of Relógio > Validação Horas: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Relógio > Validação Horas: it has no controls yet, so it opens empty.</summary>
 Public Class FrmRelogioValidacao
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-''' <summary>The window of Cadastro > Auxiliares > Departamentos > Alteração Colaborador/Departamento: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Cadastro > Auxiliares > Departamentos > Alteração Colaborador/Departamento: it has no controls yet, so it opens empty.</summary>
 Public Class frmAlteracaoDepartamento
     Inherits System.Windows.Forms.Form
 

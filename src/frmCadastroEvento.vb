@@ -1,4 +1,4 @@
-''' <summary>The window of Eventos > Cadastro Eventos: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Eventos > Cadastro Eventos: it has no controls yet, so it opens empty.</summary>
 Public Class frmCadastroEvento
     Inherits System.Windows.Forms.Form
 

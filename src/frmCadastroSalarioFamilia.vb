@@ -1,4 +1,4 @@
-''' <summary>The window of Cadastro > Auxiliares > Impostos Folhas > Salário Família: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Cadastro > Auxiliares > Impostos Folhas > Salário Família: it has no controls yet, so it opens empty.</summary>
 Public Class frmCadastroSalarioFamilia
     Inherits System.Windows.Forms.Form
 

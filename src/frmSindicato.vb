@@ -1,4 +1,4 @@
-''' <summary>The window of Cadastro > Auxiliares > Cadastros > Sindicato: the first commit has no screen for it, so it opens empty.</summary>
+''' <summary>The window of Cadastro > Auxiliares > Cadastros > Sindicato: it has no controls yet, so it opens empty.</summary>
 Public Class frmSindicato
     Inherits System.Windows.Forms.Form
 
