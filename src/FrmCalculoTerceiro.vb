@@ -1523,7 +1523,7 @@ Partial Public Class FrmCalculoTerceiro
                             Exit Sub
                         End If
 
-                        AddEvento(5, "Salário Família", qtdeDependentesSalarioFamilia, vValorSalarioFamilia, 0, 0, 0, 0, 0, "Salário Base", "V", "EI", "P", vIdColaborador, aMes, aMesExt, vTipoColaborador, vMesRef, 0, 0, 0, sAnoMes, blnOk)
+                        AddEvento(SALARIO_FAMILIA, "Salário Família", qtdeDependentesSalarioFamilia, vValorSalarioFamilia, 0, 0, 0, 0, 0, "Salário Base", "V", "EI", "P", vIdColaborador, aMes, aMesExt, vTipoColaborador, vMesRef, 0, 0, 0, sAnoMes, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1577,7 +1577,7 @@ Partial Public Class FrmCalculoTerceiro
                 vRefDeducao = vRefDeducao - valorDeducaoBase
                 vRefDeducao = Math.Round(vRefDeducao, 2)
 
-                AddEvento(2, "INSS", 11, valorDeducaoBase, 0, 0, 1, 0, 0, "Pró-Labore", "P", "EI", "D", vIdColaborador, aMes, aMesExt, vTipoColaborador, vMesRef, 0, 0, 0, sAnoMes, blnOk)
+                AddEvento(INSS, "INSS", 11, valorDeducaoBase, 0, 0, 1, 0, 0, "Pró-Labore", "P", "EI", "D", vIdColaborador, aMes, aMesExt, vTipoColaborador, vMesRef, 0, 0, 0, sAnoMes, blnOk)
                 If blnOk = False Then
                     Exit Sub
                 End If
@@ -1630,7 +1630,7 @@ Partial Public Class FrmCalculoTerceiro
                             Exit Sub
                         End If
 
-                        AddEvento(3, "IRRF", valorDeducaoIrrf, valorDescontoIRRF, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "D", vIdColaborador, aMes, aMesExt, vTipoColaborador, vMesRef, 0, 0, 0, sAnoMes, blnOk)
+                        AddEvento(IRRF, "IRRF", valorDeducaoIrrf, valorDescontoIRRF, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "D", vIdColaborador, aMes, aMesExt, vTipoColaborador, vMesRef, 0, 0, 0, sAnoMes, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1718,7 +1718,7 @@ Partial Public Class FrmCalculoTerceiro
                             If blnOk = False Then
                                 Exit Sub
                             End If
-                            AddEvento(3, "IRRF", valorDeducaoIrrf, valorDescontoIRRF, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "D", vIdColaborador, aMes, aMesExt, vTipoColaborador, vMesRef, 0, 0, 0, sAnoMes, blnOk)
+                            AddEvento(IRRF, "IRRF", valorDeducaoIrrf, valorDescontoIRRF, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "D", vIdColaborador, aMes, aMesExt, vTipoColaborador, vMesRef, 0, 0, 0, sAnoMes, blnOk)
                             If blnOk = False Then
                                 Exit Sub
                             End If
@@ -1731,7 +1731,7 @@ Partial Public Class FrmCalculoTerceiro
 
                 ' FGTS is always posted at 0 with tipo "N", and the folha FGTS is set to 0, so it
                 ' affects neither proventos nor discounts.
-                AddEvento(6, "FGTS", 0, 0, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "N", vIdColaborador, aMes, aMesExt, vTipoColaborador, vMesRef, 0, 0, 0, sAnoMes, blnOk)
+                AddEvento(FGTS, "FGTS", 0, 0, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "N", vIdColaborador, aMes, aMesExt, vTipoColaborador, vMesRef, 0, 0, 0, sAnoMes, blnOk)
                 If blnOk = False Then
                     Exit Sub
                 End If
