@@ -309,28 +309,28 @@ Partial Public Class FrmCalculoTerceiro
                 ' vTotalProventos. The salary always goes into all four.
                 vRefVencimento = vRefVencimento + vBaseReferencia
 
-                salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoSalario, 2, vBaseReferencia, blnOk)
+                salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoSalario, INSS, vBaseReferencia, blnOk)
                 If blnOk = False Then
                     Exit Sub
                 End If
 
                 vRefDeducao = vRefDeducao + vBaseReferencia
 
-                salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoSalario, 3, vBaseReferencia, blnOk)
+                salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoSalario, IRRF, vBaseReferencia, blnOk)
                 If blnOk = False Then
                     Exit Sub
                 End If
 
                 vTotalComissao = vTotalComissao + vBaseReferencia
 
-                salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoSalario, 5, vBaseReferencia, blnOk)
+                salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoSalario, SALARIO_FAMILIA, vBaseReferencia, blnOk)
                 If blnOk = False Then
                     Exit Sub
                 End If
 
                 vTotalProventos = vTotalProventos + vBaseReferencia
 
-                salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoSalario, 917, vBaseReferencia, blnOk)
+                salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoSalario, PENSAO_ALIMENTICIA, vBaseReferencia, blnOk)
                 If blnOk = False Then
                     Exit Sub
                 End If
@@ -570,12 +570,12 @@ Partial Public Class FrmCalculoTerceiro
                                     vRefVencimento = vRefVencimento + vValorTableSobreAviso
                                     vTotalComissao = vTotalComissao + vValorTableSobreAviso
 
-                                    salvaMemoria(aMes, CInt(vIdColaborador), CInt(Rst.Fields("id_evento").Value), 2, vValorTableSobreAviso, blnOk)
+                                    salvaMemoria(aMes, CInt(vIdColaborador), CInt(Rst.Fields("id_evento").Value), INSS, vValorTableSobreAviso, blnOk)
                                     If blnOk = False Then
                                         Exit Sub
                                     End If
 
-                                    salvaMemoria(aMes, CInt(vIdColaborador), CInt(Rst.Fields("id_evento").Value), 5, vValorTableSobreAviso, blnOk)
+                                    salvaMemoria(aMes, CInt(vIdColaborador), CInt(Rst.Fields("id_evento").Value), SALARIO_FAMILIA, vValorTableSobreAviso, blnOk)
                                     If blnOk = False Then
                                         Exit Sub
                                     End If
@@ -585,7 +585,7 @@ Partial Public Class FrmCalculoTerceiro
                                 If vCalcularDeducaoReferencia = True Then
                                     vRefDeducao = vRefDeducao + vValorTableSobreAviso
 
-                                    salvaMemoria(aMes, CInt(vIdColaborador), CInt(Rst.Fields("id_evento").Value), 3, vValorTableSobreAviso, blnOk)
+                                    salvaMemoria(aMes, CInt(vIdColaborador), CInt(Rst.Fields("id_evento").Value), IRRF, vValorTableSobreAviso, blnOk)
                                     If blnOk = False Then
                                         Exit Sub
                                     End If
@@ -612,7 +612,7 @@ Partial Public Class FrmCalculoTerceiro
                                 ' Sobreaviso always counts as a provento, whatever its tipo column
                                 ' says.
                                 vTotalProventos = vTotalProventos + vValorTableSobreAviso
-                                salvaMemoria(aMes, CInt(vIdColaborador), CInt(Rst.Fields("id_evento").Value), 917, vValorTableSobreAviso, blnOk)
+                                salvaMemoria(aMes, CInt(vIdColaborador), CInt(Rst.Fields("id_evento").Value), PENSAO_ALIMENTICIA, vValorTableSobreAviso, blnOk)
                                 If blnOk = False Then
                                     Exit Sub
                                 End If
@@ -695,7 +695,7 @@ Partial Public Class FrmCalculoTerceiro
                                 If vCalcularDeducaoReferencia = True Then
                                     vRefDeducao = vRefDeducao + vRefValor
 
-                                    salvaMemoria(aMes, CInt(vIdColaborador), CInt(Rst.Fields("id_evento").Value), 3, vRefValor, blnOk)
+                                    salvaMemoria(aMes, CInt(vIdColaborador), CInt(Rst.Fields("id_evento").Value), IRRF, vRefValor, blnOk)
                                     If blnOk = False Then
                                         Exit Sub
                                     End If
@@ -705,12 +705,12 @@ Partial Public Class FrmCalculoTerceiro
                                     vRefVencimento = vRefVencimento + vRefValor
 
                                     vTotalComissao = vTotalComissao + vRefValor
-                                    salvaMemoria(aMes, CInt(vIdColaborador), CInt(Rst.Fields("id_evento").Value), 2, vRefValor, blnOk)
+                                    salvaMemoria(aMes, CInt(vIdColaborador), CInt(Rst.Fields("id_evento").Value), INSS, vRefValor, blnOk)
                                     If blnOk = False Then
                                         Exit Sub
                                     End If
 
-                                    salvaMemoria(aMes, CInt(vIdColaborador), CInt(Rst.Fields("id_evento").Value), 5, vRefValor, blnOk)
+                                    salvaMemoria(aMes, CInt(vIdColaborador), CInt(Rst.Fields("id_evento").Value), SALARIO_FAMILIA, vRefValor, blnOk)
                                     If blnOk = False Then
                                         Exit Sub
                                     End If
@@ -743,7 +743,7 @@ Partial Public Class FrmCalculoTerceiro
 
                                     vTotalProventos = vTotalProventos + vRefValor
 
-                                    salvaMemoria(aMes, CInt(vIdColaborador), CInt(Rst.Fields("id_evento").Value), 917, vRefValor, blnOk)
+                                    salvaMemoria(aMes, CInt(vIdColaborador), CInt(Rst.Fields("id_evento").Value), PENSAO_ALIMENTICIA, vRefValor, blnOk)
                                     If blnOk = False Then
                                         Exit Sub
                                     End If
@@ -811,12 +811,12 @@ Partial Public Class FrmCalculoTerceiro
 
                         vTotalComissao = vTotalComissao + vValorSalarioAfastado
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoSalarioMensalistaAfastadoPago, 2, vValorSalarioAfastado, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoSalarioMensalistaAfastadoPago, INSS, vValorSalarioAfastado, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoSalarioMensalistaAfastadoPago, 5, vValorSalarioAfastado, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoSalarioMensalistaAfastadoPago, SALARIO_FAMILIA, vValorSalarioAfastado, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -826,7 +826,7 @@ Partial Public Class FrmCalculoTerceiro
                     If vReferenciaTipoSalarioMensalistaAfastadoPagoIRRF = True Then
                         vRefDeducao = vRefDeducao + vValorSalarioAfastado
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoSalarioMensalistaAfastadoPago, 3, vValorSalarioAfastado, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoSalarioMensalistaAfastadoPago, IRRF, vValorSalarioAfastado, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -845,7 +845,7 @@ Partial Public Class FrmCalculoTerceiro
 
                     vTotalProventos = vTotalProventos + vValorSalarioAfastado
 
-                    salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoSalarioMensalistaAfastadoPago, 917, vValorSalarioAfastado, blnOk)
+                    salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoSalarioMensalistaAfastadoPago, PENSAO_ALIMENTICIA, vValorSalarioAfastado, blnOk)
                     If blnOk = False Then
                         Exit Sub
                     End If
@@ -879,12 +879,12 @@ Partial Public Class FrmCalculoTerceiro
 
                         vTotalComissao = vTotalComissao + vValorTableValeTransporte
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoValeTransporte, 2, vValorTableValeTransporte, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoValeTransporte, INSS, vValorTableValeTransporte, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoValeTransporte, 5, vValorTableValeTransporte, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoValeTransporte, SALARIO_FAMILIA, vValorTableValeTransporte, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -894,7 +894,7 @@ Partial Public Class FrmCalculoTerceiro
                     If vReferenciaTipoValeTransporteIRRF = True Then
                         vRefDeducao = vRefDeducao + vValorTableValeTransporte
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoValeTransporte, 3, vValorTableValeTransporte, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoValeTransporte, IRRF, vValorTableValeTransporte, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -948,12 +948,12 @@ Partial Public Class FrmCalculoTerceiro
                         vRefVencimento = vRefVencimento - vValorDescontoAtraso
                         vTotalComissao = vTotalComissao - vValorDescontoAtraso
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoAtraso, 2, vValorDescontoAtraso, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoAtraso, INSS, vValorDescontoAtraso, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoAtraso, 5, vValorDescontoAtraso, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoAtraso, SALARIO_FAMILIA, vValorDescontoAtraso, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -963,7 +963,7 @@ Partial Public Class FrmCalculoTerceiro
                     If vReferenciaTipoAtrasoIRRF = True Then
 
                         vRefDeducao = vRefDeducao - vValorDescontoAtraso
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoAtraso, 3, vValorDescontoAtraso, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoAtraso, IRRF, vValorDescontoAtraso, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1085,7 +1085,7 @@ Partial Public Class FrmCalculoTerceiro
                     ' flags allow.
                     vTotalProventos = vTotalProventos + vValorTableAbono
 
-                    salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoAbono, 917, vValorTableAbono, blnOk)
+                    salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoAbono, PENSAO_ALIMENTICIA, vValorTableAbono, blnOk)
                     If blnOk = False Then
                         Exit Sub
                     End If
@@ -1093,11 +1093,11 @@ Partial Public Class FrmCalculoTerceiro
                     If vReferenciaTipoAbonoINSS = True Then
                         vRefVencimento = vRefVencimento + vValorTableAbono
                         vTotalComissao = vTotalComissao + vValorTableAbono
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoAbono, 2, vValorTableAbono, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoAbono, INSS, vValorTableAbono, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoAbono, 5, vValorTableAbono, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoAbono, SALARIO_FAMILIA, vValorTableAbono, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1105,7 +1105,7 @@ Partial Public Class FrmCalculoTerceiro
 
                     If vReferenciaTipoAbonoIRRF = True Then
                         vRefDeducao = vRefDeducao + vValorTableAbono
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoAbono, 3, vValorTableAbono, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoAbono, IRRF, vValorTableAbono, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1217,12 +1217,12 @@ Partial Public Class FrmCalculoTerceiro
                         vRefVencimento = vRefVencimento + vValorTablePericulosidade
 
                         vTotalComissao = vTotalComissao + vValorTablePericulosidade
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoPericulosidade, 2, vValorTablePericulosidade, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoPericulosidade, INSS, vValorTablePericulosidade, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoPericulosidade, 5, vValorTablePericulosidade, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoPericulosidade, SALARIO_FAMILIA, vValorTablePericulosidade, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1232,7 +1232,7 @@ Partial Public Class FrmCalculoTerceiro
                     If vReferenciaTipoPericulosidadeIRRF = True Then
                         vRefDeducao = vRefDeducao + vValorTablePericulosidade
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoPericulosidade, 3, vValorTablePericulosidade, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoPericulosidade, IRRF, vValorTablePericulosidade, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1241,7 +1241,7 @@ Partial Public Class FrmCalculoTerceiro
 
                     vTotalProventos = vTotalProventos + vValorTablePericulosidade
 
-                    salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoPericulosidade, 917, vValorTablePericulosidade, blnOk)
+                    salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoPericulosidade, PENSAO_ALIMENTICIA, vValorTablePericulosidade, blnOk)
                     If blnOk = False Then
                         Exit Sub
                     End If
@@ -1264,12 +1264,12 @@ Partial Public Class FrmCalculoTerceiro
 
                         vTotalComissao = vTotalComissao - vValorDescontoFalta
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHoraFalta, 2, vValorDescontoFalta, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHoraFalta, INSS, vValorDescontoFalta, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHoraFalta, 5, vValorDescontoFalta, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHoraFalta, SALARIO_FAMILIA, vValorDescontoFalta, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1279,7 +1279,7 @@ Partial Public Class FrmCalculoTerceiro
                     If vReferenciaTipoHoraFaltaIRRF = True Then
                         vRefDeducao = vRefDeducao - vValorDescontoFalta
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHoraFalta, 3, vValorDescontoFalta, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHoraFalta, IRRF, vValorDescontoFalta, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1329,12 +1329,12 @@ Partial Public Class FrmCalculoTerceiro
 
                         vTotalComissao = vTotalComissao + vValorTableHoraNoturno
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHoraNoturno, 2, vValorTableHoraNoturno, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHoraNoturno, INSS, vValorTableHoraNoturno, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHoraNoturno, 5, vValorTableHoraNoturno, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHoraNoturno, SALARIO_FAMILIA, vValorTableHoraNoturno, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1344,7 +1344,7 @@ Partial Public Class FrmCalculoTerceiro
                     If vReferenciaTipoHoraNoturnoIRRF = True Then
                         vRefDeducao = vRefDeducao + vValorTableHoraNoturno
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHoraNoturno, 3, vValorTableHoraNoturno, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHoraNoturno, IRRF, vValorTableHoraNoturno, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1353,7 +1353,7 @@ Partial Public Class FrmCalculoTerceiro
 
                     vTotalProventos = vTotalProventos + vValorTableHoraNoturno
 
-                    salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHoraNoturno, 917, vValorTableHoraNoturno, blnOk)
+                    salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHoraNoturno, PENSAO_ALIMENTICIA, vValorTableHoraNoturno, blnOk)
                     If blnOk = False Then
                         Exit Sub
                     End If
@@ -1398,12 +1398,12 @@ Partial Public Class FrmCalculoTerceiro
                         vRefVencimento = vRefVencimento + vValorTableHoraExtra50
                         vTotalComissao = vTotalComissao + vValorTableHoraExtra50
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHora50, 2, vValorTableHoraExtra50, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHora50, INSS, vValorTableHoraExtra50, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHora50, 5, vValorTableHoraExtra50, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHora50, SALARIO_FAMILIA, vValorTableHoraExtra50, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1412,14 +1412,14 @@ Partial Public Class FrmCalculoTerceiro
                     If vCalcularHoraExtra50IRRF = True Then
                         vRefDeducao = vRefDeducao + vValorTableHoraExtra50
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHora50, 3, vValorTableHoraExtra50, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHora50, IRRF, vValorTableHoraExtra50, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
                     End If
 
                     vTotalProventos = vTotalProventos + vValorTableHoraExtra50
-                    salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHora50, 917, vValorTableHoraExtra50, blnOk)
+                    salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHora50, PENSAO_ALIMENTICIA, vValorTableHoraExtra50, blnOk)
                     If blnOk = False Then
                         Exit Sub
                     End If
@@ -1465,12 +1465,12 @@ Partial Public Class FrmCalculoTerceiro
 
                         vTotalComissao = vTotalComissao + vValorTableHoraExtra100
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHora100, 2, vValorTableHoraExtra100, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHora100, INSS, vValorTableHoraExtra100, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHora100, 5, vValorTableHoraExtra100, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHora100, SALARIO_FAMILIA, vValorTableHoraExtra100, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1481,7 +1481,7 @@ Partial Public Class FrmCalculoTerceiro
 
                         vRefDeducao = vRefDeducao + vValorTableHoraExtra100
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHora100, 3, vValorTableHoraExtra100, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHora100, IRRF, vValorTableHoraExtra100, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1490,7 +1490,7 @@ Partial Public Class FrmCalculoTerceiro
 
                     vTotalProventos = vTotalProventos + vValorTableHoraExtra100
 
-                    salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHora100, 917, vValorTableHoraExtra100, blnOk)
+                    salvaMemoria(aMes, CInt(vIdColaborador), vIdEventoHora100, PENSAO_ALIMENTICIA, vValorTableHoraExtra100, blnOk)
                     If blnOk = False Then
                         Exit Sub
                     End If
@@ -1518,7 +1518,7 @@ Partial Public Class FrmCalculoTerceiro
 
                         LinhaFormula = "       - Fórmula Cálculo : ( Nº Dependentes * Valor Dependente ) " & vbCrLf
                         FormulaLetra = "       - Fórmula Cálculo : ( " & qtdeDependentesSalarioFamilia & " * " & Format(vSalarioFamilia, "Standard") & " = " & Format(vValorSalarioFamilia, "Standard") & vbCrLf
-                        salvaMemoriaFormula(aMes, CInt(vIdColaborador), 5, LinhaFormula, FormulaLetra, blnOk)
+                        salvaMemoriaFormula(aMes, CInt(vIdColaborador), SALARIO_FAMILIA, LinhaFormula, FormulaLetra, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1530,7 +1530,7 @@ Partial Public Class FrmCalculoTerceiro
 
                         vTotalProventos = vTotalProventos + vValorSalarioFamilia
 
-                        salvaMemoria(aMes, CInt(vIdColaborador), 5, 917, vValorSalarioFamilia, blnOk)
+                        salvaMemoria(aMes, CInt(vIdColaborador), SALARIO_FAMILIA, PENSAO_ALIMENTICIA, vValorSalarioFamilia, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1539,7 +1539,7 @@ Partial Public Class FrmCalculoTerceiro
 
                 Else
 
-                    limpaMemoria(aMes, CInt(vIdColaborador), 5)
+                    limpaMemoria(aMes, CInt(vIdColaborador), SALARIO_FAMILIA)
 
                 End If
 
@@ -1625,7 +1625,7 @@ Partial Public Class FrmCalculoTerceiro
                         LinhaFormula = "   - Fórmula Cálculo : (( Base * (% Percentual / 100)) - Dedução "
                         FormulaLetra = "   - Fórmula Cálculo : (( " & Format(vRefDeducao, "Standard") & " * ( " & Format(valorDeducaoIrrf, "Standard") & " / 100)) - " & Format(valorDeducaoFixoIRRF, "Standard") & "  = " & Format(valorDescontoIRRF, "Standard")
 
-                        salvaMemoriaFormula(aMes, CInt(vIdColaborador), 3, LinhaFormula, FormulaLetra, blnOk)
+                        salvaMemoriaFormula(aMes, CInt(vIdColaborador), IRRF, LinhaFormula, FormulaLetra, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1652,7 +1652,7 @@ Partial Public Class FrmCalculoTerceiro
 
                         LinhaFormula = "   - Fórmula Base Cálculo : total Receita - ( IRPF + INSS + Adiantamento ) "
                         FormulaLetra = "   - Fórmula Base Cálculo : " & Format(vTotalProventos, "Standard") & " ( " & Format(valorDescontoIRRF, "Standard") & " + " & Format(valorDeducaoBase, "Standard") & " + " & Format(vSeparada, "Standard") & " ) = " & Format(valorDescontoDiasTrabalhadosSeparada, "Standard")
-                        salvaMemoriaFormula(aMes, CInt(vIdColaborador), 917, LinhaFormula, FormulaLetra, blnOk)
+                        salvaMemoriaFormula(aMes, CInt(vIdColaborador), PENSAO_ALIMENTICIA, LinhaFormula, FormulaLetra, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1662,7 +1662,7 @@ Partial Public Class FrmCalculoTerceiro
 
                         LinhaFormula = "   - Fórmula Base Cálculo : total Receita - ( INSS + Adiantamento ) "
                         FormulaLetra = "   - Fórmula Base Cálculo : " & Format(vTotalProventos, "Standard") & " ( " & Format(valorDeducaoBase, "Standard") & " + " & Format(vSeparada, "Standard") & " ) = " & Format(valorDescontoDiasTrabalhadosSeparada, "Standard")
-                        salvaMemoriaFormula(aMes, CInt(vIdColaborador), 917, LinhaFormula, FormulaLetra, blnOk)
+                        salvaMemoriaFormula(aMes, CInt(vIdColaborador), PENSAO_ALIMENTICIA, LinhaFormula, FormulaLetra, blnOk)
                         If blnOk = False Then
                             Exit Sub
                         End If
@@ -1672,7 +1672,7 @@ Partial Public Class FrmCalculoTerceiro
                     valorDeducaoBaseQuinzenaSeparada = valorDescontoDiasTrabalhadosSeparada * vValorPensaoAlimenticia / 100
                     LinhaFormula = "   - Fórmula Cálculo : ( Base *  % Pensão ) / 100 "
                     FormulaLetra = "   - Fórmula Cálculo : ( " & Format(valorDescontoDiasTrabalhadosSeparada, "Standard") & " * " & Format(vValorPensaoAlimenticia, "Standard") & " ) / 100 = " & Format(valorDeducaoBaseQuinzenaSeparada, "Standard")
-                    salvaMemoriaFormula(aMes, CInt(vIdColaborador), 917, LinhaFormula, FormulaLetra, blnOk)
+                    salvaMemoriaFormula(aMes, CInt(vIdColaborador), PENSAO_ALIMENTICIA, LinhaFormula, FormulaLetra, blnOk)
 
                     If blnOk = False Then
                         Exit Sub
@@ -1714,7 +1714,7 @@ Partial Public Class FrmCalculoTerceiro
                             LinhaFormula = "   - Fórmula Cálculo : (( Base * (% Percentual / 100)) - Dedução "
 
                             FormulaLetra = "   - Fórmula Cálculo : (( " & Format(vRefDeducao, "Standard") & " * ( " & Format(valorDeducaoIrrf, "Standard") & " / 100)) - " & Format(valorDeducaoFixoIRRF, "Standard") & "  = " & Format(valorDescontoIRRF, "Standard")
-                            salvaMemoriaFormula(aMes, CInt(vIdColaborador), 3, LinhaFormula, FormulaLetra, blnOk)
+                            salvaMemoriaFormula(aMes, CInt(vIdColaborador), IRRF, LinhaFormula, FormulaLetra, blnOk)
                             If blnOk = False Then
                                 Exit Sub
                             End If
