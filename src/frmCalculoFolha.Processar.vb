@@ -248,7 +248,7 @@ Partial Public Class frmCalculoFolha
             ' counted in hours, with 220 as a full month.
             If tipoSelecao = "DIA" Then
                 If quantidadeHorasTrabalhadasMes = 30 Then
-                    contaEvento = 1
+                    contaEvento = modEventos.SALARIO_BASE
                     AddEvento(contaEvento, "Salário Base Mensalista", quantidadeHorasTrabalhadasMes, regSalario, 1, 1, 1, 1, 0, "Salário Base", "V", "EI", "P", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
                     '[TRATAMENTO EVENTO SALARIO BASE MENSALISTA - V/D]
                     If inconsistencia = False Then
@@ -289,10 +289,10 @@ Partial Public Class frmCalculoFolha
             Else
                 If quantidadeHorasTrabalhadasMes = 220 Then
                     If tipoColaborador = 1 Then
-                        contaEvento = 59
+                        contaEvento = modEventos.PRO_LABORE
                         AddEvento(contaEvento, "Pró-Labore", quantidadeHorasTrabalhadasMes, regSalario, 1, 1, 1, 1, 0, "Pró-Labore", "V", "EI", "P", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
                     Else
-                        contaEvento = 1
+                        contaEvento = modEventos.SALARIO_BASE
                         AddEvento(contaEvento, "Salário Base Mensalista", quantidadeHorasTrabalhadasMes, regSalario, 1, 1, 1, 1, 0, "Salário Base", "V", "EI", "P", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
                     End If
                     '[TRATAMENTO EVENTO SALARIO BASE MENSALISTA - H/D]
@@ -342,7 +342,7 @@ Partial Public Class frmCalculoFolha
                 baseSalarioFamilia = BuscaSalarioFamilia(regSalario)
                 If baseSalarioFamilia > 0 Then
                     valorSalarioFamilia = qtdeFilho * baseSalarioFamilia
-                    AddEvento(5, "Salário Família", qtdeFilho, valorSalarioFamilia, 0, 0, 0, 0, 0, "Salário Base", "V", "EI", "P", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
+                    AddEvento(modEventos.SALARIO_FAMILIA, "Salário Família", qtdeFilho, valorSalarioFamilia, 0, 0, 0, 0, 0, "Salário Base", "V", "EI", "P", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
                     '[TRATAMENTO EVENTO SALARIO FAMILIA - V/D]
                     If inconsistencia = False Then
                         Exit Sub
@@ -1085,7 +1085,7 @@ Partial Public Class frmCalculoFolha
 
                 If valor_inss > 0 Then
                     '[INICIO TRATAMENTO EVENTO INSS]
-                    AddEvento(2, "INSS", perc_inss, valor_inss, 0, 0, 1, 0, 0, "Pró-Labore", "P", "EI", "D", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
+                    AddEvento(modEventos.INSS, "INSS", perc_inss, valor_inss, 0, 0, 1, 0, 0, "Pró-Labore", "P", "EI", "D", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
                     '[TRATAMENTO DO EVENTO INSS]
                     If inconsistencia = False Then
                         Exit Sub
@@ -1111,7 +1111,7 @@ Partial Public Class frmCalculoFolha
 
                 If valor_inss > 0 Then
                     '[TRATAMENTO EVENTO INSS]
-                    AddEvento(2, "INSS", perc_inss, valor_inss, 0, 0, 1, 0, 0, "Salário Base", "P", "EI", "D", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
+                    AddEvento(modEventos.INSS, "INSS", perc_inss, valor_inss, 0, 0, 1, 0, 0, "Salário Base", "P", "EI", "D", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
                     If inconsistencia = False Then
                         Exit Sub
                     End If
@@ -1159,7 +1159,7 @@ Partial Public Class frmCalculoFolha
                 ' exactly 10 is also zeroed further down.
                 If irrfFinal > 10 Then
                     '[INICIO O TRATAMENTO DO EVENTO DE IRRF]
-                    AddEvento(3, "IRPF", percIrrf, irrfFinal, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "D", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
+                    AddEvento(modEventos.IRRF, "IRPF", percIrrf, irrfFinal, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "D", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
 
                     If inconsistencia = False Then
                         Exit Sub
@@ -1200,7 +1200,7 @@ Partial Public Class frmCalculoFolha
 
                 '[INICIO TRATAMENTO EVENTO FGTS]
                 regFGTS = baseFgtsAnt * (percFgts / 100)
-                AddEvento(6, "FGTS", percFgts, regFGTS, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "N", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
+                AddEvento(modEventos.FGTS, "FGTS", percFgts, regFGTS, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "N", colaborador, periodoAtual, mesAno, arquivoS1220, mesReferencia, 0, 0, 0, dataCalculo, inconsistencia)
 
                 If inconsistencia = False Then
                     Exit Sub
