@@ -292,7 +292,7 @@ Partial Public Class frmCalculoFolha
 
                 ' busca o salario do colaborador
                 BuscaSalario(idColaborador, valorSalario, valorHora, horasTrabalhadas, DataAdimissao, tipoCalculoSalario)
-                Dim intRefSalarioMensalista As Integer = 1
+                Dim intRefSalarioMensalista As Integer = modEventos.SALARIO_BASE
                 ' The 13th-salary provision uses the salary rounded to cents as read here, before
                 ' the hours update and before the leave branch can zero it.
                 salarioProvisao13 = Math.Round(valorSalario, 2)
@@ -917,7 +917,7 @@ Partial Public Class frmCalculoFolha
                                     ' The block only skips the event and base rows. The amount has
                                     ' already gone into totalBaseReceber or totalBaseDescontar
                                     ' above.
-                                    If REGRecordsetConfig.Fields("id_evento").Value = 162 Or REGRecordsetConfig.Fields("id_evento").Value = 163 Or REGRecordsetConfig.Fields("id_evento").Value = 164 Then
+                                    If REGRecordsetConfig.Fields("id_evento").Value = modEventos.ASSISTENCIA_MEDICA_DEPENDE Or REGRecordsetConfig.Fields("id_evento").Value = modEventos.ASSISTENCIA_MEDICA_TITULAR Or REGRecordsetConfig.Fields("id_evento").Value = modEventos.ASSISTENCIA_MEDICA_AGREGADO Then
                                         If chkEventoConvenio.Checked Then
                                             ' eventos de convênio são lançados pelos valores configurados no cadastro do colaborador
                                             eventoBloqueado = True
@@ -1850,7 +1850,7 @@ Partial Public Class frmCalculoFolha
                             salvaMemoriaFormula(mesAnoPagamento, idColaborador, 5, eventoRubica, eventoCodRubrica, Sucesso)
                             If Not Sucesso Then Exit Sub
 
-                            AddEvento(5, "Salário Família", qtdDependentes, SalarioFamilia, 0, 0, 0, 0, 0, "Salário Base", "V", "EI", "P", idColaborador, mesAnoPagamento, MesAno, intSalarioBase, mesReferencia, 0, 0, 0, dataPagamento, Sucesso)
+                            AddEvento(modEventos.SALARIO_FAMILIA, "Salário Família", qtdDependentes, SalarioFamilia, 0, 0, 0, 0, 0, "Salário Base", "V", "EI", "P", idColaborador, mesAnoPagamento, MesAno, intSalarioBase, mesReferencia, 0, 0, 0, dataPagamento, Sucesso)
                             If Not Sucesso Then Exit Sub
 
                             totalBaseReceber += SalarioFamilia
@@ -1901,7 +1901,7 @@ Partial Public Class frmCalculoFolha
                 If Not Sucesso Then Exit Sub
 
                 If ValorRefINSS > 0 Then
-                    AddEvento(2, "INSS", perc_inss, ValorRefINSS, 0, 0, 1, 0, 0, "Salário Base", "P", "EI", "D", idColaborador, mesAnoPagamento, MesAno, intSalarioBase, mesReferencia, 0, 0, 0, dataPagamento, Sucesso)
+                    AddEvento(modEventos.INSS, "INSS", perc_inss, ValorRefINSS, 0, 0, 1, 0, 0, "Salário Base", "P", "EI", "D", idColaborador, mesAnoPagamento, MesAno, intSalarioBase, mesReferencia, 0, 0, 0, dataPagamento, Sucesso)
                     If Not Sucesso Then Exit Sub
                 End If
 
@@ -1975,7 +1975,7 @@ Partial Public Class frmCalculoFolha
                             salvaMemoriaFormula(mesAnoPagamento, idColaborador, 3, eventoRubica, eventoCodRubrica, Sucesso)
                             If Not Sucesso Then Exit Sub
 
-                            AddEvento(3, "IRRF", IRPFRef, ValorIRRF, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "D", idColaborador, mesAnoPagamento, MesAno, intSalarioBase, mesReferencia, 0, 0, 0, dataPagamento, Sucesso)
+                            AddEvento(modEventos.IRRF, "IRRF", IRPFRef, ValorIRRF, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "D", idColaborador, mesAnoPagamento, MesAno, intSalarioBase, mesReferencia, 0, 0, 0, dataPagamento, Sucesso)
                             If Not Sucesso Then Exit Sub
 
                             totalBaseDescontar += ValorIRRF
@@ -2066,7 +2066,7 @@ Partial Public Class frmCalculoFolha
                             salvaMemoriaFormula(mesAnoPagamento, idColaborador, 3, eventoRubica, eventoCodRubrica, Sucesso)
                             If Not Sucesso Then Exit Sub
 
-                            AddEvento(3, "IRRF", IRPFRef, ValorIRRF, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "D", idColaborador, mesAnoPagamento, MesAno, intSalarioBase, mesReferencia, 0, 0, 0, dataPagamento, Sucesso)
+                            AddEvento(modEventos.IRRF, "IRRF", IRPFRef, ValorIRRF, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "D", idColaborador, mesAnoPagamento, MesAno, intSalarioBase, mesReferencia, 0, 0, 0, dataPagamento, Sucesso)
                             If Not Sucesso Then Exit Sub
 
                             totalBaseDescontar += ValorIRRF
@@ -2098,7 +2098,7 @@ Partial Public Class frmCalculoFolha
 
                 ' The FGTS event is written even when the base is zero, with value 0. FGTS is not
                 ' added to receivables or discounts, so it does not change the net.
-                AddEvento(6, "FGTS", FGTSRef, RefTotalFgts, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "N", idColaborador, mesAnoPagamento, MesAno, intSalarioBase, mesReferencia, 0, 0, 0, dataPagamento, Sucesso)
+                AddEvento(modEventos.FGTS, "FGTS", FGTSRef, RefTotalFgts, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "N", idColaborador, mesAnoPagamento, MesAno, intSalarioBase, mesReferencia, 0, 0, 0, dataPagamento, Sucesso)
                 If Not Sucesso Then Exit Sub
 
                 AddRelFGTS(FGTSRef, totalBaseFGTS, RefTotalFgts, idColaborador, mesAnoPagamento, MesAno, Sucesso)
@@ -2132,7 +2132,7 @@ Partial Public Class frmCalculoFolha
                     ' the Mid positions taken from dtNext both assume a day/month/year date
                     ' format. AddMonths rolls a December run into January of the next year.
                     Dim Dt As Date = CDate("01/" & Mid(mesAnoPagamento, 5, 2) & "/" & Mid(mesAnoPagamento, 1, 4))
-                    AddEvento(327, "Estouro do mês", 1, ValorEstouro, 0, 0, 0, 0, 0, "Salário Base", "V", "EI", "P", idColaborador, mesAnoPagamento, MesAno, intSalarioBase, mesReferencia, 0, 0, 0, dataPagamento, Sucesso)
+                    AddEvento(modEventos.ESTOURO_MES, "Estouro do mês", 1, ValorEstouro, 0, 0, 0, 0, 0, "Salário Base", "V", "EI", "P", idColaborador, mesAnoPagamento, MesAno, intSalarioBase, mesReferencia, 0, 0, 0, dataPagamento, Sucesso)
                     totalBaseReceber += ValorEstouro
 
                     If Not Sucesso Then Exit Sub
