@@ -368,22 +368,21 @@ Partial Public Class frmCalculoFolha
 
                     totalRendimentos += valorSalario
                     totalBaseFGTS += valorSalario
-                    ' The fourth argument is the base the amount counts toward. 2, 3, 5 and 6 are
-                    ' the ids later booked as INSS, IRRF, family allowance and FGTS, and named
-                    ' constants mark the other bases.
-                    salvaMemoria(mesAnoPagamento, idColaborador, intRefSalarioMensalista, 6, valorSalario, Sucesso)
+                    ' The fourth argument is the base the amount counts toward, named by the id of
+                    ' the event later booked on that base.
+                    salvaMemoria(mesAnoPagamento, idColaborador, intRefSalarioMensalista, modEventos.FGTS, valorSalario, Sucesso)
                     If Not Sucesso Then Exit Sub
 
                     totalBaseINSS += valorSalario
-                    salvaMemoria(mesAnoPagamento, idColaborador, intRefSalarioMensalista, 2, valorSalario, Sucesso)
+                    salvaMemoria(mesAnoPagamento, idColaborador, intRefSalarioMensalista, modEventos.INSS, valorSalario, Sucesso)
                     If Not Sucesso Then Exit Sub
 
                     totalBaseIRPF += valorSalario
-                    salvaMemoria(mesAnoPagamento, idColaborador, intRefSalarioMensalista, 3, valorSalario, Sucesso)
+                    salvaMemoria(mesAnoPagamento, idColaborador, intRefSalarioMensalista, modEventos.IRRF, valorSalario, Sucesso)
                     If Not Sucesso Then Exit Sub
 
                     totalBaseSalarioFamilia += valorSalario
-                    salvaMemoria(mesAnoPagamento, idColaborador, intRefSalarioMensalista, 5, valorSalario, Sucesso)
+                    salvaMemoria(mesAnoPagamento, idColaborador, intRefSalarioMensalista, modEventos.SALARIO_FAMILIA, valorSalario, Sucesso)
                     If Not Sucesso Then Exit Sub
 
                     totalBasePericulosidade += valorSalario
@@ -630,21 +629,21 @@ Partial Public Class frmCalculoFolha
                                 If baseINSSEvento Then
                                     totalBaseINSS += ValorAbonoInsalubirdade
                                     totalBaseSalarioFamilia += ValorAbonoInsalubirdade
-                                    salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, 2, ValorAbonoInsalubirdade, Sucesso)
+                                    salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, modEventos.INSS, ValorAbonoInsalubirdade, Sucesso)
                                     If Not Sucesso Then Exit Sub
-                                    salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, 5, ValorAbonoInsalubirdade, Sucesso)
+                                    salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, modEventos.SALARIO_FAMILIA, ValorAbonoInsalubirdade, Sucesso)
                                     If Not Sucesso Then Exit Sub
                                 End If
 
                                 If baseFGTSEvento Then
                                     totalBaseFGTS += ValorAbonoInsalubirdade
-                                    salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, 6, ValorAbonoInsalubirdade, Sucesso)
+                                    salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, modEventos.FGTS, ValorAbonoInsalubirdade, Sucesso)
                                     If Not Sucesso Then Exit Sub
                                 End If
 
                                 If baseIRSEvento Then
                                     totalBaseIRPF += ValorAbonoInsalubirdade
-                                    salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, 3, ValorAbonoInsalubirdade, Sucesso)
+                                    salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, modEventos.IRRF, ValorAbonoInsalubirdade, Sucesso)
                                     If Not Sucesso Then Exit Sub
                                 End If
 
@@ -661,7 +660,7 @@ Partial Public Class frmCalculoFolha
                                 totalBasePIS += ValorAbonoInsalubirdade
                                 totalBaseReceber += ValorAbonoInsalubirdade
 
-                                salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, 917, ValorAbonoInsalubirdade, Sucesso)
+                                salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, modEventos.PENSAO_ALIMENTICIA, ValorAbonoInsalubirdade, Sucesso)
                                 If Not Sucesso Then Exit Sub
 
                             ElseIf REGRecordsetConfig.Fields("id_evento").Value = modEventos.SALARIO_MENSALISTA_AFASTADO_PAGO Then
@@ -734,21 +733,21 @@ Partial Public Class frmCalculoFolha
                                 If baseINSSEvento Then
                                     totalBaseINSS += calculandoSobreAviso
                                     totalBaseSalarioFamilia += calculandoSobreAviso
-                                    salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, 2, calculandoSobreAviso, Sucesso)
+                                    salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, modEventos.INSS, calculandoSobreAviso, Sucesso)
                                     If Not Sucesso Then Exit Sub
-                                    salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, 5, calculandoSobreAviso, Sucesso)
+                                    salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, modEventos.SALARIO_FAMILIA, calculandoSobreAviso, Sucesso)
                                     If Not Sucesso Then Exit Sub
                                 End If
 
                                 If baseFGTSEvento Then
                                     totalBaseFGTS += calculandoSobreAviso
-                                    salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, 6, calculandoSobreAviso, Sucesso)
+                                    salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, modEventos.FGTS, calculandoSobreAviso, Sucesso)
                                     If Not Sucesso Then Exit Sub
                                 End If
 
                                 If baseIRSEvento Then
                                     totalBaseIRPF += calculandoSobreAviso
-                                    salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, 3, calculandoSobreAviso, Sucesso)
+                                    salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, modEventos.IRRF, calculandoSobreAviso, Sucesso)
                                     If Not Sucesso Then Exit Sub
                                 End If
 
@@ -767,7 +766,7 @@ Partial Public Class frmCalculoFolha
                                 totalBasePIS += calculandoSobreAviso
                                 totalBaseReceber += calculandoSobreAviso
 
-                                salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, 917, calculandoSobreAviso, Sucesso)
+                                salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, modEventos.PENSAO_ALIMENTICIA, calculandoSobreAviso, Sucesso)
                                 If Not Sucesso Then Exit Sub
 
                             Else
@@ -875,7 +874,7 @@ Partial Public Class frmCalculoFolha
                                     Else
                                         If baseIRSEvento Then
                                             totalBaseIRPF += valorEvento
-                                            salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, 3, valorEvento, Sucesso)
+                                            salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, modEventos.IRRF, valorEvento, Sucesso)
                                             If Not Sucesso Then Exit Sub
                                         End If
                                     End If
@@ -900,7 +899,7 @@ Partial Public Class frmCalculoFolha
                                         TotalBaseFeriasCalculada += valorEvento
                                         totalBaseReceber += valorEvento
 
-                                        salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, 917, valorEvento, Sucesso)
+                                        salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, modEventos.PENSAO_ALIMENTICIA, valorEvento, Sucesso)
                                         If Not Sucesso Then Exit Sub
 
                                     Else
@@ -937,19 +936,19 @@ Partial Public Class frmCalculoFolha
 
                                         If baseINSSEvento Then
                                             totalBaseINSS += valorEvento
-                                            salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, 2, valorEvento, Sucesso)
+                                            salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, modEventos.INSS, valorEvento, Sucesso)
                                             If Not Sucesso Then Exit Sub
                                         End If
 
                                         If baseSalarioFamiliaEvento Then
                                             totalBaseSalarioFamilia += valorEvento
-                                            salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, 5, valorEvento, Sucesso)
+                                            salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, modEventos.SALARIO_FAMILIA, valorEvento, Sucesso)
                                             If Not Sucesso Then Exit Sub
                                         End If
 
                                         If baseFGTSEvento Then
                                             totalBaseFGTS += valorEvento
-                                            salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, 6, valorEvento, Sucesso)
+                                            salvaMemoria(mesAnoPagamento, idColaborador, REGRecordsetConfig.Fields("id_evento").Value, modEventos.FGTS, valorEvento, Sucesso)
                                             If Not Sucesso Then Exit Sub
                                         End If
 
@@ -1031,7 +1030,7 @@ Partial Public Class frmCalculoFolha
 
                         eventoRubica = "   - Evento Configurado no Cadastro de Colaborador"
                         eventoCodRubrica = "   Evento Configurado no Cadastro de Colaborador : " & Format(ValorBasePlanoAssistenciaDep, "Standard")
-                        salvaMemoriaFormula(mesAnoPagamento, idColaborador, 162, eventoRubica, eventoCodRubrica, Sucesso)
+                        salvaMemoriaFormula(mesAnoPagamento, idColaborador, modEventos.ASSISTENCIA_MEDICA_DEPENDE, eventoRubica, eventoCodRubrica, Sucesso)
                         If Not Sucesso Then Exit Sub
 
                     End If
@@ -1043,7 +1042,7 @@ Partial Public Class frmCalculoFolha
 
                         eventoRubica = "   - Evento Configurado no Cadastro de Colaborador"
                         eventoCodRubrica = "   Evento Configurado no Cadastro de Colaborador : " & Format(ValorBasePlanoAssistenciaAgregado, "Standard")
-                        salvaMemoriaFormula(mesAnoPagamento, idColaborador, 164, eventoRubica, eventoCodRubrica, Sucesso)
+                        salvaMemoriaFormula(mesAnoPagamento, idColaborador, modEventos.ASSISTENCIA_MEDICA_AGREGADO, eventoRubica, eventoCodRubrica, Sucesso)
                         If Not Sucesso Then Exit Sub
 
                     End If
@@ -1073,21 +1072,21 @@ Partial Public Class frmCalculoFolha
                     If baseINSSSalarioMensalistaAfastadoPago Then
                         totalBaseINSS += valorSalarioAfastadoPago
                         totalBaseSalarioFamilia += valorSalarioAfastadoPago
-                        salvaMemoria(mesAnoPagamento, idColaborador, intRefSalarioMensalistaAfastadoPago, 2, valorSalarioAfastadoPago, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intRefSalarioMensalistaAfastadoPago, modEventos.INSS, valorSalarioAfastadoPago, Sucesso)
                         If Not Sucesso Then Exit Sub
-                        salvaMemoria(mesAnoPagamento, idColaborador, intRefSalarioMensalistaAfastadoPago, 5, valorSalarioAfastadoPago, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intRefSalarioMensalistaAfastadoPago, modEventos.SALARIO_FAMILIA, valorSalarioAfastadoPago, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseFGTSSalarioMensalistaAfastadoPago Then
                         totalBaseFGTS += valorSalarioAfastadoPago
-                        salvaMemoria(mesAnoPagamento, idColaborador, intRefSalarioMensalistaAfastadoPago, 6, valorSalarioAfastadoPago, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intRefSalarioMensalistaAfastadoPago, modEventos.FGTS, valorSalarioAfastadoPago, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseIRSSalarioMensalistaAfastadoPago Then
                         totalBaseIRPF += valorSalarioAfastadoPago
-                        salvaMemoria(mesAnoPagamento, idColaborador, intRefSalarioMensalistaAfastadoPago, 3, valorSalarioAfastadoPago, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intRefSalarioMensalistaAfastadoPago, modEventos.IRRF, valorSalarioAfastadoPago, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
@@ -1178,21 +1177,21 @@ Partial Public Class frmCalculoFolha
                     If baseINSSAtraso Then
                         totalBaseINSS -= ValorAtraso
                         totalBaseSalarioFamilia -= ValorAtraso
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoAtraso, 2, ValorAtraso, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoAtraso, modEventos.INSS, ValorAtraso, Sucesso)
                         If Not Sucesso Then Exit Sub
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoAtraso, 5, ValorAtraso, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoAtraso, modEventos.SALARIO_FAMILIA, ValorAtraso, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseFGTSAtraso Then
                         totalBaseFGTS -= ValorAtraso
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoAtraso, 6, ValorAtraso, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoAtraso, modEventos.FGTS, ValorAtraso, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseIRSAtraso Then
                         totalBaseIRPF -= ValorAtraso
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoAtraso, 3, ValorAtraso, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoAtraso, modEventos.IRRF, ValorAtraso, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
@@ -1229,21 +1228,21 @@ Partial Public Class frmCalculoFolha
                     If baseINSSfaltas Then
                         totalBaseINSS -= valorFalta
                         totalBaseSalarioFamilia -= valorFalta
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventofaltas, 2, valorFalta, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventofaltas, modEventos.INSS, valorFalta, Sucesso)
                         If Not Sucesso Then Exit Sub
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventofaltas, 5, valorFalta, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventofaltas, modEventos.SALARIO_FAMILIA, valorFalta, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseFGTSfaltas Then
                         totalBaseFGTS -= valorFalta
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventofaltas, 6, valorFalta, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventofaltas, modEventos.FGTS, valorFalta, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseIRSfaltas Then
                         totalBaseIRPF -= valorFalta
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventofaltas, 3, valorFalta, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventofaltas, modEventos.IRRF, valorFalta, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
@@ -1272,21 +1271,21 @@ Partial Public Class frmCalculoFolha
                     If baseINSSDesSuspensao Then
                         totalBaseINSS -= valorSuspensao
                         totalBaseSalarioFamilia -= valorSuspensao
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoDesSuspensao, 2, valorSuspensao, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoDesSuspensao, modEventos.INSS, valorSuspensao, Sucesso)
                         If Not Sucesso Then Exit Sub
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoDesSuspensao, 5, valorSuspensao, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoDesSuspensao, modEventos.SALARIO_FAMILIA, valorSuspensao, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseFGTSDesSuspensao Then
                         totalBaseFGTS -= valorSuspensao
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoDesSuspensao, 6, valorSuspensao, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoDesSuspensao, modEventos.FGTS, valorSuspensao, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseIRSDesSuspensao Then
                         totalBaseIRPF -= valorSuspensao
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoDesSuspensao, 3, valorSuspensao, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoDesSuspensao, modEventos.IRRF, valorSuspensao, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
@@ -1413,21 +1412,21 @@ Partial Public Class frmCalculoFolha
                     If baseINSSAbono Then
                         totalBaseINSS += valorAnuenio
                         totalBaseSalarioFamilia += valorAnuenio
-                        salvaMemoria(mesAnoPagamento, idColaborador, intRefAbono, 2, valorAnuenio, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intRefAbono, modEventos.INSS, valorAnuenio, Sucesso)
                         If Not Sucesso Then Exit Sub
-                        salvaMemoria(mesAnoPagamento, idColaborador, intRefAbono, 5, valorAnuenio, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intRefAbono, modEventos.SALARIO_FAMILIA, valorAnuenio, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseFGTSAbono Then
                         totalBaseFGTS += valorAnuenio
-                        salvaMemoria(mesAnoPagamento, idColaborador, intRefAbono, 6, valorAnuenio, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intRefAbono, modEventos.FGTS, valorAnuenio, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseIRSAbono Then
                         totalBaseIRPF += valorAnuenio
-                        salvaMemoria(mesAnoPagamento, idColaborador, intRefAbono, 3, valorAnuenio, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intRefAbono, modEventos.IRRF, valorAnuenio, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
@@ -1501,21 +1500,21 @@ Partial Public Class frmCalculoFolha
                     If baseINSSPericulosidade Then
                         totalBaseINSS += ValorPericulosidade
                         totalBaseSalarioFamilia += ValorPericulosidade
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoPericulosidade, 2, ValorPericulosidade, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoPericulosidade, modEventos.INSS, ValorPericulosidade, Sucesso)
                         If Not Sucesso Then Exit Sub
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoPericulosidade, 5, ValorPericulosidade, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoPericulosidade, modEventos.SALARIO_FAMILIA, ValorPericulosidade, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseFGTSPericulosidade Then
                         totalBaseFGTS += ValorPericulosidade
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoPericulosidade, 6, ValorPericulosidade, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoPericulosidade, modEventos.FGTS, ValorPericulosidade, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseIRSPericulosidade Then
                         totalBaseIRPF += ValorPericulosidade
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoPericulosidade, 3, ValorPericulosidade, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoPericulosidade, modEventos.IRRF, ValorPericulosidade, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
@@ -1554,21 +1553,21 @@ Partial Public Class frmCalculoFolha
                     If baseINSSAdNoturno Then
                         totalBaseINSS += valorAdicionalNoturno
                         totalBaseSalarioFamilia += valorAdicionalNoturno
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoAdNoturno, 2, valorAdicionalNoturno, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoAdNoturno, modEventos.INSS, valorAdicionalNoturno, Sucesso)
                         If Not Sucesso Then Exit Sub
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoAdNoturno, 5, valorAdicionalNoturno, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoAdNoturno, modEventos.SALARIO_FAMILIA, valorAdicionalNoturno, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseFGTSAdNoturno Then
                         totalBaseFGTS += valorAdicionalNoturno
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoAdNoturno, 6, valorAdicionalNoturno, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoAdNoturno, modEventos.FGTS, valorAdicionalNoturno, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseIRSAdNoturno Then
                         totalBaseIRPF += valorAdicionalNoturno
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoAdNoturno, 3, valorAdicionalNoturno, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoAdNoturno, modEventos.IRRF, valorAdicionalNoturno, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
@@ -1600,21 +1599,21 @@ Partial Public Class frmCalculoFolha
                     If baseINSSRepousoRemunerado Then
                         totalBaseINSS += valorRepouso
                         totalBaseSalarioFamilia += valorRepouso
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoRepousoRemunerado, 2, valorRepouso, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoRepousoRemunerado, modEventos.INSS, valorRepouso, Sucesso)
                         If Not Sucesso Then Exit Sub
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoRepousoRemunerado, 5, valorRepouso, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoRepousoRemunerado, modEventos.SALARIO_FAMILIA, valorRepouso, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseFGTSRepousoRemunerado Then
                         totalBaseFGTS += valorRepouso
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoRepousoRemunerado, 6, valorRepouso, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoRepousoRemunerado, modEventos.FGTS, valorRepouso, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseIRSRepousoRemunerado Then
                         totalBaseIRPF += valorRepouso
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoRepousoRemunerado, 3, valorRepouso, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoRepousoRemunerado, modEventos.IRRF, valorRepouso, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
@@ -1661,21 +1660,21 @@ Partial Public Class frmCalculoFolha
                     If baseINSSHoraExtra Then
                         totalBaseINSS += valorHoraExtra
                         totalBaseSalarioFamilia += valorHoraExtra
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoHoraExtra, 2, valorHoraExtra, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoHoraExtra, modEventos.INSS, valorHoraExtra, Sucesso)
                         If Not Sucesso Then Exit Sub
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoHoraExtra, 5, valorHoraExtra, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoHoraExtra, modEventos.SALARIO_FAMILIA, valorHoraExtra, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseFGTSHoraExtra Then
                         totalBaseFGTS += valorHoraExtra
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoHoraExtra, 6, valorHoraExtra, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoHoraExtra, modEventos.FGTS, valorHoraExtra, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseIRSHoraExtra Then
                         totalBaseIRPF += valorHoraExtra
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoHoraExtra, 3, valorHoraExtra, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoHoraExtra, modEventos.IRRF, valorHoraExtra, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
@@ -1716,21 +1715,21 @@ Partial Public Class frmCalculoFolha
                     If baseINSSHoraExtra100 Then
                         totalBaseINSS += valorHoraExtra
                         totalBaseSalarioFamilia += valorHoraExtra
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoHoraExtra100, 2, valorHoraExtra, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoHoraExtra100, modEventos.INSS, valorHoraExtra, Sucesso)
                         If Not Sucesso Then Exit Sub
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoHoraExtra100, 5, valorHoraExtra, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoHoraExtra100, modEventos.SALARIO_FAMILIA, valorHoraExtra, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseFGTSHoraExtra100 Then
                         totalBaseFGTS += valorHoraExtra
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoHoraExtra100, 6, valorHoraExtra, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoHoraExtra100, modEventos.FGTS, valorHoraExtra, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
                     If baseIRSHoraExtra100 Then
                         totalBaseIRPF += valorHoraExtra
-                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoHoraExtra100, 3, valorHoraExtra, Sucesso)
+                        salvaMemoria(mesAnoPagamento, idColaborador, intEventoHoraExtra100, modEventos.IRRF, valorHoraExtra, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
@@ -1847,22 +1846,22 @@ Partial Public Class frmCalculoFolha
                             eventoRubica = "       - Fórmula Cálculo : ( Nº Dependentes * Valor Dependente ) " & vbNewLine
                             eventoCodRubrica = "       - Fórmula Cálculo : ( " & qtdDependentes & " * " & Format(baseSalarioFamilia, "Standard") & " = " & Format(SalarioFamilia, "Standard") & vbNewLine
 
-                            salvaMemoriaFormula(mesAnoPagamento, idColaborador, 5, eventoRubica, eventoCodRubrica, Sucesso)
+                            salvaMemoriaFormula(mesAnoPagamento, idColaborador, modEventos.SALARIO_FAMILIA, eventoRubica, eventoCodRubrica, Sucesso)
                             If Not Sucesso Then Exit Sub
 
                             AddEvento(modEventos.SALARIO_FAMILIA, "Salário Família", qtdDependentes, SalarioFamilia, 0, 0, 0, 0, 0, "Salário Base", "V", "EI", "P", idColaborador, mesAnoPagamento, MesAno, intSalarioBase, mesReferencia, 0, 0, 0, dataPagamento, Sucesso)
                             If Not Sucesso Then Exit Sub
 
                             totalBaseReceber += SalarioFamilia
-                            salvaMemoria(mesAnoPagamento, idColaborador, 5, modEventos.PENSAO_ALIMENTICIA, SalarioFamilia, Sucesso)
+                            salvaMemoria(mesAnoPagamento, idColaborador, modEventos.SALARIO_FAMILIA, modEventos.PENSAO_ALIMENTICIA, SalarioFamilia, Sucesso)
                             If Not Sucesso Then Exit Sub
                         End If
 
                     Else
-                        limpaMemoria(mesAnoPagamento, idColaborador, 5)
+                        limpaMemoria(mesAnoPagamento, idColaborador, modEventos.SALARIO_FAMILIA)
                     End If
                 Else
-                    limpaMemoria(mesAnoPagamento, idColaborador, 5)
+                    limpaMemoria(mesAnoPagamento, idColaborador, modEventos.SALARIO_FAMILIA)
                 End If
 
                 ' ********** INSS
@@ -1897,7 +1896,7 @@ Partial Public Class frmCalculoFolha
                 totalBaseIRPF -= ValorRefINSS
 
                 ' Recorded as a negative amount of INSS (2) inside the IRRF base (3).
-                salvaMemoria(mesAnoPagamento, idColaborador, 2, 3, -1 * ValorRefINSS, Sucesso)
+                salvaMemoria(mesAnoPagamento, idColaborador, modEventos.INSS, modEventos.IRRF, -1 * ValorRefINSS, Sucesso)
                 If Not Sucesso Then Exit Sub
 
                 If ValorRefINSS > 0 Then
@@ -1972,7 +1971,7 @@ Partial Public Class frmCalculoFolha
                             ' discounts.
                             eventoRubica = "   - Fórmula Cálculo : (( Base * (% Percentual / 100)) - Dedução "
                             eventoCodRubrica = "   - Fórmula Cálculo : (( " & Format(totalBaseIRPF, "Standard") & " * ( " & Format(IRPFRef, "Standard") & " / 100)) - " & Format(regValoresDeducao, "Standard") & "  = " & Format(ValorIRRF, "Standard")
-                            salvaMemoriaFormula(mesAnoPagamento, idColaborador, 3, eventoRubica, eventoCodRubrica, Sucesso)
+                            salvaMemoriaFormula(mesAnoPagamento, idColaborador, modEventos.IRRF, eventoRubica, eventoCodRubrica, Sucesso)
                             If Not Sucesso Then Exit Sub
 
                             AddEvento(modEventos.IRRF, "IRRF", IRPFRef, ValorIRRF, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "D", idColaborador, mesAnoPagamento, MesAno, intSalarioBase, mesReferencia, 0, 0, 0, dataPagamento, Sucesso)
@@ -2006,7 +2005,7 @@ Partial Public Class frmCalculoFolha
 
                         eventoRubica = "   - Fórmula Base Cálculo : total Receita - ( IRPF + INSS + Adiantamento ) "
                         eventoCodRubrica = "   - Fórmula Base Cálculo : " & Format(totalBaseReceber, "Standard") & " ( " & Format(ValorIRRF, "Standard") & " + " & Format(ValorRefINSS, "Standard") & " + " & Format(descontoAdiant, "Standard") & " ) = " & Format(valorBasePensao, "Standard")
-                        salvaMemoriaFormula(mesAnoPagamento, idColaborador, 917, eventoRubica, eventoCodRubrica, Sucesso)
+                        salvaMemoriaFormula(mesAnoPagamento, idColaborador, modEventos.PENSAO_ALIMENTICIA, eventoRubica, eventoCodRubrica, Sucesso)
                         If Not Sucesso Then Exit Sub
                     Else
 
@@ -2014,7 +2013,7 @@ Partial Public Class frmCalculoFolha
 
                         eventoRubica = "   - Fórmula Base Cálculo : total Receita - ( INSS + Adiantamento ) "
                         eventoCodRubrica = "   - Fórmula Base Cálculo : " & Format(totalBaseReceber, "Standard") & " ( " & Format(ValorRefINSS, "Standard") & " + " & Format(descontoAdiant, "Standard") & " ) = " & Format(valorBasePensao, "Standard")
-                        salvaMemoriaFormula(mesAnoPagamento, idColaborador, 917, eventoRubica, eventoCodRubrica, Sucesso)
+                        salvaMemoriaFormula(mesAnoPagamento, idColaborador, modEventos.PENSAO_ALIMENTICIA, eventoRubica, eventoCodRubrica, Sucesso)
                         If Not Sucesso Then Exit Sub
                     End If
 
@@ -2023,7 +2022,7 @@ Partial Public Class frmCalculoFolha
 
                     eventoRubica = "   - Fórmula Cálculo : ( Base *  % Pensão ) / 100 "
                     eventoCodRubrica = "   - Fórmula Cálculo : ( " & Format(valorBasePensao, "Standard") & " * " & Format(eventoQuantidadePensao, "Standard") & " ) / 100 = " & Format(TotalRefPensao, "Standard")
-                    salvaMemoriaFormula(mesAnoPagamento, idColaborador, 917, eventoRubica, eventoCodRubrica, Sucesso)
+                    salvaMemoriaFormula(mesAnoPagamento, idColaborador, modEventos.PENSAO_ALIMENTICIA, eventoRubica, eventoCodRubrica, Sucesso)
                     If Not Sucesso Then Exit Sub
 
                     TotalRefPensao = Math.Round(TotalRefPensao, 2)
@@ -2063,7 +2062,7 @@ Partial Public Class frmCalculoFolha
 
                             eventoRubica = "   - Fórmula Cálculo : (( Base * (% Percentual / 100)) - Dedução "
                             eventoCodRubrica = "   - Fórmula Cálculo : (( " & Format(totalBaseIRPF, "Standard") & " * ( " & Format(IRPFRef, "Standard") & " / 100)) - " & Format(regValoresDeducao, "Standard") & "  = " & Format(ValorIRRF, "Standard")
-                            salvaMemoriaFormula(mesAnoPagamento, idColaborador, 3, eventoRubica, eventoCodRubrica, Sucesso)
+                            salvaMemoriaFormula(mesAnoPagamento, idColaborador, modEventos.IRRF, eventoRubica, eventoCodRubrica, Sucesso)
                             If Not Sucesso Then Exit Sub
 
                             AddEvento(modEventos.IRRF, "IRRF", IRPFRef, ValorIRRF, 0, 0, 0, 0, 0, "Salário Base", "P", "EI", "D", idColaborador, mesAnoPagamento, MesAno, intSalarioBase, mesReferencia, 0, 0, 0, dataPagamento, Sucesso)
@@ -2091,7 +2090,7 @@ Partial Public Class frmCalculoFolha
                     RefTotalFgts = Math.Round(RefTotalFgts, 2)
                     eventoRubica = "   - Fórmula Cálculo :  Base * (% Percentual / 100) "
                     eventoCodRubrica = "   - Fórmula Cálculo : " & Format(totalBaseFGTS, "Standard") & " * ( " & Format(FGTSRef, "Standard") & " / 100)  = " & Format(RefTotalFgts, "Standard")
-                    salvaMemoriaFormula(mesAnoPagamento, idColaborador, 6, eventoRubica, eventoCodRubrica, Sucesso)
+                    salvaMemoriaFormula(mesAnoPagamento, idColaborador, modEventos.FGTS, eventoRubica, eventoCodRubrica, Sucesso)
                     If Not Sucesso Then Exit Sub
 
                 End If
