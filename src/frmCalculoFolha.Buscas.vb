@@ -417,13 +417,13 @@ Partial Public Class frmCalculoFolha
                     valeAlimentacaoMes = rd.Fields("valor").Value
                 ElseIf rd.Fields("id_evento").Value = modEventos.SEGURO_VIDA Then
                     seguroVidaMes = rd.Fields("valor").Value
-                ElseIf rd.Fields("id_evento").Value = 204 Or rd.Fields("id_evento").Value = 222 Then
+                ElseIf rd.Fields("id_evento").Value = modEventos.ASSISTENCIA_ODONTOLOGICA_TITULAR Or rd.Fields("id_evento").Value = modEventos.ASSISTENCIA_ODONTOLOGICA_DEPENDENTES Then
                     convenioOdontoMes = rd.Fields("valor").Value
-                ElseIf rd.Fields("id_evento").Value = 163 Or rd.Fields("id_evento").Value = 162 Then
+                ElseIf rd.Fields("id_evento").Value = modEventos.ASSISTENCIA_MEDICA_TITULAR Or rd.Fields("id_evento").Value = modEventos.ASSISTENCIA_MEDICA_DEPENDE Then
                     convenioMedicoMes = rd.Fields("valor").Value
-                ElseIf rd.Fields("id_evento").Value = 812 Then
+                ElseIf rd.Fields("id_evento").Value = modEventos.FERIAS Then
                     feriasMes = rd.Fields("valor").Value
-                ElseIf rd.Fields("id_evento").Value = 813 Then
+                ElseIf rd.Fields("id_evento").Value = modEventos.TERCO_FERIAS Then
                     tercoFeriasMes = rd.Fields("valor").Value
 
                 End If
