@@ -438,7 +438,7 @@ Public Class FrmLancamentoAutonomo
                 id_Lancamento = id_Lancamento + 1
                 ' The quantity field carries the 11 rate. The flags mark this line as outside the
                 ' INSS base and inside the IRPF base.
-                Me.AddEvento(ano_mes, 2, "INSS", 11, valor_inss, 0, 1, "D", id_autonomo, ano_mes_formatado, "V", id_Lancamento)
+                Me.AddEvento(ano_mes, INSS, "INSS", 11, valor_inss, 0, 1, "D", id_autonomo, ano_mes_formatado, "V", id_Lancamento)
             End If
 
 
@@ -453,7 +453,7 @@ Public Class FrmLancamentoAutonomo
                 ' at 15% with deduction 354,80 gives 95,20.
                 valor_irpf = base_irpf * (p_irpf / 100) - valorDeducao
                 id_Lancamento = id_Lancamento + 1
-                Me.AddEvento(ano_mes, 3, "IRPF", p_irpf, valor_irpf, 0, 0, "D", id_autonomo, ano_mes_formatado, "V", id_Lancamento)
+                Me.AddEvento(ano_mes, IRRF, "IRPF", p_irpf, valor_irpf, 0, 0, "D", id_autonomo, ano_mes_formatado, "V", id_Lancamento)
 
             End If
 
