@@ -255,7 +255,7 @@ Partial Public Class frmFerias
 
         If ferias_mes_atual = True Then
             'salvando o evento de ferias
-            AddEvento(id_ferias, 812, "Férias", Me.valor_dias_ferias, salario_periodo, 1, 1, "P", Me.txtCodigoColaborador.Text, mes_ano_periodo_ferias)
+            AddEvento(id_ferias, modEventos.FERIAS, "Férias", Me.valor_dias_ferias, salario_periodo, 1, 1, "P", Me.txtCodigoColaborador.Text, mes_ano_periodo_ferias)
             ' total_proventos starts at 0 and collects every earning booked for the rounding step.
             ' Split events add both halves, so the total matches the single-month case.
             total_proventos += salario_periodo
@@ -270,12 +270,12 @@ Partial Public Class frmFerias
 
             valor_mes1 = valor_ferias_mensal * dias_f1
             'salvando o evento de ferias
-            AddEvento(id_ferias, 812, "Férias", dias_f1, valor_mes1, 1, 1, "P", Me.txtCodigoColaborador.Text, mes_ano_periodo_ferias)
+            AddEvento(id_ferias, modEventos.FERIAS, "Férias", dias_f1, valor_mes1, 1, 1, "P", Me.txtCodigoColaborador.Text, mes_ano_periodo_ferias)
             total_proventos += valor_mes1
 
             valor_mes2 = valor_ferias_mensal * dias_f2
             'salvando o evento de ferias
-            AddEvento(id_ferias, 812, "Férias", dias_f2, valor_mes2, 1, 1, "P", Me.txtCodigoColaborador.Text, mes_ano_atual_periodo_ferias)
+            AddEvento(id_ferias, modEventos.FERIAS, "Férias", dias_f2, valor_mes2, 1, 1, "P", Me.txtCodigoColaborador.Text, mes_ano_atual_periodo_ferias)
             total_proventos += valor_mes2
 
         End If

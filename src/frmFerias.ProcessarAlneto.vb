@@ -186,13 +186,13 @@ Partial Public Class frmFerias
 
         ' valor_base_ferias, valor_abono and the other accumulators start at 0 here. Only these
         ' Add calls can set them before the 1/3 uses valor_base_ferias.
-        AddEventoFerias(medias, 812, "Férias", valor_ferias, base_irrf, periodo_inicial_ferias, valor_bruto, percentual, int_dias, valor_terco, False, valor_base_ferias, valor_abono, base_com_creditos)
+        AddEventoFerias(medias, modEventos.FERIAS, "Férias", valor_ferias, base_irrf, periodo_inicial_ferias, valor_bruto, percentual, int_dias, valor_terco, False, valor_base_ferias, valor_abono, base_com_creditos)
 
         If data_bate = True Then
-            AddEventoFolhaFerias(812, periodo_inicial_ferias, "Férias", int_dias, Me.txtCodigoColaborador.Text, valor_abono, True, "P", "V", "Salário Base", int_dias)
+            AddEventoFolhaFerias(modEventos.FERIAS, periodo_inicial_ferias, "Férias", int_dias, Me.txtCodigoColaborador.Text, valor_abono, True, "P", "V", "Salário Base", int_dias)
         Else
-            AddEventoFolhaFerias(812, periodo_inicial_ferias, "Férias", dia_antes, Me.txtCodigoColaborador.Text, valor_abono, True, "P", "V", "Salário Base", int_dias)
-            AddEventoFolhaFerias(812, periodo_folha, "Férias", dia_posterior, Me.txtCodigoColaborador.Text, valor_abono, True, "P", "V", "Salário Base", int_dias)
+            AddEventoFolhaFerias(modEventos.FERIAS, periodo_inicial_ferias, "Férias", dia_antes, Me.txtCodigoColaborador.Text, valor_abono, True, "P", "V", "Salário Base", int_dias)
+            AddEventoFolhaFerias(modEventos.FERIAS, periodo_folha, "Férias", dia_posterior, Me.txtCodigoColaborador.Text, valor_abono, True, "P", "V", "Salário Base", int_dias)
         End If
 
         ' Overtime and the other additional average share one rubric and one posting.
