@@ -180,6 +180,7 @@ Partial Public Class FrmEsocialSimplificado
             vSql += "(Select cnpj From " & classPrincipal.mySqlDataBase & ".`empresa` Limit 1) As estabelecimento "
             vSql += "From " & classPrincipal.mySqlDataBase & ".`arquivo_esocial_s_2300` ev "
             vSql += "Inner Join " & classPrincipal.mySqlDataBase & ".`colaborador` c ON ev.matricula = c.id "
+            vSql += "Left Join " & classPrincipal.mySqlDataBase & ".`colaborador_filho` cf ON c.id = cf.id_colaborador "
             ' This is an inner join, so a worker whose codTipoLogradouro has no tipoLogradouro row
             ' yields no result and nothing is loaded.
             vSql += "Inner Join " & classPrincipal.mySqlDataBase & ".`tipoLogradouro` tl ON c.codTipoLogradouro = tl.id "

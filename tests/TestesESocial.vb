@@ -371,6 +371,12 @@ Public Class TestesESocial
     End Sub
 
     <Fact>
+    Public Sub MostraOInicioDoTrabalhadorSemVinculo()
+        Exec("INSERT INTO arquivo_esocial_s_2300 (id, matricula, data_inicio) VALUES (1, '8', '" & diaDoMes & "')")
+        Assert.True(Monitor().MostrarEvento2300(1))
+    End Sub
+
+    <Fact>
     Public Sub EnviaTodasAsPendencias()
         Enfileirar(1, "S-1030 - Tabela de Cargos/Empregos Públicos.", "10")
         Enfileirar(2, "S-2206 - Alteração de Contrato de Trabalho", "7")
