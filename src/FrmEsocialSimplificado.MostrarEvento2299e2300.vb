@@ -40,8 +40,10 @@ Partial Public Class FrmEsocialSimplificado
             ' A null or zero aviso_previo_empregador gives 'N' and any other value gives 'S'. For
             ' example, null gives 'N', 0 gives 'N' and 30 gives 'S'.
             vSql += "Case When IfNull(r.aviso_previo_empregador, 0) = 0 Then 'N' Else 'S' End As indPagtoAPI, "
-            vSql += "r.pensAlim, "
-            vSql += "r.percAliment, "
+            ' rescisao has no alimony columns: they come from the termination's 'Pensão
+            ' alimentícia' line, as the S-2299 generator reads them.
+            vSql += "(Select id_evento From " & classPrincipal.mySqlDataBase & ".`rescisao_det` Where id_rescisao = r.id And descricao = 'Pensão alimentícia') As pensAlim, "
+            vSql += "(Select quantidade From " & classPrincipal.mySqlDataBase & ".`rescisao_det` Where id_rescisao = r.id And descricao = 'Pensão alimentícia') As percAliment, "
             vSql += "r.id As ideDmDev, "
             vSql += "rd.id_evento As codRubr, "
             vSql += "rd.id_rescisao As ideTabRubr, "

@@ -377,6 +377,13 @@ Public Class TestesESocial
     End Sub
 
     <Fact>
+    Public Sub MostraODesligamento()
+        Exec("INSERT INTO arquivo_esocial_s_2299 (id, matricula, data_desligamento) VALUES (1, '7', '" & diaDoMes & "')",
+             "UPDATE rescisao_det d INNER JOIN rescisao r ON r.id_colaborador = d.id_colaborador SET d.id_rescisao = r.id")
+        Assert.True(Monitor().MostrarEvento2299(1))
+    End Sub
+
+    <Fact>
     Public Sub EnviaTodasAsPendencias()
         Enfileirar(1, "S-1030 - Tabela de Cargos/Empregos Públicos.", "10")
         Enfileirar(2, "S-2206 - Alteração de Contrato de Trabalho", "7")
