@@ -54,6 +54,7 @@ Partial Public Class FrmEsocialSimplificado
             vSql &= "Inner Join " & mySqlDataBase & ".`colaborador` c ON ev.matricula = c.id "
             vSql &= "Inner Join " & mySqlDataBase & ".`cbo` cbo ON c.id_cbo = cbo.id "
             vSql &= "Inner Join " & mySqlDataBase & ".`tipojornada` tj ON c.codRegimeJornada = tj.id "
+            vSql &= "Left Join " & mySqlDataBase & ".`sindicato` s ON c.id_sindicato = s.id "
             vSql &= "Where ev.id = '" & vIdEvento & "' "
 
             If classMySQL.Consultar(vSql, vRs, True, True) Then

@@ -384,6 +384,13 @@ Public Class TestesESocial
     End Sub
 
     <Fact>
+    Public Sub MostraAAlteracaoDoContrato()
+        Exec("REPLACE INTO tipojornada (id, descricao) VALUES (1, 'Jornada padrão')",
+             "INSERT INTO arquivo_esocial_s_2206 (id, matricula, data_alteracao) VALUES (1, '7', '" & diaDoMes & "')")
+        Assert.True(Monitor().MostrarEvento2206(1))
+    End Sub
+
+    <Fact>
     Public Sub EnviaTodasAsPendencias()
         Enfileirar(1, "S-1030 - Tabela de Cargos/Empregos Públicos.", "10")
         Enfileirar(2, "S-2206 - Alteração de Contrato de Trabalho", "7")
