@@ -51,8 +51,8 @@ Partial Public Class FrmEsocialSimplificado
                     _Sql += "status = 'Processado', "
                     ' This format gives a MySQL DATETIME literal, e.g. "2024-03-05 14:07:09".
                     _Sql += "data_processamento = '" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "' "
-                    ' CLng throws on a non-numeric id, which ends the handler without reloading
-                    ' the list.
+                    ' CLng throws on a non-numeric id, which ends the handler with an error
+                    ' message, without reloading the list.
                     _Sql += "Where id = '" & CLng(_Id) & "' "
                     If Not classMySQL.Executar(_Sql, True, True, 0) Then
                         MsgBox("Erro na atualização da tabela eventosEsocial.", MsgBoxStyle.Critical, "Folha.Net")
@@ -102,7 +102,7 @@ Partial Public Class FrmEsocialSimplificado
             ' Replies matching no branch still reach this reload without any database change.
             CarregarEventos()
         Catch ex As Exception
-
+            MsgBox("Erro na consulta do retorno: " & ex.Message, MsgBoxStyle.Critical, "Folha.Net")
         End Try
 
     End Sub
