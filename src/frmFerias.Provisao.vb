@@ -249,7 +249,7 @@ Partial Public Class frmFerias
 
         ' The day count picks the share of each amount stored. 15 days halves it (1500 becomes
         ' 750) and 10 days takes a third (1500 becomes 500). 20 days divides by 3 and multiplies
-        ' back by 3, so the full amount is kept. Any other count stores the amounts unchanged.
+        ' by 2, taking two thirds (1500 becomes 1000). Any other count stores the amounts unchanged.
         If diasFerias = 15 Then
             novoValorProvisao = valorProvisao / 2
             novoValorINSS = valorProvisaoINSS / 2
@@ -269,11 +269,11 @@ Partial Public Class frmFerias
             novoValorPIS = valorPIS / 3
             novoValorFerias = valorProvisaoFerias / 3
 
-            novoValorProvisao *= 3
-            novoValorINSS *= 3
-            novoValorFGTS *= 3
-            novoValorPIS *= 3
-            novoValorFerias *= 3
+            novoValorProvisao *= 2
+            novoValorINSS *= 2
+            novoValorFGTS *= 2
+            novoValorPIS *= 2
+            novoValorFerias *= 2
         Else
             novoValorProvisao = valorProvisao
             novoValorINSS = valorProvisaoINSS

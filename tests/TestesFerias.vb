@@ -151,6 +151,35 @@ Public Class TestesFerias
     End Sub
 
     <Fact>
+    Public Sub EfetivarVinteDiasProvisionaDoisTercosDoAcumulado()
+        Preparar("")
+        Colaborador(7009, "Gina Provisao", "3000", "2023-01-16", 0)
+        Exec("INSERT INTO rel_provisao_ferias (id_colaborador, nome, mes_ano_formatado, mes, ano, ano_mes, vc, contadorAdicional, " &
+             "acumulada_provissao, acumulada_inss, acumulada_fgts, acumulada_pis, acumulada_13, anterior_provissao) " &
+             "VALUES (7009, 'Gina Provisao', '06/2024', 6, 2024, 202406, 1, 17, 1500, 180, 120, 15, 500, 1250)")
+        Dim f = AbrirFerias(7009, #7/1/2024#, 20)
+        Try
+            Using d As New Dialogos(DialogResult.Yes)
+                f.btnCalcular.PerformClick()
+                f.btEfetivar.PerformClick()
+                Assert.Contains(d.Mensagens, Function(m) m.Contains("Férias efetivada com sucesso."))
+            End Using
+            Exec("ROLLBACK")
+
+            ' 20 of 30 days take two thirds of what June had accumulated
+            Assert.Equal(1000D, Dec("SELECT anterior_provissao FROM rel_provisao_ferias WHERE ano_mes = 202407"))
+            Assert.Equal(120D, Dec("SELECT anterior_inss FROM rel_provisao_ferias WHERE ano_mes = 202407"))
+            Assert.Equal(80D, Dec("SELECT anterior_fgts FROM rel_provisao_ferias WHERE ano_mes = 202407"))
+            Assert.Equal(10D, Dec("SELECT anterior_pis FROM rel_provisao_ferias WHERE ano_mes = 202407"))
+            Assert.Equal(333.33D, Dec("SELECT anterior_13 FROM rel_provisao_ferias WHERE ano_mes = 202407"))
+            ' and June's row gives up the same two thirds
+            Assert.Equal(250D, Dec("SELECT anterior_provissao FROM rel_provisao_ferias WHERE ano_mes = 202406"))
+        Finally
+            f.btFechar.PerformClick()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub FecharDesfazORascunhoEDiasAlemDoSaldoNaoCalculam()
         Preparar("")
         Colaborador(7003, "Caio Rascunho", "2000", "2023-01-16", 0)
