@@ -448,7 +448,7 @@ Partial Public Class frmFerias
 
     End Sub
 
-    Private Sub AddBaseFerias(ByVal salarioBaseCalculo As Integer, ByVal salario_base As Double, ByRef id_ferias As Integer)
+    Private Sub AddBaseFerias(ByVal salarioBaseCalculo As Double, ByVal salario_base As Double, ByRef id_ferias As Integer)
 
         Dim comando As String
 

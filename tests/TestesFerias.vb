@@ -253,6 +253,21 @@ Public Class TestesFerias
     End Sub
 
     <Fact>
+    Public Sub FeriasCeresGuardaABaseDeCalculoComCentavos()
+        Preparar("CERES")
+        Colaborador(7001, "Ana Centavos", "3000.40", "2023-02-01", 0)
+        Dim f = AbrirFerias(7001, #7/1/2024#, 30)
+        Try
+            Using d As New Dialogos(DialogResult.Yes)
+                f.btnCalcular.PerformClick()
+            End Using
+            Assert.Equal(3000.4D, Dec("SELECT base_calculo FROM ferias WHERE id_colaborador = 7001"))
+        Finally
+            f.btFechar.PerformClick()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub FeriasCeresComAbonoOutrasMediasEProventoLancado()
         Preparar("CERES")
         Exec("DELETE FROM evento WHERE id = 98", "INSERT INTO evento (id, descricao, tipo_calculo, provento, valor) VALUES (98, 'Gratificação', 'V', 1, 200)")
