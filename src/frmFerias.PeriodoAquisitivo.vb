@@ -539,7 +539,7 @@ Partial Public Class frmFerias
         sql = sql & " AND `ano_mes` >=  " & CStr(ano_mes_admissao)
         sql = sql & " AND `ano_mes` < " & CStr(ano_mes_atual)
 
-        sql = sql & " AND `id_evento` IN (8, 35, 38, 39, 40, 318, 319, 420, 443, 231)"
+        sql = sql & " AND `id_evento` IN (8, " & modEventos.HORA_EXTRA_50 & ", " & modEventos.HORA_EXTRA_100 & ", 35, 38, 39, 40, 318, 319, 420, 443, 231)"
 
         If (classMySQL.Consultar(sql, rst, True, True) = True) Then
             Do While rst.EOF = False

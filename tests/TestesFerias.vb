@@ -117,6 +117,24 @@ Public Class TestesFerias
     End Sub
 
     <Fact>
+    Public Sub FeriasComMediaDeHorasExtras()
+        Preparar("")
+        Colaborador(7008, "Hugo Extras", "3000", "2023-03-01", 0)
+        Exec("INSERT INTO folha_det (ano_mes, id_colaborador, id_evento, descricao, quantidade, valor, mes_ano_formatado) VALUES " &
+             "(202306, 7008, 13, 'Hora Extra 50%', 16, 240, '06/2023'), (202310, 7008, 14, 'Hora Extra 100%', 6, 120, '10/2023')")
+        Dim f = AbrirFerias(7008, #7/1/2024#, 30)
+        Try
+            Using d As New Dialogos(DialogResult.Yes)
+                f.btnCalcular.PerformClick()
+            End Using
+            ' overtime of the acquisition months: (240,00 + 120,00) / 12 = 30,00 a month, all 30 days of it
+            Assert.Equal(30D, Linha(819, 202407))
+        Finally
+            f.btFechar.PerformClick()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EfetivarGravaFeriasControleAvisoEsocialEDiasTrabalhados()
         Preparar("")
         Colaborador(7002, "Bruno Efetivar", "2000", "2023-01-16", 0)
