@@ -103,7 +103,7 @@ Partial Public Class frmFerias
         End If
     End Sub
 
-    Private Sub atualizarFerias(ByVal id_ferias As Integer, ByVal valorlLiquidoReceber As Double, ByVal diasFerias As Integer)
+    Private Function atualizarFerias(ByVal id_ferias As Integer, ByVal valorlLiquidoReceber As Double, ByVal diasFerias As Integer) As Boolean
 
 
         Dim sSQL As String = "update ferias set "
@@ -114,12 +114,13 @@ Partial Public Class frmFerias
 
         If Not Modulos.classMySQL.Executar(sSQL, True, True, 0) Then
             MsgBox("Problemas ao processar as informações na base 13º.", MsgBoxStyle.Exclamation, "Processo cancelado")
+            ' The caller is told by the False it returns, and stops the calculation.
             classMySQL.Executar("ROLLBACK", True, True, 0)
-            Exit Sub
+            Return False
         End If
+        Return True
 
-
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Each failed check overwrites mensagem, so only the last failing check's message is returned.

@@ -705,7 +705,11 @@ Partial Public Class frmFerias
         End If
 
         'salvando valor geral das adcionais_ferias do colaborador
-        atualizarFerias(id_ferias, valor_arredondado, Me.valor_dias_ferias)
+        If Not atualizarFerias(id_ferias, valor_arredondado, Me.valor_dias_ferias) Then
+            Me.Enabled = True
+            frmWait.Close()
+            Exit Sub
+        End If
 
         Dim data_str As String
         Dim data As Date = Date.Now

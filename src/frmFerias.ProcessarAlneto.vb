@@ -707,7 +707,11 @@ Partial Public Class frmFerias
         End If
 
 
-        Call atualizarFerias(medias, cal_evento_arredondamento, int_dias)
+        If Not atualizarFerias(medias, cal_evento_arredondamento, int_dias) Then
+            frm.Close()
+            Me.Enabled = True
+            Exit Sub
+        End If
 
         If data_bate = True Then
             AddEventoFolhaFerias(LIQUIDO_FERIAS, periodo_inicial_ferias, "Adiantamento Férias", int_dias, Me.txtCodigoColaborador.Text, cal_evento_arredondamento, False, "D", "V", "Salário Base", int_dias)

@@ -286,6 +286,37 @@ Public Class TestesFerias
     End Sub
 
     <Fact>
+    Public Sub FalhaAoGravarOLiquidoParaOCalculo()
+        ' the database refuses the update of the vacation's net value (the other updates of the row pass)
+        Exec("DROP TRIGGER IF EXISTS ferias_sem_liquido",
+             "CREATE TRIGGER ferias_sem_liquido BEFORE UPDATE ON ferias FOR EACH ROW " &
+             "IF NEW.valorSalarioReceber IS NOT NULL THEN SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'falha'; END IF")
+        Try
+            For Each processo In {"", "CERES"}
+                Preparar(processo)
+                Colaborador(7001, "Ana Falha", "3000", "2023-02-01", 0)
+                Dim f = AbrirFerias(7001, #7/1/2024#, 30)
+                Try
+                    Using d As New Dialogos(DialogResult.OK)
+                        f.btnCalcular.PerformClick()
+                        Assert.Contains(d.Mensagens, Function(m) m.Contains("Problemas ao processar as informações na base 13º."))
+                    End Using
+                    Assert.True(f.Enabled)
+                    Assert.Empty(Application.OpenForms.OfType(Of Apoio.UI.frmAguarde)())
+                    ' the calculation stops: nothing of it is written after the rollback
+                    Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM folha_det WHERE id_colaborador = 7001")))
+                    Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM rel_irrf WHERE id_colaborador = 7001")))
+                    Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM rastreamento")))
+                Finally
+                    f.btFechar.PerformClick()
+                End Try
+            Next
+        Finally
+            Exec("DROP TRIGGER IF EXISTS ferias_sem_liquido")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub FeriasCeresComAbonoOutrasMediasEProventoLancado()
         Preparar("CERES")
         Exec("DELETE FROM evento WHERE id = 98", "INSERT INTO evento (id, descricao, tipo_calculo, provento, valor) VALUES (98, 'Gratificação', 'V', 1, 200)")
