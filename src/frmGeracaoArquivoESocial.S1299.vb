@@ -178,9 +178,8 @@ Partial Public Class frmGeracaoArquivoESocial
             If rsTemp1 IsNot Nothing Then rsTemp1.Close()
 
             If vOk = 0 Then
-                ' The comparison is against vperApur exactly as passed in, without the "YYYY-MM"
-                ' reshaping used for S-1200.
-                sql1 = "Select * From arquivo_esocial_s_2299 where substring(data_desligamento,7) = '" & vperApurSql & "' and ifnull(protocolo_retorno,'')<>'' "
+                ' The date's year and month, as YYYYMM, are compared with vperApur as passed in.
+                sql1 = "Select * From arquivo_esocial_s_2299 where date_format(data_desligamento,'%Y%m') = '" & vperApurSql & "' and ifnull(protocolo_retorno,'')<>'' "
                 If classMySQL.Consultar(sql1, rsTemp1, True, True) Then
                     If Not rsTemp1.EOF Then
                         vOk = 1
@@ -192,7 +191,7 @@ Partial Public Class frmGeracaoArquivoESocial
             End If
 
             If vOk = 0 Then
-                sql1 = "Select * From arquivo_esocial_s_2399 where substring(data_termino,7) = '" & vperApurSql & "' and ifnull(protocolo_retorno,'')<>'' "
+                sql1 = "Select * From arquivo_esocial_s_2399 where date_format(data_termino,'%Y%m') = '" & vperApurSql & "' and ifnull(protocolo_retorno,'')<>'' "
                 If classMySQL.Consultar(sql1, rsTemp1, True, True) Then
                     If Not rsTemp1.EOF Then
                         vOk = 1

@@ -514,6 +514,16 @@ Public Class TestesESocial
         Assert.Contains(Gerar(22), Function(m) m.Contains("Data de demissão não localizada"))
     End Sub
 
+    ''' <summary>A termination (S-2299) or end of contract (S-2399) answered for the month marks remuneration events in S-1299.</summary>
+    <Theory>
+    <InlineData("2299", "data_desligamento")>
+    <InlineData("2399", "data_termino")>
+    Public Sub S1299MarcaARemuneracaoPeloDesligamentoDoMes(ByVal codigo As String, ByVal campo As String)
+        Exec("INSERT INTO arquivo_esocial_s_" & codigo & " (matricula, " & campo & ", codigo_geracao, protocolo_retorno) VALUES ('7', '" & diaDoMes & "', '201', '1.2.0000000000000000001')")
+        Gerar(12)
+        Assert.Contains("evtRemun_18=S", ArquivoGerado("1299"))
+    End Sub
+
     <Fact>
     Public Sub ExcluiPeloS3000OPeriodoAnual()
         Using d As New Dialogos(DialogResult.OK), frm As New frmGeracaoArquivoESocial
