@@ -195,7 +195,7 @@ Partial Public Class frmGeracaoArquivoESocial
             writer.WriteStartElement("soap", "Body", Nothing)
 
             writer.WriteStartElement("EnviarLoteEventos")
-            writer.WriteAttributeString("xmlnm", ws_enviarLote)
+            writer.WriteAttributeString("xmlns", ws_enviarLote)
 
             writer.WriteStartElement("eSocial", ws_enviarLote)
 

@@ -468,6 +468,14 @@ Public Class TestesESocial
         Assert.Equal("500", Valor("SELECT codigo_geracao FROM arquivo_esocial_s_1300"))
     End Sub
 
+    <Fact>
+    Public Sub S1300EnviaOLoteNoNamespaceDoLote()
+        Gerar(13)
+        Dim xml As New System.Xml.XmlDocument
+        xml.Load(Valor("SELECT diretorio_geracao FROM arquivo_esocial_s_1300"))
+        Assert.Equal("http://www.esocial.gov.br/schema/lote/eventos/envio/v1_1_1", xml.SelectSingleNode("//*[local-name()='EnviarLoteEventos']").NamespaceURI)
+    End Sub
+
     <Theory>
     <InlineData(False, "vrLiq_24=1500,00")>
     <InlineData(True, "vrLiq_24=500,00")>
