@@ -1172,15 +1172,15 @@ Public Class FrmImportcaoMELVODEX
         Dim sql As String
 
         sql = "insert into folha_adiantamento set "
-        sql = sql & "id=" & Id & ","
-        sql = sql & "ano_mes='" & ano_mes & "',"
-        sql = sql & "id_colaborador=" & colaborador & ","
-        sql = sql & "nome='" & Nome & "',"
-        sql = sql & "cpf='" & CPF & "',"
-        sql = sql & "id_cbo=" & IdCbo & ","
-        sql = sql & "descricao_cbo='" & CBO & "' "
+        sql = sql & "id=@p0,"
+        sql = sql & "ano_mes=@p1,"
+        sql = sql & "id_colaborador=@p2,"
+        sql = sql & "nome=@p3,"
+        sql = sql & "cpf=@p4,"
+        sql = sql & "id_cbo=@p5,"
+        sql = sql & "descricao_cbo=@p6 "
 
-        If classMySQL.Executar(sql, True, True, 0) = False Then
+        If classMySQL.ExecutarParametros(sql, Id, ano_mes, colaborador, Nome, CPF, IdCbo, CBO) = False Then
             Exit Sub
         End If
 

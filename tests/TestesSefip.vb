@@ -413,6 +413,21 @@ Public Class TestesSefip
                      Valor("SELECT CONCAT_WS('|', id_colaborador, ano_mes, id_adiantamento, id_evento, quantidade, valor, mes_ano_formatado) FROM folha_adiantamento_det"))
     End Sub
 
+    <Fact>
+    Public Sub MelvodexImportaAdiantamentoDeNomeComApostrofo()
+        Limpar("folha_adiantamento")
+        Dim arquivo As String = Planilha("ADIANTAMENTO", {7, 202403, 601, "Joana D'Ávila", "123.456.789-09", 9, "Auxiliar de escritorio"})
+        Dim frm As New FrmImportcaoMELVODEX
+        Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
+            frm.Show()
+            frm.btnFolhaDetalhe.PerformClick()
+        End Using
+        frm.Close()
+
+        Assert.Equal("7|202403|601|Joana D'Ávila|123.456.789-09|9|Auxiliar de escritorio",
+                     Valor("SELECT CONCAT_WS('|', id, ano_mes, id_colaborador, nome, cpf, id_cbo, descricao_cbo) FROM folha_adiantamento"))
+    End Sub
+
     Private Shared Function ImportarEventos(ByVal arquivo As String) As FrmImportacaoEventos
         Dim frm As New FrmImportacaoEventos
         frm.Show()
