@@ -1338,16 +1338,16 @@ Public Class FrmImportcaoMELVODEX
         Dim sql As String
 
         sql = "insert into folha set "
-        sql = sql & "ano_mes='" & ano_mes & "',"
-        sql = sql & "id_colaborador=" & funcionario & ","
-        sql = sql & "nome='" & nome & "',"
-        sql = sql & "cpf='" & cpf & "',"
-        sql = sql & "rg='" & rg & "',"
-        sql = sql & "id_cbo=" & cbo & ","
-        sql = sql & "dtPagto='" & pagamento & "',"
-        sql = sql & "descricao_cbo='" & descricaoCBO & "' "
+        sql = sql & "ano_mes=@p0,"
+        sql = sql & "id_colaborador=@p1,"
+        sql = sql & "nome=@p2,"
+        sql = sql & "cpf=@p3,"
+        sql = sql & "rg=@p4,"
+        sql = sql & "id_cbo=@p5,"
+        sql = sql & "dtPagto=@p6,"
+        sql = sql & "descricao_cbo=@p7 "
 
-        If classMySQL.Executar(sql, True, True, 0) = False Then
+        If classMySQL.ExecutarParametros(sql, ano_mes, funcionario, nome, cpf, rg, cbo, pagamento, descricaoCBO) = False Then
             Exit Sub
         End If
 

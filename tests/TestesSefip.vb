@@ -428,6 +428,21 @@ Public Class TestesSefip
                      Valor("SELECT CONCAT_WS('|', id, ano_mes, id_colaborador, nome, cpf, id_cbo, descricao_cbo) FROM folha_adiantamento"))
     End Sub
 
+    <Fact>
+    Public Sub MelvodexImportaFolhaDeNomeComApostrofo()
+        Limpar("folha")
+        Dim arquivo As String = Planilha("FOLHA", {"202403", 601, "Joana D'Ávila", "123.456.789-09", "MG-12.345", 9, "Auxiliar de escritorio", "2024-04-05"})
+        Dim frm As New FrmImportcaoMELVODEX
+        Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
+            frm.Show()
+            frm.btFolha.PerformClick()
+        End Using
+        frm.Close()
+
+        Assert.Equal("202403|601|Joana D'Ávila|123.456.789-09|MG-12.345|9|2024-04-05|Auxiliar de escritorio",
+                     Valor("SELECT CONCAT_WS('|', ano_mes, id_colaborador, nome, cpf, rg, id_cbo, dtPagto, descricao_cbo) FROM folha"))
+    End Sub
+
     Private Shared Function ImportarEventos(ByVal arquivo As String) As FrmImportacaoEventos
         Dim frm As New FrmImportacaoEventos
         frm.Show()
