@@ -1645,7 +1645,7 @@ Public Class FrmImportcaoMELVODEX
         sql = sql & "ano='" & ano & "',"
         sql = sql & "id_colaborador=" & funcionario & ","
         sql = sql & "parcela=" & parcela & ","
-        sql = sql & "nome='" & nome & "',"
+        sql = sql & "nome=@p0,"
         sql = sql & "cpf='" & cpf & "',"
         sql = sql & "rg='" & rg & "',"
         sql = sql & "id_cbo=" & idCBO & ","
@@ -1661,7 +1661,7 @@ Public Class FrmImportcaoMELVODEX
         sql = sql & "valor_irpf=" & Replace(valorIRPF, ",", ".") & ","
         sql = sql & "valor_salario_base=" & Replace(salarioBase, ",", ".") & " "
 
-        If classMySQL.Executar(sql, True, True, 0) = False Then
+        If classMySQL.ExecutarParametros(sql, nome) = False Then
             Exit Sub
         End If
 

@@ -443,6 +443,22 @@ Public Class TestesSefip
                      Valor("SELECT CONCAT_WS('|', ano_mes, id_colaborador, nome, cpf, rg, id_cbo, dtPagto, descricao_cbo) FROM folha"))
     End Sub
 
+    <Fact>
+    Public Sub MelvodexImportaDecimoTerceiroDeNomeComApostrofo()
+        Limpar("decimoterceiro")
+        Dim arquivo As String = Planilha("DECIMO_TERCEIRO", {2023, 601, 1, "Joana D'Ávila", "123.456.789-09", "MG-12.345", 9, "Auxiliar de escritorio", 202311,
+                                                              1250.5, 2500, 2500, 2300, 200, 200, 0, 2500})
+        Dim frm As New FrmImportcaoMELVODEX
+        Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
+            frm.Show()
+            frm.bt13.PerformClick()
+        End Using
+        frm.Close()
+
+        Assert.Equal("2023|601|1|Joana D'Ávila|202311|1250.50|2500.00",
+                     Valor("SELECT CONCAT_WS('|', ano, id_colaborador, parcela, nome, ano_mes, valorSalarioReceber, valor_salario_base) FROM decimoterceiro"))
+    End Sub
+
     Private Shared Function ImportarEventos(ByVal arquivo As String) As FrmImportacaoEventos
         Dim frm As New FrmImportacaoEventos
         frm.Show()
