@@ -339,7 +339,8 @@ Partial Public Class FrmCadastroRescisao
         End If
 
         ' Buscar férias vencidas
-        buscarFeriasVencidas(txtCodigoColaborador.Text, txtDataDemissao.Value, salario, valorHora, dataInicioPorporcional_Temporario, contemFeriasVencidas_Temporario)
+        buscarFeriasVencidas(txtCodigoColaborador.Text, txtDataDemissao.Value, salario, valorHora, dataInicioPorporcional_Temporario, contemFeriasVencidas_Temporario, registroSalvo)
+        If registroSalvo = False Then Exit Sub
         ' Must run after buscarFeriasVencidas, which sets the start date and the overdue flag that
         ' this call reads.
         buscarFeriasProporcional(txtCodigoColaborador.Text, txtDataDemissao.Value, salario, valorHora, dataInicioPorporcional_Temporario, contemFeriasVencidas_Temporario)
@@ -618,14 +619,13 @@ Partial Public Class FrmCadastroRescisao
         End If
     End Sub
 
-    Private Sub buscarFeriasVencidas(codigoColaborador As Integer, dataDemissao As String, salarioBase As Double, valorHora As Double, ByRef dataInicioProporcional As Date, ByRef temFeriasVencidas As Boolean)
+    Private Sub buscarFeriasVencidas(codigoColaborador As Integer, dataDemissao As String, salarioBase As Double, valorHora As Double, ByRef dataInicioProporcional As Date, ByRef temFeriasVencidas As Boolean, ByRef registroSalvo1 As Boolean)
         Dim consulta As String
         Dim rsFeriasVencidas As New ADODB.Recordset
         Dim final_periodo_aquinitivo As String
         Dim inicial_periodo_aquinitivo As String
         Dim dataTemp1, dataTemp2 As Date
         Dim compararDatas As Integer
-        Dim registroSalvo1 As Boolean
         Dim qtdeMedia50Pct As Double = 0
         Dim qtdeMedia100Pct As Double = 0
         Dim mediaAdNot As Double = 0

@@ -244,6 +244,29 @@ Public Class TestesRescisao
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A vacation event the database refuses (here by a trigger) rolls the calculation back; the events after it
+    ''' are not written outside the transaction.
+    ''' </summary>
+    <Theory>
+    <InlineData(606)>
+    Public Sub EventoDeFeriasRecusadoNaoGravaOsSeguintes(ByVal evento As Integer)
+        Colaborador(9801, "Hugo Recusa", "2020-03-10", "3000")
+        Exec("DELETE FROM rescisao WHERE id_colaborador = 9801", "DELETE FROM rescisao_det WHERE id_colaborador = 9801",
+             "INSERT INTO ferias_controle (id_colaborador, ferias_finalizada, total_dias_ferias, periodo_aquisitivo_inicial, periodo_aquisitivo_final) VALUES (9801, 'N', 0, '2024-03-10', '2025-03-09')",
+             "CREATE TRIGGER recusa_evento BEFORE INSERT ON rescisao_det FOR EACH ROW IF NEW.id_evento = " & evento & " THEN SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'recusado'; END IF")
+        Try
+            Using d As New Dialogos(DialogResult.OK), f = Rescisao(9801, New Date(2025, 6, 20))
+                f.btCalcular.PerformClick()
+                Assert.Contains(d.Mensagens, Function(m) m.Contains("Problemas ao processar os Eventos da rescisão."))
+                f.Close()
+            End Using
+        Finally
+            Exec("DROP TRIGGER recusa_evento")
+        End Try
+        Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM rescisao_det WHERE id_colaborador = 9801")))
+    End Sub
+
     <Fact>
     Public Sub FecharSemEfetivarDesfazEfetivarGrava()
         ' Admitted in November and never on the Férias screen: no ferias_controle row, the proportional period starts at admission.
