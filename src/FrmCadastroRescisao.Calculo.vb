@@ -343,7 +343,8 @@ Partial Public Class FrmCadastroRescisao
         If registroSalvo = False Then Exit Sub
         ' Must run after buscarFeriasVencidas, which sets the start date and the overdue flag that
         ' this call reads.
-        buscarFeriasProporcional(txtCodigoColaborador.Text, txtDataDemissao.Value, salario, valorHora, dataInicioPorporcional_Temporario, contemFeriasVencidas_Temporario)
+        buscarFeriasProporcional(txtCodigoColaborador.Text, txtDataDemissao.Value, salario, valorHora, dataInicioPorporcional_Temporario, contemFeriasVencidas_Temporario, registroSalvo)
+        If registroSalvo = False Then Exit Sub
 
         ' Notice pay always uses salary/30, whatever calculo_mes_dia says. For example, 3000.00
         ' over 33 days gives 3300.00. CDbl raises an exception if txtTotalAviso is empty or not

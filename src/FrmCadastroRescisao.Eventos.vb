@@ -108,7 +108,7 @@ Partial Public Class FrmCadastroRescisao
     End Sub
 
     Private Sub buscarFeriasProporcional(codigoColaborador As Integer, dataDemissao As String, ByRef salarioBase As Double, valorHora As Double, _
-                                         dataInicioProporcional As Date, temFeriasVencidas As Boolean)
+                                         dataInicioProporcional As Date, temFeriasVencidas As Boolean, ByRef somado As Boolean)
 
         Dim rsFerias As New Recordset
         Dim sql As String
@@ -237,8 +237,6 @@ Partial Public Class FrmCadastroRescisao
         totalFeriasMedias = salarioBase + mediaExtra50 + mediaExtra100 + mediaAdicionalNoturno + mediaSobreAviso + insalubridadeMoeda + anuenioValor
 
         totalFeriasMedias = Math.Round(totalFeriasMedias, 2)
-
-        Dim somado As Boolean
 
         ' Quantity is the month count and value is the base salary. Once any AddEvento reports
         ' somado = False, every later event in this method is skipped.

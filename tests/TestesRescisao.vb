@@ -250,6 +250,7 @@ Public Class TestesRescisao
     ''' </summary>
     <Theory>
     <InlineData(606)>
+    <InlineData(614)>
     Public Sub EventoDeFeriasRecusadoNaoGravaOsSeguintes(ByVal evento As Integer)
         Colaborador(9801, "Hugo Recusa", "2020-03-10", "3000")
         Exec("DELETE FROM rescisao WHERE id_colaborador = 9801", "DELETE FROM rescisao_det WHERE id_colaborador = 9801",
