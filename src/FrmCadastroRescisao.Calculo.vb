@@ -583,7 +583,7 @@ Partial Public Class FrmCadastroRescisao
         comando &= "id_colaborador=" & id_colaborador & ","
         comando &= "id_rescisao=(SELECT MAX(`id`) FROM `rescisao` WHERE `id_colaborador`=" & id_colaborador & "),"
         comando &= "id_evento=" & id_evento & ","
-        comando &= "descricao='" & descricao & "',"
+        comando &= "descricao=@p0,"
         ' The Double is converted to text in the current culture; removing dots and turning the
         ' comma into a dot expects comma-decimal output. For example, 1234,56 becomes 1234.56.
         comando &= "quantidade=" & Replace(Replace(quantidade, ".", ""), ",", ".") & ","
@@ -592,7 +592,7 @@ Partial Public Class FrmCadastroRescisao
         ' The event date is taken from the notice date field.
         comando &= "data_pagamento='" & Format(txtDataAviso.Value, "yyyy-MM-dd") & "' "
 
-        If classMySQL.Executar(comando, True, True, cmd) = False Then
+        If classMySQL.ExecutarParametros(comando, descricao) = False Then
             MsgBox("Problemas ao processar os Eventos da rescisão.", MsgBoxStyle.Exclamation, "Processo cancelado")
             cmd = 0
             classMySQL.Executar("ROLLBACK", True, True, cmd)

@@ -269,6 +269,28 @@ Public Class TestesRescisao
     End Sub
 
     <Fact>
+    Public Sub EventoAdicionalComApostrofoEntraNoCalculo()
+        Colaborador(9802, "Iara Premio", "2020-03-10", "3000")
+        Exec("DELETE FROM evento WHERE id = 952", "INSERT INTO evento (id, descricao, tipo, tipo_calculo, provento, valor) VALUES (952, 'Prêmio d''Ouro', 'P', 'V', 1, 0)")
+        Using d As New Dialogos(DialogResult.OK)
+            Using ev As New FrmEventosRescisao
+                ev.Show()
+                ev.Localizar(9802)
+                ev.txtMesAno.Text = "062025"
+                ev.LocalizarEvento(952)
+                ev.txtValor.Text = "250,00"
+                ev.btnAdicionar.PerformClick()
+            End Using
+            Using f = Rescisao(9802, New Date(2025, 6, 20))
+                f.btCalcular.PerformClick()
+                Assert.DoesNotContain(d.Mensagens, Function(m) m.Contains("Problemas"))
+                Assert.Equal("Prêmio d'Ouro|250.00", Valor("SELECT CONCAT_WS('|', descricao, valor) FROM rescisao_det WHERE id_colaborador = 9802 AND id_evento = 952"))
+                f.Close()
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FecharSemEfetivarDesfazEfetivarGrava()
         ' Admitted in November and never on the Férias screen: no ferias_controle row, the proportional period starts at admission.
         Colaborador(9701, "Gil Transacao", "2024-11-05", "1800")
