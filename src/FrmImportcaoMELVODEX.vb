@@ -1086,7 +1086,7 @@ Public Class FrmImportcaoMELVODEX
         sql = sql & "id_adiantamento=" & idAdiantamento & ","
         sql = sql & "id_colaborador=" & colaborador & ","
         sql = sql & "id_evento=" & evento & ","
-        sql = sql & "descricao='" & descricao & "',"
+        sql = sql & "descricao=@p0,"
         sql = sql & "quantidade=" & quantidade & ","
         sql = sql & "valor=" & valor & ","
         sql = sql & "tipo='" & tipo & "',"
@@ -1094,7 +1094,7 @@ Public Class FrmImportcaoMELVODEX
         sql = sql & "base_irpf=" & base & ","
         sql = sql & "ordem=" & ordem & " "
 
-        If classMySQL.Executar(sql, True, True, 0) = False Then
+        If classMySQL.ExecutarParametros(sql, descricao) = False Then
             Exit Sub
         End If
 
@@ -1438,7 +1438,7 @@ Public Class FrmImportcaoMELVODEX
         sql = sql & "ano_mes=" & ano_mes & ","
         sql = sql & "id_colaborador=" & codigoFuncionario & ","
         sql = sql & "id_evento=" & idEvento & ","
-        sql = sql & "descricao='" & descricaoEvento & "',"
+        sql = sql & "descricao=@p0,"
         sql = sql & "quantidade=" & Replace(quantidade, ",", ".") & ","
         sql = sql & "valor=" & Replace(valor, ",", ".") & ", "
         sql = sql & "tipo='" & tipo & "', "
@@ -1448,7 +1448,7 @@ Public Class FrmImportcaoMELVODEX
         sql = sql & "dtPagto='" & pagamento & "',"
         sql = sql & "mes_ano_formatado='" & mesReferencia & "' "
 
-        If classMySQL.Executar(sql, True, True, 0) = False Then
+        If classMySQL.ExecutarParametros(sql, descricaoEvento) = False Then
             Exit Sub
         End If
 
@@ -1770,7 +1770,7 @@ Public Class FrmImportcaoMELVODEX
         sql = sql & "quantidade=" & Replace(quantidade, ",", ".") & ","
         sql = sql & "valor=" & Replace(valor, ",", ".") & ","
         sql = sql & "tipo='" & tipo & "',"
-        sql = sql & "descricao='" & descricao & "',"
+        sql = sql & "descricao=@p0,"
         sql = sql & "base_inss=" & baseINSS & ","
         sql = sql & "base_fgts=" & baseFGTS & ","
         sql = sql & "base_irpf=" & baseIRPF & ","
@@ -1781,7 +1781,7 @@ Public Class FrmImportcaoMELVODEX
         sql = sql & "salarioBase=" & Replace(salarioBase, ",", ".") & ","
         sql = sql & "ano_mes=" & anoMes & " "
 
-        If classMySQL.Executar(sql, True, True, 0) = False Then
+        If classMySQL.ExecutarParametros(sql, descricao) = False Then
             Exit Sub
         End If
 

@@ -459,6 +459,25 @@ Public Class TestesSefip
                      Valor("SELECT CONCAT_WS('|', ano, id_colaborador, parcela, nome, ano_mes, valorSalarioReceber, valor_salario_base) FROM decimoterceiro"))
     End Sub
 
+    <Fact>
+    Public Sub MelvodexImportaEventosDeDescricaoComApostrofo()
+        Limpar("folha_adiantamento_det", "folha_det", "decimoterceiro_det")
+        Dim importar = Sub(arquivo As String, clicar As Action(Of FrmImportcaoMELVODEX))
+                           Dim frm As New FrmImportcaoMELVODEX
+                           Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
+                               frm.Show()
+                               clicar(frm)
+                           End Using
+                           frm.Close()
+                       End Sub
+        importar(Planilha("ADIANTAMENTO_DET", {601, 202403, 9, 952, "Prêmio d'Ouro", 1, 250, "P", "03/2024", 250, 1}), Sub(f) f.ToolStripButton8.PerformClick())
+        importar(Planilha("FOLHA_DET", {202403, 601, 952, "Prêmio d'Ouro", 1, 250, "P", "Salário Base", "V", "EF", "03/2024", "2024-04-05"}), Sub(f) f.btFolhaDet.PerformClick())
+        importar(Planilha("DECIMO_TERCEIRO_DET", {2023, 601, 1, 952, 1, 250, "P", "Prêmio d'Ouro", 1, 1, 1, "Salário Base", "V", "EF", 0, 2500, 202311}), Sub(f) f.bt13det.PerformClick())
+
+        Assert.Equal({"Prêmio d'Ouro", "Prêmio d'Ouro", "Prêmio d'Ouro"},
+                     {"folha_adiantamento_det", "folha_det", "decimoterceiro_det"}.Select(Function(t) CStr(Valor("SELECT descricao FROM " & t & " WHERE id_evento = 952"))).ToArray())
+    End Sub
+
     Private Shared Function ImportarEventos(ByVal arquivo As String) As FrmImportacaoEventos
         Dim frm As New FrmImportacaoEventos
         frm.Show()
