@@ -345,15 +345,14 @@ Partial Public Class FrmEsocialSimplificado
                 End If
 
                 ' The return protocol for 5002 comes from the S-1210 file record that
-                ' id_arquivo_esocial points to. Only its first 10 characters are kept, and they
-                ' are then passed through CInt.
+                ' id_arquivo_esocial points to, and is passed whole.
                 sqlString = "Select * From arquivo_esocial_s_1210 Where id = '" & TextoSqlSeguro(id_arquivo_esocial) & "' "
 
                 classMySQL.Consultar(sqlString, oRs, True, True)
 
                 If oRs.RecordCount > 0 Then
                     Try
-                        protocolo_retorno = Strings.Left(oRs.Fields("protocolo_retorno").Value, 10)
+                        protocolo_retorno = oRs.Fields("protocolo_retorno").Value
                     Catch ex As Exception
                         MsgBox("Erro na obtenção do recibo de retorno.", MsgBoxStyle.Critical, "Folha.Net")
                         Exit Sub
@@ -364,7 +363,7 @@ Partial Public Class FrmEsocialSimplificado
 
                 ' tipo_evento is passed in two argument positions, and the last argument is 2
                 ' instead of the 1 used by most other branches.
-                If frmGeracao.GerarS5002(CInt(identificador), data, CInt(tipo_evento), CInt(protocolo_retorno), CInt(tipo_evento), pkey, 2) = True Then
+                If frmGeracao.GerarS5002(CInt(identificador), data, CInt(tipo_evento), protocolo_retorno, CInt(tipo_evento), pkey, 2) = True Then
                     sqlString = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & TextoSqlSeguro(pkey) & "' "
                     classMySQL.Executar(sqlString, True, True, 0)
                 End If
@@ -391,7 +390,7 @@ Partial Public Class FrmEsocialSimplificado
 
                 If oRs.RecordCount > 0 Then
                     Try
-                        protocolo_retorno = Strings.Left(oRs.Fields("protocolo_retorno").Value, 10)
+                        protocolo_retorno = oRs.Fields("protocolo_retorno").Value
                     Catch ex As Exception
                         MsgBox("Erro na obtenção do recibo de retorno.", MsgBoxStyle.Critical, "Folha.Net")
                         Exit Sub
@@ -403,7 +402,7 @@ Partial Public Class FrmEsocialSimplificado
 
                     If oRs.RecordCount > 0 Then
                         Try
-                            protocolo_retorno = Strings.Left(oRs.Fields("protocolo_retorno").Value, 10)
+                            protocolo_retorno = oRs.Fields("protocolo_retorno").Value
                         Catch ex As Exception
                             MsgBox("Erro na obtenção do recibo de retorno.", MsgBoxStyle.Critical, "Folha.Net")
                             Exit Sub
@@ -415,7 +414,7 @@ Partial Public Class FrmEsocialSimplificado
 
                         If oRs.RecordCount > 0 Then
                             Try
-                                protocolo_retorno = Strings.Left(oRs.Fields("protocolo_retorno").Value, 10)
+                                protocolo_retorno = oRs.Fields("protocolo_retorno").Value
                             Catch ex As Exception
                                 MsgBox("Erro na obtenção do recibo de retorno.", MsgBoxStyle.Critical, "Folha.Net")
                                 Exit Sub
@@ -426,7 +425,7 @@ Partial Public Class FrmEsocialSimplificado
 
                 If oRs IsNot Nothing Then oRs.Close()
 
-                If frmGeracao.GerarS5003(CInt(identificador), data, CInt(tipo_evento), CInt(protocolo_retorno), CInt(tipo_evento), pkey, 2) = True Then
+                If frmGeracao.GerarS5003(CInt(identificador), data, CInt(tipo_evento), protocolo_retorno, CInt(tipo_evento), pkey, 2) = True Then
                     sqlString = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & TextoSqlSeguro(pkey) & "' "
                     classMySQL.Executar(sqlString, True, True, 0)
                 End If

@@ -564,9 +564,9 @@ Partial Public Class FrmEsocialSimplificado
                             RS_EVENTOS.Close()
                         End If
 
-                        ' Here the receipt and evento_origem also go through CInt, so both must be
-                        ' numeric. Otherwise the outer Catch reports the error and ends the handler.
-                        If frm.GerarS5002(CInt(COD_IDENTIFICADOR), COMPETENCIA, 1, CInt(IDRecibo), CInt(EVENTO_ORIGEM), pkey, 2) = True Then
+                        ' Here evento_origem also goes through CInt, so it must be numeric. Otherwise
+                        ' the outer Catch reports the error and ends the handler.
+                        If frm.GerarS5002(CInt(COD_IDENTIFICADOR), COMPETENCIA, 1, IDRecibo, CInt(EVENTO_ORIGEM), pkey, 2) = True Then
                             sql = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & pkey & "' "
                             classMySQL.Executar(sql, True, True, 0)
                         End If
@@ -592,7 +592,7 @@ Partial Public Class FrmEsocialSimplificado
                             RS_EVENTOS.Close()
                         End If
 
-                        If frm.GerarS5003(CInt(COD_IDENTIFICADOR), COMPETENCIA, 1, CInt(IDRecibo), CInt(EVENTO_ORIGEM), pkey, 2) = True Then
+                        If frm.GerarS5003(CInt(COD_IDENTIFICADOR), COMPETENCIA, 1, IDRecibo, CInt(EVENTO_ORIGEM), pkey, 2) = True Then
                             sql = "Update eventosEsocial SET status = 'Enviado' WHERE pkey = '" & pkey & "' "
                             classMySQL.Executar(sql, True, True, 0)
                         End If

@@ -11,7 +11,7 @@ Partial Public Class frmGeracaoArquivoESocial
     Public Function GerarS5002(vIdColaborador As Integer, _
                                 vperApur As String, _
                                 vindApuracao As Integer, _
-                                vReciboOrigem As Integer, _
+                                vReciboOrigem As String, _
                                 vEventoOrigem As Integer, _
                                 Optional vPkey As String = "", _
                                 Optional vTipoDeEvento As Integer = 1) As Boolean
@@ -65,9 +65,9 @@ Partial Public Class frmGeracaoArquivoESocial
             Dim pErroOcorrencia As String = String.Empty
 
             ' vTipoDeEvento is an Integer and is compared with "2" after conversion. Event type 2
-            ' cannot go ahead without the original receipt, and zero means no receipt was passed.
+            ' cannot go ahead without the original receipt, and an empty one means none was found.
             If vTipoDeEvento = "2" Then
-                If vReciboOrigem = 0 Then
+                If vReciboOrigem = String.Empty Then
                     MsgBox("Recibo não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
                     Return False
                 End If

@@ -9,7 +9,7 @@ Partial Public Class frmGeracaoArquivoESocial
     ''' send answered with a protocol. Every failure shows a message box and returns False.
     ''' Diretorio must be set before calling.
     ''' </summary>
-    Public Function GerarS5003(vIdColaborador As Integer, vperApur As String, vindApuracao As Integer, vReciboOrigem As Integer, vEventoOrigem As Integer, Optional vPkey As String = "", Optional ByVal vTipoDeEvento As Integer = 1) As Boolean
+    Public Function GerarS5003(vIdColaborador As Integer, vperApur As String, vindApuracao As Integer, vReciboOrigem As String, vEventoOrigem As Integer, Optional vPkey As String = "", Optional ByVal vTipoDeEvento As Integer = 1) As Boolean
 
         Try
 
@@ -70,10 +70,10 @@ Partial Public Class frmGeracaoArquivoESocial
             Dim data_aux As DateTime
 
             ' The integer is compared with "2" through VB conversion. Type 2 needs the receipt of
-            ' the event it refers to, and zero means none was found.
+            ' the event it refers to, and an empty one means none was found.
             If vTipoDeEvento = "2" Then
 
-                If vReciboOrigem = 0 Then
+                If vReciboOrigem = String.Empty Then
                     MsgBox("Recibo não localizado. Não é possível prosseguir.", MsgBoxStyle.Critical, "Folha.Net")
                     GerarS5003 = False
                     Exit Function

@@ -270,6 +270,20 @@ Public Class TestesESocial
         Assert.Contains("nrRecibo_5=" & recibo, tx2)
     End Sub
 
+
+    <Fact>
+    Public Sub S5002LevaOReciboInteiroDoPagamento()
+        Enfileirar(1, "S-1210 - Pagamentos de Rendimentos do Trabalho", "7")
+        Dim frm = Monitor()
+        Dim recibo = Autorizar(frm, 1)
+        Enfileirar(2, "S-5002 - Imposto de Renda Retido na Fonte", "7")
+        Exec("UPDATE eventosEsocial SET id_arquivo_esocial = (SELECT MAX(id) FROM arquivo_esocial_s_1210) WHERE id = 2")
+        frm.lvEventos.Items.Add("00002")   ' the list shows no pending event that has a file id
+
+        Escolher(frm, 2, frm.mnEnviar)
+        Assert.Equal("Enviado", Valor("SELECT status FROM eventosEsocial WHERE id = 2"))
+        Assert.Contains("nrRecArqBase=" & recibo & vbCrLf, ArquivoGerado("5002"))
+    End Sub
     <Fact>
     Public Sub ExcluiUmEventoAutorizadoPeloS3000()
         Enfileirar(1, "S-2206 - Alteração de Contrato de Trabalho", "7")
