@@ -89,10 +89,10 @@ Partial Public Class frmCalculoFolha
         ' Picks an amount that makes the proventos fraction equal the descontos fraction, so the
         ' net comes out whole. Example: descontos .56 and proventos .30 give .26. Descontos .30
         ' and proventos .56 give .30 + .44 = .74, and .56 + .74 = 1.30 ends in .30. Equal
-        ' fractions, including both zero, give 1.00.
+        ' fractions to the cent, including both zero, give nothing: the net is already whole.
         If arredondadoValorEventoMesD > arredondadoValorEventoMesP Then
             arredondoPositivo = arredondadoValorEventoMesD - arredondadoValorEventoMesP
-        Else
+        ElseIf Math.Round(arredondadoValorEventoMesD, 2) < Math.Round(arredondadoValorEventoMesP, 2) Then
             arredondoCentavos = 1 - arredondadoValorEventoMesP
             arredondoPositivo = arredondadoValorEventoMesD + arredondoCentavos
         End If

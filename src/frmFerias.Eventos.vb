@@ -35,7 +35,7 @@ Partial Public Class frmFerias
         Dim vArredondamento As Double
         If desconto_decimal > liquido_decimal Then
             vArredondamento = desconto_decimal - liquido_decimal
-        Else
+        ElseIf Math.Round(desconto_decimal, 2) < Math.Round(liquido_decimal, 2) Then
             Dim vCalculo As Double = 1 - liquido_decimal
             vArredondamento = desconto_decimal + vCalculo
         End If

@@ -135,6 +135,26 @@ Public Class TestesFerias
     End Sub
 
     <Fact>
+    Public Sub ArredondamentoDasFeriasNadaPagaQuandoOLiquidoJaEInteiro()
+        Preparar("")
+        Exec("UPDATE configuracao SET valor = 'S' WHERE chave = 'calcular.arredondamento'")
+        Colaborador(7009, "Gil Arredonda", "2000", "2023-03-01", 0)
+        Dim f = AbrirFerias(7009, #7/17/2024#, 30)
+        Try
+            Using d As New Dialogos(DialogResult.Yes)
+                f.btnCalcular.PerformClick()
+            End Using
+            ' 15 days in July and 15 in August: 2 x 1.000,00 and 2 x 333,33 less INSS 2 x 120,00 and IRRF 2 x 21,33.
+            ' The net 2.384,00 is already whole: no rounding event.
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM ferias_det WHERE id_evento = 901")))
+            Assert.Equal("2.384,00", f.txtTotalLiquido.Text)
+        Finally
+            f.btFechar.PerformClick()
+            Exec("UPDATE configuracao SET valor = 'N' WHERE chave = 'calcular.arredondamento'")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EfetivarGravaFeriasControleAvisoEsocialEDiasTrabalhados()
         Preparar("")
         Colaborador(7002, "Bruno Efetivar", "2000", "2023-01-16", 0)

@@ -151,6 +151,20 @@ Public Class TestesFolha
     End Sub
 
     <Fact>
+    Public Sub ArredondamentoNadaPagaQuandoOLiquidoJaEInteiro()
+        TabelasDoMes()
+        Exec("UPDATE configuracao SET valor = 'S' WHERE chave = 'calcular.arredondamento'")
+        ' Eva: 2.000,00. INSS 9% = 180,00; IRRF base 1.820,00, exempt. The net 1.820,00 is already whole: no rounding event.
+        Colaborador(109, "Eva", "2000", "2020-01-02")
+        Using d As New Dialogos(DialogResult.OK)
+            CalcularFolha("032025", 109).Dispose()
+        End Using
+        Assert.Equal(180.0, Linha(109, 2))
+        Assert.Equal(-1.0, Linha(109, 55))
+        Assert.Equal(1820.0, CDbl(Valor("SELECT SUM(IF(tipo = 'P', valor, -valor)) FROM folha_det WHERE id_colaborador = 109 AND tipo IN ('P', 'D')")))
+    End Sub
+
+    <Fact>
     Public Sub FaltasSaemUmaVezDoAnuenioEDaPericulosidadeEAbonoFixoEPago()
         TabelasDoMes()
         ' Gil: 2.200,00 on 220 h, anuênio 10% = 220,00, periculosidade 30% = 660,00 and 22 h of absences (220,00):
