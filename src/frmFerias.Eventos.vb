@@ -625,6 +625,8 @@ Partial Public Class frmFerias
                 valorFinal = valorArredondamento + 0.01
             ElseIf vcontador = 1 Then
                 valorFinal = valorArredondamento - 0.01
+            Else
+                valorFinal = valorArredondamento
             End If
             updateArredondamento(ARREDONDAMENTO_FERIAS, valorFinal, id_colaborador, id_ferias)
         End If

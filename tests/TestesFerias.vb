@@ -155,6 +155,27 @@ Public Class TestesFerias
     End Sub
 
     <Fact>
+    Public Sub ArredondamentoDasFeriasMantidoQuandoOLiquidoNaoTerminaEm99Ou01()
+        Preparar("")
+        Exec("UPDATE configuracao SET valor = 'S' WHERE chave = 'calcular.arredondamento'")
+        Colaborador(7009, "Gil Arredonda", "2002", "2023-03-01", 0)
+        Dim f = AbrirFerias(7009, #7/17/2024#, 30)
+        Try
+            Using d As New Dialogos(DialogResult.Yes)
+                f.btnCalcular.PerformClick()
+            End Using
+            ' The rounding is worked out on the amounts before each line is rounded: 0,82. The split lines
+            ' (2 x 1.001,00 and 2 x 333,67 less 2 x 120,12 and 2 x 21,45) then leave the net at 2.387,02,
+            ' whose cents are neither 99 nor 01: the rounding stays as it was.
+            Assert.Equal(0.82D, Linha(901, 202407))
+            Assert.Equal("2.387,02", f.txtTotalLiquido.Text)
+        Finally
+            f.btFechar.PerformClick()
+            Exec("UPDATE configuracao SET valor = 'N' WHERE chave = 'calcular.arredondamento'")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EfetivarGravaFeriasControleAvisoEsocialEDiasTrabalhados()
         Preparar("")
         Colaborador(7002, "Bruno Efetivar", "2000", "2023-01-16", 0)
