@@ -154,12 +154,14 @@ Partial Public Class frmCalculoFolha
             End If
 
             ' The text after the comma is read as a number. 1500,99 gives 99 and adds a cent to
-            ' the stored rounding, while 1500,01 gives 1 and takes a cent off.
+            ' the stored rounding, while 1500,01 gives 1 and takes a cent off. Other cents keep it.
             centavos = Mid(output, InStr(output, ",") + 1)
             If centavos = 99 Then
                 valor_arredondado_enviar = valor_arredondado + 0.01
             ElseIf centavos = 1 Then
                 valor_arredondado_enviar = valor_arredondado - 0.01
+            Else
+                valor_arredondado_enviar = valor_arredondado
             End If
 
             Call updateArredondamento(modEventos.ARREDONDAMENTO, valor_arredondado_enviar, id_colaborador, ano_mes)

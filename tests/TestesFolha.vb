@@ -165,6 +165,17 @@ Public Class TestesFolha
     End Sub
 
     <Fact>
+    Public Sub ValidarArredondamentoMantemOValorQuandoOLiquidoNaoTerminaEm99Ou01()
+        TabelasDoMes()
+        ' Saved lines whose net, 1.000,00 + 0,30 - 100,32 = 899,98, ends in neither 99 nor 01: the stored rounding stays.
+        Exec("INSERT INTO folha_det (ano_mes, id_colaborador, id_evento, valor, tipo) VALUES (202503, 110, 1, 1000, 'P'), (202503, 110, 55, 0.30, 'P'), (202503, 110, 2, 100.32, 'D')")
+        Using frm As New frmCalculoFolha
+            frm.GetType().GetMethod("validarArredondamento", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {110, 202503})
+        End Using
+        Assert.Equal(0.3, Linha(110, 55))
+    End Sub
+
+    <Fact>
     Public Sub FaltasSaemUmaVezDoAnuenioEDaPericulosidadeEAbonoFixoEPago()
         TabelasDoMes()
         ' Gil: 2.200,00 on 220 h, anuênio 10% = 220,00, periculosidade 30% = 660,00 and 22 h of absences (220,00):
