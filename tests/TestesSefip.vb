@@ -371,12 +371,7 @@ Public Class TestesSefip
         Dim arquivo As String = Planilha("FUNCIONARIO",
                                          {601, "Pedro Alves ", New Date(1992, 4, 7), "RG1", "123.456.789-09", "120.12345.67-8", "R", "Rua Um", "10", "Centro",
                                           3550308, "01001000", Nothing, Nothing, "pedro@exemplo.com", New Date(2021, 8, 3), "765", "001", "Auxiliar de escritorio"})
-        Dim frm As New FrmImportcaoMELVODEX
-        Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
-            frm.Show()
-            frm.ToolStripButton2.PerformClick()
-        End Using
-        frm.Close()
+        ImportarMelvodex(arquivo, Sub(f) f.ToolStripButton2.PerformClick())
 
         Assert.Equal("Pedro Alves|1992-04-07|2021-08-03|2021|12345678909|1201234567-8|4|SP|São Paulo|9",
                      Valor("SELECT CONCAT_WS('|', nome, data_nascimento, data_admissao, ano_chegada, cpf, pis_pasep, codTipoLogradouro, descricao_estado, " &
@@ -387,12 +382,7 @@ Public Class TestesSefip
     Public Sub MelvodexImportaEventosPorColaborador()
         Limpar("colaborador_evento")
         Dim arquivo As String = Planilha("EVENTO", {1, 601, 40, 10, 0, "202403", 70, "P", "P", "Hora extra 70%", "Horas", "N"})
-        Dim frm As New FrmImportcaoMELVODEX
-        Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
-            frm.Show()
-            frm.ToolStripButton6.PerformClick()
-        End Using
-        frm.Close()
+        ImportarMelvodex(arquivo, Sub(f) f.ToolStripButton6.PerformClick())
 
         Assert.Equal("601|40|10|0|202403|70|P|P|Hora extra 70%|Horas",
                      Valor("SELECT CONCAT_WS('|', id_colaborador, id_evento, quantidade, fixo, ano_mes, valor, tipo_calculo, tipo, descricao, base_calculo) FROM colaborador_evento"))
@@ -402,12 +392,7 @@ Public Class TestesSefip
     Public Sub MelvodexImportaAdiantamentoComQuantidadeEValor()
         Limpar("folha_adiantamento_det")
         Dim arquivo As String = Planilha("ADIANTAMENTO_DET", {601, 202403, 9, 1, "Adiantamento", 15, 1200.5, "P", "03/2024", 1200.5, 1})
-        Dim frm As New FrmImportcaoMELVODEX
-        Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
-            frm.Show()
-            frm.ToolStripButton8.PerformClick()
-        End Using
-        frm.Close()
+        ImportarMelvodex(arquivo, Sub(f) f.ToolStripButton8.PerformClick())
 
         Assert.Equal("601|202403|9|1|15|1200.50|03/2024",
                      Valor("SELECT CONCAT_WS('|', id_colaborador, ano_mes, id_adiantamento, id_evento, quantidade, valor, mes_ano_formatado) FROM folha_adiantamento_det"))
@@ -417,12 +402,7 @@ Public Class TestesSefip
     Public Sub MelvodexImportaAdiantamentoDeNomeComApostrofo()
         Limpar("folha_adiantamento")
         Dim arquivo As String = Planilha("ADIANTAMENTO", {7, 202403, 601, "Joana D'Ávila", "123.456.789-09", 9, "Auxiliar de escritorio"})
-        Dim frm As New FrmImportcaoMELVODEX
-        Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
-            frm.Show()
-            frm.btnFolhaDetalhe.PerformClick()
-        End Using
-        frm.Close()
+        ImportarMelvodex(arquivo, Sub(f) f.btnFolhaDetalhe.PerformClick())
 
         Assert.Equal("7|202403|601|Joana D'Ávila|123.456.789-09|9|Auxiliar de escritorio",
                      Valor("SELECT CONCAT_WS('|', id, ano_mes, id_colaborador, nome, cpf, id_cbo, descricao_cbo) FROM folha_adiantamento"))
@@ -432,12 +412,7 @@ Public Class TestesSefip
     Public Sub MelvodexImportaFolhaDeNomeComApostrofo()
         Limpar("folha")
         Dim arquivo As String = Planilha("FOLHA", {"202403", 601, "Joana D'Ávila", "123.456.789-09", "MG-12.345", 9, "Auxiliar de escritorio", "2024-04-05"})
-        Dim frm As New FrmImportcaoMELVODEX
-        Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
-            frm.Show()
-            frm.btFolha.PerformClick()
-        End Using
-        frm.Close()
+        ImportarMelvodex(arquivo, Sub(f) f.btFolha.PerformClick())
 
         Assert.Equal("202403|601|Joana D'Ávila|123.456.789-09|MG-12.345|9|2024-04-05|Auxiliar de escritorio",
                      Valor("SELECT CONCAT_WS('|', ano_mes, id_colaborador, nome, cpf, rg, id_cbo, dtPagto, descricao_cbo) FROM folha"))
@@ -448,12 +423,7 @@ Public Class TestesSefip
         Limpar("decimoterceiro")
         Dim arquivo As String = Planilha("DECIMO_TERCEIRO", {2023, 601, 1, "Joana D'Ávila", "123.456.789-09", "MG-12.345", 9, "Auxiliar de escritorio", 202311,
                                                               1250.5, 2500, 2500, 2300, 200, 200, 0, 2500})
-        Dim frm As New FrmImportcaoMELVODEX
-        Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
-            frm.Show()
-            frm.bt13.PerformClick()
-        End Using
-        frm.Close()
+        ImportarMelvodex(arquivo, Sub(f) f.bt13.PerformClick())
 
         Assert.Equal("2023|601|1|Joana D'Ávila|202311|1250.50|2500.00",
                      Valor("SELECT CONCAT_WS('|', ano, id_colaborador, parcela, nome, ano_mes, valorSalarioReceber, valor_salario_base) FROM decimoterceiro"))
@@ -462,20 +432,22 @@ Public Class TestesSefip
     <Fact>
     Public Sub MelvodexImportaEventosDeDescricaoComApostrofo()
         Limpar("folha_adiantamento_det", "folha_det", "decimoterceiro_det")
-        Dim importar = Sub(arquivo As String, clicar As Action(Of FrmImportcaoMELVODEX))
-                           Dim frm As New FrmImportcaoMELVODEX
-                           Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
-                               frm.Show()
-                               clicar(frm)
-                           End Using
-                           frm.Close()
-                       End Sub
-        importar(Planilha("ADIANTAMENTO_DET", {601, 202403, 9, 952, "Prêmio d'Ouro", 1, 250, "P", "03/2024", 250, 1}), Sub(f) f.ToolStripButton8.PerformClick())
-        importar(Planilha("FOLHA_DET", {202403, 601, 952, "Prêmio d'Ouro", 1, 250, "P", "Salário Base", "V", "EF", "03/2024", "2024-04-05"}), Sub(f) f.btFolhaDet.PerformClick())
-        importar(Planilha("DECIMO_TERCEIRO_DET", {2023, 601, 1, 952, 1, 250, "P", "Prêmio d'Ouro", 1, 1, 1, "Salário Base", "V", "EF", 0, 2500, 202311}), Sub(f) f.bt13det.PerformClick())
+        ImportarMelvodex(Planilha("ADIANTAMENTO_DET", {601, 202403, 9, 952, "Prêmio d'Ouro", 1, 250, "P", "03/2024", 250, 1}), Sub(f) f.ToolStripButton8.PerformClick())
+        ImportarMelvodex(Planilha("FOLHA_DET", {202403, 601, 952, "Prêmio d'Ouro", 1, 250, "P", "Salário Base", "V", "EF", "03/2024", "2024-04-05"}), Sub(f) f.btFolhaDet.PerformClick())
+        ImportarMelvodex(Planilha("DECIMO_TERCEIRO_DET", {2023, 601, 1, 952, 1, 250, "P", "Prêmio d'Ouro", 1, 1, 1, "Salário Base", "V", "EF", 0, 2500, 202311}), Sub(f) f.bt13det.PerformClick())
 
         Assert.Equal({"Prêmio d'Ouro", "Prêmio d'Ouro", "Prêmio d'Ouro"},
                      {"folha_adiantamento_det", "folha_det", "decimoterceiro_det"}.Select(Function(t) CStr(Valor("SELECT descricao FROM " & t & " WHERE id_evento = 952"))).ToArray())
+    End Sub
+
+    ''' <summary>Opens the MELVODEX import, chooses the spreadsheet through its button and answers its messages.</summary>
+    Private Shared Sub ImportarMelvodex(ByVal arquivo As String, ByVal clicar As Action(Of FrmImportcaoMELVODEX))
+        Dim frm As New FrmImportcaoMELVODEX
+        Using d As New Dialogos(DialogResult.OK), a = ArquivoDialogo(arquivo)
+            frm.Show()
+            clicar(frm)
+        End Using
+        frm.Close()
     End Sub
 
     Private Shared Function ImportarEventos(ByVal arquivo As String) As FrmImportacaoEventos
