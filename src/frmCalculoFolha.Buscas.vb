@@ -126,7 +126,7 @@ Partial Public Class frmCalculoFolha
 
         SQL = "SELECT SUM(`valor`) valor FROM `folha_det` WHERE `id_colaborador`=" & id_colaborador & " AND `ano_mes`=" & ano_mes & " AND `tipo` = 'P'"
         If classMySQL.Consultar(SQL, rdArredondamento, True, True) Then
-            If rdArredondamento.RecordCount > 0 Then
+            If rdArredondamento.RecordCount > 0 AndAlso Not IsDBNull(rdArredondamento.Fields("valor").Value) Then
                 somaProventos = rdArredondamento.Fields("valor").Value
             End If
             rdArredondamento.Close()
@@ -134,7 +134,7 @@ Partial Public Class frmCalculoFolha
 
         SQL = "SELECT SUM(`valor`) valor FROM `folha_det` WHERE `id_colaborador`=" & id_colaborador & " AND `ano_mes`=" & ano_mes & " AND `tipo` = 'D'"
         If classMySQL.Consultar(SQL, rdArredondamento, True, True) Then
-            If rdArredondamento.RecordCount > 0 Then
+            If rdArredondamento.RecordCount > 0 AndAlso Not IsDBNull(rdArredondamento.Fields("valor").Value) Then
                 somaDescontos = rdArredondamento.Fields("valor").Value
             End If
             rdArredondamento.Close()

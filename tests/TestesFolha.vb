@@ -176,6 +176,17 @@ Public Class TestesFolha
     End Sub
 
     <Fact>
+    Public Sub ValidarArredondamentoSemLinhasDeDescontoNoMes()
+        TabelasDoMes()
+        ' Saved lines with no deduction ('D') at all: the discounts sum to 0 and the net, 1.000,30, keeps the stored rounding.
+        Exec("INSERT INTO folha_det (ano_mes, id_colaborador, id_evento, valor, tipo) VALUES (202503, 111, 1, 1000, 'P'), (202503, 111, 55, 0.30, 'P')")
+        Using frm As New frmCalculoFolha
+            frm.GetType().GetMethod("validarArredondamento", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {111, 202503})
+        End Using
+        Assert.Equal(0.3, Linha(111, 55))
+    End Sub
+
+    <Fact>
     Public Sub FaltasSaemUmaVezDoAnuenioEDaPericulosidadeEAbonoFixoEPago()
         TabelasDoMes()
         ' Gil: 2.200,00 on 220 h, anuênio 10% = 220,00, periculosidade 30% = 660,00 and 22 h of absences (220,00):
