@@ -211,11 +211,12 @@ Partial Public Class frmGeracaoArquivoESocial
             mSql = mSql & "a.id_cid "
             mSql = mSql & "From " & mySqlDataBase & ".`afastamento` a "
             mSql = mSql & "Inner Join " & mySqlDataBase & ".`colaborador` c ON a.id_colaborador = c.id "
-            ' Only the first returned row is read, so with several accident records for one
-            ' collaborator the chosen one depends on the order MySQL returns them in.
+            ' Only the first returned row is read. A queued event (vPkey) keeps its afastamento id
+            ' as identificador, so that accident is read even when the collaborator has several.
             mSql = mSql & "Where a.id_colaborador = " & CStr(vIdColaborador)
+            If vPkey <> String.Empty Then mSql = mSql & " And a.id = (Select identificador From " & mySqlDataBase & ".`eventosEsocial` Where pkey = @p0)"
 
-            If Modulos.classMySQL.Consultar(mSql, mRs, True, True) Then
+            If Modulos.classMySQL.ConsultarParametros(mSql, mRs, vPkey) Then
                 If Not mRs.EOF Then
                     mCpfEmpregado = DesFormatar(mRs("cpf").Value.ToString.Trim)
                     ' A CPF has 11 digits once punctuation is removed.

@@ -470,6 +470,17 @@ Public Class TestesESocial
         Assert.Equal(codigo, Valor("SELECT evento_arquivo_esocial FROM eventosEsocial WHERE id = 3"))
     End Sub
 
+    ''' <summary>Of a collaborator's two accidents, the queued S-2210 sends the one it was queued for.</summary>
+    <Fact>
+    Public Sub S2210EnviaOAcidenteDoEvento()
+        Exec("CREATE TEMPORARY TABLE acidente SELECT * FROM afastamento", "UPDATE acidente SET id = 3, hora_acidente = '0815'",
+             "INSERT INTO afastamento SELECT * FROM acidente", "DROP TEMPORARY TABLE acidente")
+        Enfileirar(1, "S-2210 - Comunicação de Acidente de Trabalho.", "4")
+        Dim frm = Monitor()
+        Escolher(frm, 1, frm.mnEnviar)
+        Assert.Contains("<hrAcid>1030</hrAcid>", ArquivoGerado("2210"))
+    End Sub
+
     <Fact>
     Public Sub S1300SemServicoQueRespondaFicaRegistradoComErro()
         Dim livre As New TcpListener(IPAddress.Loopback, 0)
