@@ -586,7 +586,8 @@ Partial Public Class frmGeracaoArquivoESocial
             PrintLine(1, TAB(0), mComando)
 
             'LocalAcidente
-            mComando = "tpLograd_76=" & mCodigoLocalAcidente
+            ' Neither empresa nor afastamento holds a street type (Tabela 20), so it goes empty.
+            mComando = "tpLograd_76="
             PrintLine(1, TAB(0), mComando)
             mComando = "dscLograd_34=" & mLogradouro
             PrintLine(1, TAB(0), mComando)

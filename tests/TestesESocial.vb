@@ -120,6 +120,7 @@ Public Class TestesESocial
     <InlineData(17, "2206", "cnpjSindCategProf_26=11222333000181")>
     <InlineData(18, "2210", "<hrAcid>1030</hrAcid>")>
     <InlineData(18, "2210", "<codMunic>3550308</codMunic>")>
+    <InlineData(18, "2210", "<tpLograd></tpLograd>")>
     <InlineData(19, "2220", "<nmMed>Dr. House</nmMed>")>
     <InlineData(20, "2230", "codMotAfast_19=01")>
     <InlineData(21, "2240", "docAval_110=CA 123")>
