@@ -634,7 +634,8 @@ Partial Public Class frmGeracaoArquivoESocial
             mComando = "indAfast_52=" & mIndicadorAfastamento 'Indicador de afastamento
             PrintLine(1, TAB(0), mComando)
 
-            mComando = "dscLesao_53=" & mCodigoAgenteCausador
+            ' Optional; the afastamento holds no injury nature (Tabela 17), so it goes empty.
+            mComando = "dscLesao_53="
             PrintLine(1, TAB(0), mComando)
 
 

@@ -121,6 +121,7 @@ Public Class TestesESocial
     <InlineData(18, "2210", "<hrAcid>1030</hrAcid>")>
     <InlineData(18, "2210", "<codMunic>3550308</codMunic>")>
     <InlineData(18, "2210", "<tpLograd></tpLograd>")>
+    <InlineData(18, "2210", "<dscLesao></dscLesao>")>
     <InlineData(19, "2220", "<nmMed>Dr. House</nmMed>")>
     <InlineData(20, "2230", "codMotAfast_19=01")>
     <InlineData(21, "2240", "docAval_110=CA 123")>
