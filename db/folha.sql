@@ -33,7 +33,7 @@ CREATE TABLE afastamento (
   crm VARCHAR(20),
   descricao_uf_crm VARCHAR(2),
   data_atendimento DATE,
-  horario_atendimento VARCHAR(5),
+  horario_atendimento DATETIME,
   indicador_internacao VARCHAR(1),
   duracao_tratamento INT,
   indicador_afastamento VARCHAR(1),

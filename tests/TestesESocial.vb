@@ -71,7 +71,7 @@ Public Class TestesESocial
              "hora_trabalhadas, codigo_tipoCat, houve_obito, comunicado_policial, codigo_geradoraAcidente, codigo_iniciativaCat, codigo_localAcidente, codigo_parteAtingida, " &
              "codigo_lateralidadeAtingida, codigo_agenteCausadoro, medico, crm, descricao_uf_crm, data_atendimento, horario_atendimento, indicador_internacao, " &
              "duracao_tratamento, indicador_afastamento, id_cid) VALUES (4, 7, '" & diaDoMes & "', '" & diaDoMes & "', 1, 'Queda', '" & diaDoMes & "', '1', '1030', " &
-             "'0200', '1', 0, 0, '1', '1', '1', '753030000', '1', '302010300', 'Dr. House', '12345', 'SP', '" & diaDoMes & "', '1100', 'N', '5', 'S', 62)",
+             "'0200', '1', 0, 0, '1', '1', '1', '753030000', '1', '302010300', 'Dr. House', '12345', 'SP', '" & diaDoMes & "', '" & diaDoMes & " 11:00:00', 'N', '5', 'S', 62)",
              "INSERT INTO monitoramento_saude (id, id_colaborador, tpExameOcup, dtAso, resAso, dtExame, procRealizado, obsProc, ordExame, indResult, nmMed, nrCRM, ufCRM) " &
              "VALUES (6, 7, '0', '" & diaDoMes & "', '1', '" & diaDoMes & "', '295', '', '1', '1', 'Dr. House', '12345', 'SP')",
              "INSERT INTO colaborador_agente_nocivo (id_colaborador, dtIniCondicao, dscAtivDes, codAgNoc, dscAgNoc, utilizEPC, eficEpc, utilizEPI, doc_aval_epi, " &
@@ -122,6 +122,7 @@ Public Class TestesESocial
     <InlineData(18, "2210", "<codMunic>3550308</codMunic>")>
     <InlineData(18, "2210", "<tpLograd></tpLograd>")>
     <InlineData(18, "2210", "<dscLesao></dscLesao>")>
+    <InlineData(18, "2210", "<hrAtendimento>1100</hrAtendimento>")>
     <InlineData(19, "2220", "<nmMed>Dr. House</nmMed>")>
     <InlineData(20, "2230", "codMotAfast_19=01")>
     <InlineData(21, "2240", "docAval_110=CA 123")>
