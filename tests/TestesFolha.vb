@@ -133,6 +133,13 @@ Public Class TestesFolha
         Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM veiculos.colaborador_salario WHERE ano_mes = 202503 AND importado = 'Folha'")))
     End Sub
 
+    ''' <summary>Runs the payroll's rounding check of March 2025 on the employee's saved lines.</summary>
+    Private Shared Sub ValidarArredondamento(ByVal id As Integer)
+        Using frm As New frmCalculoFolha
+            frm.GetType().GetMethod("validarArredondamento", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {id, 202503})
+        End Using
+    End Sub
+
     <Fact>
     Public Sub IrrfAbaixoDeDezNaoEDescontadoEArredondamentoFechaOLiquido()
         TabelasDoMes()
@@ -169,9 +176,7 @@ Public Class TestesFolha
         TabelasDoMes()
         ' Saved lines whose net, 1.000,00 + 0,30 - 100,32 = 899,98, ends in neither 99 nor 01: the stored rounding stays.
         Exec("INSERT INTO folha_det (ano_mes, id_colaborador, id_evento, valor, tipo) VALUES (202503, 110, 1, 1000, 'P'), (202503, 110, 55, 0.30, 'P'), (202503, 110, 2, 100.32, 'D')")
-        Using frm As New frmCalculoFolha
-            frm.GetType().GetMethod("validarArredondamento", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {110, 202503})
-        End Using
+        ValidarArredondamento(110)
         Assert.Equal(0.3, Linha(110, 55))
     End Sub
 
@@ -180,9 +185,7 @@ Public Class TestesFolha
         TabelasDoMes()
         ' Saved lines with no deduction ('D') at all: the discounts sum to 0 and the net, 1.000,30, keeps the stored rounding.
         Exec("INSERT INTO folha_det (ano_mes, id_colaborador, id_evento, valor, tipo) VALUES (202503, 111, 1, 1000, 'P'), (202503, 111, 55, 0.30, 'P')")
-        Using frm As New frmCalculoFolha
-            frm.GetType().GetMethod("validarArredondamento", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {111, 202503})
-        End Using
+        ValidarArredondamento(111)
         Assert.Equal(0.3, Linha(111, 55))
     End Sub
 

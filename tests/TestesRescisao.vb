@@ -14,6 +14,18 @@ Public Class TestesRescisao
              id & ", '" & nome & "', '12345678909', '" & admissao & "', " & salario & ", 220, 0, 1)")
     End Sub
 
+    ''' <summary>Adds an extra event of June 2025 to the employee's termination through FrmEventosRescisao.</summary>
+    Private Shared Sub EventoAdicional(ByVal id As Integer, ByVal evento As Integer, ByVal valor As String)
+        Using ev As New FrmEventosRescisao
+            ev.Show()
+            ev.Localizar(id)
+            ev.txtMesAno.Text = "062025"
+            ev.LocalizarEvento(evento)
+            ev.txtValor.Text = valor
+            ev.btnAdicionar.PerformClick()
+        End Using
+    End Sub
+
     Private Shared Sub PrepararAfastamento()
         Limpar("afastamento", "motivo_afastamento", "sefip", "cid", "parte_atingida")
         Exec("DELETE FROM eventosEsocial WHERE info_complementar = 'AFASTAMENTO'", "DELETE FROM autonomo WHERE id = 9201")
@@ -141,14 +153,7 @@ Public Class TestesRescisao
              "DELETE FROM eventosEsocial WHERE identificador = '9301'")
         Limpar("rastreamento")
         Using d As New Dialogos(DialogResult.Yes)
-            Using ev As New FrmEventosRescisao
-                ev.Show()
-                ev.Localizar(9301)
-                ev.txtMesAno.Text = "062025"
-                ev.LocalizarEvento(950)
-                ev.txtValor.Text = "500,00"
-                ev.btnAdicionar.PerformClick()
-            End Using
+            EventoAdicional(9301, 950, "500,00")
             Using f = Rescisao(9301, New Date(2025, 6, 20))
                 Assert.Equal("Colaborador com estabilidade CIPA", f.txtEstabilidadeCipa.Text)
                 Assert.Equal("45", f.txtTotalAviso.Text)
@@ -273,14 +278,7 @@ Public Class TestesRescisao
         Colaborador(9802, "Iara Premio", "2020-03-10", "3000")
         Exec("DELETE FROM evento WHERE id = 952", "INSERT INTO evento (id, descricao, tipo, tipo_calculo, provento, valor) VALUES (952, 'Prêmio d''Ouro', 'P', 'V', 1, 0)")
         Using d As New Dialogos(DialogResult.OK)
-            Using ev As New FrmEventosRescisao
-                ev.Show()
-                ev.Localizar(9802)
-                ev.txtMesAno.Text = "062025"
-                ev.LocalizarEvento(952)
-                ev.txtValor.Text = "250,00"
-                ev.btnAdicionar.PerformClick()
-            End Using
+            EventoAdicional(9802, 952, "250,00")
             Using f = Rescisao(9802, New Date(2025, 6, 20))
                 f.btCalcular.PerformClick()
                 Assert.DoesNotContain(d.Mensagens, Function(m) m.Contains("Problemas"))
